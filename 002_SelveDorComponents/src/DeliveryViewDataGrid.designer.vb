@@ -1,0 +1,4 @@
+Partial Public Class DeliveryViewDataGrid
+    Inherits Deklarit.Components.DeklaritDataGrid
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class EmployeeDataGrid
+    Inherits Deklarit.Components.DeklaritDataGrid
+
+End Class

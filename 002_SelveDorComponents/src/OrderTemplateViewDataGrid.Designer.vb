@@ -1,0 +1,6 @@
+Imports Deklarit.Components
+
+Partial Public Class OrderTemplateViewDataGrid
+        Inherits DeklaritDataGrid
+
+End Class

@@ -1,0 +1,6 @@
+Imports Deklarit.Components
+
+Partial Public Class OrderTemplatesDataGrid
+        Inherits DeklaritDataGrid
+
+End Class
