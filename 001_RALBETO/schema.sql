@@ -1,0 +1,1 @@
+-- SQLite schema of the tables the data layer's SQL names (SQLite stands in for SQL Server).
