@@ -112,7 +112,7 @@ Public Class AccountingExportProduct2DataAdapter
     Private m_ProductDescription As String
     Private m_CompanyCustomText5 As String
     Private dsDefault As DataStore
-    Private resourceManager As ResourceManager
+    Private resourceManager As Deklarit.Utils.ResourceManager
     Private connOrdersDetailsSelect1 As ReadOnlyConnection
     Private cmOrdersDetailsSelect1 As ReadOnlyCommand
     Private OrdersDetailsSelect1 As IDataReader 

@@ -68,7 +68,7 @@ Public Class ProductPackagingDataAdapter
     Private _Gxremove As Boolean
 
     Private dsDefault As Deklarit.Data.DataStore
-    Private resourceManager As ResourceManager
+    Private resourceManager As Resources.ResourceManager
 
     Dim connProductPackagingSelect1 As ReadOnlyConnection
     Dim cmProductPackagingSelect1 As ReadOnlyCommand

@@ -71,7 +71,7 @@ Public Class VehicleDataAdapter
 
         Private dsDefault As Deklarit.Data.DataStore
 
-        Private resourceManager As ResourceManager
+        Private resourceManager As Utils.ResourceManager
 
         ''' <summary>
         ''' The Select1 members serve only the COUNT query. The Select4 members hold the paging
