@@ -174,7 +174,7 @@ Public Class LogDataAdapter
         Initialize()
 
         ' create the DataStore with AppConfig Connectionstring
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler(), AppConfig.Configuration.ConnectionString)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler(), Configuration.ConnectionString)
 
     End Sub
 

@@ -110,7 +110,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	Private Sub InitializeMembers()
 		LogTypeSet = New LogTypeDataSet
 		Me.Initialize()
-		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, AppConfig.Configuration.ConnectionString)
+		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
 	End Sub
 	#End Region
 

@@ -1,4 +1,4 @@
-Imports SMS.Configuration
+Imports RALBETO.Configuration
 Imports System.Security
 Imports System.Threading
 Imports System.Globalization

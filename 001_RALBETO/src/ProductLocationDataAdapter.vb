@@ -93,7 +93,7 @@ Public Class ProductLocationDataAdapter
 		Private Sub InitializeMembers()
 			ProductLocationSet = New ProductLocationDataSet()
 			Initialize()
-			dsDefault = New DataStore(New SqlServerHandler(), AppConfig.Configuration.ConnectionString)
+			dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
 		End Sub
 
 #Region " Interface IProductLocationDataAdapter and IDataAdapter "

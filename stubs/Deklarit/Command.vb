@@ -13,7 +13,7 @@ Namespace Deklarit.Data
     ''' ForeignKeyError whatever the ErrorMask; other failures throw.
     ''' </summary>
     Public MustInherit Class Command
-        Private ReadOnly m_Link As Link
+        Private ReadOnly m_Connection As Connection
         Private ReadOnly m_Sql As String
         ''' <summary>Holds the callers' SqlParameters; it is never executed.</summary>
         Private ReadOnly m_Parameters As New SqlCommand()
@@ -21,12 +21,12 @@ Namespace Deklarit.Data
         Private m_ForeignKeyError As Boolean
 
         ''' <summary>Set by the callers before execution; the stand-in does not read it.</summary>
-        Public ErrorMask As ErrorMask
+        Public Property ErrorMask As ErrorMask
         ''' <summary>True while the reader FetchData returned stands on a row.</summary>
-        Public HasMoreRows As Boolean
+        Public Property HasMoreRows As Boolean
 
-        Friend Sub New(link As Link, sql As String)
-            m_Link = link
+        Friend Sub New(connection As Connection, sql As String)
+            m_Connection = connection
             m_Sql = sql
         End Sub
 
@@ -102,8 +102,8 @@ Namespace Deklarit.Data
 
         ''' <summary>A SQLite command with the translated SQL and each parameter bound by name.</summary>
         Private Function Create() As IDbCommand
-            Dim cmd = m_Link.Connection().CreateCommand()
-            cmd.Transaction = m_Link.Transaction()
+            Dim cmd = m_Connection.DbConnection().CreateCommand()
+            cmd.Transaction = m_Connection.DbTransaction()
             cmd.CommandText = Translate(m_Sql)
             For Each p As SqlParameter In m_Parameters.Parameters
                 cmd.Parameters.Add(New SqliteParameter(p.ParameterName, ToSqlite(p.Value)))
@@ -168,15 +168,15 @@ Namespace Deklarit.Data
 
     Public Class ReadOnlyCommand
         Inherits Command
-        Friend Sub New(link As Link, sql As String)
-            MyBase.New(link, sql)
+        Friend Sub New(connection As Connection, sql As String)
+            MyBase.New(connection, sql)
         End Sub
     End Class
 
     Public Class ReadWriteCommand
         Inherits Command
-        Friend Sub New(link As Link, sql As String)
-            MyBase.New(link, sql)
+        Friend Sub New(connection As Connection, sql As String)
+            MyBase.New(connection, sql)
         End Sub
     End Class
 

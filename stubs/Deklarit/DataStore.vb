@@ -44,12 +44,12 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetReadOnlyConnection() As ReadOnlyConnection
-            Return New ReadOnlyConnection(New Link(Me, Nothing, Nothing))
+            Return New ReadOnlyConnection(Me, Nothing, Nothing)
         End Function
 
         ''' <summary>Reads on the caller's connection, inside the caller's transaction.</summary>
         Public Function GetReadOnlyExternalConnection(connection As IDbConnection, transaction As IDbTransaction) As ReadOnlyConnection
-            Return New ReadOnlyConnection(New Link(Nothing, connection, transaction))
+            Return New ReadOnlyConnection(Nothing, connection, transaction)
         End Function
 
         Public Function GetReadWriteConnection() As ReadWriteConnection
@@ -58,8 +58,8 @@ Namespace Deklarit.Data
 
         ''' <summary>Writes on the store's connection, or inside the caller's transaction when one is given.</summary>
         Public Function GetReadWriteConnection(transaction As IDbTransaction) As ReadWriteConnection
-            If transaction Is Nothing Then Return New ReadWriteConnection(New Link(Me, Nothing, Nothing))
-            Return New ReadWriteConnection(New Link(Nothing, transaction.Connection, transaction))
+            If transaction Is Nothing Then Return New ReadWriteConnection(Me, Nothing, Nothing)
+            Return New ReadWriteConnection(Nothing, transaction.Connection, transaction)
         End Function
 
         ''' <summary>Ends the use of a connection. The shared connection stays open until Dispose, and a caller's connection is never closed.</summary>
@@ -74,80 +74,75 @@ Namespace Deklarit.Data
         End Sub
     End Class
 
-    ''' <summary>Where a connection's commands run: the store's shared connection, or a caller's connection and transaction.</summary>
-    Friend NotInheritable Class Link
-        Private ReadOnly m_Store As DataStore
+    ''' <summary>
+    ''' Where a connection's commands run: the store's shared connection (and its transaction), or a caller's
+    ''' connection and transaction.
+    ''' </summary>
+    Public MustInherit Class Connection
+        Friend ReadOnly Store As DataStore
         Private ReadOnly m_Connection As IDbConnection
         Private ReadOnly m_Transaction As IDbTransaction
 
         Friend Sub New(store As DataStore, connection As IDbConnection, transaction As IDbTransaction)
-            m_Store = store
+            Me.Store = store
             m_Connection = connection
             m_Transaction = transaction
         End Sub
 
-        Friend ReadOnly Property Store As DataStore
-            Get
-                Return m_Store
-            End Get
-        End Property
-
-        Friend Function Connection() As IDbConnection
-            Return If(m_Store Is Nothing, m_Connection, m_Store.Connection())
+        Friend Function DbConnection() As IDbConnection
+            Return If(Store Is Nothing, m_Connection, Store.Connection())
         End Function
 
-        Friend Function Transaction() As IDbTransaction
-            Return If(m_Store Is Nothing, m_Transaction, m_Store.Transaction)
+        Friend Function DbTransaction() As IDbTransaction
+            Return If(Store Is Nothing, m_Transaction, Store.Transaction)
         End Function
+
+        ''' <summary>Closes the store's connection; closing twice, or a caller's connection, does nothing.</summary>
+        Public Sub Close()
+            If Store IsNot Nothing Then Store.Dispose()
+        End Sub
     End Class
 
     Public Class ReadOnlyConnection
-        Private ReadOnly m_Link As Link
+        Inherits Connection
 
-        Friend Sub New(link As Link)
-            m_Link = link
+        Friend Sub New(store As DataStore, connection As IDbConnection, transaction As IDbTransaction)
+            MyBase.New(store, connection, transaction)
         End Sub
 
         Public Function GetCommand(sql As String, cached As Boolean) As ReadOnlyCommand
-            Return New ReadOnlyCommand(m_Link, sql)
+            Return New ReadOnlyCommand(Me, sql)
         End Function
     End Class
 
     ''' <summary>Writes inside the store's own transaction, or inside a caller's, which the caller commits.</summary>
     Public Class ReadWriteConnection
-        Private ReadOnly m_Link As Link
+        Inherits Connection
 
-        Friend Sub New(link As Link)
-            m_Link = link
+        Friend Sub New(store As DataStore, connection As IDbConnection, transaction As IDbTransaction)
+            MyBase.New(store, connection, transaction)
         End Sub
 
         Public Function GetCommand(sql As String, cached As Boolean) As ReadWriteCommand
-            Return New ReadWriteCommand(m_Link, sql)
+            Return New ReadWriteCommand(Me, sql)
         End Function
 
         Public Sub BeginTransaction()
-            If m_Link.Store IsNot Nothing AndAlso m_Link.Store.Transaction Is Nothing Then
-                m_Link.Store.Transaction = m_Link.Connection().BeginTransaction()
-            End If
+            If Store IsNot Nothing AndAlso Store.Transaction Is Nothing Then Store.Transaction = DbConnection().BeginTransaction()
         End Sub
 
         Public Sub Commit()
-            If m_Link.Store IsNot Nothing AndAlso m_Link.Store.Transaction IsNot Nothing Then
-                m_Link.Store.Transaction.Commit()
-                m_Link.Store.Transaction = Nothing
+            If Store IsNot Nothing AndAlso Store.Transaction IsNot Nothing Then
+                Store.Transaction.Commit()
+                Store.Transaction = Nothing
             End If
         End Sub
 
         Public Sub Rollback()
-            If m_Link.Store IsNot Nothing AndAlso m_Link.Store.Transaction IsNot Nothing Then
-                m_Link.Store.Transaction.Rollback()
-                m_Link.Store.Transaction = Nothing
+            If Store IsNot Nothing AndAlso Store.Transaction IsNot Nothing Then
+                Store.Transaction.Rollback()
+                Store.Transaction = Nothing
             End If
-        End Sub
-
-        ''' <summary>Closes the store's connection; closing twice, or a caller's connection, does nothing.</summary>
-        Public Sub Close()
-            If m_Link.Store IsNot Nothing Then m_Link.Store.Dispose()
         End Sub
     End Class
 
