@@ -114,8 +114,8 @@ Namespace Deklarit.Utils
         End Sub
 
         ''' <summary>
-        ''' A row of the same typed table holding the row's original values (e.g. of a deleted row). It lives in a
-        ''' copy of the table, so the caller's table is not changed and Delete on it only removes it from the copy.
+        ''' An unchanged row of the same typed table holding the row's original values (e.g. of a deleted row). It
+        ''' lives in a copy of the table, so the caller's table is not changed and Delete on it touches only the copy.
         ''' </summary>
         Public Shared Function CloneOriginalDataRow(row As DataRow) As DataRow
             Dim table = row.Table.Clone()
@@ -124,6 +124,7 @@ Namespace Deklarit.Utils
                 clone(col.ColumnName) = row(col, DataRowVersion.Original)
             Next
             table.Rows.Add(clone)
+            clone.AcceptChanges()
             Return clone
         End Function
     End Class
