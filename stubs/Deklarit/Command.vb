@@ -94,7 +94,7 @@ Namespace Deklarit.Data
                 Return True
             Catch e As SqliteException When e.Message.Contains("FOREIGN KEY constraint failed")
                 m_ForeignKeyError = True
-            Catch e As SqliteException When e.Message.Contains("UNIQUE constraint failed") OrElse e.Message.Contains("PRIMARY KEY")
+            Catch e As SqliteException When e.Message.Contains("UNIQUE constraint failed")
                 m_DupKey = True
             End Try
             Return False
