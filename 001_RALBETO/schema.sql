@@ -12,13 +12,13 @@ CREATE TABLE CompanyType (
   CompanyTypeID INTEGER PRIMARY KEY, CompanyTypeInactive BIT NOT NULL, CompanyTypeDesc VARCHAR(50) NOT NULL
 );
 CREATE TABLE Config (
-  fldConfigKey VARCHAR(50) NOT NULL, fldConfigValue VARCHAR(500) NOT NULL, PRIMARY KEY (fldConfigKey)
+  fldConfigKey VARCHAR(50) NOT NULL PRIMARY KEY, fldConfigValue VARCHAR(500) NOT NULL
 );
 CREATE TABLE CreditReason (
   CreditReasonID INTEGER PRIMARY KEY, CreditReasonDescription VARCHAR(50) NOT NULL, CreditReasonActive BIT NOT NULL
 );
 CREATE TABLE Cypher (
-  CyhperType VARCHAR(20) NOT NULL, PRIMARY KEY (CyhperType)
+  CyhperType VARCHAR(20) NOT NULL PRIMARY KEY
 );
 CREATE TABLE EmployeePosition (
   EmployeePositionID INTEGER PRIMARY KEY, EmployeePosition VARCHAR(50) NOT NULL
@@ -69,7 +69,7 @@ CREATE TABLE Log (
   FOREIGN KEY (fldLogTypeID) REFERENCES LogType (fldLogTypeID),
   FOREIGN KEY (EmployeeID) REFERENCES Employee (EmployeeID)
 );
--- No UPDATE: the adapter locates and deletes a line by all three columns.
+-- The key is all three columns: the adapter locks and deletes a line by all three and never updates one.
 CREATE TABLE SecurityLevelDetails (
   SecurityLevelID INTEGER NOT NULL, SecurityLevelForm VARCHAR(50) NOT NULL,
   SecurityLevelFieldsEnabled VARCHAR(500) NOT NULL,
