@@ -88,7 +88,7 @@ Public Class AccountingExport2DataAdapter
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim mappings As DataTableMappingCollection = New DataTableMappingCollection()
+            Dim mappings As Common.DataTableMappingCollection = New Common.DataTableMappingCollection()
 
             Return mappings
         End Get
@@ -644,3 +644,15 @@ Public Class AccountingExport2DataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of AccountingExport2DataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExport2DataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Int32
+  Property Filter() As String
+#End Region
+End Interface

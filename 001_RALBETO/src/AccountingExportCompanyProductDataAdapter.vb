@@ -724,3 +724,14 @@ Public Class AccountingExportCompanyProductDataAdapter
 		End If
 	End Sub
 End Class
+
+''' <summary>
+''' Contract of AccountingExportCompanyProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportCompanyProductDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -814,3 +814,18 @@ Public Class AccountingExportDataAdapter
         End If
     End Sub
 End Class
+
+''' <summary>
+''' Contract of AccountingExportDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As AccountingExportDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
+  Overloads Function FillPage(ByVal dataSet As AccountingExportDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

@@ -953,3 +953,17 @@ Public Class AccountingExportGroupProductDataAdapter
 
     End Sub
 End Class
+
+''' <summary>
+''' Contract of AccountingExportGroupProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportGroupProductDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function Fill(ByVal dataSet As AccountingExportGroupProductDataSet) As Integer
+  Function FillPage(ByVal dataSet As AccountingExportGroupProductDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -619,3 +619,16 @@ Public Class AccountingExportProduct2DataAdapter
 
 
 End Class  'AccountingExportProduct2DataAdapter 
+
+''' <summary>
+''' Contract of AccountingExportProduct2DataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportProduct2DataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -525,3 +525,14 @@ Public Class AccountingExportProductCompanyDataAdapter
     End Enum
 
 End Class
+
+''' <summary>
+''' Contract of AccountingExportProductCompanyDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportProductCompanyDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -890,3 +890,14 @@ Public Class AccountingExportProductDataAdapter
 
 
 End Class
+
+''' <summary>
+''' Contract of AccountingExportProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportProductDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

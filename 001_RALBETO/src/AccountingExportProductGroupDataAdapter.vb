@@ -824,3 +824,14 @@ Public Class AccountingExportProductGroupDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of AccountingExportProductGroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IAccountingExportProductGroupDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -1458,3 +1458,15 @@ Public Class CallTransactionDataAdapter
   End Class
 
 End Class  
+
+''' <summary>
+''' Contract of CallTransactionDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICallTransactionDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -274,7 +274,7 @@ End Property
   ''' Loads one page of all contacts. Paging works as in FillPageByCompanyID, without the company
   ''' filter. startRow 0 with maxRows 0 produces TOP 0 and an empty table.
   ''' </summary>
-  Public Overridable Function FillPage(ByVal dataSet As CompanyContactDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) as Integer
+  Public Overridable Function FillPage(ByVal dataSet As CompanyContactDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) as Integer Implements ICompanyContactDataAdapter.FillPage
     InitializeMembers()
     Me.CompanyContactSet = dataSet
     Try
@@ -1276,3 +1276,16 @@ _Gxremove = false
 
 
 End Class
+
+''' <summary>
+''' Contract of CompanyContactDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyContactDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As CompanyContactDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -112,7 +112,7 @@ Public Class CompanyContactViewDataAdapter
             , ByVal strFirstName As String _
             , ByVal strLastName As String _
             , ByVal blnInactive As Boolean _
-            ) As Integer
+            ) As Integer Implements ICompanyContactViewDataAdapter.Fill
         CompanyContactViewSet = dataSet
         Initialize()
         AV8strComp = strCompanyName
@@ -134,7 +134,7 @@ Public Class CompanyContactViewDataAdapter
             , ByVal blnInactive As Boolean _
             , ByVal startRow As Integer _
             , ByVal maxRows As Integer _
-            ) As Integer
+            ) As Integer Implements ICompanyContactViewDataAdapter.FillPage
 
         CompanyContactViewSet = dataSet
         Initialize()
@@ -382,3 +382,16 @@ Else
     End Sub
 #End Region
 End Class
+
+''' <summary>
+''' Contract of CompanyContactViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyContactViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As CompanyContactViewDataSet, ByVal strCompanyName As String, ByVal strFirstName As String, ByVal strLastName As String, ByVal blnInactive As Boolean) As Integer
+  Function FillPage(ByVal dataSet As CompanyContactViewDataSet, ByVal strCompanyName As String, ByVal strFirstName As String, ByVal strLastName As String, ByVal blnInactive As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -482,7 +482,7 @@ Partial Public Class CompanyDataAdapter
     ''' Pages through all companies without a filter; FillPage with start 0 and max -1 gives the
     ''' same rows as Fill when no fill parameters exist.
     ''' </summary>
-    Overridable Function FillPage(ByVal dataSet As CompanyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Function FillPage(ByVal dataSet As CompanyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICompanyDataAdapter.FillPage
         InitializeMembers()
         CompanySet = dataSet
         Try
@@ -602,3 +602,20 @@ Partial Public Class CompanyDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of CompanyDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As CompanyDataSet, ByVal dataRecord As IDataRecord) As Integer
+  Overloads Function Fill(ByVal dataSet As CompanyDataSet, ByVal dataRecord As DataRow) As Integer
+  Overloads Function Fill(ByVal dataSet As CompanyDataSet, ByVal companyID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As CompanyDataSet) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As CompanyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -152,7 +152,7 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 	''' Fills with every matching row, because startRow 0 and maxRows -1 mean no skipping and no
 	''' limit; the result is always 0, not the number of rows added.
 	''' </summary>
-	public Overridable Overloads Function Fill(ByVal dataSet as CompanyExceptionsDataSet, ByVal lngCompanyID as Int32, ByVal lngProductID as Int32) as Integer
+	public Overridable Overloads Function Fill(ByVal dataSet as CompanyExceptionsDataSet, ByVal lngCompanyID as Int32, ByVal lngProductID as Int32) as Integer Implements ICompanyExceptionsDataAdapter.Fill
 		Me.CompanyExceptionsSet = dataSet
 		' Initialize zeroes the filter fields, so the ids must be assigned after it, never before.
 		Me.Initialize
@@ -173,7 +173,7 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 	''' Skips startRow matching rows and then adds at most maxRows; for example, startRow 20 and
 	''' maxRows 10 add rows 21 to 30 of the result.
 	''' </summary>
-	public Overridable Overloads Function FillPage(ByVal dataSet as CompanyExceptionsDataSet, ByVal lngCompanyID as Int32, ByVal lngProductID as Int32, ByVal startRow as Integer, Byval maxRows as Integer) as Integer
+	public Overridable Overloads Function FillPage(ByVal dataSet as CompanyExceptionsDataSet, ByVal lngCompanyID as Int32, ByVal lngProductID as Int32, ByVal startRow as Integer, Byval maxRows as Integer) as Integer Implements ICompanyExceptionsDataAdapter.FillPage
 		Me.CompanyExceptionsSet = dataSet
 		Me.Initialize
 
@@ -429,3 +429,16 @@ Public Overridable Overloads function FillPage(ByVal dataSet as DataSet, ByVal s
 #End Region
 
 END CLASS
+
+''' <summary>
+''' Contract of CompanyExceptionsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyExceptionsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As CompanyExceptionsDataSet, ByVal lngCompanyID As Int32, ByVal lngProductID As Int32) As Integer
+  Function FillPage(ByVal dataSet As CompanyExceptionsDataSet, ByVal lngCompanyID As Int32, ByVal lngProductID As Int32, ByVal startRow As Integer, Byval maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

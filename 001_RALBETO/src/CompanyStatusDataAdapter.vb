@@ -311,7 +311,7 @@ Public Class CompanyStatusDataAdapter
     ''' CompanyStatusID. Later calls return the same array, so a Value the caller sets on it is what
     ''' Fill(dataSet) reads.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
     	If fillDataParameters Is Nothing Then
     		Dim primaryKey0 = _
 				New System.Data.SqlClient.SqlParameter( _
@@ -954,3 +954,15 @@ Me.rowCompanyStatus("CompanyStatusActive") = dsDefault.Db.GetBoolean(Me.CompanyS
 #End Region
 
 End Class
+
+''' <summary>
+''' Contract of CompanyStatusDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyStatusDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

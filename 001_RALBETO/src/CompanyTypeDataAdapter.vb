@@ -310,7 +310,7 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
     ''' <param name="startRow">The number of rows to skip</param>
     ''' <param name="maxRows">The maximum number of rows to load</param>
     ''' <remarks/>
-    Overridable Function FillPage(ByVal dataSet As CompanyTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Function FillPage(ByVal dataSet As CompanyTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICompanyTypeDataAdapter.FillPage
         ' Skips startRow records in CompanyTypeID order and then loads at most maxRows
         ' records; a negative maxRows loads everything. For example, startRow 20 with maxRows
         ' 10 loads the 21st to 30th records by key.
@@ -1049,3 +1049,16 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
 
 
 End Class
+
+''' <summary>
+''' Contract of CompanyTypeDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyTypeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As CompanyTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

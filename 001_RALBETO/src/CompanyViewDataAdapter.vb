@@ -159,7 +159,7 @@ Public Class CompanyViewDataAdapter
     ''' Full fill: passing maxRows -1 to executePrivate selects every matching row with no TOP
     ''' clause and no cap on the read loop. The return value is always 0, not a row count.
     ''' </summary>
-    Overridable Function Fill(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean) As Integer
+    Overridable Function Fill(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean) As Integer Implements ICompanyViewDataAdapter.Fill
         Me.CompanyViewSet = dataSet
 
         ' Initialize must run before the filter fields are assigned, because it resets them to
@@ -185,7 +185,7 @@ Public Class CompanyViewDataAdapter
     ''' Paged fill: skips the first startRow matching companies and loads at most maxRows of the
     ''' rest. For example, startRow 20 and maxRows 10 loads the 21st to 30th match.
     ''' </summary>
-    Overridable Function FillPage(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Function FillPage(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICompanyViewDataAdapter.FillPage
         Me.CompanyViewSet = dataSet
 
         Me.Initialize()
@@ -534,3 +534,16 @@ Public Class CompanyViewDataAdapter
         End If
     End Sub
 End Class
+
+''' <summary>
+''' Contract of CompanyViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICompanyViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean) As Integer
+  Function FillPage(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -221,7 +221,7 @@ Public Class ConfigDataAdapter
        ''' are loaded; a negative maxRows loads all rows. Example: startRow 20 and maxRows 10 load
        ''' the 21st to 30th keys. The return value is always 0.
        ''' </summary>
-       Overridable Function FillPage(ByVal dataSet As ConfigDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+       Overridable Function FillPage(ByVal dataSet As ConfigDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConfigDataAdapter.FillPage
            InitializeMembers()
 
            ConfigSet = dataSet
@@ -266,7 +266,7 @@ Public Class ConfigDataAdapter
 	''' Creates the single VarChar parameter the first time it is called and returns the same
 	''' array afterwards. Setting its Value therefore steers the next Fill(ConfigDataSet).
 	''' </summary>
-	Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+	Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
 		If (Me.fillDataParameters Is Nothing) Then
 			Me.fillDataParameters = New SqlParameter() { New SqlParameter("fldConfigKey", System.Data.SqlDbType.VarChar)}
 		End If
@@ -812,3 +812,16 @@ Public Class ConfigDataAdapter
 		End Sub
 	End Class
 End Class
+
+''' <summary>
+''' Contract of ConfigDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IConfigDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As ConfigDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

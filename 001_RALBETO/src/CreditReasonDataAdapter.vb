@@ -821,3 +821,17 @@ Public Class CreditReasonDataAdapter
 
 #End Region
 End Class
+
+''' <summary>
+''' Contract of CreditReasonDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICreditReasonDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -2350,3 +2350,15 @@ Public Class CreditsDataAdapter
 #End Region
 
 End Class
+
+''' <summary>
+''' Contract of CreditsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICreditsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

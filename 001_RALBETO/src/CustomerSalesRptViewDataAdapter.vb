@@ -230,7 +230,7 @@ Public Class CustomerSalesRptViewDataAdapter
 
 
     ' ----------------------------------------------
-    Public Overridable Function Fill(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date) As Integer
+    Public Overridable Function Fill(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date) As Integer Implements ICustomerSalesRptViewDataAdapter.Fill
         ' Sets the target dataset, resets state, clears the milliseconds from both dates, and then
         ' runs an unpaged query: startRow 0 and maxRows -1 select executePrivate's branch without
         ' TOP.
@@ -253,7 +253,7 @@ Public Class CustomerSalesRptViewDataAdapter
     End Function
 
     ' ----------------------------------------------
-    Public Overridable Function FillPage(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICustomerSalesRptViewDataAdapter.FillPage
         CustomerSalesRptViewSet = dataSet
         Call Initialize()
         AV8strComp = strCompanyName
@@ -646,3 +646,16 @@ Public Class CustomerSalesRptViewDataAdapter
     Private OrdersDetailsSelect1 As IDataReader
     '/////////////////////////////////////////////////////////////////////
 End Class
+
+''' <summary>
+''' Contract of CustomerSalesRptViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICustomerSalesRptViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date) As Integer
+  Function FillPage(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -934,3 +934,20 @@ Public Class CypherDataAdapter
    End Sub
 
 End Class
+
+''' <summary>
+''' Contract of CypherDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICypherDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Function FillByCyhperType(ByVal dataSet As CypherDataSet, ByVal cyhperType As String) As Integer
+  Overloads Function Fill(ByVal dataSet As CypherDataSet) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As CypherDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount() As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -215,7 +215,7 @@ Public Class DailyCallDataAdapter
     ''' Loads all matching rows. Initialize must run before AV8DailyCa is assigned, because
     ''' Initialize resets the filter to 0.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32) As Int32
+    Public Overridable Function Fill(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32) As Int32 Implements IDailyCallDataAdapter.Fill
         DailyCallSet = dataSet
         Initialize()
         AV8DailyCa = dailyCall
@@ -236,7 +236,7 @@ Public Class DailyCallDataAdapter
     ''' Works like Fill but loads at most maxRows rows after skipping startRow rows; executePrivate
     ''' builds the page query.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+    Public Overridable Function FillPage(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IDailyCallDataAdapter.FillPage
         DailyCallSet = dataSet
         Initialize()
         AV8DailyCa = dailyCall
@@ -580,3 +580,21 @@ Public Class DailyCallDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of DailyCallDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDailyCallDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32) As Int32
+  Overloads Function FillPage(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+  Function GetRecordCount(ByVal dailyCall As Int32) As Int32
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DailyCallDataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DailyCallDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

@@ -185,7 +185,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	''' Loads every detail line of intOrderID. A maxRows of -1 tells executePrivate to send no TOP
 	''' and to read to the end. The method returns 0 whatever the number of rows added.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer) As Integer
+	Public Overridable Function Fill(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.Fill
 		Me.DailyCallsOrderDetailsViewSet = dataSet
 		Initialize()
 		' Assigned after Initialize, because Initialize resets AV8intOrde to 0.
@@ -202,7 +202,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	''' Paged load that skips startRow rows and adds at most maxRows. For example, startRow 20 and
 	''' maxRows 10 adds rows 21 to 30 of the result.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.FillPage
 		Me.DailyCallsOrderDetailsViewSet = dataSet
 		Initialize()
 		Me.AV8intOrde = intOrderID
@@ -505,3 +505,17 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of DailyCallsOrderDetailsViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDailyCallsOrderDetailsViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer) As Integer
+  Overloads Function FillPage(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

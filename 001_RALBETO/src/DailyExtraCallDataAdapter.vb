@@ -214,7 +214,7 @@ Public Class DailyExtraCallDataAdapter
    ''' stores the range and rebuilds orderString. It then reads every matching row. The return
    ''' value is always 0, not the number of rows.
    ''' </summary>
-   Public Overridable Overloads Function Fill(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime) As Integer
+   Public Overridable Overloads Function Fill(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime) As Integer Implements IDailyExtraCallDataAdapter.Fill
      'validate parameters
      DailyExtraCallSet = dataSet
 
@@ -245,7 +245,7 @@ Public Class DailyExtraCallDataAdapter
    ''' <summary>
    ''' Same steps as Fill, but skips startRow matching rows and loads at most maxRows of them.
    ''' </summary>
-   Public Overridable Overloads Function FillPage(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overridable Overloads Function FillPage(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDailyExtraCallDataAdapter.FillPage
      'validate parameters
      DailyExtraCallSet = dataSet
 
@@ -628,3 +628,16 @@ Public Class DailyExtraCallDataAdapter
 	
 	
 End Class
+
+''' <summary>
+''' Contract of DailyExtraCallDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDailyExtraCallDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime) As Integer
+  Function FillPage(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -677,3 +677,18 @@ Public Class DeliveriesDataDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of DeliveriesDataDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDeliveriesDataDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DeliveriesDataDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date) As Integer
+  Overloads Function FillPage(ByVal dataSet As DeliveriesDataDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount(ByVal dteStartDate As Date, ByVal dteEndDate As Date) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

@@ -1818,3 +1818,32 @@ Public Class DeliveryDataAdapter
     Public Delegate Sub DeliveryUpdateEventHandler(ByVal sender As Object, ByVal e As DeliveryDataAdapter.DeliveryEventArgs)
 
 End Class
+
+''' <summary>
+''' Contract of DeliveryDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDeliveryDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As System.Data.IDbTransaction
+  Overloads Property MissingMappingAction() As MissingMappingAction
+  Overloads Property MissingSchemaAction() As MissingSchemaAction
+  Overloads ReadOnly Property TableMappings() As ITableMappingCollection
+  Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable()
+  Function FillByDeliveryID(ByVal dataSet As DeliveryDataSet, ByVal deliveryID As Integer) As Boolean
+  Overloads Function Fill(ByVal dataSet As DeliveryDataSet, ByVal deliveryID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DeliveryDataSet) As Integer
+  Function FillByEmployeeID(ByVal dataSet As DeliveryDataSet, ByVal employeeID As Integer) As Integer
+  Function FillPageByEmployeeID(ByVal dataSet As DeliveryDataSet, ByVal employeeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCountByEmployeeID(ByVal employeeID As Integer) As Integer
+  Function FillByVehicleID(ByVal dataSet As DeliveryDataSet, ByVal vehicleID As Integer) As Integer
+  Function FillPageByVehicleID(ByVal dataSet As DeliveryDataSet, ByVal vehicleID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCountByVehicleID(ByVal vehicleID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As DeliveryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount() As Integer
+  Overloads Function GetFillParameters() As System.Data.IDataParameter()
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -736,3 +736,16 @@ Public Class DeliveryDetailsRptViewDataAdapter
   End Function
 
 End Class
+
+''' <summary>
+''' Contract of DeliveryDetailsRptViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDeliveryDetailsRptViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Property Filter() As String
+#End Region
+End Interface

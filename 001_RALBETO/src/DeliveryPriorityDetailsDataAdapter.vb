@@ -453,3 +453,14 @@ Public Class DeliveryPriorityDetailsDataAdapter
        End Sub
    End Class
 End Class
+
+''' <summary>
+''' Contract of DeliveryPriorityDetailsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDeliveryPriorityDetailsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As Global.System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -529,3 +529,18 @@ Public Class DeliveryViewDataAdapter
 #End Region
 
 End Class
+
+''' <summary>
+''' Contract of DeliveryViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IDeliveryViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Property Filter() As String
+  Property Order() As ArrayList
+  Property Transaction() As System.Data.IDbTransaction
+#End Region
+End Interface

@@ -301,7 +301,7 @@ Public Class EmployeeDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As EmployeeDataSet, _
-            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmployeeDataAdapter.FillPage
         InitializeMembers()
         EmployeeSet = dataSet
         Try
@@ -344,7 +344,7 @@ Public Class EmployeeDataAdapter
 
     End Function
 
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim parameterEmployeeID As SqlParameter
             parameterEmployeeID = New SqlParameter("EmployeeID", SqlDbType.Int)
@@ -1357,3 +1357,16 @@ Public Class EmployeeDataAdapter
     End Class
     Public Delegate Sub EmployeeUpdateEventHandler(ByVal sender As Object, ByVal e As EmployeeEventArgs)
 End Class
+
+''' <summary>
+''' Contract of EmployeeDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IEmployeeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As EmployeeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -304,7 +304,7 @@ Public Class EmployeePositionDataAdapter
     ''' maxRows 10 load the 21st through 30th lowest IDs. A negative maxRows loads every row and
     ''' ignores startRow.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As EmployeePositionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As EmployeePositionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmployeePositionDataAdapter.FillPage
 
         InitializeMembers()
 
@@ -359,7 +359,7 @@ Public Class EmployeePositionDataAdapter
     ''' every time. Callers set its Value, and its mere existence switches
     ''' Fill(EmployeePositionDataSet) to single-row mode.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 
         If Me.fillDataParameters Is Nothing Then
             Dim param0 As SqlParameter = New SqlParameter("EmployeePositionID", SqlDbType.Int)
@@ -994,3 +994,16 @@ Public Class EmployeePositionDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of EmployeePositionDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IEmployeePositionDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As EmployeePositionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

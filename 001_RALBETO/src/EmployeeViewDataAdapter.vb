@@ -142,7 +142,7 @@ End Function
 
 Public Overridable Function Fill(ByVal dataSet As EmployeeViewDataSet, ByVal strFirstName As String, _
 ByVal strLastName As String, ByVal strEmployeePosition As String, ByVal blnInactive As Boolean, _
-ByVal blnMaster As Boolean) As Int32
+ByVal blnMaster As Boolean) As Int32 Implements IEmployeeViewDataAdapter.Fill
 
 Me.EmployeeViewSet = dataSet
 Initialize()
@@ -161,7 +161,7 @@ End Function
 
 Public Overridable Function FillPage(ByVal dataSet As EmployeeViewDataSet, ByVal strFirstName As String, _
     ByVal strLastName As String, ByVal strEmployeePosition As String, ByVal blnInactive As Boolean, _
-    ByVal blnMaster As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Int32
+    ByVal blnMaster As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Int32 Implements IEmployeeViewDataAdapter.FillPage
     Me.EmployeeViewSet = dataSet
     Initialize()
     AV8strFirs = strFirstName
@@ -400,3 +400,16 @@ End If
 End Sub
 
 End Class
+
+''' <summary>
+''' Contract of EmployeeViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IEmployeeViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As EmployeeViewDataSet, ByVal strFirstName As String, ByVal strLastName As String, ByVal strEmployeePosition As String, ByVal blnInactive As Boolean, ByVal blnMaster As Boolean) As Int32
+  Function FillPage(ByVal dataSet As EmployeeViewDataSet, ByVal strFirstName As String, ByVal strLastName As String, ByVal strEmployeePosition As String, ByVal blnInactive As Boolean, ByVal blnMaster As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Int32
+  Overloads Function Fill(ByVal dataSet As DataSet) As Int32
+#End Region
+End Interface

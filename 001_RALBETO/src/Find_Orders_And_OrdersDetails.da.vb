@@ -202,7 +202,7 @@ Public Class SearchOrderItemsDataAdapter
   ''' Loads every matching row into dataSet and always returns 0. Initialize must run before the
   ''' arguments are stored because it resets those same fields to empty values.
   ''' </summary>
-  Public Overridable Function Fill(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
+  Public Overridable Function Fill(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer Implements ISearchOrderItemsDataAdapter.Fill
     Me.SearchOrderItemsSet = dataSet
     Initialize()
     AV8strSear = strSearchData
@@ -227,7 +227,7 @@ Public Class SearchOrderItemsDataAdapter
   ''' Same steps as Fill, but passes startRow and maxRows so only that slice of the sorted results
   ''' is added.
   ''' </summary>
-  Public Overridable Function FillPage(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISearchOrderItemsDataAdapter.FillPage
     Me.SearchOrderItemsSet = dataSet
     Initialize()
     AV8strSear = strSearchData
@@ -793,3 +793,20 @@ Public Class SearchOrderItemsDataAdapter
 
   End Sub
 End Class
+
+''' <summary>
+''' Contract of SearchOrderItemsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ISearchOrderItemsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Property Order() As ArrayList
+  Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Overloads Function Fill(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
+  Function FillPage(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

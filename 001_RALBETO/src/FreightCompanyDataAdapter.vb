@@ -886,3 +886,24 @@ Public Class FreightCompanyDataAdapter
 
     ' Deklarit, private nested types end
 End Class
+
+''' <summary>
+''' Contract of FreightCompanyDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IFreightCompanyDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As FreightCompanyDataSet, ByVal dataRecord As IDataRecord) As Integer
+  Overloads Function Fill(ByVal dataSet As FreightCompanyDataSet, ByVal dataRecord As DataRow) As Integer
+  Function FillByFreightCompanyID(ByVal dataSet As FreightCompanyDataSet, ByVal freightCompanyID As Integer) As Boolean
+  Overloads Function Fill(ByVal dataSet As FreightCompanyDataSet, ByVal freightCompanyID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As FreightCompanyDataSet) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As FreightCompanyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount() As Integer
+  Overloads Function GetFillParameters() As System.Data.IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

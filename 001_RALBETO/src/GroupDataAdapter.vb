@@ -198,7 +198,7 @@ Public Class GroupDataAdapter
 	''' Skips startRow groups in GroupID order and loads at most maxRows: startRow 20 with maxRows
 	''' 10 loads the 21st to 30th groups. A negative maxRows loads every group and ignores startRow.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As GroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As GroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGroupDataAdapter.FillPage
 		InitializeMembers()
 
 		Me.GroupSet = dataSet
@@ -900,3 +900,22 @@ Public Class GroupDataAdapter
 	Private resourceManager As System.Resources.ResourceManager
 
 End Class
+
+''' <summary>
+''' Contract of GroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IGroupDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Property MissingMappingAction() As System.Data.MissingMappingAction
+  Overloads Property MissingSchemaAction() As System.Data.MissingSchemaAction
+  Overloads ReadOnly Property TableMappings() As ITableMappingCollection
+  Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Overloads Function Fill(ByVal dataSet As GroupDataSet, ByVal groupID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As GroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

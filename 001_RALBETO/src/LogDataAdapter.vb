@@ -609,7 +609,7 @@ Return false
     ''' <summary>
     ''' Fill method implementation. Returns a page of rows
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As LogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As LogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogDataAdapter.FillPage
 
         ' A new DataStore for this call; Cleanup disposes it in the finally block.
         InitializeMembers()
@@ -2073,3 +2073,16 @@ Return false
 #End Region
 
 End Class
+
+''' <summary>
+''' Contract of LogDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ILogDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As LogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

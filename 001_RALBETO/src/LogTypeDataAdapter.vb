@@ -272,7 +272,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	''' Loads up to maxRows rows after skipping the first startRow rows in key order. See
 	''' ScanStartLogtype for the SQL that each argument produces.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As LogTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As LogTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogTypeDataAdapter.FillPage
 		Me.InitializeMembers()
 
 		LogTypeSet = dataSet
@@ -970,3 +970,17 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	#End Region
 
 End Class
+
+''' <summary>
+''' Contract of LogTypeDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ILogTypeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As LogTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

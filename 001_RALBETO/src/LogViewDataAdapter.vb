@@ -96,7 +96,7 @@ Public Class LogViewDataAdapter
 	''' The class sets this itself only in Initialize, which fills it from the thread's named
 	''' data slot when it is still Nothing.
 	''' </summary>
-	Public Property Transaction() As System.Data.IDbTransaction Implements System.Data.IDataAdapter.Transaction
+	Public Property Transaction() As System.Data.IDbTransaction Implements ILogViewDataAdapter.Transaction
 		Get
 			Return daCurrentTransaction
 		End Get
@@ -165,7 +165,7 @@ Public Class LogViewDataAdapter
        ''' Loads every matching row. It passes maxRows -1, so executePrivate adds no TOP clause and
        ''' its loop limit count = maxRows is never reached. It returns 0, not a row count.
        ''' </summary>
-       Public Overridable Function Fill(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String) As Integer
+       Public Overridable Function Fill(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String) As Integer Implements ILogViewDataAdapter.Fill
            LogViewSet = dataSet
            ' Initialize resets the filter fields, so the arguments must be stored after it, not
            ' before.
@@ -186,7 +186,7 @@ Public Class LogViewDataAdapter
        ''' Like Fill, but loads one page. startRow is the number of matching rows to skip and
        ''' maxRows is the page size; executePrivate builds the paging query.
        ''' </summary>
-       Public Overridable Function FillPage(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+       Public Overridable Function FillPage(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogViewDataAdapter.FillPage
            LogViewSet = dataSet
            Initialize()
            AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
@@ -516,3 +516,18 @@ Public Class LogViewDataReader
 		sWhereString = ""
 	End Sub
 End Class
+
+''' <summary>
+''' Contract of LogViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ILogViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As System.Data.IDbTransaction
+  Overloads Function Fill(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String) As Integer
+  Overloads Function FillPage(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

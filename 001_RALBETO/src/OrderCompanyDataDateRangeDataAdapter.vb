@@ -738,3 +738,20 @@ Public Class OrderCompanyDataDateRangeDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of OrderCompanyDataDateRangeDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderCompanyDataDateRangeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Property Order() As ArrayList
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As OrderCompanyDataDateRangeDataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As OrderCompanyDataDateRangeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -835,3 +835,14 @@ orderString + " "
 #End Region
 
 End Class
+
+''' <summary>
+''' Contract of OrderDataDateRangeDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderDataDateRangeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

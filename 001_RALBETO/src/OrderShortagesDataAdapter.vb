@@ -547,3 +547,14 @@ Public Class OrderShortagesDataAdapter
 	Private cmOrdersDetailsSelect2 As Deklarit.Data.ReadOnlyCommand
     Private OrdersDetailsSelect2 As System.Data.IDataReader
 End Class
+
+''' <summary>
+''' Contract of OrderShortagesDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderShortagesDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

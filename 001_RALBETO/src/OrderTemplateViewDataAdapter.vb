@@ -548,3 +548,21 @@ Public Class OrderTemplateViewDataReader
 	End Sub
 
 End Class
+
+''' <summary>
+''' Contract of OrderTemplateViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderTemplateViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As OrderTemplateViewDataSet, ByVal lngCompanyID As Integer) As Integer
+  Overloads Function FillPage(ByVal dataSet As OrderTemplateViewDataSet, ByVal lngCompanyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount(ByVal lngCompanyID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As OrderTemplateViewDataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As OrderTemplateViewDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

@@ -516,7 +516,7 @@ Public Class OrderTemplatesDataAdapter
 	''' Same paging rules as FillPageByCompanyID, but across all companies. For example, startRow 0
 	''' and maxRows 5 use a single TOP 5 query.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As OrderTemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As OrderTemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrderTemplatesDataAdapter.FillPage
 
 		InitializeMembers()
 		Me.OrderTemplatesSet = dataSet
@@ -2377,3 +2377,16 @@ Public Class OrderTemplatesDataAdapter
 
 
 End Class
+
+''' <summary>
+''' Contract of OrderTemplatesDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderTemplatesDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As OrderTemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -295,7 +295,7 @@ Public Class OrderViewDataAdapter
    ''' Fills all matching orders. Returns 0 whatever the number of rows added. Cleanup runs in the
    ''' Finally block even when the query fails.
    ''' </summary>
-   Public Overridable Function Fill(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32) As Integer
+   Public Overridable Function Fill(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32) As Integer Implements IOrderViewDataAdapter.Fill
       OrderViewSet = dataSet
       ' Must run before the assignments below, because it zeroes every AV field and all per-row
       ' state.
@@ -329,7 +329,7 @@ Public Class OrderViewDataAdapter
    ''' startRow 20 with maxRows 10 adds the 21st to 30th orders in the order the server returns
    ''' them.
    ''' </summary>
-   Public Overridable Function FillPage(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overridable Function FillPage(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrderViewDataAdapter.FillPage
       OrderViewSet = dataSet
       Initialize()
       AV8lngOrde = lngOrderID
@@ -1062,3 +1062,16 @@ Public Class OrderViewDataAdapter
    End Sub
 
 End Class
+
+''' <summary>
+''' Contract of OrderViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32) As Integer
+  Function FillPage(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -502,3 +502,14 @@ Public Class OrderZeroProductsDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of OrderZeroProductsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderZeroProductsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As [DataSet]) As Integer
+#End Region
+End Interface

@@ -584,3 +584,18 @@ Public Class OrderZeroProductsNoNADataAdapter
   End If
  End Sub
 End Class
+
+''' <summary>
+''' Contract of OrderZeroProductsNoNADataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrderZeroProductsNoNADataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As OrderZeroProductsNoNADataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
+  Function FillPage(ByVal dataSet As OrderZeroProductsNoNADataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -726,7 +726,7 @@ Partial Public Class OrdersDataAdapter
     ''' Unfiltered paged load. For example, startRow 0 with maxRows 50 is passed as-is to
     ''' LoadChildOrders.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As OrdersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As OrdersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrdersDataAdapter.FillPage
         InitializeMembers()
         Me.OrdersSet = dataSet
 
@@ -882,3 +882,16 @@ Partial Public Class OrdersDataAdapter
 
 
 End Class
+
+''' <summary>
+''' Contract of OrdersDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrdersDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As OrdersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

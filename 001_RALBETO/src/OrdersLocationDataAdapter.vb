@@ -748,3 +748,15 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
   End Sub
 
 End Class
+
+''' <summary>
+''' Contract of OrdersLocationDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IOrdersLocationDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Int32
+#End Region
+End Interface

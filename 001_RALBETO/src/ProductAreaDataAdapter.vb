@@ -216,7 +216,7 @@ Public Class ProductAreaDataAdapter
 	''' startRow counts the rows skipped in ID order, and maxRows the rows returned. A negative
 	''' maxRows returns all rows and ignores startRow.
 	''' </summary>
-	Public Overridable Overloads Function FillPage(ByVal dataSet As ProductAreaDataSet,ByVal startRow As Int32,ByVal maxRows As Int32) As Int32
+	Public Overridable Overloads Function FillPage(ByVal dataSet As ProductAreaDataSet,ByVal startRow As Int32,ByVal maxRows As Int32) As Int32 Implements IProductAreaDataAdapter.FillPage
 		InitializeMembers()
 		Me.ProductAreaSet = dataSet
 		Try
@@ -758,3 +758,16 @@ Public Class ProductAreaDataAdapter
 	''' </summary>
 	Public Delegate Sub ProductAreaUpdateEventHandler(ByVal sender As Object, ByVal e As ProductAreaEventArgs)
 End Class
+
+''' <summary>
+''' Contract of ProductAreaDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductAreaDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Int32
+  Function FillPage(ByVal dataSet As ProductAreaDataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+  Overloads Function Update(ByVal dataSet As DataSet) As Int32
+#End Region
+End Interface

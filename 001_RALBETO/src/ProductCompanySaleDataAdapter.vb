@@ -754,3 +754,16 @@ Public Class ProductCompanySaleDataAdapter
 #End Region
 #End Region
 End Class
+
+''' <summary>
+''' Contract of ProductCompanySaleDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductCompanySaleDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -268,7 +268,7 @@ Public Class ProductCompanyTypeViewDataAdapter
     '''  FIll: Fill
     ''' </Summary>
     Public Overridable Function Fill(ByVal dataSet As ProductCompanyTypeViewDataSet, _
-                                    ByVal strCompanyType As String) As Integer
+                                    ByVal strCompanyType As String) As Integer Implements IProductCompanyTypeViewDataAdapter.Fill
         ' Initialize runs before the search text is stored because Initialize clears AV8strComp;
         ' it also resets per-row state and picks up an ambient transaction.
         Me.ProductCompanyTypeViewSet = dataSet
@@ -294,7 +294,7 @@ Public Class ProductCompanyTypeViewDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As ProductCompanyTypeViewDataSet, _
                                     ByVal strCompanyType As String, _
                                  ByVal startRow As Integer, _
-                                 ByVal maxRows As Integer) As Integer
+                                 ByVal maxRows As Integer) As Integer Implements IProductCompanyTypeViewDataAdapter.FillPage
         ' Same sequence as Fill, but passes the page window through. startRow is the number of
         ' rows to skip in the current sort order.
         Me.ProductCompanyTypeViewSet = dataSet
@@ -720,3 +720,18 @@ Public Class ProductCompanyTypeViewDataAdapter
 
 End Class
 #End Region
+
+''' <summary>
+''' Contract of ProductCompanyTypeViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductCompanyTypeViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Order() As ArrayList
+  Overloads Function Fill(ByVal dataSet As ProductCompanyTypeViewDataSet, ByVal strCompanyType As String) As Integer
+  Function FillPage(ByVal dataSet As ProductCompanyTypeViewDataSet, ByVal strCompanyType As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

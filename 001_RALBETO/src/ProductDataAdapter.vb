@@ -906,7 +906,7 @@ Partial Public Class ProductDataAdapter
   ''' Loads one page of products with no filter. The data set and the paging bounds go straight to
   ''' LoadChildProduct.
   ''' </summary>
-  Public Overridable Function FillPage(ByVal dataSet As ProductDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As ProductDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProductDataAdapter.FillPage
     Me.InitializeMembers()
     ProductSet = dataSet
     Try
@@ -970,3 +970,16 @@ Partial Public Class ProductDataAdapter
   Public Event ProductExceptionUpdating As ProductExceptionUpdateEventHandler
   Public Event ProductExceptionUpdated As ProductExceptionUpdateEventHandler
 End Class
+
+''' <summary>
+''' Contract of ProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As ProductDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -491,3 +491,16 @@ Public Class ProductDataDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of ProductDataDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductDataDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function GetRecordCount() As Integer
+  Property Filter() As String
+#End Region
+End Interface

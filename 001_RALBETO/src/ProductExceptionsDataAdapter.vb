@@ -469,3 +469,14 @@ Public Class ProductExceptionsDataAdapter
         End If
     End Sub
 End Class
+
+''' <summary>
+''' Contract of ProductExceptionsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductExceptionsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -207,7 +207,7 @@ Public Class ProductGroupDataAdapter
 	''' startRow 20 and maxRows 10 load the 21st through 30th groups. maxRows 0 loads nothing, and a
 	''' negative maxRows loads every row and ignores startRow.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As ProductGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As ProductGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProductGroupDataAdapter.FillPage
 		InitializeMembers()
 	    Me.ProductGroupSet = dataSet
 		Try
@@ -903,3 +903,17 @@ Public Class ProductGroupDataAdapter
 #End Region
 
 End Class
+
+''' <summary>
+''' Contract of ProductGroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductGroupDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As System.Data.IDbTransaction
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As ProductGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

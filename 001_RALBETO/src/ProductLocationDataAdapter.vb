@@ -922,3 +922,22 @@ Public Class ProductLocationDataAdapter
 		End Sub
 #End Region
 End Class
+
+''' <summary>
+''' Contract of ProductLocationDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductLocationDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Function FillByProductLocationID(ByVal dataSet As ProductLocationDataSet, ByVal productLocationID As Integer) As Boolean
+  Overloads Function Fill(ByVal dataSet As ProductLocationDataSet, ByVal productLocationID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As ProductLocationDataSet) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As ProductLocationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount() As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

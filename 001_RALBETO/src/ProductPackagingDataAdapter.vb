@@ -240,7 +240,7 @@ Public Class ProductPackagingDataAdapter
     ''' Loads one page ordered by key: the maxRows rows that follow the first startRow rows. A
     ''' negative maxRows loads all rows and ignores startRow.
     ''' </summary>
-    Public Overridable Function FillPage (ByVal dataSet        As ProductPackagingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer ) As Integer
+    Public Overridable Function FillPage (ByVal dataSet        As ProductPackagingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer ) As Integer Implements IProductPackagingDataAdapter.FillPage
 
         Me.InitializeMembers
         ProductPackagingSet = dataSet
@@ -825,3 +825,19 @@ Public Class ProductPackagingDataAdapter
     ''' </summary>
     Public Delegate Sub ProductPackagingUpdateEventHandler(ByVal sender As Object, ByVal e As ProductPackagingEventArgs)
 End Class
+
+''' <summary>
+''' Contract of ProductPackagingDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductPackagingDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As ProductPackagingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -254,7 +254,7 @@ Public Class ProductSearchViewDataAdapter
                     ByVal strProductPLUCode As String, _
                     ByVal lngProductEANBarcode As Long, _
                     ByVal strProductAccountingCode As String _
-    ) As Integer
+    ) As Integer Implements IProductSearchViewDataAdapter.Fill
         ProductSearchViewSet = dataSet
         ' Initialize clears the filter fields, so the arguments must be stored after this
         ' call, not before.
@@ -283,7 +283,7 @@ Public Class ProductSearchViewDataAdapter
                     ByVal strProductAccountingCode As String, _
                     ByVal startRow As Integer, _
                     ByVal maxRows As Integer _
-    ) As Integer
+    ) As Integer Implements IProductSearchViewDataAdapter.FillPage
         ProductSearchViewSet = dataSet
         Initialize()
         AV8strProd = strProductPLUCode
@@ -757,3 +757,16 @@ Public Class ProductSearchViewDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of ProductSearchViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductSearchViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As ProductSearchViewDataSet, ByVal strProductPLUCode As String, ByVal lngProductEANBarcode As Long, ByVal strProductAccountingCode As String) As Integer
+  Function FillPage(ByVal dataSet As ProductSearchViewDataSet, ByVal strProductPLUCode As String, ByVal lngProductEANBarcode As Long, ByVal strProductAccountingCode As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -272,7 +272,7 @@ Public Class ProductTypeDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ProductTypeDataSet, _
                                          ByVal startRow As Integer, _
-                                         ByVal maxRows As Integer) As Integer
+                                         ByVal maxRows As Integer) As Integer Implements IProductTypeDataAdapter.FillPage
         InitializeMembers()
         ProductTypeSet = dataSet
         Try
@@ -955,3 +955,16 @@ Public Class ProductTypeDataAdapter
 
 #End Region 'Inner Classes and Enumerations
 End Class 'ProductTypeDataAdapter
+
+''' <summary>
+''' Contract of ProductTypeDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IProductTypeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As ProductTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

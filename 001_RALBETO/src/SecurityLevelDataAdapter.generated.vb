@@ -306,7 +306,7 @@ Public Class SecurityLevelDataAdapter
     ''' this data adapter (for detail records) and a limit condition. This
     ''' method can be called multiple times to iterate over a result set.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As SecurityLevelDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As SecurityLevelDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISecurityLevelDataAdapter.FillPage
         ' Skips startRow levels in ascending ID order and loads up to maxRows of the rest,
         ' each with all its detail rows; for example startRow 20, maxRows 10 loads the 21st to
         ' 30th levels by ID, so stepping startRow by maxRows walks the table.
@@ -1651,3 +1651,16 @@ Public Class SecurityLevelDataAdapter
 End Class
 
 #End Region
+
+''' <summary>
+''' Contract of SecurityLevelDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ISecurityLevelDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As SecurityLevelDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -650,7 +650,7 @@ Public Class SpecialsDataAdapter
     End Function
 
     'Virtual instead of Shared because of data provider model
-    Public Overridable Function FillPage(ByVal dataSet As SpecialsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As SpecialsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISpecialsDataAdapter.FillPage
         ' Loads one page of Specials ordered by SpecialID, with their child rows. For example,
         ' startRow 20 and maxRows 10 loads the 21st through 30th ids. A negative maxRows loads
         ' everything. The return value is always 0.
@@ -2163,3 +2163,24 @@ Public Class SpecialsDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' Contract of SpecialsDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ISpecialsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Property MissingMappingAction() As System.Data.MissingMappingAction
+  Overloads Property MissingSchemaAction() As System.Data.MissingSchemaAction
+  Overloads ReadOnly Property TableMappings() As System.Data.ITableMappingCollection
+  Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Overloads Function Fill(ByVal dataSet As SpecialsDataSet, ByVal dataRecord As IDataRecord) As Integer
+  Overloads Function Fill(ByVal dataSet As SpecialsDataSet, ByVal dataRecord As DataRow) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As SpecialsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -366,7 +366,7 @@ Public Class SpecieDataAdapter
     ''' Loads rows startRow+1 through startRow+maxRows in SpecieCode order; for example, startRow 20
     ''' and maxRows 10 load the 21st to 30th codes. A negative maxRows loads every row.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As SpecieDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As SpecieDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISpecieDataAdapter.FillPage
         InitializeMembers()
         SpecieSet = dataSet
         Try
@@ -879,3 +879,16 @@ Public Class SpecieDataAdapter
 
 End Class 'SpecieDataAdapter
 'End of Class
+
+''' <summary>
+''' Contract of SpecieDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ISpecieDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As SpecieDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -185,7 +185,7 @@ Public Class StateDataAdapter
   ''' Loads one page of states ordered by StateID. See ScanStartState for how startRow and maxRows
   ''' become SQL.
   ''' </summary>
-  Overridable Function FillPage(ByVal dataSet As StateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overridable Function FillPage(ByVal dataSet As StateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IStateDataAdapter.FillPage
     InitializeMembers()
     StateSet = dataSet
     Try
@@ -838,3 +838,19 @@ Public Class CompanyInvalidDeleteException
 End Class
 
 End Class
+
+''' <summary>
+''' Contract of StateDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IStateDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As StateDataSet, ByVal stateID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As StateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

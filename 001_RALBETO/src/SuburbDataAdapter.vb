@@ -744,7 +744,7 @@ End Function
 ''' startRow is how many rows to skip in SuburbID order, and maxRows is the page size. A negative
 ''' maxRows returns all rows after the skip, which is all rows when startRow is 0.
 ''' </summary>
-Public Overridable Function FillPage(ByVal dataSet As SuburbDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+Public Overridable Function FillPage(ByVal dataSet As SuburbDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISuburbDataAdapter.FillPage
     InitializeMembers()
     SuburbSet = dataSet
     Try
@@ -837,3 +837,18 @@ Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implemen
 End Function
 
 End Class
+
+''' <summary>
+''' Contract of SuburbDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ISuburbDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As SuburbDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -158,7 +158,7 @@ Public Class SuburbSearchDataAdapter
   ''' Fills every match. The -1 row limit never equals the row counter in executePrivate, so no
   ''' limit applies. The return value is always 0, not the number of rows.
   ''' </summary>
-  Public Overridable Overloads Function Fill(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String) As Integer
+  Public Overridable Overloads Function Fill(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String) As Integer Implements ISuburbSearchDataAdapter.Fill
     SuburbSearchSet = dataSet
     Me.Initialize()
     Me.AV8txtSear = txtSearchSuburb
@@ -174,7 +174,7 @@ Public Class SuburbSearchDataAdapter
   ''' startRow is the number of matching rows to skip and maxRows is the page size. Both are counted
   ''' in the current sort order.
   ''' </summary>
-  Public Overridable Overloads Function FillPage(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Overloads Function FillPage(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISuburbSearchDataAdapter.FillPage
     SuburbSearchSet = dataSet
     Me.Initialize()
     Me.AV8txtSear = txtSearchSuburb
@@ -558,3 +558,16 @@ Public Class SuburbSearchDataReader
     End Set
   End Property
 End Class
+
+''' <summary>
+''' Contract of SuburbSearchDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ISuburbSearchDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String) As Integer
+  Function FillPage(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

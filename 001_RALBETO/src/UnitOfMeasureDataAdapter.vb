@@ -905,3 +905,15 @@ Public Class UnitOfMeasureDataAdapter
     End Class
 
 End Class
+
+''' <summary>
+''' Contract of UnitOfMeasureDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IUnitOfMeasureDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -286,7 +286,7 @@ Public Class VehicleDataAdapter
         ''' load. For example, startRow 20 and maxRows 10 loads the 21st to 30th vehicles. A
         ''' negative maxRows loads all vehicles and ignores startRow.
         ''' </summary>
-        Public Overridable Function FillPage(dataSet As VehicleDataSet, startRow As Integer, maxRows As Integer) As Integer
+        Public Overridable Function FillPage(dataSet As VehicleDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IVehicleDataAdapter.FillPage
 
             InitializeMembers()
 
@@ -959,3 +959,16 @@ Public Class VehicleDataAdapter
   #End Region
 
 End Class
+
+''' <summary>
+''' Contract of VehicleDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IVehicleDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(dataSet As DataSet) As Integer
+  Function FillPage(dataSet As VehicleDataSet, startRow As Integer, maxRows As Integer) As Integer
+  Overloads Function Update(dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -495,3 +495,15 @@ Public Class CustomerSaleSummaryDataAdapter
   End Sub
 
 End Class
+
+''' <summary>
+''' Contract of CustomerSaleSummaryDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface ICustomerSaleSummaryDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Int32
+  Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+#End Region
+End Interface

@@ -603,3 +603,14 @@ Public Class dvProductSaleSummaryDataAdapter
 		End If
 	End Sub
 End Class
+
+''' <summary>
+''' Contract of dvProductSaleSummaryDataAdapter: IDataAdapter plus the typed fill, paging and property members
+''' that callers reach through the interface.
+''' </summary>
+Public Interface IdvProductSaleSummaryDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface
