@@ -30,11 +30,11 @@ Public Class CompanyTypeDataGrid
     Public Sub New()
 
         If RALBETO.DataAdapterFactory.Provider Is Nothing Then
-            ' With no factory installed, SMS.SimpleDataAdapterFactory is created by name from the
-            ' SMSBusinessFramework assembly and becomes the shared provider. If that assembly or
+            ' With no factory installed, RALBETO.SimpleDataAdapterFactory is created by name from the
+            ' RALBETO assembly and becomes the shared provider. If that assembly or
             ' type cannot be found, Activator throws and the grid cannot be constructed.
-            Dim fact As Runtime.Remoting.ObjectHandle = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
-            ' Unwrap returns the created object, which must implement SMS.IDataAdapterFactory for
+            Dim fact As Runtime.Remoting.ObjectHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
+            ' Unwrap returns the created object, which must implement RALBETO.IDataAdapterFactory for
             ' the cast to succeed.
             RALBETO.DataAdapterFactory.Provider = CType(fact.Unwrap, RALBETO.IDataAdapterFactory)
         End If

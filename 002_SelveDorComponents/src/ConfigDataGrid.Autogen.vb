@@ -113,7 +113,7 @@ Public Class ConfigDataGrid
         'Initialize the DataAdapter .
         If DataAdapterFactory.Provider Is Nothing Then
             Dim tmp As System.Runtime.Remoting.ObjectHandle
-            tmp = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
+            tmp = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
 
             DataAdapterFactory.Provider = CType(tmp.Unwrap(), IDataAdapterFactory)
         End If

@@ -36,9 +36,9 @@ Public Class CypherDataGrid
 
         If DataAdapterFactory.Provider Is Nothing Then
             ' When no provider exists, SimpleDataAdapterFactory is created by name from the
-            ' SMSBusinessFramework assembly, and the returned handle is unwrapped and cast to the
+            ' RALBETO assembly, and the returned handle is unwrapped and cast to the
             ' factory interface.
-            Dim hnd As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
+            Dim hnd As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
             DataAdapterFactory.Provider = CType(hnd.Unwrap, IDataAdapterFactory)
         End If
         'Create data adapter by using data adapter factory

@@ -60,7 +60,7 @@ Public Class DeliveryDataGrid
             ' The factory type is found at run time by assembly name and full type name.
             ' CreateInstance returns an ObjectHandle, and Unwrap gives back the factory object
             ' inside it.
-            Dim myObjectHandle As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
+            Dim myObjectHandle As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
             RALBETO.DataAdapterFactory.Provider = myObjectHandle.Unwrap()
         End If
 

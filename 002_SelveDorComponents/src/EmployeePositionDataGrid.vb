@@ -23,7 +23,7 @@ Public Class EmployeePositionDataGrid
     ''' </summary>
     Protected dsEmployeePositionDataSet1 As RALBETO.EmployeePositionDataSet
     ''' <summary>
-    ''' Comes from the shared SMS.DataAdapterFactory. Fill fetches it from the factory again before
+    ''' Comes from the shared RALBETO.DataAdapterFactory. Fill fetches it from the factory again before
     ''' every full load, so a provider set after construction is used.
     ''' </summary>
     Protected daEmployeePositionDataAdapter1 As RALBETO.IEmployeePositionDataAdapter
@@ -53,9 +53,9 @@ Public Class EmployeePositionDataGrid
         MyBase.New()
 
         ' The factory provider is shared state. When nothing has set it, one is created by
-        ' reflection from the SMSBusinessFramework assembly so the grid can still get an adapter.
+        ' reflection from the RALBETO assembly so the grid can still get an adapter.
         If RALBETO.DataAdapterFactory.Provider Is Nothing Then
-            Dim oh As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
+            Dim oh As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
             RALBETO.DataAdapterFactory.Provider = CType(oh.Unwrap(), RALBETO.IDataAdapterFactory)
         End If
         daEmployeePositionDataAdapter1 = RALBETO.DataAdapterFactory.GetEmployeePositionDataAdapter()

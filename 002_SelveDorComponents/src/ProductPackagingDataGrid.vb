@@ -35,9 +35,9 @@ Public Class ProductPackagingDataGrid
         ' Per utilizzare il Designer nei DataGrid va richiamato il metodo descritto dalla prossima riga per creare l'oggetto DataAdapter
         If RALBETO.DataAdapterFactory.Provider Is Nothing Then
             ' Without a provider, one is created by name from the type
-            ' SMS.SimpleDataAdapterFactory in the assembly SMSBusinessFramework. That assembly
+            ' RALBETO.SimpleDataAdapterFactory in the assembly RALBETO. That assembly
             ' must be loadable at run time, or CreateInstance throws.
-            Dim hContainer As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
+            Dim hContainer As System.Runtime.Remoting.ObjectHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
             ' CreateInstance returns an ObjectHandle, and Unwrap gives the factory object itself,
             ' which becomes the shared provider for all grids.
             RALBETO.DataAdapterFactory.Provider = hContainer.Unwrap()

@@ -52,10 +52,10 @@ Public Class ProductTypeDataGrid
         'specify a simple one.
         If DataAdapterFactory.Provider Is Nothing Then
             ' With no provider set, SimpleDataAdapterFactory is created by type name from the
-            ' SMSBusinessFramework assembly and unwrapped from the returned ObjectHandle. If
+            ' RALBETO assembly and unwrapped from the returned ObjectHandle. If
             ' the assembly or type cannot be found, or the object is not an
             ' IDataAdapterFactory, the constructor throws.
-            Dim o As Runtime.Remoting.ObjectHandle = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory")
+            Dim o As Runtime.Remoting.ObjectHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
             DataAdapterFactory.Provider = DirectCast(o.Unwrap(), IDataAdapterFactory)
         End If
 

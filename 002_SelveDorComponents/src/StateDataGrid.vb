@@ -46,13 +46,13 @@ Public Class StateDataGrid
 
     ''' <summary>
     ''' With no provider set, one is made by name: Activator.CreateInstance loads
-    ''' SMS.SimpleDataAdapterFactory from the SMSBusinessFramework assembly at run time and
+    ''' RALBETO.SimpleDataAdapterFactory from the RALBETO assembly at run time and
     ''' Unwrap takes the object out of the returned ObjectHandle, so that assembly must be
     ''' loadable when the first grid is built.
     ''' </summary>
     Sub New()
         ' create the table and view objects
-        If RALBETO.DataAdapterFactory.Provider Is Nothing Then RALBETO.DataAdapterFactory.Provider = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory").Unwrap
+        If RALBETO.DataAdapterFactory.Provider Is Nothing Then RALBETO.DataAdapterFactory.Provider = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory").Unwrap
         ' Unlike Fill, this request has no provider check of its own; it relies on the line
         ' above having set one.
         daStateDataAdapter1 = DataAdapterFactory.GetStateDataAdapter

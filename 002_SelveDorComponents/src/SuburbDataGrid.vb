@@ -47,12 +47,12 @@ Public Class SuburbDataGrid
 
     ''' <summary>
     ''' With no provider set, one is made by name: Activator.CreateInstance loads
-    ''' SMS.SimpleDataAdapterFactory from the SMSBusinessFramework assembly at run time and
+    ''' RALBETO.SimpleDataAdapterFactory from the RALBETO assembly at run time and
     ''' Unwrap takes the object from the returned ObjectHandle.
     ''' </summary>
     Sub New()
         ' create the table and view objects
-        If RALBETO.DataAdapterFactory.Provider Is Nothing Then RALBETO.DataAdapterFactory.Provider = Activator.CreateInstance("SMSBusinessFramework", "SMS.SimpleDataAdapterFactory").Unwrap
+        If RALBETO.DataAdapterFactory.Provider Is Nothing Then RALBETO.DataAdapterFactory.Provider = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory").Unwrap
         ' Relies on the line above having set a provider; there is no separate check here as
         ' there is in Fill.
         daSuburbDataAdapter1 = DataAdapterFactory.GetSuburbDataAdapter
