@@ -475,7 +475,7 @@ Public Class CallTransactionDataAdapter
 	''' Reads one page of all calls ordered by CallTransactionID; maxRows -1 reads to the end and
 	''' maxRows 0 reads nothing.
 	''' </summary>
-	Public Overridable Function FillPage (ByVal dataSet As CallTransactionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer 
+	Public Overridable Function FillPage (ByVal dataSet As CallTransactionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICallTransactionDataAdapter.FillPage 
 		Me.InitializeMembers 
 
 		Me.CallTransactionSet = dataSet
@@ -1468,5 +1468,6 @@ Public Interface ICallTransactionDataAdapter
 #Region "Interface Methods"
   Overloads Function Fill(ByVal dataSet As DataSet) As Integer
   Overloads Function Update(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As CallTransactionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 #End Region
 End Interface
