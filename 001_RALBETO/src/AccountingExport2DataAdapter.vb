@@ -646,8 +646,8 @@ Public Class AccountingExport2DataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExport2DataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExport2DataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExport2DataAdapter
   Inherits IDataAdapter

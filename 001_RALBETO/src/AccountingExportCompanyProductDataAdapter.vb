@@ -726,8 +726,8 @@ Public Class AccountingExportCompanyProductDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportCompanyProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportCompanyProductDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportCompanyProductDataAdapter
   Inherits IDataAdapter

@@ -816,8 +816,8 @@ Public Class AccountingExportDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportDataAdapter
   Inherits IDataAdapter

@@ -804,8 +804,8 @@ Public Class AccountingExportGroupDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportGroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportGroupDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportGroupDataAdapter
   Inherits IDataAdapter

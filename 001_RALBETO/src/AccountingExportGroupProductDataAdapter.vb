@@ -955,8 +955,8 @@ Public Class AccountingExportGroupProductDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportGroupProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportGroupProductDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportGroupProductDataAdapter
   Inherits IDataAdapter

@@ -621,8 +621,8 @@ Public Class AccountingExportProduct2DataAdapter
 End Class  'AccountingExportProduct2DataAdapter 
 
 ''' <summary>
-''' Contract of AccountingExportProduct2DataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportProduct2DataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportProduct2DataAdapter
   Inherits IDataAdapter

@@ -527,8 +527,8 @@ Public Class AccountingExportProductCompanyDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportProductCompanyDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportProductCompanyDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportProductCompanyDataAdapter
   Inherits IDataAdapter

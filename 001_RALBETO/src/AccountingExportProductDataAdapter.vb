@@ -892,8 +892,8 @@ Public Class AccountingExportProductDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportProductDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportProductDataAdapter
   Inherits IDataAdapter

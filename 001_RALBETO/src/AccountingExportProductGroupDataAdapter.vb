@@ -826,8 +826,8 @@ Public Class AccountingExportProductGroupDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of AccountingExportProductGroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on AccountingExportProductGroupDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IAccountingExportProductGroupDataAdapter
   Inherits IDataAdapter

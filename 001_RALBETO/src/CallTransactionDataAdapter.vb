@@ -1460,8 +1460,8 @@ Public Class CallTransactionDataAdapter
 End Class  
 
 ''' <summary>
-''' Contract of CallTransactionDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CallTransactionDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICallTransactionDataAdapter
   Inherits IDataAdapter

@@ -1278,8 +1278,8 @@ _Gxremove = false
 End Class
 
 ''' <summary>
-''' Contract of CompanyContactDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyContactDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICompanyContactDataAdapter
   Inherits IDataAdapter

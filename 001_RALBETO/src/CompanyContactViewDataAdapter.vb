@@ -384,8 +384,8 @@ Else
 End Class
 
 ''' <summary>
-''' Contract of CompanyContactViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyContactViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICompanyContactViewDataAdapter
   Inherits IDataAdapter

@@ -604,8 +604,8 @@ Partial Public Class CompanyDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CompanyDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICompanyDataAdapter
   Inherits IDataAdapter

@@ -431,8 +431,8 @@ Public Overridable Overloads function FillPage(ByVal dataSet as DataSet, ByVal s
 END CLASS
 
 ''' <summary>
-''' Contract of CompanyExceptionsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyExceptionsDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICompanyExceptionsDataAdapter
   Inherits IDataAdapter

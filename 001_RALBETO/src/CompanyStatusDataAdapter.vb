@@ -956,8 +956,8 @@ Me.rowCompanyStatus("CompanyStatusActive") = dsDefault.Db.GetBoolean(Me.CompanyS
 End Class
 
 ''' <summary>
-''' Contract of CompanyStatusDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyStatusDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface ICompanyStatusDataAdapter
   Inherits IDataAdapter

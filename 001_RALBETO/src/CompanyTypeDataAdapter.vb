@@ -1051,8 +1051,8 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
 End Class
 
 ''' <summary>
-''' Contract of CompanyTypeDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyTypeDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICompanyTypeDataAdapter
   Inherits IDataAdapter

@@ -536,8 +536,8 @@ Public Class CompanyViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CompanyViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CompanyViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICompanyViewDataAdapter
   Inherits IDataAdapter

@@ -814,8 +814,8 @@ Public Class ConfigDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ConfigDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ConfigDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IConfigDataAdapter
   Inherits IDataAdapter

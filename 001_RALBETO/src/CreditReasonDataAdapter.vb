@@ -823,8 +823,8 @@ Public Class CreditReasonDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CreditReasonDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CreditReasonDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface ICreditReasonDataAdapter
   Inherits IDataAdapter

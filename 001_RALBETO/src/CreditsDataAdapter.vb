@@ -2352,8 +2352,8 @@ Public Class CreditsDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CreditsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CreditsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface ICreditsDataAdapter
   Inherits IDataAdapter

@@ -648,8 +648,8 @@ Public Class CustomerSalesRptViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CustomerSalesRptViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CustomerSalesRptViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICustomerSalesRptViewDataAdapter
   Inherits IDataAdapter

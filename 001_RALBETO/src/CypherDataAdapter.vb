@@ -936,8 +936,8 @@ Public Class CypherDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CypherDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CypherDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ICypherDataAdapter
   Inherits IDataAdapter

@@ -582,8 +582,8 @@ Public Class DailyCallDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DailyCallDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DailyCallDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IDailyCallDataAdapter
   Inherits IDataAdapter

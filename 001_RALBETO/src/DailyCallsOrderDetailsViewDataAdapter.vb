@@ -507,8 +507,8 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 End Class
 
 ''' <summary>
-''' Contract of DailyCallsOrderDetailsViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DailyCallsOrderDetailsViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IDailyCallsOrderDetailsViewDataAdapter
   Inherits IDataAdapter

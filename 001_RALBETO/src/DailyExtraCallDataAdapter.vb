@@ -630,8 +630,8 @@ Public Class DailyExtraCallDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DailyExtraCallDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DailyExtraCallDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IDailyExtraCallDataAdapter
   Inherits IDataAdapter

@@ -679,8 +679,8 @@ Public Class DeliveriesDataDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DeliveriesDataDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DeliveriesDataDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IDeliveriesDataDataAdapter
   Inherits IDataAdapter

@@ -1820,8 +1820,8 @@ Public Class DeliveryDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DeliveryDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DeliveryDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IDeliveryDataAdapter
   Inherits IDataAdapter

@@ -738,8 +738,8 @@ Public Class DeliveryDetailsRptViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DeliveryDetailsRptViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DeliveryDetailsRptViewDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IDeliveryDetailsRptViewDataAdapter
   Inherits IDataAdapter

@@ -455,8 +455,8 @@ Public Class DeliveryPriorityDetailsDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DeliveryPriorityDetailsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DeliveryPriorityDetailsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IDeliveryPriorityDetailsDataAdapter
   Inherits IDataAdapter

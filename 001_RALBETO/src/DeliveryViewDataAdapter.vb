@@ -531,8 +531,8 @@ Public Class DeliveryViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of DeliveryViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on DeliveryViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IDeliveryViewDataAdapter
   Inherits IDataAdapter

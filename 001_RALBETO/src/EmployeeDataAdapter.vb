@@ -1359,8 +1359,8 @@ Public Class EmployeeDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of EmployeeDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on EmployeeDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IEmployeeDataAdapter
   Inherits IDataAdapter

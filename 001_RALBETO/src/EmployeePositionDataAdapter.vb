@@ -996,8 +996,8 @@ Public Class EmployeePositionDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of EmployeePositionDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on EmployeePositionDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IEmployeePositionDataAdapter
   Inherits IDataAdapter

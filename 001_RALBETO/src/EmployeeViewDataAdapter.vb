@@ -402,8 +402,8 @@ End Sub
 End Class
 
 ''' <summary>
-''' Contract of EmployeeViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on EmployeeViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IEmployeeViewDataAdapter
   Inherits IDataAdapter

@@ -795,8 +795,8 @@ Public Class SearchOrderItemsDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of SearchOrderItemsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on SearchOrderItemsDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ISearchOrderItemsDataAdapter
   Inherits IDataAdapter

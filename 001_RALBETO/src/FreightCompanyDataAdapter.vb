@@ -888,8 +888,8 @@ Public Class FreightCompanyDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of FreightCompanyDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on FreightCompanyDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IFreightCompanyDataAdapter
   Inherits IDataAdapter

@@ -902,8 +902,8 @@ Public Class GroupDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of GroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on GroupDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IGroupDataAdapter
   Inherits IDataAdapter

@@ -2075,8 +2075,8 @@ Return false
 End Class
 
 ''' <summary>
-''' Contract of LogDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on LogDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ILogDataAdapter
   Inherits IDataAdapter

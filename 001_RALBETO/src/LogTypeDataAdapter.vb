@@ -972,8 +972,8 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 End Class
 
 ''' <summary>
-''' Contract of LogTypeDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on LogTypeDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ILogTypeDataAdapter
   Inherits IDataAdapter

@@ -518,8 +518,8 @@ Public Class LogViewDataReader
 End Class
 
 ''' <summary>
-''' Contract of LogViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on LogViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ILogViewDataAdapter
   Inherits IDataAdapter

@@ -740,8 +740,8 @@ Public Class OrderCompanyDataDateRangeDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrderCompanyDataDateRangeDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderCompanyDataDateRangeDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IOrderCompanyDataDateRangeDataAdapter
   Inherits IDataAdapter

@@ -837,8 +837,8 @@ orderString + " "
 End Class
 
 ''' <summary>
-''' Contract of OrderDataDateRangeDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderDataDateRangeDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IOrderDataDateRangeDataAdapter
   Inherits IDataAdapter

@@ -549,8 +549,8 @@ Public Class OrderShortagesDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrderShortagesDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderShortagesDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IOrderShortagesDataAdapter
   Inherits IDataAdapter

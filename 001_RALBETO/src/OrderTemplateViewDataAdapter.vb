@@ -550,8 +550,8 @@ Public Class OrderTemplateViewDataReader
 End Class
 
 ''' <summary>
-''' Contract of OrderTemplateViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderTemplateViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IOrderTemplateViewDataAdapter
   Inherits IDataAdapter

@@ -2379,8 +2379,8 @@ Public Class OrderTemplatesDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrderTemplatesDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderTemplatesDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IOrderTemplatesDataAdapter
   Inherits IDataAdapter

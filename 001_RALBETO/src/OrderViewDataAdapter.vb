@@ -1064,8 +1064,8 @@ Public Class OrderViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrderViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IOrderViewDataAdapter
   Inherits IDataAdapter

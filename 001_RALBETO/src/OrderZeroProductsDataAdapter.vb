@@ -504,8 +504,8 @@ Public Class OrderZeroProductsDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrderZeroProductsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderZeroProductsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IOrderZeroProductsDataAdapter
   Inherits IDataAdapter

@@ -586,8 +586,8 @@ Public Class OrderZeroProductsNoNADataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrderZeroProductsNoNADataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrderZeroProductsNoNADataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IOrderZeroProductsNoNADataAdapter
   Inherits IDataAdapter

@@ -884,8 +884,8 @@ Partial Public Class OrdersDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrdersDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrdersDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IOrdersDataAdapter
   Inherits IDataAdapter

@@ -750,8 +750,8 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of OrdersLocationDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on OrdersLocationDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IOrdersLocationDataAdapter
   Inherits IDataAdapter

@@ -760,8 +760,8 @@ Public Class ProductAreaDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductAreaDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductAreaDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductAreaDataAdapter
   Inherits IDataAdapter

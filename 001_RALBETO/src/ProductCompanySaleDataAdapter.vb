@@ -756,8 +756,8 @@ Public Class ProductCompanySaleDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductCompanySaleDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductCompanySaleDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IProductCompanySaleDataAdapter
   Inherits IDataAdapter

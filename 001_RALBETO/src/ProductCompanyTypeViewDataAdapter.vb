@@ -722,8 +722,8 @@ End Class
 #End Region
 
 ''' <summary>
-''' Contract of ProductCompanyTypeViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductCompanyTypeViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductCompanyTypeViewDataAdapter
   Inherits IDataAdapter

@@ -972,8 +972,8 @@ Partial Public Class ProductDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductDataAdapter
   Inherits IDataAdapter

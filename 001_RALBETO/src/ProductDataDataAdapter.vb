@@ -493,8 +493,8 @@ Public Class ProductDataDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductDataDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductDataDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IProductDataDataAdapter
   Inherits IDataAdapter

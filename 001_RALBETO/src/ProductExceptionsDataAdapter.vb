@@ -471,8 +471,8 @@ Public Class ProductExceptionsDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductExceptionsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductExceptionsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IProductExceptionsDataAdapter
   Inherits IDataAdapter

@@ -905,8 +905,8 @@ Public Class ProductGroupDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductGroupDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductGroupDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductGroupDataAdapter
   Inherits IDataAdapter

@@ -924,8 +924,8 @@ Public Class ProductLocationDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductLocationDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductLocationDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductLocationDataAdapter
   Inherits IDataAdapter

@@ -827,8 +827,8 @@ Public Class ProductPackagingDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductPackagingDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductPackagingDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductPackagingDataAdapter
   Inherits IDataAdapter

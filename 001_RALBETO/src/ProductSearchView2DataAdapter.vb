@@ -632,8 +632,8 @@ Public Class ProductSearchView2DataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductSearchView2DataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductSearchView2DataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductSearchView2DataAdapter
   Inherits IDataAdapter

@@ -759,8 +759,8 @@ Public Class ProductSearchViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductSearchViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductSearchViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductSearchViewDataAdapter
   Inherits IDataAdapter

@@ -957,8 +957,8 @@ Public Class ProductTypeDataAdapter
 End Class 'ProductTypeDataAdapter
 
 ''' <summary>
-''' Contract of ProductTypeDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductTypeDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductTypeDataAdapter
   Inherits IDataAdapter

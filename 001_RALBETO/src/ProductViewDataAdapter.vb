@@ -760,8 +760,8 @@ Public Class ProductViewDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of ProductViewDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on ProductViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IProductViewDataAdapter
   Inherits IDataAdapter

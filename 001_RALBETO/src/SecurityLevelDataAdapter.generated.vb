@@ -1653,8 +1653,8 @@ End Class
 #End Region
 
 ''' <summary>
-''' Contract of SecurityLevelDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on SecurityLevelDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ISecurityLevelDataAdapter
   Inherits IDataAdapter

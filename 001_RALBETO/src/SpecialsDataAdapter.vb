@@ -2165,8 +2165,8 @@ Public Class SpecialsDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of SpecialsDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on SpecialsDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ISpecialsDataAdapter
   Inherits IDataAdapter

@@ -881,8 +881,8 @@ End Class 'SpecieDataAdapter
 'End of Class
 
 ''' <summary>
-''' Contract of SpecieDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on SpecieDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ISpecieDataAdapter
   Inherits IDataAdapter

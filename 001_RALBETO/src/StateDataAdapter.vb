@@ -840,8 +840,8 @@ End Class
 End Class
 
 ''' <summary>
-''' Contract of StateDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on StateDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IStateDataAdapter
   Inherits IDataAdapter

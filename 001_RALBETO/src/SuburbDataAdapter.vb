@@ -839,8 +839,8 @@ End Function
 End Class
 
 ''' <summary>
-''' Contract of SuburbDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on SuburbDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ISuburbDataAdapter
   Inherits IDataAdapter

@@ -560,8 +560,8 @@ Public Class SuburbSearchDataReader
 End Class
 
 ''' <summary>
-''' Contract of SuburbSearchDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on SuburbSearchDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface ISuburbSearchDataAdapter
   Inherits IDataAdapter

@@ -907,8 +907,8 @@ Public Class UnitOfMeasureDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of UnitOfMeasureDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on UnitOfMeasureDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IUnitOfMeasureDataAdapter
   Inherits IDataAdapter

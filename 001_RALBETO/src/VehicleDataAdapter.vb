@@ -961,8 +961,8 @@ Public Class VehicleDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of VehicleDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on VehicleDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
 ''' </summary>
 Public Interface IVehicleDataAdapter
   Inherits IDataAdapter

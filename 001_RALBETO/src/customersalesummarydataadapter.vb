@@ -497,8 +497,8 @@ Public Class CustomerSaleSummaryDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of CustomerSaleSummaryDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on CustomerSaleSummaryDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface ICustomerSaleSummaryDataAdapter
   Inherits IDataAdapter

@@ -605,8 +605,8 @@ Public Class dvProductSaleSummaryDataAdapter
 End Class
 
 ''' <summary>
-''' Contract of dvProductSaleSummaryDataAdapter: IDataAdapter plus the typed fill, paging and property members
-''' that callers reach through the interface.
+''' What callers reach on dvProductSaleSummaryDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
 ''' </summary>
 Public Interface IdvProductSaleSummaryDataAdapter
   Inherits IDataAdapter
