@@ -890,3 +890,14 @@ Public Class AccountingExportProductDataAdapter
 
 
 End Class
+
+''' <summary>
+''' What callers reach on AccountingExportProductDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IAccountingExportProductDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

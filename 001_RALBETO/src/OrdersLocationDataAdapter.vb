@@ -748,3 +748,15 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
   End Sub
 
 End Class
+
+''' <summary>
+''' What callers reach on OrdersLocationDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IOrdersLocationDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Int32
+#End Region
+End Interface

@@ -495,3 +495,15 @@ Public Class CustomerSaleSummaryDataAdapter
   End Sub
 
 End Class
+
+''' <summary>
+''' What callers reach on CustomerSaleSummaryDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface ICustomerSaleSummaryDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Int32
+  Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+#End Region
+End Interface
