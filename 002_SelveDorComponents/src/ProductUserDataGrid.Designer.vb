@@ -13,7 +13,7 @@ Partial Class ProductUserDataGrid
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer = Nothing
-    Private ProductDataGrid1 As SMSBusinessFramework.ProductDataGrid
+    Private ProductDataGrid1 As ProductDataGrid
 
 
 #Region "Component Designer generated code"
@@ -82,7 +82,7 @@ Partial Class ProductUserDataGrid
     Private columnProductExceptionExceptionDateRequired As System.Windows.Forms.DataGridBoolColumn
     Private columnProductExceptionExceptionActive As System.Windows.Forms.DataGridBoolColumn
     Private Sub InitializeComponent()
-        Me.ProductDataGrid1 = New SMSBusinessFramework.ProductDataGrid()
+        Me.ProductDataGrid1 = New ProductDataGrid()
         CType(Me.ProductDataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.styleProduct = New System.Windows.Forms.DataGridTableStyle()
         Me.columnProductProductID = New System.Windows.Forms.DataGridTextBoxColumn()

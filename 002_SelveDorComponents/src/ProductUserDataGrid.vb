@@ -26,11 +26,11 @@ Public Class ProductUserDataGrid
     ''' InitializeComponent.
     ''' </summary>
     <System.ComponentModel.Browsable(False)> _
-    Public Overridable Property DataGrid() As SMSBusinessFramework.ProductDataGrid
+    Public Overridable Property DataGrid() As ProductDataGrid
         Get
             Return Me.ProductDataGrid1
         End Get
-        Set(ByVal Value As SMSBusinessFramework.ProductDataGrid)
+        Set(ByVal Value As ProductDataGrid)
             Me.ProductDataGrid1 = Value
         End Set
     End Property

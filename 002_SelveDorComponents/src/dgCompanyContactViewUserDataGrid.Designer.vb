@@ -18,7 +18,7 @@ Partial Class dgCompanyContactViewUserDataGrid
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     Private Sub InitializeComponent()
-        Me.CompanyContactViewDataGrid1 = New SMSBusinessFramework.CompanyContactViewDataGrid
+        Me.CompanyContactViewDataGrid1 = New CompanyContactViewDataGrid
         CType(Me.CompanyContactViewDataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.styleCompanyContact = New System.Windows.Forms.DataGridTableStyle
         Me.columnCompanyContactCompanyID = New System.Windows.Forms.DataGridTextBoxColumn
@@ -168,7 +168,7 @@ Partial Class dgCompanyContactViewUserDataGrid
 
     End Sub
 
-    Private CompanyContactViewDataGrid1 As SMSBusinessFramework.CompanyContactViewDataGrid
+    Private CompanyContactViewDataGrid1 As CompanyContactViewDataGrid
     Private styleCompanyContact As System.Windows.Forms.DataGridTableStyle
     Private columnCompanyContactCompanyID As System.Windows.Forms.DataGridTextBoxColumn
     Private columnCompanyContactCompanyName As System.Windows.Forms.DataGridTextBoxColumn

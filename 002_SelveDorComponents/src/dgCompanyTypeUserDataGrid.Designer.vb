@@ -19,7 +19,7 @@ Partial Class dgCompanyTypeUserDataGrid
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     Private Sub InitializeComponent()
-        Me.CompanyTypeDataGrid1 = New SMSBusinessFramework.CompanyTypeDataGrid
+        Me.CompanyTypeDataGrid1 = New CompanyTypeDataGrid
         CType(Me.CompanyTypeDataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.styleCompanyType = New System.Windows.Forms.DataGridTableStyle
         Me.columnCompanyTypeCompanyTypeID = New System.Windows.Forms.DataGridTextBoxColumn
@@ -110,7 +110,7 @@ Partial Class dgCompanyTypeUserDataGrid
 
     End Sub
 
-    Private CompanyTypeDataGrid1 As SMSBusinessFramework.CompanyTypeDataGrid
+    Private CompanyTypeDataGrid1 As CompanyTypeDataGrid
     Private styleCompanyType As System.Windows.Forms.DataGridTableStyle
     Private columnCompanyTypeCompanyTypeID As System.Windows.Forms.DataGridTextBoxColumn
     Private columnCompanyTypeCompanyTypeDesc As System.Windows.Forms.DataGridTextBoxColumn

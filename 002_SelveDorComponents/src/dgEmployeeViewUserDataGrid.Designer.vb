@@ -1,4 +1,4 @@
-<Global.System.ComponentModel.DesignerGenerated()> _
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class dgEmployeeViewUserDataGrid
     Inherits System.Windows.Forms.UserControl
 
