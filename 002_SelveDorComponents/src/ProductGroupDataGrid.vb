@@ -91,7 +91,7 @@ Public Class ProductGroupDataGrid
 
     'Definizione della proprietà Data View, in sola lettura.
     <Category("Deklarit Work With "), Browsable(False)> _
-    Public Overridable ReadOnly Property [DataView]() As Data.DataView
+    Public Overridable ReadOnly Property [DataView]() As DataView
         Get
             ' Callers can set a filter or sort on this view; the grid is bound to it, so it shows
             ' the result.

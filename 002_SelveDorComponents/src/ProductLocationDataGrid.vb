@@ -90,7 +90,7 @@ Public Class ProductLocationDataGrid
 
     'Definizione della proprietà Data View, in sola lettura.
     <Category("Deklarit Work With "), Browsable(False)> _
-    Public Overridable ReadOnly Property [DataView]() As Data.DataView
+    Public Overridable ReadOnly Property [DataView]() As DataView
         Get
             ' Any filter or sort applied to this view is what the grid shows, since the grid is
             ' bound to it.

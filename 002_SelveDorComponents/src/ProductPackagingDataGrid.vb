@@ -91,7 +91,7 @@ Public Class ProductPackagingDataGrid
 
     'Definizione della proprietà Data View, in sola lettura.
     <Category("Deklarit Work With "), Browsable(False)> _
-    Public Overridable ReadOnly Property [DataView]() As Data.DataView
+    Public Overridable ReadOnly Property [DataView]() As DataView
         Get
             ' The grid displays this view, so its filter and sort settings apply on screen.
             Return dv1
