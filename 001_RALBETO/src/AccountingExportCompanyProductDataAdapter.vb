@@ -724,3 +724,14 @@ Public Class AccountingExportCompanyProductDataAdapter
 		End If
 	End Sub
 End Class
+
+''' <summary>
+''' What callers reach on AccountingExportCompanyProductDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IAccountingExportCompanyProductDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -112,7 +112,7 @@ Public Class AccountingExportProduct2DataAdapter
     Private m_ProductDescription As String
     Private m_CompanyCustomText5 As String
     Private dsDefault As DataStore
-    Private resourceManager As ResourceManager
+    Private resourceManager As Deklarit.Utils.ResourceManager
     Private connOrdersDetailsSelect1 As ReadOnlyConnection
     Private cmOrdersDetailsSelect1 As ReadOnlyCommand
     Private OrdersDetailsSelect1 As IDataReader 
@@ -619,3 +619,16 @@ Public Class AccountingExportProduct2DataAdapter
 
 
 End Class  'AccountingExportProduct2DataAdapter 
+
+''' <summary>
+''' What callers reach on AccountingExportProduct2DataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IAccountingExportProduct2DataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -525,3 +525,14 @@ Public Class AccountingExportProductCompanyDataAdapter
     End Enum
 
 End Class
+
+''' <summary>
+''' What callers reach on AccountingExportProductCompanyDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IAccountingExportProductCompanyDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

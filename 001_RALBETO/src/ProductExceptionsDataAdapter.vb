@@ -469,3 +469,14 @@ Public Class ProductExceptionsDataAdapter
         End If
     End Sub
 End Class
+
+''' <summary>
+''' What callers reach on ProductExceptionsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IProductExceptionsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

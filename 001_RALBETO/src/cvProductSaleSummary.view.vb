@@ -603,3 +603,14 @@ Public Class dvProductSaleSummaryDataAdapter
 		End If
 	End Sub
 End Class
+
+''' <summary>
+''' What callers reach on dvProductSaleSummaryDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IdvProductSaleSummaryDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface
