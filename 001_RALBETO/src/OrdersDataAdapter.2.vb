@@ -158,6 +158,7 @@ Partial Public Class OrdersDataAdapter
       m_ItemTotalPrice = rowOrdersDetails.OrderItemWeight * rowOrdersDetails.ItemUnitPrice
     End If
     m__ItemTotalPricePrevious  = m_ItemTotalPrice  
+    rowOrdersDetails.ItemTotalPrice = m_ItemTotalPrice
     If Gx_mode = StatementType.Insert Then 
       ' Example: order baseline 100.00 plus a new line priced 12.00 gives 112.00.
       rowOrders.OrderTotalCost = CDec(m__OrderTotalCostPrevious + m_ItemTotalPrice)
@@ -353,6 +354,7 @@ Partial Public Class OrdersDataAdapter
       Else
         m_ItemTotalPrice = rowOrdersDetails.OrderItemWeight * rowOrdersDetails.ItemUnitPrice
       End If
+      rowOrdersDetails.ItemTotalPrice = m_ItemTotalPrice
       If Gx_mode = StatementType.Insert Then 
         rowOrders.OrderTotalCost = CDec(m__OrderTotalCostPrevious + m_ItemTotalPrice)
       Else
