@@ -824,3 +824,14 @@ Public Class AccountingExportProductGroupDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' What callers reach on AccountingExportProductGroupDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IAccountingExportProductGroupDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -475,7 +475,7 @@ Public Class CallTransactionDataAdapter
 	''' Reads one page of all calls ordered by CallTransactionID; maxRows -1 reads to the end and
 	''' maxRows 0 reads nothing.
 	''' </summary>
-	Public Overridable Function FillPage (ByVal dataSet As CallTransactionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer 
+	Public Overridable Function FillPage (ByVal dataSet As CallTransactionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICallTransactionDataAdapter.FillPage 
 		Me.InitializeMembers 
 
 		Me.CallTransactionSet = dataSet
@@ -1458,3 +1458,16 @@ Public Class CallTransactionDataAdapter
   End Class
 
 End Class  
+
+''' <summary>
+''' What callers reach on CallTransactionDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface ICallTransactionDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As CallTransactionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

@@ -2350,3 +2350,15 @@ Public Class CreditsDataAdapter
 #End Region
 
 End Class
+
+''' <summary>
+''' What callers reach on CreditsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface ICreditsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -174,7 +174,7 @@ Public Class LogDataAdapter
         Initialize()
 
         ' create the DataStore with AppConfig Connectionstring
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler(), AppConfig.Configuration.ConnectionString)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler(), Configuration.ConnectionString)
 
     End Sub
 
@@ -609,7 +609,7 @@ Return false
     ''' <summary>
     ''' Fill method implementation. Returns a page of rows
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As LogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As LogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogDataAdapter.FillPage
 
         ' A new DataStore for this call; Cleanup disposes it in the finally block.
         InitializeMembers()
@@ -2073,3 +2073,16 @@ Return false
 #End Region
 
 End Class
+
+''' <summary>
+''' What callers reach on LogDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface ILogDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As LogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

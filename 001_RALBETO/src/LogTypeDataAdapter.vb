@@ -110,7 +110,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	Private Sub InitializeMembers()
 		LogTypeSet = New LogTypeDataSet
 		Me.Initialize()
-		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, AppConfig.Configuration.ConnectionString)
+		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
 	End Sub
 	#End Region
 
@@ -272,7 +272,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	''' Loads up to maxRows rows after skipping the first startRow rows in key order. See
 	''' ScanStartLogtype for the SQL that each argument produces.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As LogTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As LogTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogTypeDataAdapter.FillPage
 		Me.InitializeMembers()
 
 		LogTypeSet = dataSet
@@ -970,3 +970,17 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	#End Region
 
 End Class
+
+''' <summary>
+''' What callers reach on LogTypeDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface ILogTypeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As LogTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

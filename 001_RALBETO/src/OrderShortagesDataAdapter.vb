@@ -547,3 +547,14 @@ Public Class OrderShortagesDataAdapter
 	Private cmOrdersDetailsSelect2 As Deklarit.Data.ReadOnlyCommand
     Private OrdersDetailsSelect2 As System.Data.IDataReader
 End Class
+
+''' <summary>
+''' What callers reach on OrderShortagesDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IOrderShortagesDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

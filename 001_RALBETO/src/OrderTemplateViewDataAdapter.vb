@@ -548,3 +548,21 @@ Public Class OrderTemplateViewDataReader
 	End Sub
 
 End Class
+
+''' <summary>
+''' What callers reach on OrderTemplateViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface IOrderTemplateViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As OrderTemplateViewDataSet, ByVal lngCompanyID As Integer) As Integer
+  Overloads Function FillPage(ByVal dataSet As OrderTemplateViewDataSet, ByVal lngCompanyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount(ByVal lngCompanyID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As OrderTemplateViewDataSet) As Integer
+  Overloads Function FillPage(ByVal dataSet As OrderTemplateViewDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+#End Region
+End Interface

@@ -502,3 +502,14 @@ Public Class OrderZeroProductsDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' What callers reach on OrderZeroProductsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IOrderZeroProductsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As [DataSet]) As Integer
+#End Region
+End Interface

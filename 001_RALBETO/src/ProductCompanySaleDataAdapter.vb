@@ -754,3 +754,16 @@ Public Class ProductCompanySaleDataAdapter
 #End Region
 #End Region
 End Class
+
+''' <summary>
+''' What callers reach on ProductCompanySaleDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IProductCompanySaleDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

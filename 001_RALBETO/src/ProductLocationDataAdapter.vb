@@ -93,7 +93,7 @@ Public Class ProductLocationDataAdapter
 		Private Sub InitializeMembers()
 			ProductLocationSet = New ProductLocationDataSet()
 			Initialize()
-			dsDefault = New DataStore(New SqlServerHandler(), AppConfig.Configuration.ConnectionString)
+			dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
 		End Sub
 
 #Region " Interface IProductLocationDataAdapter and IDataAdapter "
@@ -922,3 +922,22 @@ Public Class ProductLocationDataAdapter
 		End Sub
 #End Region
 End Class
+
+''' <summary>
+''' What callers reach on ProductLocationDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface IProductLocationDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+  Function FillByProductLocationID(ByVal dataSet As ProductLocationDataSet, ByVal productLocationID As Integer) As Boolean
+  Overloads Function Fill(ByVal dataSet As ProductLocationDataSet, ByVal productLocationID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As ProductLocationDataSet) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As ProductLocationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Function GetRecordCount() As Integer
+  Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -905,3 +905,15 @@ Public Class UnitOfMeasureDataAdapter
     End Class
 
 End Class
+
+''' <summary>
+''' What callers reach on UnitOfMeasureDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IUnitOfMeasureDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface
