@@ -1,4 +1,4 @@
-Imports SMS.OrderZeroProductsNoNADataSet
+Imports RALBETO.OrderZeroProductsNoNADataSet
 Imports System
 Imports System.Collections
 Imports System.Data
