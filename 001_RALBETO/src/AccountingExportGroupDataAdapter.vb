@@ -286,7 +286,7 @@ Public Class AccountingExportGroupDataAdapter
 	''' Loads every matching row. Milliseconds are reset on both range ends before the query,
 	''' and both ends are inclusive. The return value is always 0, not the number of rows added.
 	''' </summary>
-	Public Overloads Overridable Function Fill(ByVal dataSet As AccountingExportGroupDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngGroupID As Integer) As Integer
+	Public Overridable Function Fill(ByVal dataSet As AccountingExportGroupDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngGroupID As Integer) As Integer
            AccountingExportGroupSet = dataSet
 
 		Initialize()
@@ -314,7 +314,7 @@ Public Class AccountingExportGroupDataAdapter
 	''' Same as Fill, but skips startRow rows and loads at most maxRows. Example: startRow 20
 	''' and maxRows 10 loads rows 21 to 30 in the current sort order.
 	''' </summary>
-	Public Overloads Overridable Function FillPage(ByVal dataSet As AccountingExportGroupDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As AccountingExportGroupDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
            AccountingExportGroupSet = dataSet
 
 		Initialize()
