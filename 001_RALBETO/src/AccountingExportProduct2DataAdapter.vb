@@ -619,3 +619,16 @@ Public Class AccountingExportProduct2DataAdapter
 
 
 End Class  'AccountingExportProduct2DataAdapter 
+
+''' <summary>
+''' What callers reach on AccountingExportProduct2DataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IAccountingExportProduct2DataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Property Filter() As String
+#End Region
+End Interface

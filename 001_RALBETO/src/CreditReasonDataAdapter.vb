@@ -821,3 +821,17 @@ Public Class CreditReasonDataAdapter
 
 #End Region
 End Class
+
+''' <summary>
+''' What callers reach on CreditReasonDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface ICreditReasonDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

@@ -453,3 +453,14 @@ Public Class DeliveryPriorityDetailsDataAdapter
        End Sub
    End Class
 End Class
+
+''' <summary>
+''' What callers reach on DeliveryPriorityDetailsDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IDeliveryPriorityDetailsDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As Global.System.Data.DataSet) As Integer
+#End Region
+End Interface

@@ -529,3 +529,18 @@ Public Class DeliveryViewDataAdapter
 #End Region
 
 End Class
+
+''' <summary>
+''' What callers reach on DeliveryViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface IDeliveryViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
+  Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Property Filter() As String
+  Property Order() As ArrayList
+  Property Transaction() As System.Data.IDbTransaction
+#End Region
+End Interface

@@ -835,3 +835,14 @@ orderString + " "
 #End Region
 
 End Class
+
+''' <summary>
+''' What callers reach on OrderDataDateRangeDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IOrderDataDateRangeDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface

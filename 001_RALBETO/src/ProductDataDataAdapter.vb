@@ -491,3 +491,16 @@ Public Class ProductDataDataAdapter
     End Sub
 
 End Class
+
+''' <summary>
+''' What callers reach on ProductDataDataAdapter through this interface: IDataAdapter and the members
+''' the adapter's Implements clauses name.
+''' </summary>
+Public Interface IProductDataDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function GetRecordCount() As Integer
+  Property Filter() As String
+#End Region
+End Interface

@@ -185,7 +185,7 @@ Public Class StateDataAdapter
   ''' Loads one page of states ordered by StateID. See ScanStartState for how startRow and maxRows
   ''' become SQL.
   ''' </summary>
-  Overridable Function FillPage(ByVal dataSet As StateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overridable Function FillPage(ByVal dataSet As StateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IStateDataAdapter.FillPage
     InitializeMembers()
     StateSet = dataSet
     Try
@@ -838,3 +838,19 @@ Public Class CompanyInvalidDeleteException
 End Class
 
 End Class
+
+''' <summary>
+''' What callers reach on StateDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface IStateDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Property Transaction() As IDbTransaction
+  Overloads Function Fill(ByVal dataSet As StateDataSet, ByVal stateID As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+  Function FillPage(ByVal dataSet As StateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function GetFillParameters() As IDataParameter()
+  Overloads Function Update(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface
