@@ -112,7 +112,7 @@ Public Class CompanyContactViewDataAdapter
             , ByVal strFirstName As String _
             , ByVal strLastName As String _
             , ByVal blnInactive As Boolean _
-            ) As Integer
+            ) As Integer Implements ICompanyContactViewDataAdapter.Fill
         CompanyContactViewSet = dataSet
         Initialize()
         AV8strComp = strCompanyName
@@ -134,7 +134,7 @@ Public Class CompanyContactViewDataAdapter
             , ByVal blnInactive As Boolean _
             , ByVal startRow As Integer _
             , ByVal maxRows As Integer _
-            ) As Integer
+            ) As Integer Implements ICompanyContactViewDataAdapter.FillPage
 
         CompanyContactViewSet = dataSet
         Initialize()
@@ -382,3 +382,16 @@ Else
     End Sub
 #End Region
 End Class
+
+''' <summary>
+''' What callers reach on CompanyContactViewDataAdapter through this interface: IDataAdapter, the members the
+''' adapter's Implements clauses name, and the fill overloads the grids call.
+''' </summary>
+Public Interface ICompanyContactViewDataAdapter
+  Inherits IDataAdapter
+#Region "Interface Methods"
+  Overloads Function Fill(ByVal dataSet As CompanyContactViewDataSet, ByVal strCompanyName As String, ByVal strFirstName As String, ByVal strLastName As String, ByVal blnInactive As Boolean) As Integer
+  Function FillPage(ByVal dataSet As CompanyContactViewDataSet, ByVal strCompanyName As String, ByVal strFirstName As String, ByVal strLastName As String, ByVal blnInactive As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+#End Region
+End Interface
