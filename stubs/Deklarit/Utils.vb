@@ -114,17 +114,14 @@ Namespace Deklarit.Utils
         End Sub
 
         ''' <summary>
-        ''' An unchanged row of the same typed table holding the row's original values (e.g. of a deleted row). It
-        ''' lives in a copy of the table, so the caller's table is not changed and Delete on it touches only the copy.
+        ''' A new, detached row of the row's own typed table holding the row's original values (e.g. of a deleted
+        ''' row). Its typed properties work, Delete on it does nothing, and the caller's table is not changed.
         ''' </summary>
         Public Shared Function CloneOriginalDataRow(row As DataRow) As DataRow
-            Dim table = row.Table.Clone()
-            Dim clone = table.NewRow()
+            Dim clone = row.Table.NewRow()
             For Each col As DataColumn In row.Table.Columns
-                clone(col.ColumnName) = row(col, DataRowVersion.Original)
+                clone(col) = row(col, DataRowVersion.Original)
             Next
-            table.Rows.Add(clone)
-            clone.AcceptChanges()
             Return clone
         End Function
     End Class
