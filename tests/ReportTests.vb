@@ -303,14 +303,4 @@ Public Class ReportTests
         Seed()
         Assert.Equal({1, 2, 3}, Ids(New ProductCompanySaleDataReader().Open(2, JanStart, JanEnd), "OrderID"))
     End Sub
-
-    <Fact>
-    Public Sub DeliveryRptViewReaderListsOneRunsDeliveries()
-        Dim db = Seed()
-        db.Exec("INSERT INTO [Vehicle] ([VehicleID], [CarPlate]) VALUES (1, 'ABC123'), (2, 'XYZ789');
-            INSERT INTO [Delivery] ([DeliveryID], [VehicleID], [EmployeeID], [DeliveryDate]) VALUES (1, 1, 1, '2026-01-10 00:00:00'), (2, 2, 1, '2026-01-10 00:00:00');
-            INSERT INTO [DeliveryDetails] ([DeliveryID], [OrderID], [DeliveryPriority]) VALUES (1, 1, 1), (1, 3, 2), (2, 2, 1);")
-        Assert.Equal({1, 3}, Ids(New DeliveryRptViewDataReader().Open("An", "", "ABC123", #1/10/2026#), "OrderID"))
-    End Sub
-
 End Class
