@@ -128,6 +128,22 @@ Public Class CompanyStatusDataSet
             PrimaryKey = New DataColumn() {columnCompanyStatusID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As CompanyStatusDataTable = CType(MyBase.Clone(), CompanyStatusDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnCompanyStatusID = Columns("CompanyStatusID")
+            columnCompanyStatusDescription = Columns("CompanyStatusDescription")
+            columnCompanyStatusActive = Columns("CompanyStatusActive")
+        End Sub
+
         Public Function NewCompanyStatusRow() As CompanyStatusRow
             Return CType(NewRow(), CompanyStatusRow)
         End Function

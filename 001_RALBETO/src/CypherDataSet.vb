@@ -103,6 +103,20 @@ Public Class CypherDataSet
             PrimaryKey = New DataColumn() {columnCyhperType}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As CypherDataTable = CType(MyBase.Clone(), CypherDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnCyhperType = Columns("CyhperType")
+        End Sub
+
         Public Function NewCypherRow() As CypherRow
             Return CType(NewRow(), CypherRow)
         End Function

@@ -162,6 +162,24 @@ Public Class DeliveryDataSet
             PrimaryKey = New DataColumn() {columnDeliveryID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As DeliveryDataTable = CType(MyBase.Clone(), DeliveryDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnDeliveryID = Columns("DeliveryID")
+            columnDeliveryInactive = Columns("DeliveryInactive")
+            columnDeliveryDate = Columns("DeliveryDate")
+            columnVehicleID = Columns("VehicleID")
+            columnEmployeeID = Columns("EmployeeID")
+        End Sub
+
         Public Function NewDeliveryRow() As DeliveryRow
             Return CType(NewRow(), DeliveryRow)
         End Function
@@ -329,6 +347,23 @@ Public Class DeliveryDataSet
             columnOrderID = New DataColumn("OrderID", GetType(System.Int32))
             Columns.Add(columnOrderID)
             PrimaryKey = New DataColumn() {columnDeliveryID, columnOrderID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As DeliveryDetailsDataTable = CType(MyBase.Clone(), DeliveryDetailsDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnDeliveryID = Columns("DeliveryID")
+            columnDeliveryPriority = Columns("DeliveryPriority")
+            columnDeliveryInstructions = Columns("DeliveryInstructions")
+            columnOrderID = Columns("OrderID")
         End Sub
 
         Public Function NewDeliveryDetailsRow() As DeliveryDetailsRow

@@ -128,6 +128,22 @@ Public Class FreightCompanyDataSet
             PrimaryKey = New DataColumn() {columnFreightCompanyID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As FreightCompanyDataTable = CType(MyBase.Clone(), FreightCompanyDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnFreightCompanyID = Columns("FreightCompanyID")
+            columnFreightCompanyDescription = Columns("FreightCompanyDescription")
+            columnFreightCompanyActive = Columns("FreightCompanyActive")
+        End Sub
+
         Public Function NewFreightCompanyRow() As FreightCompanyRow
             Return CType(NewRow(), FreightCompanyRow)
         End Function

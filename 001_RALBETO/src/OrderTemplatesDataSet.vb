@@ -164,6 +164,24 @@ Public Class OrderTemplatesDataSet
             PrimaryKey = New DataColumn() {columnOrderTemplateID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As OrderTemplatesDataTable = CType(MyBase.Clone(), OrderTemplatesDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnOrderTemplateID = Columns("OrderTemplateID")
+            columnOrderTemplateDescription = Columns("OrderTemplateDescription")
+            columnCompanyName = Columns("CompanyName")
+            columnOrderTemplateActive = Columns("OrderTemplateActive")
+            columnCompanyID = Columns("CompanyID")
+        End Sub
+
         Public Function NewOrderTemplatesRow() As OrderTemplatesRow
             Return CType(NewRow(), OrderTemplatesRow)
         End Function
@@ -372,6 +390,27 @@ Public Class OrderTemplatesDataSet
             columnProductID = New DataColumn("ProductID", GetType(System.Int32))
             Columns.Add(columnProductID)
             PrimaryKey = New DataColumn() {columnOrderTemplateID, columnProductID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As OrderTemplatesDetailsDataTable = CType(MyBase.Clone(), OrderTemplatesDetailsDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnOrderTemplateID = Columns("OrderTemplateID")
+            columnProductPLUCode = Columns("ProductPLUCode")
+            columnProductDescription = Columns("ProductDescription")
+            columnOrderTemplateQty = Columns("OrderTemplateQty")
+            columnOrderTemplatePrice = Columns("OrderTemplatePrice")
+            columnOrderTemplateItemType = Columns("OrderTemplateItemType")
+            columnOrderTemplateNote = Columns("OrderTemplateNote")
+            columnProductID = Columns("ProductID")
         End Sub
 
         Public Function NewOrderTemplatesDetailsRow() As OrderTemplatesDetailsRow

@@ -128,6 +128,22 @@ Public Class OrdersLocationDataSet
             PrimaryKey = New DataColumn() {columnOrdersLocationID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As OrdersLocationDataTable = CType(MyBase.Clone(), OrdersLocationDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnOrdersLocationID = Columns("OrdersLocationID")
+            columnOrdersLocationDescription = Columns("OrdersLocationDescription")
+            columnOrdersLocationActive = Columns("OrdersLocationActive")
+        End Sub
+
         Public Function NewOrdersLocationRow() As OrdersLocationRow
             Return CType(NewRow(), OrdersLocationRow)
         End Function

@@ -138,6 +138,23 @@ Public Class ProductAreaDataSet
             PrimaryKey = New DataColumn() {columnProductAreaID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As ProductAreaDataTable = CType(MyBase.Clone(), ProductAreaDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnProductAreaID = Columns("ProductAreaID")
+            columnProductAreaDescription = Columns("ProductAreaDescription")
+            columnProductAreaSortOrder = Columns("ProductAreaSortOrder")
+            columnProductAreaActive = Columns("ProductAreaActive")
+        End Sub
+
         Public Function NewProductAreaRow() As ProductAreaRow
             Return CType(NewRow(), ProductAreaRow)
         End Function

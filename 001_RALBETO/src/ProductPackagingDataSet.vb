@@ -118,6 +118,21 @@ Public Class ProductPackagingDataSet
             PrimaryKey = New DataColumn() {columnProductPackagingID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As ProductPackagingDataTable = CType(MyBase.Clone(), ProductPackagingDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnProductPackagingID = Columns("ProductPackagingID")
+            columnProductPackaging = Columns("ProductPackaging")
+        End Sub
+
         Public Function NewProductPackagingRow() As ProductPackagingRow
             Return CType(NewRow(), ProductPackagingRow)
         End Function

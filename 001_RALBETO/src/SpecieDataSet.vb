@@ -128,6 +128,22 @@ Public Class SpecieDataSet
             PrimaryKey = New DataColumn() {columnSpecieCode}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As SpecieDataTable = CType(MyBase.Clone(), SpecieDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnSpecieCode = Columns("SpecieCode")
+            columnSpecieDescription = Columns("SpecieDescription")
+            columnSpecieActive = Columns("SpecieActive")
+        End Sub
+
         Public Function NewSpecieRow() As SpecieRow
             Return CType(NewRow(), SpecieRow)
         End Function

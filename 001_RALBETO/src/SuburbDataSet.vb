@@ -138,6 +138,23 @@ Public Class SuburbDataSet
             PrimaryKey = New DataColumn() {columnSuburbID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As SuburbDataTable = CType(MyBase.Clone(), SuburbDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnSuburbID = Columns("SuburbID")
+            columnSuburbName = Columns("SuburbName")
+            columnSuburbPostcode = Columns("SuburbPostcode")
+            columnSuburbState = Columns("SuburbState")
+        End Sub
+
         Public Function NewSuburbRow() As SuburbRow
             Return CType(NewRow(), SuburbRow)
         End Function

@@ -128,6 +128,22 @@ Public Class UnitOfMeasureDataSet
             PrimaryKey = New DataColumn() {columnUnitOfMeasureID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As UnitOfMeasureDataTable = CType(MyBase.Clone(), UnitOfMeasureDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnUnitOfMeasureID = Columns("UnitOfMeasureID")
+            columnUnitOfMeasureDescription = Columns("UnitOfMeasureDescription")
+            columnUnitOfMeasureActive = Columns("UnitOfMeasureActive")
+        End Sub
+
         Public Function NewUnitOfMeasureRow() As UnitOfMeasureRow
             Return CType(NewRow(), UnitOfMeasureRow)
         End Function

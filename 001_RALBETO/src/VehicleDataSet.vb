@@ -158,6 +158,25 @@ Public Class VehicleDataSet
             PrimaryKey = New DataColumn() {columnVehicleID}
         End Sub
 
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As VehicleDataTable = CType(MyBase.Clone(), VehicleDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnVehicleID = Columns("VehicleID")
+            columnCarPlate = Columns("CarPlate")
+            columnVehicleModel = Columns("VehicleModel")
+            columnVehicleNote = Columns("VehicleNote")
+            columnVehicleCapacity = Columns("VehicleCapacity")
+            columnVehicleInactive = Columns("VehicleInactive")
+        End Sub
+
         Public Function NewVehicleRow() As VehicleRow
             Return CType(NewRow(), VehicleRow)
         End Function
