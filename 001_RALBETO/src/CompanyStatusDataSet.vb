@@ -49,7 +49,8 @@ Public Class CompanyStatusDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every CompanyStatusRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every CompanyStatusRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnCompanyStatusID As DataColumn
 
@@ -111,7 +112,8 @@ Public Class CompanyStatusDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByCompanyStatusID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByCompanyStatusID searches.
         ''' CompanyStatusID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>

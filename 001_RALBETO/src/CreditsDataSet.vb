@@ -64,7 +64,8 @@ Public Class CreditsDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every CreditsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every CreditsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnCreditID As DataColumn
 
@@ -182,7 +183,8 @@ Public Class CreditsDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByCreditID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByCreditID searches.
         ''' CreditID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -366,7 +368,8 @@ Public Class CreditsDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every CreditsLinesRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every CreditsLinesRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnCreditID As DataColumn
 
@@ -476,7 +479,8 @@ Public Class CreditsDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByCreditIDCreditLineID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByCreditIDCreditLineID searches.
         ''' </summary>
         Private Sub InitClass()
             columnCreditID = New DataColumn("CreditID", GetType(System.Int32))

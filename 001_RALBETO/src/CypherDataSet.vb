@@ -49,7 +49,8 @@ Public Class CypherDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every CypherRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every CypherRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnCyhperType As DataColumn
 
@@ -95,7 +96,8 @@ Public Class CypherDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByCyhperType searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByCyhperType searches.
         ''' </summary>
         Private Sub InitClass()
             columnCyhperType = New DataColumn("CyhperType", GetType(System.String))

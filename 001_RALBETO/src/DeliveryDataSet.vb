@@ -63,7 +63,8 @@ Public Class DeliveryDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every DeliveryRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every DeliveryRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnDeliveryID As DataColumn
 
@@ -141,7 +142,8 @@ Public Class DeliveryDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByDeliveryID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByDeliveryID searches.
         ''' DeliveryID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -265,7 +267,8 @@ Public Class DeliveryDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every DeliveryDetailsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every DeliveryDetailsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnDeliveryID As DataColumn
 
@@ -335,7 +338,8 @@ Public Class DeliveryDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByDeliveryIDOrderID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByDeliveryIDOrderID searches.
         ''' </summary>
         Private Sub InitClass()
             columnDeliveryID = New DataColumn("DeliveryID", GetType(System.Int32))

@@ -50,7 +50,8 @@ Public Class EmployeeDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every EmployeeRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every EmployeeRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnEmployeeID As DataColumn
 
@@ -200,7 +201,8 @@ Public Class EmployeeDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByEmployeeID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByEmployeeID searches.
         ''' EmployeeID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -427,10 +429,6 @@ Public Class EmployeeDataSet
         Public Function IsSecurityLevelIDNull() As Boolean
             Return IsNull(tableEmployee.SecurityLevelIDColumn)
         End Function
-
-        Public Sub SetSecurityLevelIDNull()
-            Me(tableEmployee.SecurityLevelIDColumn) = System.Convert.DBNull
-        End Sub
 
     End Class
 

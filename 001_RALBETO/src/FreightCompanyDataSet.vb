@@ -49,7 +49,8 @@ Public Class FreightCompanyDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every FreightCompanyRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every FreightCompanyRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnFreightCompanyID As DataColumn
 
@@ -111,7 +112,8 @@ Public Class FreightCompanyDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByFreightCompanyID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByFreightCompanyID searches.
         ''' FreightCompanyID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>

@@ -65,7 +65,8 @@ Public Class OrderTemplatesDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every OrderTemplatesRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every OrderTemplatesRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnOrderTemplateID As DataColumn
 
@@ -143,7 +144,8 @@ Public Class OrderTemplatesDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByOrderTemplateID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByOrderTemplateID searches.
         ''' OrderTemplateID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -268,7 +270,8 @@ Public Class OrderTemplatesDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every OrderTemplatesDetailsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every OrderTemplatesDetailsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnOrderTemplateID As DataColumn
 
@@ -370,7 +373,8 @@ Public Class OrderTemplatesDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByOrderTemplateIDProductID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByOrderTemplateIDProductID searches.
         ''' </summary>
         Private Sub InitClass()
             columnOrderTemplateID = New DataColumn("OrderTemplateID", GetType(System.Int32))

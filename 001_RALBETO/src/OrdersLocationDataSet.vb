@@ -49,7 +49,8 @@ Public Class OrdersLocationDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every OrdersLocationRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every OrdersLocationRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnOrdersLocationID As DataColumn
 
@@ -111,7 +112,8 @@ Public Class OrdersLocationDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByOrdersLocationID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByOrdersLocationID searches.
         ''' OrdersLocationID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>

@@ -49,7 +49,8 @@ Public Class ProductAreaDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every ProductAreaRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every ProductAreaRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnProductAreaID As DataColumn
 
@@ -119,7 +120,8 @@ Public Class ProductAreaDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByProductAreaID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByProductAreaID searches.
         ''' ProductAreaID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>

@@ -49,7 +49,8 @@ Public Class ProductPackagingDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every ProductPackagingRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every ProductPackagingRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnProductPackagingID As DataColumn
 
@@ -103,7 +104,8 @@ Public Class ProductPackagingDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByProductPackagingID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByProductPackagingID searches.
         ''' ProductPackagingID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>

@@ -64,7 +64,8 @@ Public Class SecurityLevelDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every SecurityLevelRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every SecurityLevelRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnSecurityLevelID As DataColumn
 
@@ -126,7 +127,8 @@ Public Class SecurityLevelDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindBySecurityLevelID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindBySecurityLevelID searches.
         ''' SecurityLevelID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -226,7 +228,8 @@ Public Class SecurityLevelDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every SecurityLevelDetailsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every SecurityLevelDetailsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnSecurityLevelID As DataColumn
 
@@ -288,7 +291,8 @@ Public Class SecurityLevelDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindBySecurityLevelIDSecurityLevelFormSecurityLevelFieldsEnabled searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindBySecurityLevelIDSecurityLevelFormSecurityLevelFieldsEnabled searches.
         ''' </summary>
         Private Sub InitClass()
             columnSecurityLevelID = New DataColumn("SecurityLevelID", GetType(System.Int32))

@@ -49,7 +49,8 @@ Public Class VehicleDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every VehicleRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every VehicleRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnVehicleID As DataColumn
 
@@ -135,7 +136,8 @@ Public Class VehicleDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByVehicleID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByVehicleID searches.
         ''' VehicleID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
