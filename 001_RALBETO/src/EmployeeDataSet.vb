@@ -50,7 +50,8 @@ Public Class EmployeeDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every EmployeeRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every EmployeeRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnEmployeeID As DataColumn
 
@@ -200,7 +201,8 @@ Public Class EmployeeDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByEmployeeID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByEmployeeID searches.
         ''' EmployeeID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -237,6 +239,33 @@ Public Class EmployeeDataSet
             columnSecurityLevelID = New DataColumn("SecurityLevelID", GetType(System.Int32))
             Columns.Add(columnSecurityLevelID)
             PrimaryKey = New DataColumn() {columnEmployeeID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As EmployeeDataTable = CType(MyBase.Clone(), EmployeeDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnEmployeeID = Columns("EmployeeID")
+            columnEmployeeMaster = Columns("EmployeeMaster")
+            columnEmployeeCode = Columns("EmployeeCode")
+            columnEmployeePassword = Columns("EmployeePassword")
+            columnEmployeeFirstName = Columns("EmployeeFirstName")
+            columnEmployeeLastName = Columns("EmployeeLastName")
+            columnEmployeePhone = Columns("EmployeePhone")
+            columnEmployeePosition = Columns("EmployeePosition")
+            columnEmployeeNote = Columns("EmployeeNote")
+            columnEmployeeDomainUser = Columns("EmployeeDomainUser")
+            columnSecurityLevelDescription = Columns("SecurityLevelDescription")
+            columnEmployeeInactive = Columns("EmployeeInactive")
+            columnEmployeePositionID = Columns("EmployeePositionID")
+            columnSecurityLevelID = Columns("SecurityLevelID")
         End Sub
 
         Public Function NewEmployeeRow() As EmployeeRow
@@ -400,10 +429,6 @@ Public Class EmployeeDataSet
         Public Function IsSecurityLevelIDNull() As Boolean
             Return IsNull(tableEmployee.SecurityLevelIDColumn)
         End Function
-
-        Public Sub SetSecurityLevelIDNull()
-            Me(tableEmployee.SecurityLevelIDColumn) = System.Convert.DBNull
-        End Sub
 
     End Class
 

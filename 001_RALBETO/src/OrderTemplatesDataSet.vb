@@ -65,7 +65,8 @@ Public Class OrderTemplatesDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every OrderTemplatesRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every OrderTemplatesRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnOrderTemplateID As DataColumn
 
@@ -143,7 +144,8 @@ Public Class OrderTemplatesDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByOrderTemplateID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByOrderTemplateID searches.
         ''' OrderTemplateID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -162,6 +164,24 @@ Public Class OrderTemplatesDataSet
             columnCompanyID = New DataColumn("CompanyID", GetType(System.Int32))
             Columns.Add(columnCompanyID)
             PrimaryKey = New DataColumn() {columnOrderTemplateID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As OrderTemplatesDataTable = CType(MyBase.Clone(), OrderTemplatesDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnOrderTemplateID = Columns("OrderTemplateID")
+            columnOrderTemplateDescription = Columns("OrderTemplateDescription")
+            columnCompanyName = Columns("CompanyName")
+            columnOrderTemplateActive = Columns("OrderTemplateActive")
+            columnCompanyID = Columns("CompanyID")
         End Sub
 
         Public Function NewOrderTemplatesRow() As OrderTemplatesRow
@@ -250,7 +270,8 @@ Public Class OrderTemplatesDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every OrderTemplatesDetailsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every OrderTemplatesDetailsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnOrderTemplateID As DataColumn
 
@@ -352,7 +373,8 @@ Public Class OrderTemplatesDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByOrderTemplateIDProductID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByOrderTemplateIDProductID searches.
         ''' </summary>
         Private Sub InitClass()
             columnOrderTemplateID = New DataColumn("OrderTemplateID", GetType(System.Int32))
@@ -372,6 +394,27 @@ Public Class OrderTemplatesDataSet
             columnProductID = New DataColumn("ProductID", GetType(System.Int32))
             Columns.Add(columnProductID)
             PrimaryKey = New DataColumn() {columnOrderTemplateID, columnProductID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As OrderTemplatesDetailsDataTable = CType(MyBase.Clone(), OrderTemplatesDetailsDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnOrderTemplateID = Columns("OrderTemplateID")
+            columnProductPLUCode = Columns("ProductPLUCode")
+            columnProductDescription = Columns("ProductDescription")
+            columnOrderTemplateQty = Columns("OrderTemplateQty")
+            columnOrderTemplatePrice = Columns("OrderTemplatePrice")
+            columnOrderTemplateItemType = Columns("OrderTemplateItemType")
+            columnOrderTemplateNote = Columns("OrderTemplateNote")
+            columnProductID = Columns("ProductID")
         End Sub
 
         Public Function NewOrderTemplatesDetailsRow() As OrderTemplatesDetailsRow

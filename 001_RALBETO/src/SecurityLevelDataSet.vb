@@ -64,7 +64,8 @@ Public Class SecurityLevelDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every SecurityLevelRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every SecurityLevelRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnSecurityLevelID As DataColumn
 
@@ -126,7 +127,8 @@ Public Class SecurityLevelDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindBySecurityLevelID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindBySecurityLevelID searches.
         ''' SecurityLevelID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -141,6 +143,22 @@ Public Class SecurityLevelDataSet
             columnSecurityLevelActive = New DataColumn("SecurityLevelActive", GetType(System.Boolean))
             Columns.Add(columnSecurityLevelActive)
             PrimaryKey = New DataColumn() {columnSecurityLevelID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As SecurityLevelDataTable = CType(MyBase.Clone(), SecurityLevelDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnSecurityLevelID = Columns("SecurityLevelID")
+            columnSecurityLevelDescription = Columns("SecurityLevelDescription")
+            columnSecurityLevelActive = Columns("SecurityLevelActive")
         End Sub
 
         Public Function NewSecurityLevelRow() As SecurityLevelRow
@@ -210,7 +228,8 @@ Public Class SecurityLevelDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every SecurityLevelDetailsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every SecurityLevelDetailsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnSecurityLevelID As DataColumn
 
@@ -272,7 +291,8 @@ Public Class SecurityLevelDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindBySecurityLevelIDSecurityLevelFormSecurityLevelFieldsEnabled searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindBySecurityLevelIDSecurityLevelFormSecurityLevelFieldsEnabled searches.
         ''' </summary>
         Private Sub InitClass()
             columnSecurityLevelID = New DataColumn("SecurityLevelID", GetType(System.Int32))
@@ -282,6 +302,22 @@ Public Class SecurityLevelDataSet
             columnSecurityLevelFieldsEnabled = New DataColumn("SecurityLevelFieldsEnabled", GetType(System.String))
             Columns.Add(columnSecurityLevelFieldsEnabled)
             PrimaryKey = New DataColumn() {columnSecurityLevelID, columnSecurityLevelForm, columnSecurityLevelFieldsEnabled}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As SecurityLevelDetailsDataTable = CType(MyBase.Clone(), SecurityLevelDetailsDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnSecurityLevelID = Columns("SecurityLevelID")
+            columnSecurityLevelForm = Columns("SecurityLevelForm")
+            columnSecurityLevelFieldsEnabled = Columns("SecurityLevelFieldsEnabled")
         End Sub
 
         Public Function NewSecurityLevelDetailsRow() As SecurityLevelDetailsRow
