@@ -293,14 +293,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub CustomerSaleSummaryReaderListsTheOrdersMadeInTheRange()
+    Public Sub CustomerSaleSummaryListsTheOrdersMadeInTheRange()
         Seed()
+        Dim ds As New CustomerSaleSummaryDataSet()
+        Call New CustomerSaleSummaryDataAdapter().Fill(ds, JanStart, JanEnd)
+        Assert.Equal({1, 2, 3}, Ids(ds.Orders, "OrderID"))
+        Assert.Equal(37D, ds.Orders(0).OrderTotalCost)
         Assert.Equal({1, 2, 3}, Ids(New CustomerSaleSummaryDataReader().Open(JanStart, JanEnd), "OrderID"))
     End Sub
 
     <Fact>
-    Public Sub ProductCompanySaleReaderListsOneProductsSales()
+    Public Sub ProductCompanySaleListsOneProductsSales()
         Seed()
+        Dim ds As New ProductCompanySaleDataSet()
+        Call New ProductCompanySaleDataAdapter().Fill(ds, 2, JanStart, JanEnd)
+        Assert.Equal({"Acme", "Bolt", "Acme"}, ds.OrdersDetails.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CompanyName"))))
         Assert.Equal({1, 2, 3}, Ids(New ProductCompanySaleDataReader().Open(2, JanStart, JanEnd), "OrderID"))
     End Sub
 End Class
