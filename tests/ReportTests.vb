@@ -310,4 +310,14 @@ Public Class ReportTests
         Assert.Equal({"Acme", "Bolt", "Acme"}, ds.OrdersDetails.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CompanyName"))))
         Assert.Equal({1, 2, 3}, Ids(New ProductCompanySaleDataReader().Open(2, JanStart, JanEnd), "OrderID"))
     End Sub
+    <Fact>
+    Public Sub DeliveriesDataListsTheRangesDeliveries()
+        Dim db = Seed()
+        db.Exec("INSERT INTO [Vehicle] ([VehicleID], [CarPlate]) VALUES (1, 'ABC123');
+            INSERT INTO [Delivery] ([DeliveryID], [VehicleID], [EmployeeID], [DeliveryDate]) VALUES (1, 1, 1, '2026-01-10 00:00:00'), (2, 1, 1, '2026-01-12 00:00:00'), (3, 1, 1, '2026-02-20 00:00:00');")
+        Dim ds As New DeliveriesDataDataSet()
+        Call New DeliveriesDataDataAdapter().Fill(ds, JanStart, JanEnd)
+        Assert.Equal({1, 2}, Ids(ds.Delivery, "DeliveryID"))
+        Assert.Equal("ABC123", ds.Delivery(0).CarPlate)
+    End Sub
 End Class
