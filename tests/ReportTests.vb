@@ -310,6 +310,7 @@ Public Class ReportTests
         Assert.Equal({"Acme", "Bolt", "Acme"}, ds.OrdersDetails.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CompanyName"))))
         Assert.Equal({1, 2, 3}, Ids(New ProductCompanySaleDataReader().Open(2, JanStart, JanEnd), "OrderID"))
     End Sub
+
     <Fact>
     Public Sub DeliveriesDataListsTheRangesDeliveries()
         Dim db = Seed()
