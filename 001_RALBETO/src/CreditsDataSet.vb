@@ -64,7 +64,8 @@ Public Class CreditsDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every CreditsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every CreditsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnCreditID As DataColumn
 
@@ -182,7 +183,8 @@ Public Class CreditsDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByCreditID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByCreditID searches.
         ''' CreditID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -211,6 +213,29 @@ Public Class CreditsDataSet
             columnApprovedByID = New DataColumn("ApprovedByID", GetType(System.Int32))
             Columns.Add(columnApprovedByID)
             PrimaryKey = New DataColumn() {columnCreditID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As CreditsDataTable = CType(MyBase.Clone(), CreditsDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnCreditID = Columns("CreditID")
+            columnRequestedDate = Columns("RequestedDate")
+            columnCustomerReference = Columns("CustomerReference")
+            columnImported = Columns("Imported")
+            columnComment = Columns("Comment")
+            columnCreditApproved = Columns("CreditApproved")
+            columnOrderID = Columns("OrderID")
+            columnCompanyID = Columns("CompanyID")
+            columnCreditReasonID = Columns("CreditReasonID")
+            columnApprovedByID = Columns("ApprovedByID")
         End Sub
 
         Public Function NewCreditsRow() As CreditsRow
@@ -343,7 +368,8 @@ Public Class CreditsDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every CreditsLinesRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every CreditsLinesRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnCreditID As DataColumn
 
@@ -453,7 +479,8 @@ Public Class CreditsDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByCreditIDCreditLineID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByCreditIDCreditLineID searches.
         ''' </summary>
         Private Sub InitClass()
             columnCreditID = New DataColumn("CreditID", GetType(System.Int32))
@@ -475,6 +502,28 @@ Public Class CreditsDataSet
             columnProductID = New DataColumn("ProductID", GetType(System.Int32))
             Columns.Add(columnProductID)
             PrimaryKey = New DataColumn() {columnCreditID, columnCreditLineID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As CreditsLinesDataTable = CType(MyBase.Clone(), CreditsLinesDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnCreditID = Columns("CreditID")
+            columnCreditLineID = Columns("CreditLineID")
+            columnRequestedQuantity = Columns("RequestedQuantity")
+            columnRequestedItemPrice = Columns("RequestedItemPrice")
+            columnAcceptedQuantity = Columns("AcceptedQuantity")
+            columnAcceptedItemPrice = Columns("AcceptedItemPrice")
+            columnNotes = Columns("Notes")
+            columnCreditLineApproved = Columns("CreditLineApproved")
+            columnProductID = Columns("ProductID")
         End Sub
 
         Public Function NewCreditsLinesRow() As CreditsLinesRow

@@ -49,7 +49,8 @@ Public Class SpecieDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every SpecieRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every SpecieRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnSpecieCode As DataColumn
 
@@ -111,7 +112,8 @@ Public Class SpecieDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindBySpecieCode searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindBySpecieCode searches.
         ''' SpecieCode is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -126,6 +128,22 @@ Public Class SpecieDataSet
             columnSpecieActive = New DataColumn("SpecieActive", GetType(System.Boolean))
             Columns.Add(columnSpecieActive)
             PrimaryKey = New DataColumn() {columnSpecieCode}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As SpecieDataTable = CType(MyBase.Clone(), SpecieDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnSpecieCode = Columns("SpecieCode")
+            columnSpecieDescription = Columns("SpecieDescription")
+            columnSpecieActive = Columns("SpecieActive")
         End Sub
 
         Public Function NewSpecieRow() As SpecieRow
