@@ -6,7 +6,7 @@ Imports System.Globalization
 Namespace Deklarit.Utils
 
     ''' <summary>The runtime's messages, read by key; {0} is the table name the callers format in.</summary>
-    Public Class ResourceManager
+    Public NotInheritable Class ResourceManager
         Inherits System.Resources.ResourceManager
 
         Private Shared ReadOnly m_Instance As New ResourceManager()
