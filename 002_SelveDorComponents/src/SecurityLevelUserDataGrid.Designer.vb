@@ -71,7 +71,6 @@ Partial Class SecurityLevelUserDataGrid
         Me.SecurityLevelDataGrid1.SelectionForeColor = System.Drawing.Color.WhiteSmoke
         Me.SecurityLevelDataGrid1.Size = New System.Drawing.Size(512, 324)
         Me.SecurityLevelDataGrid1.TabIndex = 0
-        Me.SecurityLevelDataGrid1.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.styleSecurityLevelDetails, Me.styleSecurityLevel})
         Me.SecurityLevelDataGrid1.Tag = "SecurityLevel"
         '
         'styleSecurityLevelDetails
@@ -121,6 +120,7 @@ Partial Class SecurityLevelUserDataGrid
         Me.styleSecurityLevel.MappingName = "SecurityLevel"
         Me.styleSecurityLevel.SelectionBackColor = System.Drawing.Color.CadetBlue
         Me.styleSecurityLevel.SelectionForeColor = System.Drawing.Color.WhiteSmoke
+        Me.SecurityLevelDataGrid1.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.styleSecurityLevelDetails, Me.styleSecurityLevel})
         '
         'columnSecurityLevelSecurityLevelID
         '
