@@ -89,6 +89,8 @@ CREATE TABLE State (
 CREATE TABLE Suburb (
   SuburbID INTEGER PRIMARY KEY, SuburbName VARCHAR(50), SuburbPostcode VARCHAR(10), SuburbState VARCHAR(50)
 );
+-- The adapter reads a NULL CompanyTypeID or GroupID as 0, writes 0 back and lets 0 pass its check
+-- (0 = none; GroupID defaults to 0 in the DataSet), so the foreign keys go through NULLIF(…, 0).
 CREATE TABLE Company (
   CompanyID INTEGER PRIMARY KEY, CompanyTruckRunNo INTEGER NOT NULL, CompanyDeliveryPriority INTEGER NOT NULL,
   CompanyTerminalNo SMALLINT NOT NULL, CompanyPricingLevel SMALLINT NOT NULL, CompanyInactive BIT NOT NULL,
@@ -102,9 +104,10 @@ CREATE TABLE Company (
   HooksOnLoan INTEGER, CompanyRequiresOrderNo BIT, CompanyName VARCHAR(50) NOT NULL, CompanyPostcode VARCHAR(10),
   CompanyContact VARCHAR(50), CompanyEditDate DATETIME, CompanyStandingOrderNoDate DATETIME,
   SuburbID INTEGER NOT NULL, CompanyTypeID SMALLINT, GroupID INTEGER, StateID INTEGER NOT NULL,
+  CompanyTypeRef AS (NULLIF(CompanyTypeID, 0)), GroupRef AS (NULLIF(GroupID, 0)),
   FOREIGN KEY (SuburbID) REFERENCES Suburb (SuburbID), FOREIGN KEY (StateID) REFERENCES State (StateID),
-  FOREIGN KEY (CompanyTypeID) REFERENCES CompanyType (CompanyTypeID),
-  FOREIGN KEY (GroupID) REFERENCES [Group] (GroupID)
+  FOREIGN KEY (CompanyTypeRef) REFERENCES CompanyType (CompanyTypeID),
+  FOREIGN KEY (GroupRef) REFERENCES [Group] (GroupID)
 );
 CREATE TABLE CompanyContact (
   CompanyContactID INTEGER PRIMARY KEY, CompanyContactSunday BIT NOT NULL, CompanyContactMonday BIT NOT NULL,
