@@ -68,14 +68,14 @@ Public Class MaintainTests
         Return saved
     End Function
 
-    ''' <summary>The rows a reader returns, as arrays of their values.</summary>
-    Private Shared Function Read(reader As IDataReader) As List(Of Object())
-        Dim rows As New List(Of Object())
+    ''' <summary>The rows a reader returns, each as its values joined by |.</summary>
+    Private Shared Function Read(reader As IDataReader) As List(Of String)
+        Dim rows As New List(Of String)
         Using reader
             While reader.Read()
                 Dim values(reader.FieldCount - 1) As Object
                 reader.GetValues(values)
-                rows.Add(values)
+                rows.Add(String.Join("|", values))
             End While
         End Using
         Return rows
@@ -129,6 +129,208 @@ Public Class MaintainTests
         a.FillByCompanyTypeID(byType, 1)
         a.FillBySuburbID(bySuburb, 2)
         Assert.Equal({3, 2, 2, 0}, {byState.Company.Count, byGroup.Company.Count, byType.Company.Count, bySuburb.Company.Count})
+    End Sub
+
+    <Fact>
+    Public Sub CompanyContactIsMaintained()
+        Seed()
+        Dim a As New CompanyContactDataAdapter()
+        Dim saved = Maintain(Of CompanyContactDataSet)(a, "CompanyContact",
+            Sub(ds, i) ds.CompanyContact.AddCompanyContactRow(1, "First" & i, "Last", "555", "", "", "a@b.c", False, False, True, False, False, False, False, False, "10:00", #2026-01-05 10:00#, False),
+            Sub(ds) ds.CompanyContact(1).CompanyContactFriday = True)
+        Assert.True(saved.CompanyContact(1).CompanyContactFriday)
+        Dim one As New CompanyContactDataSet()
+        Assert.True(a.FillByCompanyContactID(one, saved.CompanyContact(2).CompanyContactID))
+        Assert.Equal(1, one.CompanyContact.Count)
+        Assert.Equal({"First2", "Last", "10:00"}, {one.CompanyContact(0).CompanyContactFirstName, one.CompanyContact(0).CompanyContactLastName, one.CompanyContact(0).CompanyContactCallTime})
+        Assert.Equal(#2026-01-05 10:00#, one.CompanyContact(0).CompanyContactAnotherCallDateTime)
+        Dim byCompany As New CompanyContactDataSet(), none As New CompanyContactDataSet()
+        a.FillByCompanyID(byCompany, 1)
+        a.FillByCompanyID(none, 2)
+        Assert.Equal(3, byCompany.CompanyContact.Count)
+        Assert.Empty(none.CompanyContact)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigIsMaintained()
+        TestDb.Fresh()
+        Dim a As New ConfigDataAdapter()
+        Dim saved = Maintain(Of ConfigDataSet)(a, "Config",
+            Sub(ds, i) ds.Config.AddConfigRow("Key" & i, "Value" & i),
+            Sub(ds) ds.Config(0).fldConfigValue = "Changed")
+        Assert.Equal("Changed", saved.Config(0).fldConfigValue)
+        Dim one As New ConfigDataSet()
+        Assert.True(a.FillByfldConfigKey(one, "Key2"))
+        Assert.Equal("Value2", one.Config(0).fldConfigValue)
+        Dim r As New ConfigDataReader()
+        Assert.Equal({"Key1|Changed", "Key2|Value2"}, Read(r.Open()))
+        Assert.Equal("Key2|Value2", Read(r.OpenByfldConfigKey("Key2")).Single())
+    End Sub
+
+    <Fact>
+    Public Sub CreditReasonIsMaintained()
+        TestDb.Fresh()
+        Dim a As New CreditReasonDataAdapter()
+        Dim saved = Maintain(Of CreditReasonDataSet)(a, "CreditReason",
+            Sub(ds, i) ds.CreditReason.AddCreditReasonRow("Reason " & i, True),
+            Sub(ds) ds.CreditReason(0).CreditReasonActive = False)
+        Assert.False(saved.CreditReason(0).CreditReasonActive)
+        Dim id = saved.CreditReason(1).CreditReasonID
+        Dim one As New CreditReasonDataSet()
+        Assert.True(a.FillByCreditReasonID(one, id))
+        Assert.Equal("Reason 2", one.CreditReason(0).CreditReasonDescription)
+        Dim r As New CreditReasonDataReader()
+        Assert.Equal(2, Read(r.Open()).Count)
+        Assert.Equal(id & "|Reason 2|True", Read(r.OpenByCreditReasonID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub EmployeePositionIsMaintained()
+        TestDb.Fresh()
+        Dim a As New EmployeePositionDataAdapter()
+        Dim saved = Maintain(Of EmployeePositionDataSet)(a, "EmployeePosition",
+            Sub(ds, i) ds.EmployeePosition.AddEmployeePositionRow("Position " & i),
+            Sub(ds) ds.EmployeePosition(0).EmployeePosition = "Packer")
+        Dim id = saved.EmployeePosition(1).EmployeePositionID
+        Dim one As New EmployeePositionDataSet()
+        Assert.True(a.FillByEmployeePositionID(one, id))
+        Assert.Equal("Position 2", one.EmployeePosition(0).EmployeePosition)
+        Dim r As New EmployeePositionDataReader()
+        Assert.Equal({saved.EmployeePosition(0).EmployeePositionID & "|Packer", id & "|Position 2"}, Read(r.Open()))
+        Assert.Equal(id & "|Position 2", Read(r.OpenByEmployeePositionID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub GroupIsMaintained()
+        TestDb.Fresh()
+        Dim a As New GroupDataAdapter()
+        Dim saved = Maintain(Of GroupDataSet)(a, "Group",
+            Sub(ds, i) ds.Group.AddGroupRow("Group " & i, True),
+            Sub(ds) ds.Group(0).GroupName = "North")
+        Dim id = saved.Group(1).GroupID
+        Dim one As New GroupDataSet()
+        Assert.True(a.FillByGroupID(one, id))
+        Assert.Equal("Group 2", one.Group(0).GroupName)
+        Dim r As New GroupDataReader()
+        Assert.Equal({saved.Group(0).GroupID & "|North|True", id & "|Group 2|True"}, Read(r.Open()))
+        Assert.Equal(id & "|Group 2|True", Read(r.OpenByGroupID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub LogIsMaintained()
+        Dim db = Seed()
+        db.Exec("INSERT INTO LogType (fldLogTypeID, fldLogTypeDescription, fldLogTypeActive) VALUES (2, 'Logout', 1)")
+        Dim a As New LogDataAdapter()
+        Dim saved = Maintain(Of LogDataSet)(a, "Log",
+            Sub(ds, i) ds.Log.AddLogRow(#2026-01-02 08:00#.AddHours(i), If(i = 2, 2, 1), "Entry " & i, 1),
+            Sub(ds) ds.Log(0).fldLogDescription = "Changed")
+        Assert.Equal("Changed", saved.Log(0).fldLogDescription)
+        Dim one As New LogDataSet()
+        Assert.True(a.FillByfldLogID(one, saved.Log(1).fldLogID))
+        Assert.Equal({"Entry 2", "Logout", "Ann", "Lee"}, {one.Log(0).fldLogDescription, one.Log(0).fldLogTypeDescription, one.Log(0).EmployeeFirstName, one.Log(0).EmployeeLastName})
+        Assert.Equal(#2026-01-02 10:00#, one.Log(0).fldLogDateTime)
+        Dim byType As New LogDataSet(), byEmployee As New LogDataSet(), none As New LogDataSet()
+        a.FillByfldLogTypeID(byType, 2)
+        a.FillByEmployeeID(byEmployee, 1)
+        a.FillByEmployeeID(none, 2)
+        Assert.Equal({1, 2, 0}, {byType.Log.Count, byEmployee.Log.Count, none.Log.Count})
+    End Sub
+
+    <Fact>
+    Public Sub LogTypeIsMaintained()
+        TestDb.Fresh()
+        Dim a As New LogTypeDataAdapter()
+        Dim saved = Maintain(Of LogTypeDataSet)(a, "LogType",
+            Sub(ds, i) ds.LogType.AddLogTypeRow("Type " & i, True),
+            Sub(ds) ds.LogType(0).fldLogTypeActive = False)
+        Dim id = saved.LogType(1).fldLogTypeID
+        Dim one As New LogTypeDataSet()
+        Assert.True(a.FillByfldLogTypeID(one, id))
+        Assert.Equal("Type 2", one.LogType(0).fldLogTypeDescription)
+        Dim r As New LogTypeDataReader()
+        Assert.Equal({saved.LogType(0).fldLogTypeID & "|Type 1|False", id & "|Type 2|True"}, Read(r.Open()))
+        Assert.Equal(id & "|Type 2|True", Read(r.OpenByfldLogTypeID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub ProductGroupIsMaintained()
+        TestDb.Fresh()
+        Dim a As New ProductGroupDataAdapter()
+        Dim saved = Maintain(Of ProductGroupDataSet)(a, "ProductGroup",
+            Sub(ds, i) ds.ProductGroup.AddProductGroupRow("Group " & i, True),
+            Sub(ds) ds.ProductGroup(0).ProductGroupDescription = "Meat")
+        Dim id = saved.ProductGroup(1).ProductGroupID
+        Dim one As New ProductGroupDataSet()
+        Assert.True(a.FillByProductGroupID(one, id))
+        Assert.Equal("Group 2", one.ProductGroup(0).ProductGroupDescription)
+        Dim r As New ProductGroupDataReader()
+        Assert.Equal({saved.ProductGroup(0).ProductGroupID & "|Meat|True", id & "|Group 2|True"}, Read(r.Open()))
+        Assert.Equal(id & "|Group 2|True", Read(r.OpenByProductGroupID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub ProductLocationIsMaintained()
+        TestDb.Fresh()
+        Dim a As New ProductLocationDataAdapter()
+        Dim saved = Maintain(Of ProductLocationDataSet)(a, "ProductLocation",
+            Sub(ds, i) ds.ProductLocation.AddProductLocationRow("Shelf " & i, True),
+            Sub(ds) ds.ProductLocation(0).ProductLocationDescription = "Cold room")
+        Dim id = saved.ProductLocation(1).ProductLocationID
+        Dim one As New ProductLocationDataSet()
+        Assert.True(a.FillByProductLocationID(one, id))
+        Assert.Equal("Shelf 2", one.ProductLocation(0).ProductLocationDescription)
+        Dim r As New ProductLocationDataReader()
+        Assert.Equal({saved.ProductLocation(0).ProductLocationID & "|Cold room|True", id & "|Shelf 2|True"}, Read(r.Open()))
+        Assert.Equal(id & "|Shelf 2|True", Read(r.OpenByProductLocationID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub ProductTypeIsMaintained()
+        TestDb.Fresh()
+        Dim a As New ProductTypeDataAdapter()
+        Dim saved = Maintain(Of ProductTypeDataSet)(a, "ProductType",
+            Sub(ds, i) ds.ProductType.AddProductTypeRow("Type " & i),
+            Sub(ds) ds.ProductType(0).ProductType = "Fresh")
+        Dim id = saved.ProductType(1).ProductTypeID
+        Dim one As New ProductTypeDataSet()
+        Assert.True(a.FillByProductTypeID(one, id))
+        Assert.Equal("Type 2", one.ProductType(0).ProductType)
+        Dim r As New ProductTypeDataReader()
+        Assert.Equal({saved.ProductType(0).ProductTypeID & "|Fresh", id & "|Type 2"}, Read(r.Open()))
+        Assert.Equal(id & "|Type 2", Read(r.OpenByProductTypeID(id)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub SpecialsAreMaintainedWithTheirCompaniesAndProducts()
+        Seed().Exec("INSERT INTO Company (CompanyID, CompanyTruckRunNo, CompanyDeliveryPriority, CompanyTerminalNo, CompanyPricingLevel,
+            CompanyInactive, CompanyAddress, CompanyWebsite, CompanyCode, CompanyName, SuburbID, StateID) VALUES (2, 2, 1, 1, 1, 0, '', '', 'BOLT', 'Bolt', 1, 1)")
+        Dim a As New SpecialsDataAdapter()
+        Dim saved = Maintain(Of SpecialsDataSet)(a, "Specials",
+            Sub(ds, i)
+                Dim s = ds.Specials.AddSpecialsRow("Special " & i, #2026-01-01#, #2026-01-31#, False, True)
+                ds.SpecialsCompany.AddSpecialsCompanyRow(s.SpecialID, 1)
+                ds.SpecialsProducts.AddSpecialsProductsRow(s.SpecialID, 1, 8D + i)
+            End Sub,
+            Sub(ds)
+                ds.Specials(0).SpecialActive = False
+                ds.SpecialsProducts(0).SpecialPrice = 7.5D
+            End Sub)
+        Assert.False(saved.Specials(0).SpecialActive)
+        Assert.Equal({7.5D, 10D}, {saved.SpecialsProducts(0).SpecialPrice, saved.SpecialsProducts(1).SpecialPrice})
+        Assert.Equal({"Acme", "Acme"}, {saved.SpecialsCompany(0).CompanyName, saved.SpecialsCompany(1).CompanyName})
+        Assert.Equal("Beef", saved.SpecialsProducts(1).ProductDescription)
+        Dim one As New SpecialsDataSet()
+        Assert.True(a.FillBySpecialID(one, saved.Specials(1).SpecialID))
+        Assert.Equal({"Special 2", "1", "1"}, {one.Specials(0).SpecialDescription, one.SpecialsCompany.Count.ToString(), one.SpecialsProducts.Count.ToString()})
+        Assert.Equal(#2026-01-31#, one.Specials(0).SpecialEndDate)
+        ' A line changed or added under an unchanged special is saved with it.
+        one.SpecialsProducts(0).SpecialPrice = 6D
+        one.SpecialsCompany.AddSpecialsCompanyRow(one.Specials(0).SpecialID, 2)
+        a.Update(one)
+        Dim again As New SpecialsDataSet()
+        a.FillBySpecialID(again, one.Specials(0).SpecialID)
+        Assert.Equal(6D, again.SpecialsProducts(0).SpecialPrice)
+        Assert.Equal({"Acme", "Bolt"}, {again.SpecialsCompany(0).CompanyName, again.SpecialsCompany(1).CompanyName})
     End Sub
 
 End Class

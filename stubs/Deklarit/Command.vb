@@ -272,9 +272,13 @@ Namespace Deklarit.Data
         Private Sub New()
         End Sub
 
-        ''' <summary>True for a row with a pending insert, change or delete.</summary>
+        ''' <summary>
+        ''' True for a row with a pending insert, change or delete, or with such a row among its child rows
+        ''' (through its table's ChildRelations), so that a parent is saved with its changed lines.
+        ''' </summary>
         Public Shared Function IsRowChanged(row As DataRow) As Boolean
-            Return row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Modified OrElse row.RowState = DataRowState.Deleted
+            Return row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Modified OrElse row.RowState = DataRowState.Deleted OrElse
+                row.RowState = DataRowState.Unchanged AndAlso row.Table.ChildRelations.Cast(Of DataRelation)().Any(Function(r) row.GetChildRows(r).Any(AddressOf IsRowChanged))
         End Function
     End Class
 
