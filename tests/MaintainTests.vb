@@ -333,4 +333,119 @@ Public Class MaintainTests
         Assert.Equal({"Acme", "Bolt"}, {again.SpecialsCompany(0).CompanyName, again.SpecialsCompany(1).CompanyName})
     End Sub
 
+    <Fact>
+    Public Sub AMissingForeignKeyEndsInTheAdaptersException()
+        Seed()
+        Dim calls As New CallTransactionDataSet(), companies As New CompanyDataSet(), contacts As New CompanyContactDataSet(), logs As New LogDataSet()
+        calls.CallTransaction.AddCallTransactionRow(9, 1, #2026-01-02#, "", False, False)
+        Assert.Throws(Of CallTransactionDataAdapter.EmployeeForeignKeyNotFoundException)(Sub() Call New CallTransactionDataAdapter().Update(calls))
+        calls.CallTransaction(0).EmployeeID = 1
+        calls.CallTransaction(0).CompanyContactID = 9
+        Assert.Throws(Of CallTransactionDataAdapter.CompanyContactForeignKeyNotFoundException)(Sub() Call New CallTransactionDataAdapter().Update(calls))
+        Dim c = companies.Company.NewCompanyRow()
+        c.CompanyName = "Co"
+        c.SuburbID = 1
+        c.StateID = 1
+        c.GroupID = 9
+        companies.Company.AddCompanyRow(c)
+        Assert.Throws(Of CompanyDataAdapter.GroupForeignKeyNotFoundException)(Sub() Call New CompanyDataAdapter().Update(companies))
+        contacts.CompanyContact.AddCompanyContactRow(9, "A", "B", "", "", "", "", False, False, False, False, False, False, False, False, "", #2026-01-02#, False)
+        Assert.Throws(Of CompanyContactDataAdapter.CompanyForeignKeyNotFoundException)(Sub() Call New CompanyContactDataAdapter().Update(contacts))
+        logs.Log.AddLogRow(#2026-01-02#, 9, "Entry", 1)
+        Assert.Throws(Of LogDataAdapter.LogTypeForeignKeyNotFoundException)(Sub() Call New LogDataAdapter().Update(logs))
+        Dim specials As New SpecialsDataSet(), a As New SpecialsDataAdapter()
+        Dim s = specials.Specials.AddSpecialsRow("Special", #2026-01-01#, #2026-01-31#, False, True)
+        specials.SpecialsCompany.AddSpecialsCompanyRow(s.SpecialID, 9)
+        Assert.Throws(Of SpecialsDataAdapter.CompanyForeignKeyNotFoundException)(Sub() a.Update(specials))
+        specials.SpecialsCompany(0).CompanyID = 1
+        specials.SpecialsProducts.AddSpecialsProductsRow(s.SpecialID, 9, 1D)
+        Assert.Throws(Of SpecialsDataAdapter.ProductForeignKeyNotFoundException)(Sub() a.Update(specials))
+        ' Each failed Update rolled back what it had written.
+        Assert.Equal({0, 1, 1, 0, 0}, {New CallTransactionDataAdapter().GetRecordCount(), New CompanyDataAdapter().GetRecordCount(),
+            New CompanyContactDataAdapter().GetRecordCount(), New LogDataAdapter().GetRecordCount(), a.GetRecordCount()})
+    End Sub
+
+    <Fact>
+    Public Sub DeletingARowThatRowsStillNameFails()
+        Dim db = Seed()
+        db.Exec("INSERT INTO CallTransaction (CallDate, CallNote, CallOrder, CallCompleted, EmployeeID, CompanyContactID) VALUES ('2026-01-02', '', 0, 0, 1, 1);
+            INSERT INTO Log (fldLogDateTime, fldLogDescription, fldLogTypeID, EmployeeID) VALUES ('2026-01-02', '', 1, 1);
+            INSERT INTO CreditReason (CreditReasonID, CreditReasonDescription, CreditReasonActive) VALUES (1, 'Damaged', 1);
+            INSERT INTO Orders (OrderNote, OrderDelivery, OrderHalfPackaged, OrderPackaged, OrderPickup, OrderNo, OrderedDate, OrderInstructions,
+                OrderCheckoutDate, OrderInactive, EmployeeID, CreditReasonID) VALUES ('', 1, 0, 0, 0, 'N1', '2026-01-02', '', '2026-01-02', 0, 1, 1);
+            INSERT INTO ProductGroup (ProductGroupID, ProductGroupDescription, ProductGroupActive) VALUES (1, 'Meat', 1);
+            INSERT INTO ProductLocation (ProductLocationID, ProductLocationDescription, ProductLocationActive) VALUES (1, 'Shelf', 1);
+            UPDATE Product SET ProductGroupID = 1, ProductLocationID = 1")
+        ' Fills the set, deletes its first row and hands back the Update that saves it.
+        Dim deleteFirst = Function(adapter As Object, ds As DataSet) As Action
+                              adapter.Fill(ds)
+                              ds.Tables(0).Rows(0).Delete()
+                              Return Sub() adapter.Update(ds)
+                          End Function
+        Assert.Throws(Of CompanyDataAdapter.CompanyContactInvalidDeleteException)(deleteFirst(New CompanyDataAdapter(), New CompanyDataSet()))
+        Assert.Throws(Of CompanyContactDataAdapter.CallTransactionInvalidDeleteException)(deleteFirst(New CompanyContactDataAdapter(), New CompanyContactDataSet()))
+        Assert.Throws(Of CreditReasonDataAdapter.OrdersInvalidDeleteException)(deleteFirst(New CreditReasonDataAdapter(), New CreditReasonDataSet()))
+        Assert.Throws(Of EmployeePositionDataAdapter.EmployeeInvalidDeleteException)(deleteFirst(New EmployeePositionDataAdapter(), New EmployeePositionDataSet()))
+        Assert.Throws(Of GroupDataAdapter.CompanyInvalidDeleteException)(deleteFirst(New GroupDataAdapter(), New GroupDataSet()))
+        Assert.Throws(Of LogTypeDataAdapter.LogInvalidDeleteException)(deleteFirst(New LogTypeDataAdapter(), New LogTypeDataSet()))
+        Assert.Throws(Of ProductGroupDataAdapter.ProductInvalidDeleteException)(deleteFirst(New ProductGroupDataAdapter(), New ProductGroupDataSet()))
+        Assert.Throws(Of ProductLocationDataAdapter.ProductInvalidDeleteException)(deleteFirst(New ProductLocationDataAdapter(), New ProductLocationDataSet()))
+        Assert.Throws(Of ProductTypeDataAdapter.ProductInvalidDeleteException)(deleteFirst(New ProductTypeDataAdapter(), New ProductTypeDataSet()))
+        Assert.Equal(1L, db.Exec("SELECT COUNT(*) FROM Company"))
+    End Sub
+
+    <Fact>
+    Public Sub ARowChangedBehindTheAdaptersBackIsNotOverwritten()
+        Dim db = Seed()
+        db.Exec("INSERT INTO CallTransaction (CallDate, CallNote, CallOrder, CallCompleted, EmployeeID, CompanyContactID) VALUES ('2026-01-02', '', 0, 0, 1, 1);
+            INSERT INTO Log (fldLogDateTime, fldLogDescription, fldLogTypeID, EmployeeID) VALUES ('2026-01-02', '', 1, 1);
+            INSERT INTO Config (fldConfigKey, fldConfigValue) VALUES ('K', 'V');
+            INSERT INTO CreditReason (CreditReasonDescription, CreditReasonActive) VALUES ('Damaged', 1);
+            INSERT INTO ProductGroup (ProductGroupDescription, ProductGroupActive) VALUES ('Meat', 1);
+            INSERT INTO ProductLocation (ProductLocationDescription, ProductLocationActive) VALUES ('Shelf', 1);
+            INSERT INTO Specials (SpecialDescription, SpecialStartDate, SpecialEndDate, SpecialAllLevels, SpecialActive) VALUES ('S', '2026-01-01', '2026-01-31', 0, 1);
+            INSERT INTO SpecialsProducts (SpecialID, SpecialPrice, ProductID) VALUES (1, 5, 1)")
+        ' Fills the set, changes the row behind the adapter's back with sql, marks the set's first row
+        ' changed and hands back the Update that saves it.
+        Dim changedBehind = Function(adapter As Object, ds As DataSet, sql As String) As Action
+                                adapter.Fill(ds)
+                                db.Exec(sql)
+                                ds.Tables(0).Rows(0).SetModified()
+                                Return Sub() adapter.Update(ds)
+                            End Function
+        Assert.Throws(Of CallTransactionDataAdapter.CallTransactionDataChangedException)(changedBehind(New CallTransactionDataAdapter(), New CallTransactionDataSet(), "UPDATE CallTransaction SET CallNote = 'x'"))
+        Assert.Throws(Of CompanyDataAdapter.CompanyDataChangedException)(changedBehind(New CompanyDataAdapter(), New CompanyDataSet(), "UPDATE Company SET CompanyName = 'x'"))
+        Assert.Throws(Of CompanyContactDataAdapter.CompanyContactDataChangedException)(changedBehind(New CompanyContactDataAdapter(), New CompanyContactDataSet(), "UPDATE CompanyContact SET CompanyContactCallTime = 'x'"))
+        Assert.Throws(Of ConfigDataAdapter.ConfigDataChangedException)(changedBehind(New ConfigDataAdapter(), New ConfigDataSet(), "UPDATE Config SET fldConfigValue = 'x'"))
+        Assert.Throws(Of CreditReasonDataAdapter.CreditReasonDataChangedException)(changedBehind(New CreditReasonDataAdapter(), New CreditReasonDataSet(), "UPDATE CreditReason SET CreditReasonActive = 0"))
+        Assert.Throws(Of EmployeePositionDataAdapter.EmployeePositionDataChangedException)(changedBehind(New EmployeePositionDataAdapter(), New EmployeePositionDataSet(), "UPDATE EmployeePosition SET EmployeePosition = 'x'"))
+        Assert.Throws(Of GroupDataAdapter.GroupDataChangedException)(changedBehind(New GroupDataAdapter(), New GroupDataSet(), "UPDATE [Group] SET GroupActive = 0"))
+        Assert.Throws(Of LogDataAdapter.LogDataChangedException)(changedBehind(New LogDataAdapter(), New LogDataSet(), "UPDATE Log SET fldLogDescription = 'x'"))
+        Assert.Throws(Of LogTypeDataAdapter.LogTypeDataChangedException)(changedBehind(New LogTypeDataAdapter(), New LogTypeDataSet(), "UPDATE LogType SET fldLogTypeActive = 0"))
+        Assert.Throws(Of ProductGroupDataAdapter.ProductGroupDataChangedException)(changedBehind(New ProductGroupDataAdapter(), New ProductGroupDataSet(), "UPDATE ProductGroup SET ProductGroupActive = 0"))
+        Assert.Throws(Of ProductLocationDataAdapter.ProductLocationDataChangedException)(changedBehind(New ProductLocationDataAdapter(), New ProductLocationDataSet(), "UPDATE ProductLocation SET ProductLocationActive = 0"))
+        Assert.Throws(Of ProductTypeDataAdapter.ProductTypeDataChangedException)(changedBehind(New ProductTypeDataAdapter(), New ProductTypeDataSet(), "UPDATE ProductType SET ProductType = 'x'"))
+        Assert.Throws(Of SpecialsDataAdapter.SpecialsProductsDataChangedException)(changedBehind(New SpecialsDataAdapter(), New SpecialsDataSet(), "UPDATE SpecialsProducts SET SpecialPrice = 6"))
+        Assert.Equal("x", db.Exec("SELECT CompanyName FROM Company"))
+    End Sub
+
+    <Fact>
+    Public Sub ADuplicateKeyEndsInTheAdaptersException()
+        Dim db = Seed()
+        db.Exec("INSERT INTO Config (fldConfigKey, fldConfigValue) VALUES ('K', 'V');
+            INSERT INTO Specials (SpecialDescription, SpecialStartDate, SpecialEndDate, SpecialAllLevels, SpecialActive) VALUES ('S', '2026-01-01', '2026-01-31', 0, 1)")
+        Dim config As New ConfigDataSet()
+        config.Config.AddConfigRow("K", "W")
+        Assert.Throws(Of ConfigDataAdapter.ConfigDuplicateKeyException)(Sub() Call New ConfigDataAdapter().Update(config))
+        ' Another user adds the same company, then the same product, to the special after it was filled.
+        Dim a As New SpecialsDataAdapter(), specials As New SpecialsDataSet()
+        a.Fill(specials)
+        db.Exec("INSERT INTO SpecialsCompany (SpecialID, CompanyID) VALUES (1, 1); INSERT INTO SpecialsProducts (SpecialID, SpecialPrice, ProductID) VALUES (1, 5, 1)")
+        specials.SpecialsCompany.AddSpecialsCompanyRow(1, 1)
+        Assert.Throws(Of SpecialsDataAdapter.SpecialsCompanyDuplicateKeyException)(Sub() a.Update(specials))
+        specials.SpecialsCompany.Clear()
+        specials.SpecialsProducts.AddSpecialsProductsRow(1, 1, 4D)
+        Assert.Throws(Of SpecialsDataAdapter.SpecialsProductsDuplicateKeyException)(Sub() a.Update(specials))
+    End Sub
+
 End Class
