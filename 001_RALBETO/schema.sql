@@ -55,12 +55,14 @@ CREATE TABLE ProductType (
 CREATE TABLE SecurityLevel (
   SecurityLevelID INTEGER PRIMARY KEY, SecurityLevelDescription VARCHAR(50), SecurityLevelActive BIT
 );
+-- Employee, Orders and Product: the adapters read a NULL key as 0 and write 0 back (0 = none), as for Company.
 CREATE TABLE Employee (
   EmployeeID INTEGER PRIMARY KEY, EmployeeMaster BIT, EmployeeCode INTEGER, EmployeePassword VARCHAR(10),
   EmployeeFirstName VARCHAR(50), EmployeeLastName VARCHAR(50), EmployeePhone VARCHAR(15), EmployeeNote VARCHAR(500),
   EmployeeDomainUser VARCHAR(50), EmployeeInactive BIT, EmployeePositionID INTEGER NOT NULL, SecurityLevelID INTEGER,
+  SecurityLevelIDRef AS (NULLIF(SecurityLevelID, 0)),
   FOREIGN KEY (EmployeePositionID) REFERENCES EmployeePosition (EmployeePositionID),
-  FOREIGN KEY (SecurityLevelID) REFERENCES SecurityLevel (SecurityLevelID)
+  FOREIGN KEY (SecurityLevelIDRef) REFERENCES SecurityLevel (SecurityLevelID)
 );
 -- fldLogID is read as Int64; an SQLite rowid is 64-bit.
 CREATE TABLE Log (
@@ -138,12 +140,13 @@ CREATE TABLE Orders (
   OrderCheckoutDate DATETIME NOT NULL, OrderAccountID VARCHAR(50), OrderInactive BIT NOT NULL,
   OrderLockDateTime DATETIME, EmployeeID INTEGER NOT NULL, SalesRepID INTEGER, CompanyID INTEGER,
   OrdersLocationID INTEGER, CreditReasonID INTEGER, FreightCompanyID INTEGER,
-  FOREIGN KEY (CompanyID) REFERENCES Company (CompanyID),
-  FOREIGN KEY (FreightCompanyID) REFERENCES FreightCompany (FreightCompanyID),
-  FOREIGN KEY (OrdersLocationID) REFERENCES OrdersLocation (OrdersLocationID),
-  FOREIGN KEY (CreditReasonID) REFERENCES CreditReason (CreditReasonID),
+  CompanyIDRef AS (NULLIF(CompanyID, 0)), FreightCompanyIDRef AS (NULLIF(FreightCompanyID, 0)), OrdersLocationIDRef AS (NULLIF(OrdersLocationID, 0)), CreditReasonIDRef AS (NULLIF(CreditReasonID, 0)), SalesRepIDRef AS (NULLIF(SalesRepID, 0)),
+  FOREIGN KEY (CompanyIDRef) REFERENCES Company (CompanyID),
+  FOREIGN KEY (FreightCompanyIDRef) REFERENCES FreightCompany (FreightCompanyID),
+  FOREIGN KEY (OrdersLocationIDRef) REFERENCES OrdersLocation (OrdersLocationID),
+  FOREIGN KEY (CreditReasonIDRef) REFERENCES CreditReason (CreditReasonID),
   FOREIGN KEY (EmployeeID) REFERENCES Employee (EmployeeID),
-  FOREIGN KEY (SalesRepID) REFERENCES Employee (EmployeeID)
+  FOREIGN KEY (SalesRepIDRef) REFERENCES Employee (EmployeeID)
 );
 CREATE TABLE Credits (
   CreditID INTEGER PRIMARY KEY, RequestedDate DATETIME, CustomerReference VARCHAR(20), Imported BIT,
@@ -184,15 +187,16 @@ CREATE TABLE Product (
   ProductCurrentQTY DECIMAL, ProductCurrentWeight DECIMAL, ProductTypeID INTEGER NOT NULL,
   ProductPackagingID INTEGER NOT NULL, CompanyTypeID SMALLINT, CyhperType VARCHAR(20) NOT NULL,
   ProductLocationID INTEGER, ProductAreaID INTEGER, SpecieCode SMALLINT, ProductGroupID INTEGER,
-  UnitOfMeasureID INTEGER, FOREIGN KEY (ProductTypeID) REFERENCES ProductType (ProductTypeID),
+  UnitOfMeasureID INTEGER, CompanyTypeIDRef AS (NULLIF(CompanyTypeID, 0)), ProductLocationIDRef AS (NULLIF(ProductLocationID, 0)), ProductAreaIDRef AS (NULLIF(ProductAreaID, 0)), SpecieCodeRef AS (NULLIF(SpecieCode, 0)), ProductGroupIDRef AS (NULLIF(ProductGroupID, 0)), UnitOfMeasureIDRef AS (NULLIF(UnitOfMeasureID, 0)),
+  FOREIGN KEY (ProductTypeID) REFERENCES ProductType (ProductTypeID),
   FOREIGN KEY (ProductPackagingID) REFERENCES ProductPackaging (ProductPackagingID),
-  FOREIGN KEY (CompanyTypeID) REFERENCES CompanyType (CompanyTypeID),
+  FOREIGN KEY (CompanyTypeIDRef) REFERENCES CompanyType (CompanyTypeID),
   FOREIGN KEY (CyhperType) REFERENCES Cypher (CyhperType),
-  FOREIGN KEY (ProductLocationID) REFERENCES ProductLocation (ProductLocationID),
-  FOREIGN KEY (ProductAreaID) REFERENCES ProductArea (ProductAreaID),
-  FOREIGN KEY (SpecieCode) REFERENCES Specie (SpecieCode),
-  FOREIGN KEY (ProductGroupID) REFERENCES ProductGroup (ProductGroupID),
-  FOREIGN KEY (UnitOfMeasureID) REFERENCES UnitOfMeasure (UnitOfMeasureID)
+  FOREIGN KEY (ProductLocationIDRef) REFERENCES ProductLocation (ProductLocationID),
+  FOREIGN KEY (ProductAreaIDRef) REFERENCES ProductArea (ProductAreaID),
+  FOREIGN KEY (SpecieCodeRef) REFERENCES Specie (SpecieCode),
+  FOREIGN KEY (ProductGroupIDRef) REFERENCES ProductGroup (ProductGroupID),
+  FOREIGN KEY (UnitOfMeasureIDRef) REFERENCES UnitOfMeasure (UnitOfMeasureID)
 );
 CREATE TABLE CreditsLines (
   CreditID INTEGER NOT NULL, CreditLineID INTEGER NOT NULL, RequestedQuantity DECIMAL, RequestedItemPrice DECIMAL,
