@@ -63,7 +63,8 @@ Public Class DeliveryDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every DeliveryRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every DeliveryRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnDeliveryID As DataColumn
 
@@ -141,7 +142,8 @@ Public Class DeliveryDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByDeliveryID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByDeliveryID searches.
         ''' DeliveryID is the identity: new rows number themselves -1, -2 and so on until the adapter writes
         ''' back the value the database gave on insert.
         ''' </summary>
@@ -160,6 +162,24 @@ Public Class DeliveryDataSet
             columnEmployeeID = New DataColumn("EmployeeID", GetType(System.Int32))
             Columns.Add(columnEmployeeID)
             PrimaryKey = New DataColumn() {columnDeliveryID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As DeliveryDataTable = CType(MyBase.Clone(), DeliveryDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnDeliveryID = Columns("DeliveryID")
+            columnDeliveryInactive = Columns("DeliveryInactive")
+            columnDeliveryDate = Columns("DeliveryDate")
+            columnVehicleID = Columns("VehicleID")
+            columnEmployeeID = Columns("EmployeeID")
         End Sub
 
         Public Function NewDeliveryRow() As DeliveryRow
@@ -247,7 +267,8 @@ Public Class DeliveryDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass; every DeliveryDetailsRow property reads and writes through them.
+        ''' Set by InitClass, and by InitVars on a clone; every DeliveryDetailsRow property reads and writes
+        ''' through them.
         ''' </summary>
         Public columnDeliveryID As DataColumn
 
@@ -317,7 +338,8 @@ Public Class DeliveryDataSet
         End Function
 
         ''' <summary>
-        ''' Builds the columns in the order the adapter reads them, and the primary key that FindByDeliveryIDOrderID searches.
+        ''' Builds the columns in the order the adapter reads them, and the primary key that
+        ''' FindByDeliveryIDOrderID searches.
         ''' </summary>
         Private Sub InitClass()
             columnDeliveryID = New DataColumn("DeliveryID", GetType(System.Int32))
@@ -329,6 +351,23 @@ Public Class DeliveryDataSet
             columnOrderID = New DataColumn("OrderID", GetType(System.Int32))
             Columns.Add(columnOrderID)
             PrimaryKey = New DataColumn() {columnDeliveryID, columnOrderID}
+        End Sub
+
+        ''' <summary>
+        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
+        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
+        ''' </summary>
+        Public Overrides Function Clone() As DataTable
+            Dim cln As DeliveryDetailsDataTable = CType(MyBase.Clone(), DeliveryDetailsDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Friend Sub InitVars()
+            columnDeliveryID = Columns("DeliveryID")
+            columnDeliveryPriority = Columns("DeliveryPriority")
+            columnDeliveryInstructions = Columns("DeliveryInstructions")
+            columnOrderID = Columns("OrderID")
         End Sub
 
         Public Function NewDeliveryDetailsRow() As DeliveryDetailsRow
