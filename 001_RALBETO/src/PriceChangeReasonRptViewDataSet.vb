@@ -7,12 +7,7 @@
 Public Class PriceChangeReasonRptViewDataSet
     Inherits OrdersDetailsReportDataSet
 
-    ''' <summary>
-    ''' The report sets' shared types give EmployeeID no type of its own, so it is typed here as the
-    ''' adapter reads it.
-    ''' </summary>
     Public Sub New()
         MyBase.New("OrderID CompanyID CompanyName OrderNo OrderedDate EmployeeID EmployeeFirstName EmployeeLastName ProductID ProductPLUCode ProductDescription ItemUnitPrice ItemQuantity PriceChangeReason")
-        OrdersDetails.Columns("EmployeeID").DataType = GetType(Integer)
     End Sub
 End Class

@@ -43,7 +43,7 @@ Public MustInherit Class ReportDataSet(Of TTable As {DataTable, New})
         Select Case name
             Case "CompanyPricingLevel"
                 Return GetType(Short)
-            Case "OrderID", "CompanyID", "CompanyTruckRunNo", "ProductID", "GroupID", "ProductGroupID", "SuburbID", "StateID", "CompanyDeliveryPriority"
+            Case "OrderID", "EmployeeID", "CompanyID", "CompanyTruckRunNo", "ProductID", "GroupID", "ProductGroupID", "SuburbID", "StateID", "CompanyDeliveryPriority"
                 Return GetType(Integer)
             Case "ProductEANBarcode"
                 Return GetType(Long)
@@ -51,7 +51,7 @@ Public MustInherit Class ReportDataSet(Of TTable As {DataTable, New})
                 Return GetType(Decimal)
             Case "OrderedDate", "OrderCheckoutDate"
                 Return GetType(Date)
-            Case "OrderPackaged", "OrderHalfPackaged", "OrderReady", "OrderInactive", "OrderExported", "ProductWeightBased", "OrderItemWeightBased", "CompanyInactive"
+            Case "OrderPackaged", "OrderHalfPackaged", "OrderReady", "OrderInactive", "OrderExported", "ProductWeightBased", "OrderItemWeightBased", "CompanyInactive", "OrderPickup", "ProductPick", "InPickingList"
                 Return GetType(Boolean)
             Case Else
                 Return GetType(String)
