@@ -323,14 +323,16 @@ Public Class MaintainTests
         Assert.True(a.FillBySpecialID(one, saved.Specials(1).SpecialID))
         Assert.Equal({"Special 2", "1", "1"}, {one.Specials(0).SpecialDescription, one.SpecialsCompany.Count.ToString(), one.SpecialsProducts.Count.ToString()})
         Assert.Equal(#2026-01-31#, one.Specials(0).SpecialEndDate)
-        ' A line changed or added under an unchanged special is saved with it.
+        ' A line changed or added, then one deleted, under an unchanged special is saved with it.
         one.SpecialsProducts(0).SpecialPrice = 6D
         one.SpecialsCompany.AddSpecialsCompanyRow(one.Specials(0).SpecialID, 2)
+        a.Update(one)
+        one.SpecialsCompany(0).Delete()
         a.Update(one)
         Dim again As New SpecialsDataSet()
         a.FillBySpecialID(again, one.Specials(0).SpecialID)
         Assert.Equal(6D, again.SpecialsProducts(0).SpecialPrice)
-        Assert.Equal({"Acme", "Bolt"}, {again.SpecialsCompany(0).CompanyName, again.SpecialsCompany(1).CompanyName})
+        Assert.Equal({"1", "Bolt"}, {again.SpecialsCompany.Count.ToString(), again.SpecialsCompany(0).CompanyName})
     End Sub
 
     <Fact>
