@@ -18,7 +18,7 @@ Public Class dgCustomerSalesRptViewUserDataGrid
             ' Assigning to the property name inside its getter sets the return value, so this
             ' returns the inner grid created in InitializeComponent. Every forwarding member below
             ' reaches the grid through this getter.
-            Me.DataGrid = CustomerSalesRptViewDataGrid1
+            DataGrid = CustomerSalesRptViewDataGrid1
         End Get
         Set(ByVal value As CustomerSalesRptViewDataGrid)
             CustomerSalesRptViewDataGrid1 = value

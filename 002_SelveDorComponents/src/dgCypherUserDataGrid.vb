@@ -18,7 +18,7 @@ Public Class dgCypherUserDataGrid
         Get
             ' Assigning to the property name sets the getter's return value, which here is the
             ' inner grid created in InitializeComponent.
-            Me.DataGrid = CypherDataGrid1
+            DataGrid = CypherDataGrid1
         End Get
         Set(ByVal value As CypherDataGrid)
             CypherDataGrid1 = value

@@ -21,6 +21,29 @@ Namespace Deklarit.Components
         ''' <summary>True: the grid makes its own table styles when its layout is first made.</summary>
         <DefaultValue(True)> Public Property CreateTableStyles As Boolean = True
 
+        ''' <summary>
+        ''' The grids page on this ValueChanged and act only for a sender that is exactly a VScrollBar,
+        ''' but Mono's DataGrid scrolls with a subclass of it: each change of the grid's own bar is passed
+        ''' on with a plain VScrollBar that holds the bar's position.
+        ''' </summary>
+        Protected Shadows ReadOnly Property VertScrollBar As New ScrollBarEvents
+
+        Public Sub New()
+            AddHandler MyBase.VertScrollBar.ValueChanged, AddressOf VertScrollBar.OnValueChanged
+        End Sub
+
+        ''' <summary>The ValueChanged event of the grid's vertical scroll bar, raised with a plain VScrollBar.</summary>
+        Protected Class ScrollBarEvents
+            Public Event ValueChanged As EventHandler
+
+            Friend Sub OnValueChanged(sender As Object, e As EventArgs)
+                Dim bar As ScrollBar = CType(sender, ScrollBar)
+                Using plain As New VScrollBar With {.Minimum = bar.Minimum, .Maximum = bar.Maximum, .LargeChange = bar.LargeChange, .Value = bar.Value}
+                    RaiseEvent ValueChanged(plain, e)
+                End Using
+            End Sub
+        End Class
+
         ''' <summary>Called once the grid's adapter and data set exist; the grid keeps its own settings.</summary>
         Protected Sub SetGridProperties(adapter As IDataAdapter, dataSet As DataSet)
         End Sub
