@@ -146,6 +146,7 @@ Public Class GridTests
             End Using
         Next
     End Sub
+
     ''' <summary>
     ''' Filtered through a wrapper: a work-with grid by FillMethod and its FillBy value, a view grid by
     ''' its Parameter value; of the contacts of Acme and Bolt only Bolt's show.
