@@ -55,6 +55,13 @@ Namespace Deklarit.Components
             End Try
         End Sub
 
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            Dim source = DataSource
+            DataSource = Nothing
+            DataSource = source
+        End Sub
+
         ''' <summary>Shows the message to the user.</summary>
         Protected Sub ShowMessage(message As String)
             MessageBox.Show(message)
