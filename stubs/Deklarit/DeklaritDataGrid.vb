@@ -55,6 +55,10 @@ Namespace Deklarit.Components
             End Try
         End Sub
 
+        ''' <summary>
+        ''' A grid filled from InitLayout, before its window exists, shows only its first row under
+        ''' Mono's DataGrid; binding the source again once the window exists shows them all.
+        ''' </summary>
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
             Dim source = DataSource
