@@ -49,7 +49,7 @@ Public Class CompanyStatusDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every CompanyStatusRow property reads and writes
+        ''' Set by InitClass; every CompanyStatusRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnCompanyStatusID As DataColumn
@@ -128,22 +128,6 @@ Public Class CompanyStatusDataSet
             columnCompanyStatusActive = New DataColumn("CompanyStatusActive", GetType(System.Boolean))
             Columns.Add(columnCompanyStatusActive)
             PrimaryKey = New DataColumn() {columnCompanyStatusID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As CompanyStatusDataTable = CType(MyBase.Clone(), CompanyStatusDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnCompanyStatusID = Columns("CompanyStatusID")
-            columnCompanyStatusDescription = Columns("CompanyStatusDescription")
-            columnCompanyStatusActive = Columns("CompanyStatusActive")
         End Sub
 
         Public Function NewCompanyStatusRow() As CompanyStatusRow

@@ -64,7 +64,7 @@ Public Class CreditsDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every CreditsRow property reads and writes
+        ''' Set by InitClass; every CreditsRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnCreditID As DataColumn
@@ -215,29 +215,6 @@ Public Class CreditsDataSet
             PrimaryKey = New DataColumn() {columnCreditID}
         End Sub
 
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As CreditsDataTable = CType(MyBase.Clone(), CreditsDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnCreditID = Columns("CreditID")
-            columnRequestedDate = Columns("RequestedDate")
-            columnCustomerReference = Columns("CustomerReference")
-            columnImported = Columns("Imported")
-            columnComment = Columns("Comment")
-            columnCreditApproved = Columns("CreditApproved")
-            columnOrderID = Columns("OrderID")
-            columnCompanyID = Columns("CompanyID")
-            columnCreditReasonID = Columns("CreditReasonID")
-            columnApprovedByID = Columns("ApprovedByID")
-        End Sub
-
         Public Function NewCreditsRow() As CreditsRow
             Return CType(NewRow(), CreditsRow)
         End Function
@@ -368,7 +345,7 @@ Public Class CreditsDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every CreditsLinesRow property reads and writes
+        ''' Set by InitClass; every CreditsLinesRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnCreditID As DataColumn
@@ -502,28 +479,6 @@ Public Class CreditsDataSet
             columnProductID = New DataColumn("ProductID", GetType(System.Int32))
             Columns.Add(columnProductID)
             PrimaryKey = New DataColumn() {columnCreditID, columnCreditLineID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As CreditsLinesDataTable = CType(MyBase.Clone(), CreditsLinesDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnCreditID = Columns("CreditID")
-            columnCreditLineID = Columns("CreditLineID")
-            columnRequestedQuantity = Columns("RequestedQuantity")
-            columnRequestedItemPrice = Columns("RequestedItemPrice")
-            columnAcceptedQuantity = Columns("AcceptedQuantity")
-            columnAcceptedItemPrice = Columns("AcceptedItemPrice")
-            columnNotes = Columns("Notes")
-            columnCreditLineApproved = Columns("CreditLineApproved")
-            columnProductID = Columns("ProductID")
         End Sub
 
         Public Function NewCreditsLinesRow() As CreditsLinesRow

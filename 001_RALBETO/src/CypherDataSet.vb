@@ -49,7 +49,7 @@ Public Class CypherDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every CypherRow property reads and writes
+        ''' Set by InitClass; every CypherRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnCyhperType As DataColumn
@@ -103,20 +103,6 @@ Public Class CypherDataSet
             columnCyhperType = New DataColumn("CyhperType", GetType(System.String))
             Columns.Add(columnCyhperType)
             PrimaryKey = New DataColumn() {columnCyhperType}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As CypherDataTable = CType(MyBase.Clone(), CypherDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnCyhperType = Columns("CyhperType")
         End Sub
 
         Public Function NewCypherRow() As CypherRow

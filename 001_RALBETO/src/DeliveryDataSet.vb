@@ -63,7 +63,7 @@ Public Class DeliveryDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every DeliveryRow property reads and writes
+        ''' Set by InitClass; every DeliveryRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnDeliveryID As DataColumn
@@ -164,24 +164,6 @@ Public Class DeliveryDataSet
             PrimaryKey = New DataColumn() {columnDeliveryID}
         End Sub
 
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As DeliveryDataTable = CType(MyBase.Clone(), DeliveryDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnDeliveryID = Columns("DeliveryID")
-            columnDeliveryInactive = Columns("DeliveryInactive")
-            columnDeliveryDate = Columns("DeliveryDate")
-            columnVehicleID = Columns("VehicleID")
-            columnEmployeeID = Columns("EmployeeID")
-        End Sub
-
         Public Function NewDeliveryRow() As DeliveryRow
             Return CType(NewRow(), DeliveryRow)
         End Function
@@ -267,7 +249,7 @@ Public Class DeliveryDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every DeliveryDetailsRow property reads and writes
+        ''' Set by InitClass; every DeliveryDetailsRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnDeliveryID As DataColumn
@@ -351,23 +333,6 @@ Public Class DeliveryDataSet
             columnOrderID = New DataColumn("OrderID", GetType(System.Int32))
             Columns.Add(columnOrderID)
             PrimaryKey = New DataColumn() {columnDeliveryID, columnOrderID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As DeliveryDetailsDataTable = CType(MyBase.Clone(), DeliveryDetailsDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnDeliveryID = Columns("DeliveryID")
-            columnDeliveryPriority = Columns("DeliveryPriority")
-            columnDeliveryInstructions = Columns("DeliveryInstructions")
-            columnOrderID = Columns("OrderID")
         End Sub
 
         Public Function NewDeliveryDetailsRow() As DeliveryDetailsRow

@@ -50,7 +50,7 @@ Public Class EmployeeDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every EmployeeRow property reads and writes
+        ''' Set by InitClass; every EmployeeRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnEmployeeID As DataColumn
@@ -239,33 +239,6 @@ Public Class EmployeeDataSet
             columnSecurityLevelID = New DataColumn("SecurityLevelID", GetType(System.Int32))
             Columns.Add(columnSecurityLevelID)
             PrimaryKey = New DataColumn() {columnEmployeeID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As EmployeeDataTable = CType(MyBase.Clone(), EmployeeDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnEmployeeID = Columns("EmployeeID")
-            columnEmployeeMaster = Columns("EmployeeMaster")
-            columnEmployeeCode = Columns("EmployeeCode")
-            columnEmployeePassword = Columns("EmployeePassword")
-            columnEmployeeFirstName = Columns("EmployeeFirstName")
-            columnEmployeeLastName = Columns("EmployeeLastName")
-            columnEmployeePhone = Columns("EmployeePhone")
-            columnEmployeePosition = Columns("EmployeePosition")
-            columnEmployeeNote = Columns("EmployeeNote")
-            columnEmployeeDomainUser = Columns("EmployeeDomainUser")
-            columnSecurityLevelDescription = Columns("SecurityLevelDescription")
-            columnEmployeeInactive = Columns("EmployeeInactive")
-            columnEmployeePositionID = Columns("EmployeePositionID")
-            columnSecurityLevelID = Columns("SecurityLevelID")
         End Sub
 
         Public Function NewEmployeeRow() As EmployeeRow

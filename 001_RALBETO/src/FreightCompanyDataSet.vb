@@ -49,7 +49,7 @@ Public Class FreightCompanyDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every FreightCompanyRow property reads and writes
+        ''' Set by InitClass; every FreightCompanyRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnFreightCompanyID As DataColumn
@@ -128,22 +128,6 @@ Public Class FreightCompanyDataSet
             columnFreightCompanyActive = New DataColumn("FreightCompanyActive", GetType(System.Boolean))
             Columns.Add(columnFreightCompanyActive)
             PrimaryKey = New DataColumn() {columnFreightCompanyID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As FreightCompanyDataTable = CType(MyBase.Clone(), FreightCompanyDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnFreightCompanyID = Columns("FreightCompanyID")
-            columnFreightCompanyDescription = Columns("FreightCompanyDescription")
-            columnFreightCompanyActive = Columns("FreightCompanyActive")
         End Sub
 
         Public Function NewFreightCompanyRow() As FreightCompanyRow

@@ -65,7 +65,7 @@ Public Class OrderTemplatesDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every OrderTemplatesRow property reads and writes
+        ''' Set by InitClass; every OrderTemplatesRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnOrderTemplateID As DataColumn
@@ -166,24 +166,6 @@ Public Class OrderTemplatesDataSet
             PrimaryKey = New DataColumn() {columnOrderTemplateID}
         End Sub
 
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As OrderTemplatesDataTable = CType(MyBase.Clone(), OrderTemplatesDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnOrderTemplateID = Columns("OrderTemplateID")
-            columnOrderTemplateDescription = Columns("OrderTemplateDescription")
-            columnCompanyName = Columns("CompanyName")
-            columnOrderTemplateActive = Columns("OrderTemplateActive")
-            columnCompanyID = Columns("CompanyID")
-        End Sub
-
         Public Function NewOrderTemplatesRow() As OrderTemplatesRow
             Return CType(NewRow(), OrderTemplatesRow)
         End Function
@@ -270,7 +252,7 @@ Public Class OrderTemplatesDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every OrderTemplatesDetailsRow property reads and writes
+        ''' Set by InitClass; every OrderTemplatesDetailsRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnOrderTemplateID As DataColumn
@@ -394,27 +376,6 @@ Public Class OrderTemplatesDataSet
             columnProductID = New DataColumn("ProductID", GetType(System.Int32))
             Columns.Add(columnProductID)
             PrimaryKey = New DataColumn() {columnOrderTemplateID, columnProductID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As OrderTemplatesDetailsDataTable = CType(MyBase.Clone(), OrderTemplatesDetailsDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnOrderTemplateID = Columns("OrderTemplateID")
-            columnProductPLUCode = Columns("ProductPLUCode")
-            columnProductDescription = Columns("ProductDescription")
-            columnOrderTemplateQty = Columns("OrderTemplateQty")
-            columnOrderTemplatePrice = Columns("OrderTemplatePrice")
-            columnOrderTemplateItemType = Columns("OrderTemplateItemType")
-            columnOrderTemplateNote = Columns("OrderTemplateNote")
-            columnProductID = Columns("ProductID")
         End Sub
 
         Public Function NewOrderTemplatesDetailsRow() As OrderTemplatesDetailsRow

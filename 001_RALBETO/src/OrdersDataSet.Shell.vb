@@ -378,57 +378,6 @@ Partial Public Class OrdersDataSet
             Return Me.Rows.GetEnumerator
         End Function
 
-        ''' <summary>
-        ''' Copies the schema without rows (the stand-in does so to keep a row's original values);
-        ''' InitVars then points the copy's column fields at its own columns.
-        ''' </summary>
-        Public Overrides Function Clone() As Global.System.Data.DataTable
-            Dim cln As OrdersDataTable = CType(MyBase.Clone, OrdersDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            Me.columnOrderID = MyBase.Columns("OrderID")
-            Me.columnEmployeeID = MyBase.Columns("EmployeeID")
-            Me.columnSalesRepID = MyBase.Columns("SalesRepID")
-            Me.columnCompanyID = MyBase.Columns("CompanyID")
-            Me.columnCompanyName = MyBase.Columns("CompanyName")
-            Me.columnFreightCompanyID = MyBase.Columns("FreightCompanyID")
-            Me.columnFreightCompanyDescription = MyBase.Columns("FreightCompanyDescription")
-            Me.columnOrdersLocationID = MyBase.Columns("OrdersLocationID")
-            Me.columnOrdersLocationDescription = MyBase.Columns("OrdersLocationDescription")
-            Me.columnCreditReasonID = MyBase.Columns("CreditReasonID")
-            Me.columnCreditReasonDescription = MyBase.Columns("CreditReasonDescription")
-            Me.columnCreditInvoiceNum = MyBase.Columns("CreditInvoiceNum")
-            Me.columnCreditNote = MyBase.Columns("CreditNote")
-            Me.columnOrderNo = MyBase.Columns("OrderNo")
-            Me.columnOrderedDate = MyBase.Columns("OrderedDate")
-            Me.columnOrderDiscount = MyBase.Columns("OrderDiscount")
-            Me.columnOrderTotalWeight = MyBase.Columns("OrderTotalWeight")
-            Me.columnOrderTotalCost = MyBase.Columns("OrderTotalCost")
-            Me.columnOrderTotalCostWithDiscount = MyBase.Columns("OrderTotalCostWithDiscount")
-            Me.columnOrderInstructions = MyBase.Columns("OrderInstructions")
-            Me.columnOrderNote = MyBase.Columns("OrderNote")
-            Me.columnOrderCartonCount = MyBase.Columns("OrderCartonCount")
-            Me.columnOrderHookCount = MyBase.Columns("OrderHookCount")
-            Me.columnOrderHalfPackaged = MyBase.Columns("OrderHalfPackaged")
-            Me.columnOrderPackaged = MyBase.Columns("OrderPackaged")
-            Me.columnOrderPickup = MyBase.Columns("OrderPickup")
-            Me.columnOrderCheckoutDate = MyBase.Columns("OrderCheckoutDate")
-            Me.columnOrderDelivery = MyBase.Columns("OrderDelivery")
-            Me.columnOrderReady = MyBase.Columns("OrderReady")
-            Me.columdorleRaported = MyBase.Columns("OrderExported")
-            Me.columnOrderPrinted = MyBase.Columns("OrderPrinted")
-            Me.columnOrderSlip = MyBase.Columns("OrderSlip")
-            Me.columnOrderAccountID = MyBase.Columns("OrderAccountID")
-            Me.columnOrderInactive = MyBase.Columns("OrderInactive")
-            Me.columnOrderLocked = MyBase.Columns("OrderLocked")
-            Me.columnOrderLockDateTime = MyBase.Columns("OrderLockDateTime")
-            Me.columnOrderTotalItemOrdered = MyBase.Columns("OrderTotalItemOrdered")
-            Me.columnOrderTotalItemPicked = MyBase.Columns("OrderTotalItemPicked")
-            Me.columnOrderTotalItemPickedWeight = MyBase.Columns("OrderTotalItemPickedWeight")
-        End Sub
     End Class
 
     ''' <summary>
@@ -676,44 +625,6 @@ Partial Public Class OrdersDataSet
             Return Me.Rows.GetEnumerator
         End Function
 
-        ''' <summary>
-        ''' Copies the schema without rows (the stand-in does so to keep a row's original values);
-        ''' InitVars then points the copy's column fields at its own columns.
-        ''' </summary>
-        Public Overrides Function Clone() As Global.System.Data.DataTable
-            Dim cln As OrdersDetailsDataTable = CType(MyBase.Clone, OrdersDetailsDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            Me.columnOrderID = MyBase.Columns("OrderID")
-            Me.columnProductID = MyBase.Columns("ProductID")
-            Me.columnProductPLUCode = MyBase.Columns("ProductPLUCode")
-            Me.columnProductDescription = MyBase.Columns("ProductDescription")
-            Me.columnCyhperType = MyBase.Columns("CyhperType")
-            Me.columnCompanyTypeDesc = MyBase.Columns("CompanyTypeDesc")
-            Me.columnProductType = MyBase.Columns("ProductType")
-            Me.columnProductPackaging = MyBase.Columns("ProductPackaging")
-            Me.columnProductCost = MyBase.Columns("ProductCost")
-            Me.columnProductTax = MyBase.Columns("ProductTax")
-            Me.columnOrderItemWeightBased = MyBase.Columns("OrderItemWeightBased")
-            Me.columnOrderItemType = MyBase.Columns("OrderItemType")
-            Me.columnItemUnitPrice = MyBase.Columns("ItemUnitPrice")
-            Me.columnItemQuantity = MyBase.Columns("ItemQuantity")
-            Me.columnItemTotalPrice = MyBase.Columns("ItemTotalPrice")
-            Me.columnItemtotalCost = MyBase.Columns("ItemtotalCost")
-            Me.columnOrderItemWeight = MyBase.Columns("OrderItemWeight")
-            Me.columnOrderItemQuantity = MyBase.Columns("OrderItemQuantity")
-            Me.columnProductPick = MyBase.Columns("ProductPick")
-            Me.columnPriceChangeReason = MyBase.Columns("PriceChangeReason")
-            Me.columnOrderItemNote = MyBase.Columns("OrderItemNote")
-            Me.columnInPickingList = MyBase.Columns("InPickingList")
-            Me.columnOrderDetailsID = MyBase.Columns("OrderDetailsID")
-            Me.columnOrderItemPickInfo = MyBase.Columns("OrderItemPickInfo")
-            Me.columnOrderItemStatusCode = MyBase.Columns("OrderItemStatusCode")
-            Me.columnOrderItemReady = MyBase.Columns("OrderItemReady")
-        End Sub
     End Class
 
 End Class

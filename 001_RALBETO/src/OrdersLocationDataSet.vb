@@ -49,7 +49,7 @@ Public Class OrdersLocationDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every OrdersLocationRow property reads and writes
+        ''' Set by InitClass; every OrdersLocationRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnOrdersLocationID As DataColumn
@@ -128,22 +128,6 @@ Public Class OrdersLocationDataSet
             columnOrdersLocationActive = New DataColumn("OrdersLocationActive", GetType(System.Boolean))
             Columns.Add(columnOrdersLocationActive)
             PrimaryKey = New DataColumn() {columnOrdersLocationID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As OrdersLocationDataTable = CType(MyBase.Clone(), OrdersLocationDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnOrdersLocationID = Columns("OrdersLocationID")
-            columnOrdersLocationDescription = Columns("OrdersLocationDescription")
-            columnOrdersLocationActive = Columns("OrdersLocationActive")
         End Sub
 
         Public Function NewOrdersLocationRow() As OrdersLocationRow

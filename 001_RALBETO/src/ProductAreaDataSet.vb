@@ -49,7 +49,7 @@ Public Class ProductAreaDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every ProductAreaRow property reads and writes
+        ''' Set by InitClass; every ProductAreaRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnProductAreaID As DataColumn
@@ -138,23 +138,6 @@ Public Class ProductAreaDataSet
             columnProductAreaActive = New DataColumn("ProductAreaActive", GetType(System.Boolean))
             Columns.Add(columnProductAreaActive)
             PrimaryKey = New DataColumn() {columnProductAreaID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As ProductAreaDataTable = CType(MyBase.Clone(), ProductAreaDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnProductAreaID = Columns("ProductAreaID")
-            columnProductAreaDescription = Columns("ProductAreaDescription")
-            columnProductAreaSortOrder = Columns("ProductAreaSortOrder")
-            columnProductAreaActive = Columns("ProductAreaActive")
         End Sub
 
         Public Function NewProductAreaRow() As ProductAreaRow

@@ -530,27 +530,6 @@ Partial Public Class ProductDataSet
         End Function
 
         ''' <summary>
-        ''' Copies the schema without rows (the stand-in does so to keep a row's original values);
-        ''' InitVars then points the copy's column fields at its own columns.
-        ''' </summary>
-        Public Overrides Function Clone() As Global.System.Data.DataTable
-            Dim cln As ProductExceptionDataTable = CType(MyBase.Clone, ProductExceptionDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            Me.columnProductID = MyBase.Columns("ProductID")
-            Me.columnCompanyID = MyBase.Columns("CompanyID")
-            Me.columnCompanyName = MyBase.Columns("CompanyName")
-            Me.columnExceptionPrice = MyBase.Columns("ExceptionPrice")
-            Me.columnExceptionStartDate = MyBase.Columns("ExceptionStartDate")
-            Me.columnExceptionEndDate = MyBase.Columns("ExceptionEndDate")
-            Me.columnExceptionDateRequired = MyBase.Columns("ExceptionDateRequired")
-            Me.columnExceptionActive = MyBase.Columns("ExceptionActive")
-        End Sub
-
-        ''' <summary>
         ''' Adds the eight columns in the order of the row class, then the key.
         ''' </summary>
         Private Sub InitClass()

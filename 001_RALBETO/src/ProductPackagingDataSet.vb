@@ -49,7 +49,7 @@ Public Class ProductPackagingDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every ProductPackagingRow property reads and writes
+        ''' Set by InitClass; every ProductPackagingRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnProductPackagingID As DataColumn
@@ -118,21 +118,6 @@ Public Class ProductPackagingDataSet
             columnProductPackaging = New DataColumn("ProductPackaging", GetType(System.String))
             Columns.Add(columnProductPackaging)
             PrimaryKey = New DataColumn() {columnProductPackagingID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As ProductPackagingDataTable = CType(MyBase.Clone(), ProductPackagingDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnProductPackagingID = Columns("ProductPackagingID")
-            columnProductPackaging = Columns("ProductPackaging")
         End Sub
 
         Public Function NewProductPackagingRow() As ProductPackagingRow

@@ -64,7 +64,7 @@ Public Class SecurityLevelDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every SecurityLevelRow property reads and writes
+        ''' Set by InitClass; every SecurityLevelRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnSecurityLevelID As DataColumn
@@ -145,22 +145,6 @@ Public Class SecurityLevelDataSet
             PrimaryKey = New DataColumn() {columnSecurityLevelID}
         End Sub
 
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As SecurityLevelDataTable = CType(MyBase.Clone(), SecurityLevelDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnSecurityLevelID = Columns("SecurityLevelID")
-            columnSecurityLevelDescription = Columns("SecurityLevelDescription")
-            columnSecurityLevelActive = Columns("SecurityLevelActive")
-        End Sub
-
         Public Function NewSecurityLevelRow() As SecurityLevelRow
             Return CType(NewRow(), SecurityLevelRow)
         End Function
@@ -228,7 +212,7 @@ Public Class SecurityLevelDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every SecurityLevelDetailsRow property reads and writes
+        ''' Set by InitClass; every SecurityLevelDetailsRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnSecurityLevelID As DataColumn
@@ -302,22 +286,6 @@ Public Class SecurityLevelDataSet
             columnSecurityLevelFieldsEnabled = New DataColumn("SecurityLevelFieldsEnabled", GetType(System.String))
             Columns.Add(columnSecurityLevelFieldsEnabled)
             PrimaryKey = New DataColumn() {columnSecurityLevelID, columnSecurityLevelForm, columnSecurityLevelFieldsEnabled}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As SecurityLevelDetailsDataTable = CType(MyBase.Clone(), SecurityLevelDetailsDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnSecurityLevelID = Columns("SecurityLevelID")
-            columnSecurityLevelForm = Columns("SecurityLevelForm")
-            columnSecurityLevelFieldsEnabled = Columns("SecurityLevelFieldsEnabled")
         End Sub
 
         Public Function NewSecurityLevelDetailsRow() As SecurityLevelDetailsRow

@@ -49,7 +49,7 @@ Public Class SpecieDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every SpecieRow property reads and writes
+        ''' Set by InitClass; every SpecieRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnSpecieCode As DataColumn
@@ -128,22 +128,6 @@ Public Class SpecieDataSet
             columnSpecieActive = New DataColumn("SpecieActive", GetType(System.Boolean))
             Columns.Add(columnSpecieActive)
             PrimaryKey = New DataColumn() {columnSpecieCode}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As SpecieDataTable = CType(MyBase.Clone(), SpecieDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnSpecieCode = Columns("SpecieCode")
-            columnSpecieDescription = Columns("SpecieDescription")
-            columnSpecieActive = Columns("SpecieActive")
         End Sub
 
         Public Function NewSpecieRow() As SpecieRow

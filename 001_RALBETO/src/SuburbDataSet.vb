@@ -49,7 +49,7 @@ Public Class SuburbDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every SuburbRow property reads and writes
+        ''' Set by InitClass; every SuburbRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnSuburbID As DataColumn
@@ -138,23 +138,6 @@ Public Class SuburbDataSet
             columnSuburbState = New DataColumn("SuburbState", GetType(System.String))
             Columns.Add(columnSuburbState)
             PrimaryKey = New DataColumn() {columnSuburbID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As SuburbDataTable = CType(MyBase.Clone(), SuburbDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnSuburbID = Columns("SuburbID")
-            columnSuburbName = Columns("SuburbName")
-            columnSuburbPostcode = Columns("SuburbPostcode")
-            columnSuburbState = Columns("SuburbState")
         End Sub
 
         Public Function NewSuburbRow() As SuburbRow

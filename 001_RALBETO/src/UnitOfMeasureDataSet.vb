@@ -49,7 +49,7 @@ Public Class UnitOfMeasureDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every UnitOfMeasureRow property reads and writes
+        ''' Set by InitClass; every UnitOfMeasureRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnUnitOfMeasureID As DataColumn
@@ -128,22 +128,6 @@ Public Class UnitOfMeasureDataSet
             columnUnitOfMeasureActive = New DataColumn("UnitOfMeasureActive", GetType(System.Boolean))
             Columns.Add(columnUnitOfMeasureActive)
             PrimaryKey = New DataColumn() {columnUnitOfMeasureID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As UnitOfMeasureDataTable = CType(MyBase.Clone(), UnitOfMeasureDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnUnitOfMeasureID = Columns("UnitOfMeasureID")
-            columnUnitOfMeasureDescription = Columns("UnitOfMeasureDescription")
-            columnUnitOfMeasureActive = Columns("UnitOfMeasureActive")
         End Sub
 
         Public Function NewUnitOfMeasureRow() As UnitOfMeasureRow

@@ -49,7 +49,7 @@ Public Class VehicleDataSet
         Implements IEnumerable
 
         ''' <summary>
-        ''' Set by InitClass, and by InitVars on a clone; every VehicleRow property reads and writes
+        ''' Set by InitClass; every VehicleRow property reads and writes
         ''' through them.
         ''' </summary>
         Public columnVehicleID As DataColumn
@@ -158,25 +158,6 @@ Public Class VehicleDataSet
             columnVehicleInactive = New DataColumn("VehicleInactive", GetType(System.Boolean))
             Columns.Add(columnVehicleInactive)
             PrimaryKey = New DataColumn() {columnVehicleID}
-        End Sub
-
-        ''' <summary>
-        ''' The base clone rebuilds the columns, so the column fields are bound again to the copy's
-        ''' own (DataSetUtil.CloneOriginalDataRow makes its rows in such a copy).
-        ''' </summary>
-        Public Overrides Function Clone() As DataTable
-            Dim cln As VehicleDataTable = CType(MyBase.Clone(), VehicleDataTable)
-            cln.InitVars()
-            Return cln
-        End Function
-
-        Friend Sub InitVars()
-            columnVehicleID = Columns("VehicleID")
-            columnCarPlate = Columns("CarPlate")
-            columnVehicleModel = Columns("VehicleModel")
-            columnVehicleNote = Columns("VehicleNote")
-            columnVehicleCapacity = Columns("VehicleCapacity")
-            columnVehicleInactive = Columns("VehicleInactive")
         End Sub
 
         Public Function NewVehicleRow() As VehicleRow
