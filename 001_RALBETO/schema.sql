@@ -55,7 +55,8 @@ CREATE TABLE ProductType (
 CREATE TABLE SecurityLevel (
   SecurityLevelID INTEGER PRIMARY KEY, SecurityLevelDescription VARCHAR(50), SecurityLevelActive BIT
 );
--- Employee, Orders and Product: the adapters read a NULL key as 0 and write 0 back (0 = none), as for Company.
+-- Employee, Orders, Credits, Product, CreditsLines and Delivery: the adapters read a NULL key as 0 and write 0 back
+-- (0 = none), as for Company.
 CREATE TABLE Employee (
   EmployeeID INTEGER PRIMARY KEY, EmployeeMaster BIT, EmployeeCode INTEGER, EmployeePassword VARCHAR(10),
   EmployeeFirstName VARCHAR(50), EmployeeLastName VARCHAR(50), EmployeePhone VARCHAR(15), EmployeeNote VARCHAR(500),
@@ -151,7 +152,8 @@ CREATE TABLE Orders (
 CREATE TABLE Credits (
   CreditID INTEGER PRIMARY KEY, RequestedDate DATETIME, CustomerReference VARCHAR(20), Imported BIT,
   Comment VARCHAR(500), CreditApproved BIT, OrderID INTEGER NOT NULL, ApprovedByID INTEGER,
-  FOREIGN KEY (OrderID) REFERENCES Orders (OrderID), FOREIGN KEY (ApprovedByID) REFERENCES Employee (EmployeeID)
+  ApprovedByIDRef AS (NULLIF(ApprovedByID, 0)),
+  FOREIGN KEY (OrderID) REFERENCES Orders (OrderID), FOREIGN KEY (ApprovedByIDRef) REFERENCES Employee (EmployeeID)
 );
 CREATE TABLE DeliveryDetails (
   DeliveryID INTEGER NOT NULL, DeliveryPriority SMALLINT, DeliveryInstructions VARCHAR(500),
@@ -201,7 +203,8 @@ CREATE TABLE Product (
 CREATE TABLE CreditsLines (
   CreditID INTEGER NOT NULL, CreditLineID INTEGER NOT NULL, RequestedQuantity DECIMAL, RequestedItemPrice DECIMAL,
   AcceptedQuantity DECIMAL, AcceptedItemPrice DECIMAL, Notes VARCHAR(200), CreditLineApproved BIT, ProductID INTEGER,
-  PRIMARY KEY (CreditID, CreditLineID), FOREIGN KEY (ProductID) REFERENCES Product (ProductID)
+  ProductIDRef AS (NULLIF(ProductID, 0)),
+  PRIMARY KEY (CreditID, CreditLineID), FOREIGN KEY (ProductIDRef) REFERENCES Product (ProductID)
 );
 CREATE TABLE OrderTemplatesDetails (
   OrderTemplateID INTEGER NOT NULL, OrderTemplateQty DECIMAL, OrderTemplatePrice DECIMAL,
@@ -227,5 +230,6 @@ CREATE TABLE Vehicle (
 );
 CREATE TABLE Delivery (
   DeliveryID INTEGER PRIMARY KEY, DeliveryInactive BIT, DeliveryDate DATETIME, VehicleID INTEGER, EmployeeID INTEGER,
-  FOREIGN KEY (VehicleID) REFERENCES Vehicle (VehicleID), FOREIGN KEY (EmployeeID) REFERENCES Employee (EmployeeID)
+  VehicleIDRef AS (NULLIF(VehicleID, 0)), EmployeeIDRef AS (NULLIF(EmployeeID, 0)),
+  FOREIGN KEY (VehicleIDRef) REFERENCES Vehicle (VehicleID), FOREIGN KEY (EmployeeIDRef) REFERENCES Employee (EmployeeID)
 );

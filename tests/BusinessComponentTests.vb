@@ -93,6 +93,24 @@ Public Class BusinessComponentTests
     End Sub
 
     <Fact>
+    Public Sub ACreditWithNoApproverAndALineWithNoProductAreSavedTwice()
+        Orders(TestDb.Fresh())
+        Dim a As New CreditsDataAdapter()
+        Dim ds As New CreditsDataSet()
+        Dim c = ds.Credits.Rows.Add(Nothing, #2026-01-03#, "REF", False, "", False, 1, Nothing, Nothing, Nothing)
+        ds.CreditsLines.Rows.Add(c("CreditID"), 1, 2D, 5D, 2D, 5D, "Line", False, Nothing)
+        a.Update(ds)
+        Dim filled As New CreditsDataSet()
+        a.Fill(filled)
+        filled.Credits(0).Comment = "Checked"
+        filled.CreditsLines(0).Notes = "Bruised"
+        a.Update(filled)
+        Dim saved As New CreditsDataSet()
+        a.Fill(saved)
+        Assert.Equal({"Checked", "Bruised"}, {saved.Credits(0).Comment, saved.CreditsLines(0).Notes})
+    End Sub
+
+    <Fact>
     Public Sub CypherIsMaintained()
         TestDb.Fresh()
         Dim a As New CypherDataAdapter()
@@ -120,6 +138,22 @@ Public Class BusinessComponentTests
             End Sub)
         Assert.Equal(2, saved.DeliveryDetails.Count)
         Assert.Equal("Front door", saved.DeliveryDetails.FindByDeliveryIDOrderID(saved.Delivery(0).DeliveryID, 1).DeliveryInstructions)
+    End Sub
+
+    <Fact>
+    Public Sub ADeliveryWithNoVehicleAndNoEmployeeIsSavedTwice()
+        TestDb.Fresh()
+        Dim a As New DeliveryDataAdapter()
+        Dim ds As New DeliveryDataSet()
+        ds.Delivery.Rows.Add(Nothing, False, #2026-01-04#, Nothing, Nothing)
+        a.Update(ds)
+        Dim filled As New DeliveryDataSet()
+        a.Fill(filled)
+        filled.Delivery(0).DeliveryInactive = True
+        a.Update(filled)
+        Dim saved As New DeliveryDataSet()
+        a.Fill(saved)
+        Assert.True(saved.Delivery(0).DeliveryInactive)
     End Sub
 
     <Fact>
