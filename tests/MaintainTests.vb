@@ -132,6 +132,19 @@ Public Class MaintainTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyDateStaysNullWhenItsRowIsSavedTwice()
+        Dim db = Seed()
+        Dim a As New CompanyDataAdapter()
+        Dim ds As New CompanyDataSet()
+        a.FillByCompanyID(ds, 1)
+        ds.Company(0).CompanyName = "Acme Ltd"
+        a.Update(ds)
+        ds.Company(0).CompanyName = "Acme Pty"
+        a.Update(ds)
+        Assert.Equal({"Acme Pty", DBNull.Value}, {db.Exec("SELECT CompanyName FROM Company WHERE CompanyID = 1"), db.Exec("SELECT CompanyEditDate FROM Company WHERE CompanyID = 1")})
+    End Sub
+
+    <Fact>
     Public Sub CompanyContactIsMaintained()
         Seed()
         Dim a As New CompanyContactDataAdapter()

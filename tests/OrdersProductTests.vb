@@ -148,6 +148,25 @@ Public Class OrdersProductTests
     End Sub
 
     <Fact>
+    Public Sub ALineDeletedUnderAnUnchangedOrderOrProductIsDeleted()
+        Dim db = Seeded()
+        db.Exec("INSERT INTO ProductException (ProductID, CompanyID, ExceptionPrice) VALUES (7, 2, 8)")
+        db.Exec("INSERT INTO Orders (OrderID, OrderNote, OrderDelivery, OrderHalfPackaged, OrderPackaged, OrderPickup, OrderNo, OrderedDate, " &
+                "OrderInstructions, OrderCheckoutDate, OrderInactive, EmployeeID, CompanyID) VALUES (5, '', 0, 0, 0, 0, 'A1', '2026-01-02 00:00:00', '', '2026-01-03 00:00:00', 0, 1, 1)")
+        db.Exec("INSERT INTO OrdersDetails (OrderID, ProductID, InPickingList, OrderItemWeightBased, OrderItemType, ItemUnitPrice, ItemQuantity, OrderItemQuantity, OrderItemWeight, " &
+                "ProductPick, PriceChangeReason, OrderItemNote) VALUES (5, 7, 0, 0, 'N', 10, 2, 2, 0, 0, '', '')")
+        Dim products As New ProductDataSet(), pa As New ProductDataAdapter()
+        pa.Fill(products, 7)
+        products.ProductException(0).Delete()
+        pa.Update(products)
+        Dim orders As New OrdersDataSet(), oa As New OrdersDataAdapter()
+        oa.Fill(orders, 5)
+        orders.OrdersDetails(0).Delete()
+        oa.Update(orders)
+        Assert.Equal({0L, 0L}, {db.Exec("SELECT COUNT(*) FROM ProductException"), db.Exec("SELECT COUNT(*) FROM OrdersDetails")})
+    End Sub
+
+    <Fact>
     Public Sub ACallerFillsTheOrderReportAndReadsTheTypedRowsBack()
         Dim ds As New OrderReportDataSet()
         Dim r = ds.OrdersDetails.NewOrdersDetailsRow()

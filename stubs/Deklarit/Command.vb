@@ -111,9 +111,9 @@ Namespace Deklarit.Data
             Return cmd
         End Function
 
-        ''' <summary>Dates as yyyy-MM-dd HH:mm:ss text (as they are stored), Booleans as 1/0, Decimals as Doubles, Nothing as NULL.</summary>
+        ''' <summary>Dates as yyyy-MM-dd HH:mm:ss text (as they are stored), Booleans as 1/0, Decimals as Doubles, Nothing and an empty date (Date.MinValue) as NULL.</summary>
         Private Shared Function ToSqlite(value As Object) As Object
-            If value Is Nothing OrElse TypeOf value Is DBNull Then Return DBNull.Value
+            If value Is Nothing OrElse TypeOf value Is DBNull OrElse Date.MinValue.Equals(value) Then Return DBNull.Value
             If TypeOf value Is Date Then Return CDate(value).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             If TypeOf value Is Boolean Then Return If(CBool(value), 1, 0)
             If TypeOf value Is Decimal Then Return CDbl(value)
@@ -278,7 +278,7 @@ Namespace Deklarit.Data
         ''' </summary>
         Public Shared Function IsRowChanged(row As DataRow) As Boolean
             Return row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Modified OrElse row.RowState = DataRowState.Deleted OrElse
-                row.RowState = DataRowState.Unchanged AndAlso row.Table.ChildRelations.Cast(Of DataRelation)().Any(Function(r) row.GetChildRows(r).Any(AddressOf IsRowChanged))
+                row.RowState = DataRowState.Unchanged AndAlso row.Table.ChildRelations.Cast(Of DataRelation)().Any(Function(r) row.GetChildRows(r).Concat(row.GetChildRows(r, DataRowVersion.Original)).Any(AddressOf IsRowChanged))
         End Function
     End Class
 
