@@ -99,6 +99,24 @@ Public Class OrdersProductTests
     End Sub
 
     <Fact>
+    Public Sub AnOrderLineForAProductSavedWithNoCompanyTypeIsSaved()
+        Dim db = Seeded()
+        Dim products As New ProductDataSet()
+        Dim pda As New ProductDataAdapter()
+        pda.Fill(products, 7)
+        products.Product(0).ProductDescription = "Veal"
+        pda.Update(products)
+        Assert.Equal(0L, db.Exec("SELECT CompanyTypeID FROM Product WHERE ProductID = 7"))
+        Dim ds As New OrdersDataSet()
+        Dim d = ds.OrdersDetails.NewOrdersDetailsRow()
+        d.OrderID = NewOrder(ds, 1, "A1").OrderID : d.ProductID = 7 : d.OrderItemWeightBased = False : d.OrderItemType = "N" : d.ItemUnitPrice = 10D
+        d.ItemQuantity = 2D : d.OrderItemQuantity = 2D : d.OrderItemWeight = 0D : d.ProductPick = False : d.PriceChangeReason = "" : d.OrderItemNote = "" : d.InPickingList = False
+        ds.OrdersDetails.AddOrdersDetailsRow(d)
+        Call New OrdersDataAdapter().Update(ds)
+        Assert.Equal(1L, db.Exec("SELECT COUNT(*) FROM OrdersDetails WHERE ProductID = 7"))
+    End Sub
+
+    <Fact>
     Public Sub ProductsAreFilledPagedAndSavedWithTheirExceptions()
         Dim db = Seeded()
         Dim da As New ProductDataAdapter()

@@ -287,7 +287,8 @@ Partial Public Class OrdersDataAdapter
       Else
         rowOrdersDetails("ProductPackaging") = ""
       End If
-      ' Same rule for company type. The Int16 ID is bound as SmallInt to match its column.
+      ' Same rule for company type, except that ID 0 with no row passes, as in Product. The Int16 ID
+      ' is bound as SmallInt to match its column.
       If Not m__CompanyTypeIDIsNull Then 
         connCompanyTypeID = dsDefault.GetReadOnlyConnection()
         cmdregistryCompanyType = connCompanyTypeID.GetCommand("SELECT [CompanyTypeDesc] FROM [CompanyType] (NOLOCK) WHERE [CompanyTypeID] = @CompanyTypeID ", False)
@@ -296,7 +297,7 @@ Partial Public Class OrdersDataAdapter
         End If
         cmdregistryCompanyType.SetParameter(0, m_CompanyTypeID)
         dataReaderregistryCompanyType = cmdregistryCompanyType.FetchData()
-        If Not cmdregistryCompanyType.HasMoreRows Then
+        If Not cmdregistryCompanyType.HasMoreRows AndAlso 0 <> m_CompanyTypeID Then
           dataReaderregistryCompanyType.Close()
           dsDefault.CloseConnection(connCompanyTypeID)
           __errorMessage = String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), New Object(0) {"CompanyType"})
