@@ -147,6 +147,17 @@ Public Class GridTests
         Next
     End Sub
 
+    ''' <summary>The delivery report wrapper's Postcode column shows the suburb's postcode.</summary>
+    <Fact>
+    Public Sub TheDeliveryReportWrapperShowsThePostcode()
+        Seed()
+        Using form = Open("dgDeliveryRptViewUserDataGrid", "ParameterstrDriverFirstName=Ann", "ParameterstrCarPlate=ABC123", "ParameterdtDeliveryDate=2026-03-02")
+            Dim grid As DataGrid = CallByName(form.Controls(0), "DataGrid", CallType.Get)
+            Dim columns = grid.TableStyles(0).GridColumnStyles
+            Assert.Equal("3053", Convert.ToString(grid(0, columns.IndexOf(columns.Cast(Of DataGridColumnStyle)().First(Function(c) c.HeaderText = "Postcode")))))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Filtered through a wrapper: a work-with grid by FillMethod and its FillBy value, a view grid by
     ''' its Parameter value; of the contacts of Acme and Bolt only Bolt's show.

@@ -216,23 +216,25 @@ Public Class ReportTests
 
     <Fact>
     Public Sub OrderCompanyDataDateRangeListsOneCompanysOrdersWithDiscount()
-        Seed()
+        Seed().Exec("UPDATE [Orders] SET [OrderDiscount] = NULL WHERE [OrderID] = 3")
         Dim ds As New OrderCompanyDataDateRangeDataSet()
         Call New OrderCompanyDataDateRangeDataAdapter().Fill(ds, JanStart, JanEnd, 1)
         Assert.Equal({1, 3}, Ids(ds.Orders, "OrderID"))
         Assert.Equal(37D, ds.Orders(0).OrderTotalCost)
         Assert.Equal(35D, ds.Orders(0).OrderTotalCostWithDiscount)
+        Assert.Equal(0D, ds.Orders(1).OrderTotalCostWithDiscount)
         Assert.Equal({1, 3}, Ids(New OrderCompanyDataDateRangeDataReader().Open(JanStart, JanEnd, 1), "OrderID"))
     End Sub
 
     <Fact>
     Public Sub OrderDataDateRangeListsTheRangesOrdersWithDiscount()
-        Seed()
+        Seed().Exec("UPDATE [Orders] SET [OrderDiscount] = NULL WHERE [OrderID] = 2")
         Dim ds As New OrderDataDateRangeDataSet()
         Call New OrderDataDateRangeDataAdapter().Fill(ds, JanStart, JanEnd)
         Assert.Equal({1, 2, 3}, Ids(ds.Orders, "OrderID"))
         Assert.Equal(35D, ds.Orders(0).OrderTotalCostWithDiscount)
         Assert.Equal(8D, ds.Orders(1).OrderTotalCost)
+        Assert.Equal(8D, ds.Orders(1).OrderTotalCostWithDiscount)
         Assert.Equal({1, 2, 3}, Ids(New OrderDataDateRangeDataReader().Open(JanStart, JanEnd), "OrderID"))
     End Sub
 

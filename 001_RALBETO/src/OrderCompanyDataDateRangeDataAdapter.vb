@@ -560,8 +560,8 @@ Public Class OrderCompanyDataDateRangeDataAdapter
             ' m_OrderTotalCost and m_OrderTotalWeight.
             GetOrderTotalCost(m_OrderID)
             ' Example: a cost of 120.00 and a discount of 15.00 give 105.00. When the discount is
-            ' null, m_OrderTotalCostWithDiscount is not reassigned for this row.
-            If Not m__OrderTotalCostIsNull AndAlso Not m__OrderDiscountIsNull Then
+            ' null, it reads as 0 and the cost is kept.
+            If Not m__OrderTotalCostIsNull Then
                 m_OrderTotalCostWithDiscount = m_OrderTotalCost - m_OrderDiscount
             End If
 

@@ -469,7 +469,7 @@ orderString + " "
             ' m_OrderTotalCost and m_OrderTotalWeight.
             GetOrderTotalCost(m_OrderID)
 
-            If (Not m__OrderTotalCostIsNull And Not m__OrderDiscountIsNull) Then
+            If (Not m__OrderTotalCostIsNull) Then
                 ' Discounted total is the cost minus the discount as an absolute amount. Example:
                 ' cost 120.50 and discount 20 give 100.50.
                 m_OrderTotalCostWithDiscount = m_OrderTotalCost - m_OrderDiscount

@@ -138,8 +138,8 @@ Public Class OrderViewDataAdapter
    Private m__FreightCompanyIDIsNull As Boolean
    Private m__OrdersLocationIDIsNull As Boolean
    ''' <summary>
-   ''' Only Initialize assigns this flag, and it sets False, so the discount calculation depends
-   ''' only on whether OrderDiscount was null.
+   ''' Only Initialize assigns this flag, and it sets False, so the discount calculation runs for
+   ''' every row.
    ''' </summary>
    Private m__OrderTotalCostIsNull As Boolean
 
@@ -804,9 +804,9 @@ Public Class OrderViewDataAdapter
          GetOrderTotalItemOrdered(m_OrderID)
 
          GetOrderTotalCost(m_OrderID)
-         ' The discount is applied only when OrderDiscount was not null. For example, lines
+         ' A null OrderDiscount reads as 0, leaving the total cost. For example, lines
          ' totalling 150 with a discount of 15 give 135.
-         If Not m__OrderTotalCostIsNull AndAlso Not m__OrderDiscountIsNull Then
+         If Not m__OrderTotalCostIsNull Then
             m_OrderTotalCostWithDiscount = m_OrderTotalCost - m_OrderDiscount
          End If
 

@@ -154,7 +154,7 @@ Partial Public Class dgDeliveryRptViewUserDataGrid
         'columnDeliveryDetailsCompanyPostcode
         '
         Me.columnDeliveryDetailsCompanyPostcode.HeaderText = "Postcode"
-        Me.columnDeliveryDetailsCompanyPostcode.MappingName = "CompanyPostcode"
+        Me.columnDeliveryDetailsCompanyPostcode.MappingName = "SuburbPostcode"
         Me.columnDeliveryDetailsCompanyPostcode.ReadOnly = True
         Me.columnDeliveryDetailsCompanyPostcode.Width = 80
         Me.columnDeliveryDetailsCompanyPostcode.Alignment = System.Windows.Forms.HorizontalAlignment.Right
