@@ -179,4 +179,38 @@ Public Class GridTests
             Assert.Equal(Enumerable.Range(1, 70).Select(Function(i) "G" & i), Shown(form, "ProductGroupDescription"))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Ctrl+End on a work-with grid over 130 rows goes to the 60th, last loaded row, which loads the next page.
+    ''' </summary>
+    <Fact>
+    Public Sub AWorkWithGridLoadsTheNextPageWhenPagedByKeyboard()
+        Dim db = TestDb.Fresh()
+        db.Exec("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 130) INSERT INTO CompanyType SELECT i, 0, 'T' || i FROM n")
+        Using form = Open("CompanyTypeDataGrid")
+            GetType(DataGrid).GetMethod("ProcessDialogKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.Controls(0), {Keys.Control Or Keys.End})
+            Application.DoEvents()
+            Assert.Equal(120, Shown(form, "CompanyTypeID").Length)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A turn of the mouse wheel that brings the last loaded row into view loads the next page, and the
+    ''' grid's first visible row and its scroll bar stay where the wheel took them.
+    ''' </summary>
+    <Fact>
+    Public Sub AWorkWithGridKeepsItsViewWhenTheWheelLoadsTheNextPage()
+        Dim db = TestDb.Fresh()
+        db.Exec("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 130) INSERT INTO CompanyType SELECT i, 0, 'T' || i FROM n")
+        Using form = Open("CompanyTypeDataGrid")
+            Dim grid = form.Controls(0)
+            GetType(Control).GetMethod("OnMouseWheel", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120)})
+            Application.DoEvents()
+            Assert.Equal(120, Shown(form, "CompanyTypeID").Length)
+            Dim first As Integer = GetType(DataGrid).GetProperty("FirstVisibleRow", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(grid)
+            Dim bar = CType(GetType(DataGrid).GetProperty("VertScrollBar", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(grid), ScrollBar)
+            Assert.NotEqual(0, first)
+            Assert.Equal(first, bar.Value)
+        End Using
+    End Sub
 End Class

@@ -24,7 +24,9 @@ Namespace Deklarit.Components
         ''' <summary>
         ''' The grids page on this ValueChanged and act only for a sender that is exactly a VScrollBar,
         ''' but Mono's DataGrid scrolls with a subclass of it: each change of the grid's own bar is passed
-        ''' on with a plain VScrollBar that holds the bar's position.
+        ''' on with a plain VScrollBar that holds the bar's position, the loaded rows as its Maximum (Mono's
+        ''' also counts the new-row line) and the rows in view as its LargeChange. The value the handlers
+        ''' leave on it goes back to the grid's bar and view, which a page load throws back to the top.
         ''' </summary>
         Protected Shadows ReadOnly Property VertScrollBar As New ScrollBarEvents
 
@@ -38,8 +40,11 @@ Namespace Deklarit.Components
 
             Friend Sub OnValueChanged(sender As Object, e As EventArgs)
                 Dim bar As ScrollBar = CType(sender, ScrollBar)
-                Using plain As New VScrollBar With {.Minimum = bar.Minimum, .Maximum = bar.Maximum, .LargeChange = bar.LargeChange, .Value = bar.Value}
+                Dim grid As DeklaritDataGrid = CType(bar.Parent, DeklaritDataGrid)
+                Using plain As New VScrollBar With {.Minimum = bar.Minimum, .Maximum = grid.BindingContext(grid.DataSource, grid.DataMember).Count, .LargeChange = grid.VisibleRowCount, .Value = bar.Value}
                     RaiseEvent ValueChanged(plain, e)
+                    bar.Value = plain.Value
+                    grid.GridVScrolled(bar, New ScrollEventArgs(ScrollEventType.ThumbPosition, plain.Value))
                 End Using
             End Sub
         End Class
