@@ -95,8 +95,8 @@ Public Class AccountingExport2DataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim list(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(list, dataSet.Tables.Count)
+        Dim list(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(list, 0)
         Return list
     End Function
 
@@ -127,6 +127,7 @@ Public Class AccountingExport2DataAdapter
         AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Order)
 
+        Dim rowsBefore As Int32 = dataSet.Orders.Rows.Count
         Try
 
             executePrivate(0, -1)
@@ -134,7 +135,7 @@ Public Class AccountingExport2DataAdapter
             Cleanup()
         End Try
 
-        Return 0
+        Return dataSet.Orders.Rows.Count - rowsBefore
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As AccountingExport2DataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
@@ -232,7 +233,9 @@ Public Class AccountingExport2DataAdapter
     Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Int32
 
         connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
-        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE (T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T3.[CompanyCustomText5] <> 'Y') ", False)
+        OrdersSelect1 = Nothing
+        Try
+        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE " + filterString + " (T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T3.[CompanyCustomText5] <> 'Y') ", False)
 
         If (cmOrdersSelect1.IDbCommand.Parameters.Count = 0) Then
 
@@ -254,9 +257,13 @@ Public Class AccountingExport2DataAdapter
             m_RecordCount = OrdersSelect1.GetInt32(0)
         End If
 
-        OrdersSelect1.Close()
+        Finally
+            If Not (OrdersSelect1 Is Nothing) Then
+                OrdersSelect1.Close()
+            End If
 
-        dsDefault.CloseConnection(connOrdersSelect1)
+            dsDefault.CloseConnection(connOrdersSelect1)
+        End Try
 
         Return m_RecordCount
     End Function
@@ -272,12 +279,12 @@ Public Class AccountingExport2DataAdapter
         ' create a new AccountingExport2DataSet
         AccountingExport2Set = New AccountingExport2DataSet()
 
-        Fill(AccountingExport2Set)
+        Dim rowsAdded As Int32 = Fill(AccountingExport2Set)
 
         ' merge the data into the new schema
         dataSet.Merge(AccountingExport2Set)
 
-        Return 0
+        Return rowsAdded
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
@@ -302,7 +309,7 @@ Public Class AccountingExport2DataAdapter
 
         If Not (fillDataParameters Is Nothing) Then
 
-            Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+            Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
         Else
 
             Throw New ArgumentException
@@ -362,7 +369,7 @@ Public Class AccountingExport2DataAdapter
             OrdersSelect2 = cmOrdersSelect2.FetchData()
 
 
-            While cmOrdersSelect2.HasMoreRows AndAlso (startRow > 0)
+            While cmOrdersSelect2.HasMoreRows AndAlso (maxRows < 0) AndAlso (startRow > 0)
                 cmOrdersSelect2.HasMoreRows = OrdersSelect2.Read()
                 startRow = startRow - 1
 
