@@ -281,8 +281,8 @@ Public Class AccountingExportCompanyProductDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dt(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+		Dim dt(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dt, 0)
 		Return dt
 	End Function
 
@@ -329,6 +329,7 @@ Public Class AccountingExportCompanyProductDataAdapter
 		AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 		AV10lngPro = lngProductID
 		orderString = GetOrderString(Order)
+		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 		Try
 			' A maxRows of -1 selects the SELECT form with no TOP, and the read loop never
 			' reaches -1, so every matching row is added.
@@ -337,9 +338,9 @@ Public Class AccountingExportCompanyProductDataAdapter
 			Cleanup()
 		End Try
 
-		' Returns 0 however many rows were added; GetRecordCount gives the number of matching
+		' Returns the number of rows added; GetRecordCount gives the number of matching
 		' rows.
-		Return 0
+		Return dataSet.OrdersDetails.Rows.Count - rowsBefore
 	End Function
 
 	''' <summary>
@@ -372,10 +373,12 @@ Public Class AccountingExportCompanyProductDataAdapter
 	Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngProductID As Integer) As Integer
 		' Create DataReader for "Count" SELECT
 		connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
-		' Same joins and the same date and product conditions as the data query, but without
-		' filterString or ORDER BY, so the count does not reflect Filter. It always opens its
+		OrdersDetailsSelect1 = Nothing
+		Try
+		' Same joins, the same date and product conditions and the same filterString as the data
+		' query, but without ORDER BY, so the count reflects Filter. It always opens its
 		' own read-only connection and ignores Transaction.
-		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) WHERE (T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[ProductID] = @lngProductID) ", False)
+		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) WHERE " & filterString & " (T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[ProductID] = @lngProductID) ", False)
 
 		' Parameters are added only when the command has none, so a command that already
 		' carries them just receives new values.
@@ -396,8 +399,10 @@ Public Class AccountingExportCompanyProductDataAdapter
 		Else
 			m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
 		End If
-		OrdersDetailsSelect1.Close()
-		dsDefault.CloseConnection(connOrdersDetailsSelect1)
+		Finally
+			If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
+			dsDefault.CloseConnection(connOrdersDetailsSelect1)
+		End Try
 		Return m_RecordCount
 	End Function
 
@@ -408,17 +413,17 @@ Public Class AccountingExportCompanyProductDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IAccountingExportCompanyProductDataAdapter.Fill
 		' Late and early bound clients cannot pass a typed dataset, so we handle both cases here
-		AccountingExportCompanyProductSet = CType(dataSet, AccountingExportCompanyProductDataSet)
-		' For a typed set the result is that of the typed overload; the other branch always
-		' returns 0.
+		If TypeOf dataSet Is AccountingExportCompanyProductDataSet Then AccountingExportCompanyProductSet = CType(dataSet, AccountingExportCompanyProductDataSet) Else AccountingExportCompanyProductSet = Nothing
+		' For a typed set the result is that of the typed overload; the other branch returns
+		' the rows its fill of the temporary set added.
 		If Not AccountingExportCompanyProductSet Is Nothing Then
 			Return Fill(AccountingExportCompanyProductSet)
 		Else
 			' The dataset is of inherited type, so use look for the table being filled and use it
 			AccountingExportCompanyProductSet = New AccountingExportCompanyProductDataSet
-			Fill(AccountingExportCompanyProductSet)
+			Dim rowsAdded As Integer = Fill(AccountingExportCompanyProductSet)
 			dataSet.Merge(AccountingExportCompanyProductSet)
-			Return 0
+			Return rowsAdded
 		End If
 	End Function
 
@@ -427,7 +432,7 @@ Public Class AccountingExportCompanyProductDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 		' Late and early bound clients cannot pass a typed dataset, so we handle both cases here
-		AccountingExportCompanyProductSet = CType(dataSet, AccountingExportCompanyProductDataSet)
+		If TypeOf dataSet Is AccountingExportCompanyProductDataSet Then AccountingExportCompanyProductSet = CType(dataSet, AccountingExportCompanyProductDataSet) Else AccountingExportCompanyProductSet = Nothing
 		If Not AccountingExportCompanyProductSet Is Nothing Then
 			Return FillPage(AccountingExportCompanyProductSet, startRow, maxRows)
 		Else
@@ -449,7 +454,7 @@ Public Class AccountingExportCompanyProductDataAdapter
 			' the set of parameters to use on the NEXT call to ’Fill’ or ’FillPage’. After use, the
 			' variable is set to null to ensure that the next call to ’Fill’ or ’FillPage’ recreates
 			' the set of parameters as required.
-			Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString()), Date.Parse(fillDataParameters(1).Value.ToString()), Integer.Parse(fillDataParameters(2).Value.ToString()))
+			Return Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString()), Date.Parse(fillDataParameters(1).Value.ToString()), Integer.Parse(fillDataParameters(2).Value.ToString()))
 		Else
 			' Raised when GetFillParameters was never called, since there are then no values
 			' to fill with.
