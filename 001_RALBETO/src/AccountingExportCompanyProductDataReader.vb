@@ -33,6 +33,7 @@ Public Class AccountingExportCompanyProductDataReader
 	End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 
 		orderString = GetOrderString(Me.Order)
@@ -79,11 +80,11 @@ Public Class AccountingExportCompanyProductDataReader
 			m_Disposed = True
 
 			Try
-				OrdersDetailsSelect3.Close()
+				If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close()
 			Finally
 
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -174,7 +175,7 @@ Public Class AccountingExportCompanyProductDataReader
 	End Function
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
