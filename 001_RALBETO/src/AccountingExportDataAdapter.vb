@@ -254,9 +254,9 @@ Public Class AccountingExportDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-        Dim result(dataSet.Tables.Count) As DataTable
+        Dim result(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(result, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(result, 0)
 
         Return result
     End Function
@@ -290,7 +290,7 @@ Public Class AccountingExportDataAdapter
 
     ''' <summary>
     ''' Full fill: resets state, stores the bounds, rebuilds the ORDER BY, then reads every matching
-    ''' row (startRow 0, maxRows -1). Returns 0 rather than a row count, so callers count rows in
+    ''' row (startRow 0, maxRows -1). Returns the number of rows it added to
     ''' dataSet.Orders.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As AccountingExportDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer _
@@ -303,10 +303,11 @@ Public Class AccountingExportDataAdapter
 
         ' Cleanup runs in Finally, so the data store is disposed even when the query or a detail
         ' lookup throws.
+        Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
         Try
             Call executePrivate(0, -1)
 
-            Return 0
+            Return dataSet.Orders.Rows.Count - rowsBefore
         Finally
             Call Cleanup()
         End Try
@@ -339,7 +340,7 @@ Public Class AccountingExportDataAdapter
 
 #Region "Get RecordCount"
     ''' <summary>
-    ''' Counts every order in the date range that joins an employee, without Filter and without the
+    ''' Counts every order in the date range that joins an employee, with Filter but without the
     ''' zero-cost check Fill applies, so it can exceed the number of rows a fill adds.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer Implements IAccountingExportDataAdapter.GetRecordCount
@@ -350,9 +351,11 @@ Public Class AccountingExportDataAdapter
 
         ' Execute SELECT COUNT command to count records
         connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
+        OrdersSelect1 = Nothing
+        Try
         ' Same joins and date test as the fill query: the INNER JOIN on Employee drops orders with
         ' no matching employee, while the LEFT JOIN keeps orders without a company.
-        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate ", False)
+        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE " & filterString & " T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate ", False)
         ' The two parameters are added only when the command has none, so a command that already
         ' carries them is reused as it is.
         If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
@@ -372,8 +375,12 @@ Public Class AccountingExportDataAdapter
             m_RecordCount = OrdersSelect1.GetInt32(0)
         End If
 
-        OrdersSelect1.Close()
-        dsDefault.CloseConnection(connOrdersSelect1)
+        Finally
+            If OrdersSelect1 IsNot Nothing Then
+                OrdersSelect1.Close()
+            End If
+            dsDefault.CloseConnection(connOrdersSelect1)
+        End Try
 
         Return (m_RecordCount)
     End Function
@@ -386,16 +393,16 @@ Public Class AccountingExportDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IAccountingExportDataAdapter.Fill
 
-        AccountingExportSet = CType(dataSet, AccountingExportDataSet)
+        AccountingExportSet = TryCast(dataSet, AccountingExportDataSet)
         If Not AccountingExportSet Is Nothing Then
 
             Return Fill(AccountingExportSet)
         Else
 
             AccountingExportSet = New AccountingExportDataSet()
-            Fill(AccountingExportSet)
+            Dim rowsAdded As Integer = Fill(AccountingExportSet)
             dataSet.Merge(AccountingExportSet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
     
@@ -416,7 +423,7 @@ Public Class AccountingExportDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccountingExportDataAdapter.FillPage
 
-        AccountingExportSet = CType(dataSet, AccountingExportDataSet)
+        AccountingExportSet = TryCast(dataSet, AccountingExportDataSet)
         If Not AccountingExportSet Is Nothing Then
 
             Return FillPage(AccountingExportSet, startRow, maxRows)
@@ -433,13 +440,13 @@ Public Class AccountingExportDataAdapter
 #Region "TypedDataSet Fill Overload"
     ''' <summary>
     ''' The parameter values are turned into text and parsed back with DateTime.Parse, both under
-    ''' the current culture. Returns 0 whatever was loaded.
+    ''' the current culture. Returns the number of rows loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As AccountingExportDataSet) As Integer
 
         If (Not Me.fillDataParameters Is Nothing) Then
 
-            Fill(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString()), DateTime.Parse(Me.fillDataParameters(1).Value.ToString()))
+            Return Fill(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString()), DateTime.Parse(Me.fillDataParameters(1).Value.ToString()))
         Else
 
             Throw New ArgumentException()
