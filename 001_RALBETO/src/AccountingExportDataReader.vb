@@ -31,6 +31,7 @@ Partial Public Class AccountingExportDataReader
     ''' changes to Order made before Open take effect.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order)
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler(), Configuration.ConnectionString)
@@ -75,12 +76,18 @@ Partial Public Class AccountingExportDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                Me.OrdersSelect3.Close()
+                If Me.OrdersSelect3 IsNot Nothing Then
+                    Me.OrdersSelect3.Close()
+                End If
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then
+                        Me.connDefault.Close()
+                    End If
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then
+                        Cleanup()
+                    End If
                 End Try
             End Try
         End If
