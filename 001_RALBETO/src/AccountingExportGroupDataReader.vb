@@ -42,6 +42,11 @@ Public Class AccountingExportGroupDataReader
 
     Private Sub init_reader()
 
+        ' Releases the reader, connection and store left by an earlier Open that was not closed.
+        If dsDefault IsNot Nothing Then Dispose()
+        OrdersSelect3 = Nothing
+        connDefault = Nothing
+
         Initialize()
 
         ' Rebuilt on every Open, so an Order list assigned after construction is used.
@@ -115,10 +120,10 @@ Public Class AccountingExportGroupDataReader
         ' The nested Finally blocks make sure the connection close and Cleanup still run if an
         ' earlier close throws.
         Try
-            OrdersSelect3.Close()
+            If OrdersSelect3 IsNot Nothing Then OrdersSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -244,7 +249,7 @@ Public Class AccountingExportGroupDataReader
 
     Protected Sub Cleanup()
         ' Releases the data store created in init_reader.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
