@@ -341,8 +341,8 @@ Public Class AccountingExportGroupProductDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim arrTable(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(arrTable, dataSet.Tables.Count)
+        Dim arrTable(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(arrTable, 0)
         Return arrTable
     End Function
 
@@ -370,7 +370,7 @@ Public Class AccountingExportGroupProductDataAdapter
 
     ''' <summary>
     ''' Loads every matching row, because maxRows of -1 never equals the loop counter in
-    ''' executePrivate. The return value is always 0, so use GetRecordCount to learn how many
+    ''' executePrivate. The return value is the number of rows added; use GetRecordCount to learn how many
     ''' rows match.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As AccountingExportGroupProductDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngGroupID As Int32) As Integer
@@ -387,13 +387,14 @@ Public Class AccountingExportGroupProductDataAdapter
         orderString = GetOrderString(Order)
 
         ' Finally disposes the DataStore even when the query or row building throws.
+        Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         Try
             Call executePrivate(0, -1)
         Finally
             Cleanup()
         End Try
 
-        Return 0    ' This return value is related to the RowUpdatedEventArgs.RecordsAffected Property.
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore    ' This return value is related to the RowUpdatedEventArgs.RecordsAffected Property.
     End Function
 
     ''' <summary>
@@ -419,7 +420,7 @@ Public Class AccountingExportGroupProductDataAdapter
     End Function
 
     ''' <summary>
-    ''' The count uses the date range and group only. It does not apply Filter or
+    ''' The count uses the date range, group and Filter. It does not apply
     ''' ResetMilliseconds, and it always uses a fresh read-only connection rather than
     ''' Transaction.
     ''' </summary>
@@ -439,7 +440,7 @@ Public Class AccountingExportGroupProductDataAdapter
                   "T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] " + _
                   "= T2.[SpecieCode]) LEFT JOIN [ProductGroup] T4 ON T4.[ProductGroupID] = T2.[Pro" + _
                   "ductGroupID]) INNER JOIN [Orders] T5 ON T5.[OrderID] = T1.[OrderID]) LEFT JOIN " + _
-                  "[Company] T6 ON T6.[CompanyID] = T5.[CompanyID]) WHERE (T5.[OrderCheckoutDate] >=" + _
+                  "[Company] T6 ON T6.[CompanyID] = T5.[CompanyID]) WHERE " + .filterString + " (T5.[OrderCheckoutDate] >=" + _
                   " @dteStartCheckoutDate and T5.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T" + _
                   "2.[ProductGroupID] = @lngGroupID) ", False)
 
@@ -460,19 +461,24 @@ Public Class AccountingExportGroupProductDataAdapter
             ' instead of raising an error.
             cmOrdersDetailsSelect1.ErrorMask = Deklarit.Data.ErrorMask.RecordNotFound
 
-            OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
+            OrdersDetailsSelect1 = Nothing
+            Try
+                OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
 
-            ' A NULL in the first column gives a count of 0; otherwise the reader's Int32
-            ' value is returned.
-            If OrdersDetailsSelect1.IsDBNull(0) Then
-                m_RecordCount = 0
-            Else
-                m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
-            End If
+                ' A NULL in the first column gives a count of 0; otherwise the reader's Int32
+                ' value is returned.
+                If OrdersDetailsSelect1.IsDBNull(0) Then
+                    m_RecordCount = 0
+                Else
+                    m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
+                End If
+            Finally
+                If Not OrdersDetailsSelect1 Is Nothing Then
+                    OrdersDetailsSelect1.Close()
+                End If
 
-            OrdersDetailsSelect1.Close()
-
-            dsDefault.CloseConnection(connOrdersDetailsSelect1)
+                dsDefault.CloseConnection(connOrdersDetailsSelect1)
+            End Try
         End With
 
         Return m_RecordCount
@@ -483,16 +489,16 @@ Public Class AccountingExportGroupProductDataAdapter
     ''' fillDataParameters.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IAccountingExportGroupProductDataAdapter.Fill
-        AccountingExportGroupProductSet = dataSet
+        AccountingExportGroupProductSet = IIf(TypeOf dataSet Is AccountingExportGroupProductDataSet, dataSet, Nothing)
         ' The typed overload is chosen because AccountingExportGroupProductSet is declared
         ' with the typed dataset type.
         If Not AccountingExportGroupProductSet Is Nothing Then
             Return Fill(AccountingExportGroupProductSet)
         Else
             AccountingExportGroupProductSet = New AccountingExportGroupProductDataSet
-            Fill(AccountingExportGroupProductSet)
+            Dim rowsAdded As Integer = Fill(AccountingExportGroupProductSet)
             dataSet.Merge(AccountingExportGroupProductSet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
@@ -501,7 +507,7 @@ Public Class AccountingExportGroupProductDataAdapter
     ''' fillDataParameters.
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-        AccountingExportGroupProductSet = dataSet
+        AccountingExportGroupProductSet = IIf(TypeOf dataSet Is AccountingExportGroupProductDataSet, dataSet, Nothing)
 
         If Not AccountingExportGroupProductSet Is Nothing Then
             Return FillPage(AccountingExportGroupProductSet, startRow, maxRows)
@@ -521,7 +527,7 @@ Public Class AccountingExportGroupProductDataAdapter
             ' Each parameter Value is turned into text with ToString and parsed back. It must
             ' therefore be set to something DateTime.Parse or Int32.Parse accepts; a Value
             ' left unset fails here.
-            Fill(dataSet, DateTime.Parse(CType(fillDataParameters(0), SqlParameter).Value.ToString()), DateTime.Parse(CType(fillDataParameters(1), SqlParameter).Value.ToString()), Int32.Parse(CType(fillDataParameters(2), SqlParameter).Value.ToString()))
+            Return Fill(dataSet, DateTime.Parse(CType(fillDataParameters(0), SqlParameter).Value.ToString()), DateTime.Parse(CType(fillDataParameters(1), SqlParameter).Value.ToString()), Int32.Parse(CType(fillDataParameters(2), SqlParameter).Value.ToString()))
         Else
             Throw New ArgumentException()
         End If
@@ -814,7 +820,7 @@ Public Class AccountingExportGroupProductDataAdapter
 
     ''' <summary>
     ''' Setting Filter also recomputes filterString through QueryHelper.AddFilterString. The new
-    ''' filter applies to the next Fill or FillPage, but GetRecordCount ignores it.
+    ''' filter applies to the next Fill, FillPage or GetRecordCount.
     ''' </summary>
     Public Property Filter() As String Implements IAccountingExportGroupProductDataAdapter.Filter
         Get
