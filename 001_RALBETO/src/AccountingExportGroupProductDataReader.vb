@@ -30,6 +30,7 @@ Public Class AccountingExportGroupProductDataReader
     End Sub
 
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
         Me.Initialize()
         ' Order by
         orderString = GetOrderString(Order)
@@ -84,10 +85,10 @@ Public Class AccountingExportGroupProductDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                OrdersDetailsSelect3.Close()
+                If Not OrdersDetailsSelect3 Is Nothing Then OrdersDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -145,7 +146,7 @@ Public Class AccountingExportGroupProductDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
