@@ -220,8 +220,8 @@ Public Class AccountingExportProduct2DataAdapter
         '
         ' Return dummy table set, here for compatibility
         '
-        Dim tabSet(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tabSet, dataSet.Tables.Count)
+        Dim tabSet(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tabSet, 0)
         Return tabSet
     End Function
 
@@ -250,12 +250,13 @@ Public Class AccountingExportProduct2DataAdapter
             AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
             AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
             orderString = GetOrderString(Me.Order)
+            Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
             Try
             Me.executePrivate(0,-1)
             Finally
                 Me.Cleanup()
             End Try
-        Return 0
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore
     End Function 'Fill
 
 
@@ -286,7 +287,7 @@ Public Class AccountingExportProduct2DataAdapter
             cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T" & _
                     "1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER " & _
                     "JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[C" & _
-                    "ompanyID] = T4.[CompanyID]) WHERE (T4.[OrderCheckoutDate] >= @dteStartCheckoutDa" & _
+                    "ompanyID] = T4.[CompanyID]) WHERE " & filterString & " (T4.[OrderCheckoutDate] >= @dteStartCheckoutDa" & _
                     "te and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T5.[CompanyCustomText" & _
                     "5] <> 'Y') ",  False)
             If cmOrdersDetailsSelect1.IDbCommand.Parameters.Count = 0 Then
@@ -296,14 +297,20 @@ Public Class AccountingExportProduct2DataAdapter
             cmOrdersDetailsSelect1.SetParameterDateTimeObject(0,dteStartCheckoutDate)
             cmOrdersDetailsSelect1.SetParameterDateTimeObject(1,dteEndCheckoutDate)
             cmOrdersDetailsSelect1.ErrorMask = Deklarit.Data.ErrorMask.IgnoreNoRows
+            OrdersDetailsSelect1 = Nothing
+            Try
             OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
             If OrdersDetailsSelect1.IsDBNull(0) Then
                 m_RecordCount = 0
             else
                 m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
             End If
-            OrdersDetailsSelect1.Close()
+            Finally
+            If Not OrdersDetailsSelect1 Is Nothing Then
+                OrdersDetailsSelect1.Close()
+            End If
             Me.dsDefault.CloseConnection(connOrdersDetailsSelect1)
+            End Try
             Return m_RecordCount
     End Function 'GetRecordCount
 
@@ -315,11 +322,11 @@ Public Class AccountingExportProduct2DataAdapter
             Return Fill(AccountingExportProduct2Set)
         Else
             AccountingExportProduct2Set = New AccountingExportProduct2DataSet
-            Fill(AccountingExportProduct2Set)
+            Dim rowsAdded As Integer = Fill(AccountingExportProduct2Set)
 
             ' Merge the AccountingExportProduct2 table into the target dataset
             Call dataSet.Merge(AccountingExportProduct2Set)
-            Return 0
+            Return rowsAdded
         End If
 
     End Function 'Fill
@@ -344,7 +351,7 @@ Public Class AccountingExportProduct2DataAdapter
     Overridable Overloads Function Fill(ByVal dataSet As AccountingExportProduct2DataSet) As Integer
 
         If Not Me.fillDataParameters Is Nothing Then
-            Call Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+            Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
         Else
             Throw New ArgumentException
         End If
