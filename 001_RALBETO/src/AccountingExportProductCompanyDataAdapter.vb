@@ -203,8 +203,8 @@ Public Class AccountingExportProductCompanyDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim schemaTables(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(schemaTables, dataSet.Tables.Count)
+        Dim schemaTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(schemaTables, 0)
         Return schemaTables
     End Function
 
@@ -233,7 +233,7 @@ Public Class AccountingExportProductCompanyDataAdapter
     Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngCompanyID As Integer) As Integer
 
         connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
-        cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) WHERE (T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T4.[CompanyID] = @lngCompanyID) ", False)
+        cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) WHERE " & filterString & " (T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T4.[CompanyID] = @lngCompanyID) ", False)
         If cmOrdersDetailsSelect1.IDbCommand.Parameters.Count = 0 Then
             cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteStartCheckoutDate", System.Data.SqlDbType.DateTime))
             cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", System.Data.SqlDbType.DateTime))
@@ -243,31 +243,43 @@ Public Class AccountingExportProductCompanyDataAdapter
         cmOrdersDetailsSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
         cmOrdersDetailsSelect1.SetParameter(2, lngCompanyID)
         cmOrdersDetailsSelect1.ErrorMask = Deklarit.Data.ErrorMask.BadConnection
-        OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
-        If OrdersDetailsSelect1.IsDBNull(0) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
-        End If
-        OrdersDetailsSelect1.Close()
-        dsDefault.CloseConnection(connOrdersDetailsSelect1)
+        OrdersDetailsSelect1 = Nothing
+        Try
+            OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
+            If OrdersDetailsSelect1.IsDBNull(0) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
+            End If
+        Finally
+            If OrdersDetailsSelect1 IsNot Nothing Then
+                OrdersDetailsSelect1.Close()
+            End If
+            dsDefault.CloseConnection(connOrdersDetailsSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, RALBETO.IAccountingExportProductCompanyDataAdapter.Fill
-        AccountingExportProductCompanySet = dataSet
+        If dataSet Is Nothing Then
+            Throw New System.ArgumentNullException("dataSet")
+        End If
+        AccountingExportProductCompanySet = TryCast(dataSet, AccountingExportProductCompanyDataSet)
         If AccountingExportProductCompanySet IsNot Nothing Then
             Return Fill(AccountingExportProductCompanySet)
         Else
             AccountingExportProductCompanySet = New AccountingExportProductCompanyDataSet()
-            Fill(AccountingExportProductCompanySet)
+            Dim rowsAdded As Integer = Fill(AccountingExportProductCompanySet)
             dataSet.Merge(AccountingExportProductCompanySet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-        AccountingExportProductCompanySet = dataSet
+        If dataSet Is Nothing Then
+            Throw New System.ArgumentNullException("dataSet")
+        End If
+        AccountingExportProductCompanySet = TryCast(dataSet, AccountingExportProductCompanyDataSet)
         If AccountingExportProductCompanySet IsNot Nothing Then
             Return FillPage(AccountingExportProductCompanySet, startRow, maxRows)
         Else
@@ -280,7 +292,7 @@ Public Class AccountingExportProductCompanyDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As AccountingExportProductCompanyDataSet) As Integer
         If Not fillDataParameters Is Nothing Then
-            Me.Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString), Date.Parse(fillDataParameters(1).Value.ToString), Integer.Parse(fillDataParameters(2).Value.ToString))
+            Return Me.Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString), Date.Parse(fillDataParameters(1).Value.ToString), Integer.Parse(fillDataParameters(2).Value.ToString))
         Else
             Throw New System.ArgumentException()
         End If
@@ -303,12 +315,13 @@ Public Class AccountingExportProductCompanyDataAdapter
         AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         AV10lngCom = lngCompanyID
         orderString = GetOrderString(Order)
+        Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         Try
             Me.executePrivate(0, -1)
         Finally
             Me.Cleanup()
         End Try
-        Return 0
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As AccountingExportProductCompanyDataSet, ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngCompanyID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
