@@ -58,6 +58,7 @@ Public Class AccountingExportProductCompanyDataReader
            orderString = GetOrderString(Order)
        End Sub
        Private Sub init_reader()
+           If Not dsDefault Is Nothing Then Dispose()
            Initialize()
            ' Recomputed on every Open, so changes made to Order after construction still reach
            ' the query.
@@ -97,10 +98,10 @@ Public Class AccountingExportProductCompanyDataReader
            If Not m_Disposed Then
                m_Disposed = True
                Try
-                   OrdersDetailsSelect3.Close()
+                   If Not OrdersDetailsSelect3 Is Nothing Then OrdersDetailsSelect3.Close()
                Finally
                    Try
-                       connDefault.Close()
+                       If Not connDefault Is Nothing Then connDefault.Close()
                    Finally
                        Cleanup()
                    End Try
@@ -186,7 +187,7 @@ Public Class AccountingExportProductCompanyDataReader
        ''' and connection are closed.
        ''' </summary>
        Protected Sub Cleanup()
-           dsDefault.Dispose()
+           If Not dsDefault Is Nothing Then dsDefault.Dispose()
        End Sub
        ''' <summary>
        ''' Clears the disposed flag on each Open, so an instance reopened after Dispose can be
