@@ -18,10 +18,12 @@ Public Class AccountingExportProductDataAdapter
 
     ''' <summary>
     ''' When not Nothing, executePrivate reads through this transaction's connection instead of
-    ''' opening its own read-only connection. Initialize fills it from a thread data slot only while
-    ''' it is still unset.
+    ''' opening its own read-only connection. Initialize fills it from a thread data slot while it
+    ''' is unset or was itself taken from that slot.
     ''' </summary>
     Private daCurrentTransaction As IDbTransaction
+
+    Private daTransactionFromSlot As Boolean
 
     ''' <summary>
     ''' One ORDER BY term: a column taken from the Attribute enum plus its direction. GetOrderString
@@ -86,7 +88,7 @@ Public Class AccountingExportProductDataAdapter
 
     ''' <summary>
     ''' Set this before filling to read inside an existing transaction. A value found in the thread
-    ''' slot by Initialize also stays here for later fills.
+    ''' slot by Initialize is read again from the slot on each later fill.
     ''' </summary>
     Public Property Transaction() As IDbTransaction
         Get
@@ -94,6 +96,7 @@ Public Class AccountingExportProductDataAdapter
         End Get
         Set(ByVal value As IDbTransaction)
             daCurrentTransaction = value
+            daTransactionFromSlot = False
         End Set
     End Property
 
@@ -201,9 +204,9 @@ Public Class AccountingExportProductDataAdapter
     Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
         ' Reads no schema from the database and ignores schemaType. It works only with the tables
         ' already present in dataSet.
-        Dim result(dataSet.Tables.Count) As DataTable
+        Dim result(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(result, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(result, 0)
 
         Return result
     End Function
@@ -247,7 +250,7 @@ Public Class AccountingExportProductDataAdapter
 
     ''' <summary>
     ''' Sequence: store the target dataset, reset the per-row fields, set the date bounds, rebuild
-    ''' orderString, then read every matching row. The return value is always 0, not the number of
+    ''' orderString, then read every matching row. The return value is the number of
     ''' rows added.
     ''' </summary>
     Overridable Overloads Function Fill(ByVal dataSet As AccountingExportProductDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
@@ -266,6 +269,7 @@ Public Class AccountingExportProductDataAdapter
 
         ' The Finally makes Cleanup dispose dsDefault even when the query throws. On success
         ' executePrivate has already called Cleanup, so it runs twice.
+        Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         Try
             ' startRow 0 and maxRows -1 select the unpaged path: no TOP clause, no rows skipped,
             ' and a read loop whose counter never equals -1.
@@ -273,7 +277,7 @@ Public Class AccountingExportProductDataAdapter
         Finally
             Cleanup()
         End Try
-        Return 0
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore
     End Function
 
     ''' <summary>
@@ -303,8 +307,8 @@ Public Class AccountingExportProductDataAdapter
     End Function
 
     ''' <summary>
-    ''' Uses the same joins and date range as the fills but not Filter or the paging values. With a
-    ''' filter set, the count can be larger than the number of rows a fill adds.
+    ''' Uses the same joins, date range and Filter as the fills but not the paging values, so the
+    ''' count matches the number of rows an unpaged fill adds.
     ''' </summary>
     Overridable Function GetRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
         Return GetInternalRecordCount(dteStartCheckoutDate, dteEndCheckoutDate)
@@ -317,11 +321,13 @@ Public Class AccountingExportProductDataAdapter
         connOrdersDetailsSelect1 = _
               dsDefault.GetReadOnlyConnection()
 
+        OrdersDetailsSelect1 = Nothing
+        Try
         cmOrdersDetailsSelect1 = _
           connOrdersDetailsSelect1.GetCommand( _
             "SELECT COUNT(*) FROM " + _
             "(((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) " + _
-            "WHERE T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate ", _
+            "WHERE " + filterString + " T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate ", _
             False)
 
         ' The two parameters are added only when the command has none, so they are never added
@@ -349,8 +355,12 @@ Public Class AccountingExportProductDataAdapter
 
         ' The reader and connection are closed here, but dsDefault is not disposed, unlike after a
         ' fill.
-        OrdersDetailsSelect1.Close()
-        dsDefault.CloseConnection(connOrdersDetailsSelect1)
+        Finally
+            If Not (OrdersDetailsSelect1 Is Nothing) Then
+                OrdersDetailsSelect1.Close()
+            End If
+            dsDefault.CloseConnection(connOrdersDetailsSelect1)
+        End Try
 
         Return m_RecordCount
     End Function
@@ -374,15 +384,18 @@ Public Class AccountingExportProductDataAdapter
     ' ---------------------------------------------------------------------
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill
-        AccountingExportProductSet = dataSet
+        AccountingExportProductSet = TryCast(dataSet, AccountingExportProductDataSet)
 
         If Not (AccountingExportProductSet Is Nothing) Then
             Return Fill(AccountingExportProductSet)
         Else
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             AccountingExportProductSet = New AccountingExportProductDataSet()
-            Fill(AccountingExportProductSet)
+            Dim rowsAdded As Integer = Fill(AccountingExportProductSet)
             dataSet.Merge(AccountingExportProductSet)
-            Return 0
+            Return rowsAdded
 
         End If
     End Function
@@ -393,11 +406,14 @@ Public Class AccountingExportProductDataAdapter
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 
-        AccountingExportProductSet = dataSet
+        AccountingExportProductSet = TryCast(dataSet, AccountingExportProductDataSet)
 
         If Not (AccountingExportProductSet Is Nothing) Then
             Return FillPage(AccountingExportProductSet, startRow, maxRows)
         Else
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             AccountingExportProductSet = New AccountingExportProductDataSet()
             FillPage(AccountingExportProductSet, startRow, maxRows)
             dataSet.Merge(AccountingExportProductSet)
@@ -412,7 +428,7 @@ Public Class AccountingExportProductDataAdapter
         'Sync with data parameters if necessary (useful for Preview mode)
         If Not (fillDataParameters Is Nothing) Then
 
-            Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString))
+            Return Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString))
 
         Else
 
@@ -882,8 +898,9 @@ Public Class AccountingExportProductDataAdapter
         ' An ambient transaction is picked up only when none was set explicitly. The thread's
         ' named data slot "_Deklarit_Transaction" is read and cast to IDbTransaction. An empty
         ' slot leaves Transaction as Nothing, and executePrivate then opens its own connection.
-        If (Transaction Is Nothing) Then
+        If (Transaction Is Nothing) OrElse daTransactionFromSlot Then
             Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot("_Deklarit_Transaction")), IDbTransaction)
+            daTransactionFromSlot = True
         End If
 
     End Sub
