@@ -102,6 +102,9 @@ Public Class AccountingExportProductDataReader
     End Sub
 
     Private Sub init_reader()
+        ' Release what a previous Open left behind
+        If dsDefault IsNot Nothing Then Dispose()
+
         ' Initialize internal data
         Initialize()
 
@@ -170,10 +173,10 @@ Public Class AccountingExportProductDataReader
             ' Indicate that the instance has been disposed.
             m_Disposed = True
             Try
-                OrdersDetailsSelect3.Close()
+                If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     ' Finally do own cleanup
                     Cleanup()
@@ -246,7 +249,7 @@ Public Class AccountingExportProductDataReader
     Protected Sub Cleanup()
         ' Clean up owned resources
         ' Must be changed if connection scope is OneConnectionPerReader
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>
