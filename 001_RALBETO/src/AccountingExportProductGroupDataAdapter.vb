@@ -343,8 +343,8 @@ Public Class AccountingExportProductGroupDataAdapter
 
     ''' <summary>
     ''' The order of steps matters: Initialize clears the parameter fields and the row state, so the
-    ''' dates and group have to be assigned after it. The function returns 0 whatever number of rows
-    ''' was loaded.
+    ''' dates and group have to be assigned after it. The function returns the number of rows
+    ''' loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As AccountingExportProductGroupDataSet, ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngGroupID As Integer) As Integer
         AccountingExportProductGroupSet = dataSet
@@ -359,6 +359,7 @@ Public Class AccountingExportProductGroupDataAdapter
 
         orderString = GetOrderString(Me.Order)
 
+        Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         Try
             ' A maxRows of -1 selects the SELECT without TOP, and the read loop's step1 <> maxRows
             ' test then never stops it early.
@@ -368,7 +369,7 @@ Public Class AccountingExportProductGroupDataAdapter
             Cleanup()
         End Try
 
-        Return 0
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore
 
     End Function
 
@@ -398,8 +399,8 @@ Public Class AccountingExportProductGroupDataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts the rows that match with the same joins, date range and group condition. Filter plays
-    ''' no part here, so the count can differ from what Fill loads once a filter is set.
+    ''' Counts the rows that match with the same joins, date range, group condition and Filter as
+    ''' Fill, so the count agrees with what Fill loads.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngGroupID As Integer) As Integer
         Return GetInternalRecordCount(dteStartCheckoutDate, dteEndCheckoutDate, lngGroupID)
@@ -413,7 +414,7 @@ Public Class AccountingExportProductGroupDataAdapter
 
 
         ' Get a new Command object
-        cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM ((((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) LEFT JOIN [Group] T6 ON T6.[GroupID] = T5.[GroupID]) WHERE (T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T5.[GroupID] = @lngGroupID) ", False)
+        cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM ((((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) LEFT JOIN [Specie] T3 ON T3.[SpecieCode] = T2.[SpecieCode]) INNER JOIN [Orders] T4 ON T4.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T4.[CompanyID]) LEFT JOIN [Group] T6 ON T6.[GroupID] = T5.[GroupID]) WHERE " + filterString + " (T4.[OrderCheckoutDate] >= @dteStartCheckoutDate and T4.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T5.[GroupID] = @lngGroupID) ", False)
 
         ' Create parameter for command object
         If cmOrdersDetailsSelect1.IDbCommand.Parameters.Count() = 0 Then
@@ -435,6 +436,8 @@ Public Class AccountingExportProductGroupDataAdapter
         cmOrdersDetailsSelect1.ErrorMask = ErrorMask.AcceptInvalidCursorOp
 
         ' Get a new DataReader object
+        OrdersDetailsSelect1 = Nothing
+        Try
         OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData
 
         ' Get the single row ...
@@ -450,15 +453,16 @@ Public Class AccountingExportProductGroupDataAdapter
             m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
         End If
 
+        Finally
         ' Close DataReader and connection
-        OrdersDetailsSelect1.Close()
-
-
-        ' Return the value to the user
-        GetInternalRecordCount = m_RecordCount
+        If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
 
         ' The connection is closed only after the reader has been closed and the count stored.
         dsDefault.CloseConnection(connOrdersDetailsSelect1)
+        End Try
+
+        ' Return the value to the user
+        GetInternalRecordCount = m_RecordCount
 
     End Function
 
@@ -471,9 +475,9 @@ Public Class AccountingExportProductGroupDataAdapter
         AccountingExportProductGroupSet = TryCast(dataSet, AccountingExportProductGroupDataSet)
         If AccountingExportProductGroupSet Is Nothing Then
             AccountingExportProductGroupSet = New AccountingExportProductGroupDataSet
-            Me.Fill(AccountingExportProductGroupSet)
+            Dim rowsAdded As Integer = Me.Fill(AccountingExportProductGroupSet)
             dataSet.Merge(AccountingExportProductGroupSet)
-            Return 0
+            Return rowsAdded
         Else
             Return Me.Fill(AccountingExportProductGroupSet)
         End If
@@ -504,7 +508,7 @@ Public Class AccountingExportProductGroupDataAdapter
         If Not (fillDataParameters Is Nothing) Then
             ' The values go through ToString and are parsed back, so a Value that was never set
             ' fails here before any query runs.
-            Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString), Integer.Parse(fillDataParameters(2).Value.ToString))
+            Return Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString), Integer.Parse(fillDataParameters(2).Value.ToString))
         Else
             ' Thrown when GetFillParameters was never called, since there is no other source for
             ' the dates and group.
@@ -812,13 +816,15 @@ Public Class AccountingExportProductGroupDataAdapter
         Me.m_ItemTotalPrice = Nothing
 
         ' A transaction set through the property wins and the empty branch leaves it alone.
-        ' Otherwise one stored in the thread's "_Deklarit_Transaction" slot is taken, and because
-        ' it is saved in daCurrentTransaction it stays in use for later fills on this instance.
-        If Not (Me.Transaction Is Nothing) Then
+        ' Otherwise one stored in the thread's "_Deklarit_Transaction" slot is taken, and it is
+        ' saved in daCurrentTransaction and stays in use for later fills until it completes.
+        If Not (Me.Transaction Is Nothing) AndAlso Not (Me.Transaction.Connection Is Nothing) Then
 
         ElseIf Not (Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot("_Deklarit_Transaction")) Is Nothing) Then
             daCurrentTransaction = CType(Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot("_Deklarit_Transaction")), _
                                              IDbTransaction)
+        Else
+            daCurrentTransaction = Nothing
         End If
 
     End Sub
