@@ -96,6 +96,7 @@ Public Class AccountingExportProductGroupDataReader
     ''' against the LEFT JOINed Company row, so orders with no company never match.
     ''' </summary>
     Public Function Open(ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngGroupID As Integer) As System.Data.IDataReader
+        Dispose()
         init_reader()
 
         connDefault = dsDefault.GetReadWriteConnection
@@ -135,10 +136,10 @@ Public Class AccountingExportProductGroupDataReader
             ' The nested Finally blocks make sure the connection close and the DataStore disposal
             ' still run if closing the reader throws.
             Try
-                OrdersDetailsSelect3.Close()
+                If Not OrdersDetailsSelect3 Is Nothing Then OrdersDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -214,7 +215,7 @@ Public Class AccountingExportProductGroupDataReader
 
 #Region "Cleanup Functions"
     Protected Overloads Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
