@@ -188,9 +188,9 @@ Public Class CallTransactionDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema (ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
 
-		dataSet.Tables.CopyTo (dataTables, dataSet.Tables.Count)
+		dataSet.Tables.CopyTo (dataTables, 0)
 
 		Return dataTables
 	End Function
@@ -224,7 +224,9 @@ Public Class CallTransactionDataAdapter
 		Try
 			LoadTableCalltransaction() 
 			' Marks the loaded row Unchanged so a later Update does not insert it again.
-			dataSet.AcceptChanges
+			If RcdFound13 = 1 Then
+				rowCallTransaction.AcceptChanges
+			End If
 		Finally
 			Cleanup ()
 		End Try
@@ -238,7 +240,7 @@ Public Class CallTransactionDataAdapter
 	End Function
 
 	''' <summary>
-	''' Failure is signalled only by the exception; the return value is 0 whenever the call was
+	''' Failure is signalled only by the exception; the return value is 1 whenever the call was
 	''' found.
 	''' </summary>
 	Public Overloads Overridable Function Fill (ByVal dataSet As CallTransactionDataSet, ByVal callTransactionID As Integer) As Integer 
@@ -248,25 +250,27 @@ Public Class CallTransactionDataAdapter
 			throw new CallTransactionNotFoundException(string.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "CallTransaction"))
 		End If 
 
-		Return 0
+		Return 1
 	End Function
 
 	Public Overloads Overridable Function Fill (ByVal dataSet As CallTransactionDataSet) As Integer 
 		' With fill parameters set, the first one's Value is parsed as Int32 and only that call is
-		' loaded; a Value that is Nothing or not an integer makes this line throw.
-		If Not fillDataParameters Is Nothing Then
-			Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString))
+		' loaded; a Value that is not an integer makes this line throw.
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+			Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString))
 		Else
 			Try
 				InitializeMembers 
 
 				Me.CallTransactionSet = dataSet
+				Dim rowsBefore As Integer = dataSet.CallTransaction.Rows.Count
 
 				' startRow 0 with maxRows -1 means no paging: the scan query has no TOP and the
 				' load loop's count never reaches -1, so every row is read.
 				LoadChildCalltransaction (0, -1)
 
 				dataSet.AcceptChanges
+				Return dataSet.CallTransaction.Rows.Count - rowsBefore
 			Finally
 				Cleanup ()
 			End Try
@@ -333,7 +337,11 @@ Public Class CallTransactionDataAdapter
 	Public Overridable Function GetRecordCountByEmployeeID(ByVal employeeID As Integer) As Integer 
 		Me.InitializeMembers 
 
-		Return Me.GetInternalRecordCountByEmployeeID (employeeID)
+		Try
+			Return Me.GetInternalRecordCountByEmployeeID (employeeID)
+		Finally
+			Cleanup ()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCountByEmployeeID(ByVal employeeID As Integer) As Integer
@@ -422,7 +430,11 @@ Public Class CallTransactionDataAdapter
 	Public Overridable Function GetRecordCountByCompanyContactID(ByVal companyContactID As Integer) As Integer 
 		Me.InitializeMembers 
 
-		Return Me.GetInternalRecordCountByCompanyContactID (companyContactID)
+		Try
+			Return Me.GetInternalRecordCountByCompanyContactID (companyContactID)
+		Finally
+			Cleanup ()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCountByCompanyContactID(ByVal companyContactID As Integer) As Integer
@@ -464,11 +476,11 @@ Public Class CallTransactionDataAdapter
 
 		CallTransactionSet = New CallTransactionDataSet
 
-		Fill (CallTransactionSet)
+		Dim rowsAdded As Integer = Fill (CallTransactionSet)
 
 		dataSet.Merge (CallTransactionSet)
 
-		Return 0
+		Return rowsAdded
 	End Function
 
 	''' <summary>
@@ -498,7 +510,11 @@ Public Class CallTransactionDataAdapter
 	Public Overridable Function GetRecordCount() As Integer
 		Me.InitializeMembers
 
-		Return Me.GetInternalRecordCount()
+		Try
+			Return Me.GetInternalRecordCount()
+		Finally
+			Cleanup ()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCount() As Integer
@@ -536,15 +552,16 @@ Public Class CallTransactionDataAdapter
 	''' <summary>
 	''' Saves every changed row of the set in one database transaction. Any exception from a row, an
 	''' integrity check or an event handler rolls back everything written so far and is rethrown;
-	''' AcceptChanges runs only after all rows succeed, just before Commit.
+	''' AcceptChanges runs only after all rows succeed, just after Commit.
 	''' </summary>
 	Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ICallTransactionDataAdapter.Update
+		Dim typedSet As CallTransactionDataSet = CType(dataSet, CallTransactionDataSet)
 		Me.InitializeMembers
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		' CType throws for a DataSet of another type, so the Nothing check below is reached as
 		' false only when Nothing was passed.
-		Me.CallTransactionSet = CType(dataSet, CallTransactionDataSet)
+		Me.CallTransactionSet = typedSet
 
 		If Not CallTransactionSet Is Nothing Then
 			Try 
@@ -570,8 +587,8 @@ Public Class CallTransactionDataAdapter
 					End If 
 				Next
 
-				dataSet.AcceptChanges
 				connDefault.Commit
+				dataSet.AcceptChanges
 				
 			Catch e As Exception 
 				connDefault.Rollback
@@ -581,6 +598,7 @@ Public Class CallTransactionDataAdapter
 			End Try 
 		Else
 			' Reached when Nothing is passed.
+			Cleanup ()
 			throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 
