@@ -15,6 +15,7 @@ Public Class CompanyContactViewDataReader
 End Sub
 
  Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler(), Configuration.ConnectionString)
     m_Disposed = False
@@ -63,10 +64,10 @@ End Function
     If m_Disposed = False Then
     m_Disposed = True
     Try
-        CompanyContactSelect3.Close()
+        If CompanyContactSelect3 IsNot Nothing Then CompanyContactSelect3.Close()
     Finally
         Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
         Finally
             Cleanup()
         End Try
@@ -79,7 +80,7 @@ End Sub
 End Sub
 
  Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 End Sub
 
  Private Sub Initialize()
