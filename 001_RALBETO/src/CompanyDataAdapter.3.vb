@@ -64,13 +64,14 @@ Partial Public Class CompanyDataAdapter
     Private Sub GetByPrimaryKey()
 
         Dim command As Deklarit.Data.ReadOnlyCommand
-        Dim dr As System.Data.IDataReader
+        Dim dr As System.Data.IDataReader = Nothing
         Dim cn As Deklarit.Data.ReadOnlyConnection
 
         ' Parameters accepted: One input parameter (@CompanyID),
         ' Return columns: 39 columns
 
         cn = dsDefault.GetReadOnlyConnection()
+        Try
 
         ' NOLOCK makes the read take no shared locks, so it does not wait for rows other
         ' transactions have locked; the False argument is passed as the surrounding comment
@@ -156,9 +157,11 @@ Partial Public Class CompanyDataAdapter
             ' Not found: rowCompany keeps whatever values it had, and LoadCompany is not called.
             RcdFound18 = 0
         End If
-        ' The reader is closed before the connection is handed back to the data store.
-        dr.Close()
-        dsDefault.CloseConnection(cn)
+        Finally
+            ' The reader is closed before the connection is handed back to the data store.
+            If dr IsNot Nothing Then dr.Close()
+            dsDefault.CloseConnection(cn)
+        End Try
 
     End Sub
 
