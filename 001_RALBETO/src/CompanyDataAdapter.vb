@@ -129,7 +129,7 @@ Partial Public Class CompanyDataAdapter
     ''' is not used, and no schema is read from the database.
     ''' </summary>
     Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dataTables() As DataTable = New DataTable(dataSet.Tables.Count) {}
+        Dim dataTables() As DataTable = New DataTable(dataSet.Tables.Count - 1) {}
         dataSet.Tables.CopyTo(dataTables, 0)
         FillSchema = dataTables
     End Function
@@ -162,7 +162,9 @@ Partial Public Class CompanyDataAdapter
         ' back as inserts; Cleanup runs even if the load throws.
         Try
             LoadTableCompany()
-            dataSet.AcceptChanges()
+            If (RcdFound18 = 1) Then
+                rowCompany.AcceptChanges()
+            End If
         Finally
             Cleanup()
         End Try
@@ -175,36 +177,37 @@ Partial Public Class CompanyDataAdapter
 
     ''' <summary>
     ''' Turns a False result from FillByCompanyID into a CompanyNotFoundException, with the message
-    ''' built from the "inex" resource formatted with "Company". A successful load always returns 0,
-    ''' not a row count.
+    ''' built from the "inex" resource formatted with "Company". A successful load returns 1, the
+    ''' one row loaded.
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As CompanyDataSet, ByVal companyID As Integer) As Integer Implements ICompanyDataAdapter.Fill
         If (Not FillByCompanyID(dataSet, companyID)) Then
             Throw New CompanyNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), New Object() {"Company"}))
         End If
-        Fill = 0
+        Fill = 1
     End Function
 
     ''' <summary>
     ''' Two paths. If GetFillParameters has created the parameter array, the first parameter's value
     ''' is converted to text and parsed as Int32; a value of 42 loads company 42 and throws if it is
-    ''' missing. Otherwise every company is loaded with start 0 and max -1. The result is 0 on both
-    ''' paths.
+    ''' missing. Otherwise every company is loaded with start 0 and max -1. The result is the number
+    ''' of rows loaded on both paths.
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As CompanyDataSet) As Integer Implements ICompanyDataAdapter.Fill
-        If (Not (fillDataParameters) Is Nothing) Then
-            Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
+        If (Not (fillDataParameters) Is Nothing) AndAlso (Not (fillDataParameters(0).Value) Is Nothing) Then
+            Fill = Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
                 InitializeMembers()
                 CompanySet = dataSet
+                Dim rowsBefore As Integer = dataSet.Company.Rows.Count
                 LoadChildCompany(0, -1)
                 dataSet.AcceptChanges()
+                Fill = dataSet.Company.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
         End If
-        Fill = 0
     End Function
 
     ''' <summary>
@@ -250,7 +253,11 @@ Partial Public Class CompanyDataAdapter
     ''' </summary>
     Overridable Function GetRecordCountByStateID(ByVal stateID As Integer) As Integer
         InitializeMembers()
-        GetRecordCountByStateID = GetInternalRecordCountByStateID(stateID)
+        Try
+            GetRecordCountByStateID = GetInternalRecordCountByStateID(stateID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -260,6 +267,7 @@ Partial Public Class CompanyDataAdapter
     ''' </summary>
     Private Function GetInternalRecordCountByStateID(ByVal stateID As Integer) As Integer
         connCompanySelect1 = dsDefault.GetReadOnlyConnection()
+        Try
         cmCompanySelect1 = connCompanySelect1.GetCommand("SELECT COUNT(*) FROM [Company] (NOLOCK) WHERE [StateID] = @StateID ", False)
         ' Adds the parameter only when the command has none, so a command that already carries
         ' @StateID does not get a second one before SetParameter(0) fills it.
@@ -273,10 +281,14 @@ Partial Public Class CompanyDataAdapter
         Else
             GetInternalRecordCountByStateID = CompanySelect1.GetInt32(0)
         End If
-        ' Closes the reader and then returns the connection through the DataStore. This does not
-        ' happen if FetchData or GetInt32 throws.
-        CompanySelect1.Close()
-        dsDefault.CloseConnection(connCompanySelect1)
+        ' Closes the reader and then returns the connection through the DataStore. This also
+        ' happens if FetchData or GetInt32 throws.
+        Finally
+            If (Not (CompanySelect1) Is Nothing) Then
+                CompanySelect1.Close()
+            End If
+            dsDefault.CloseConnection(connCompanySelect1)
+        End Try
     End Function
 
     ''' <summary>
@@ -316,7 +328,11 @@ Partial Public Class CompanyDataAdapter
 
     Overridable Function GetRecordCountByGroupID(ByVal groupID As Integer) As Integer
         InitializeMembers()
-        GetRecordCountByGroupID = GetInternalRecordCountByGroupID(groupID)
+        Try
+            GetRecordCountByGroupID = GetInternalRecordCountByGroupID(groupID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -325,6 +341,7 @@ Partial Public Class CompanyDataAdapter
     ''' </summary>
     Private Function GetInternalRecordCountByGroupID(ByVal groupID As Integer) As Integer
         connCompanySelect1 = dsDefault.GetReadOnlyConnection()
+        Try
         cmCompanySelect1 = connCompanySelect1.GetCommand("SELECT COUNT(*) FROM [Company] (NOLOCK) WHERE [GroupID] = @GroupID ", False)
         If (cmCompanySelect1.IDbCommand.Parameters.Count = 0) Then
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@GroupID", SqlDbType.Int))
@@ -336,8 +353,12 @@ Partial Public Class CompanyDataAdapter
         Else
             GetInternalRecordCountByGroupID = CompanySelect1.GetInt32(0)
         End If
-        CompanySelect1.Close()
-        dsDefault.CloseConnection(connCompanySelect1)
+        Finally
+            If (Not (CompanySelect1) Is Nothing) Then
+                CompanySelect1.Close()
+            End If
+            dsDefault.CloseConnection(connCompanySelect1)
+        End Try
     End Function
 
     ''' <summary>
@@ -378,7 +399,11 @@ Partial Public Class CompanyDataAdapter
 
     Overridable Function GetRecordCountByCompanyTypeID(ByVal companyTypeID As Int16) As Integer
         InitializeMembers()
-        GetRecordCountByCompanyTypeID = GetInternalRecordCountByCompanyTypeID(companyTypeID)
+        Try
+            GetRecordCountByCompanyTypeID = GetInternalRecordCountByCompanyTypeID(companyTypeID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -386,6 +411,7 @@ Partial Public Class CompanyDataAdapter
     ''' </summary>
     Private Function GetInternalRecordCountByCompanyTypeID(ByVal companyTypeID As Int16) As Integer
         connCompanySelect1 = dsDefault.GetReadOnlyConnection()
+        Try
         cmCompanySelect1 = connCompanySelect1.GetCommand("SELECT COUNT(*) FROM [Company] (NOLOCK) WHERE [CompanyTypeID] = @CompanyTypeID ", False)
         If (cmCompanySelect1.IDbCommand.Parameters.Count = 0) Then
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@CompanyTypeID", SqlDbType.SmallInt))
@@ -397,8 +423,12 @@ Partial Public Class CompanyDataAdapter
         Else
             GetInternalRecordCountByCompanyTypeID = CompanySelect1.GetInt32(0)
         End If
-        CompanySelect1.Close()
-        dsDefault.CloseConnection(connCompanySelect1)
+        Finally
+            If (Not (CompanySelect1) Is Nothing) Then
+                CompanySelect1.Close()
+            End If
+            dsDefault.CloseConnection(connCompanySelect1)
+        End Try
     End Function
 
     ''' <summary>
@@ -438,7 +468,11 @@ Partial Public Class CompanyDataAdapter
 
     Overridable Function GetRecordCountBySuburbID(ByVal suburbID As Integer) As Integer
         InitializeMembers()
-        GetRecordCountBySuburbID = GetInternalRecordCountBySuburbID(suburbID)
+        Try
+            GetRecordCountBySuburbID = GetInternalRecordCountBySuburbID(suburbID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -446,6 +480,7 @@ Partial Public Class CompanyDataAdapter
     ''' </summary>
     Private Function GetInternalRecordCountBySuburbID(ByVal suburbID As Integer) As Integer
         connCompanySelect1 = dsDefault.GetReadOnlyConnection()
+        Try
         cmCompanySelect1 = connCompanySelect1.GetCommand("SELECT COUNT(*) FROM [Company] (NOLOCK) WHERE [SuburbID] = @SuburbID ", False)
         If (cmCompanySelect1.IDbCommand.Parameters.Count = 0) Then
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@SuburbID", SqlDbType.Int))
@@ -457,8 +492,12 @@ Partial Public Class CompanyDataAdapter
         Else
             GetInternalRecordCountBySuburbID = CompanySelect1.GetInt32(0)
         End If
-        CompanySelect1.Close()
-        dsDefault.CloseConnection(connCompanySelect1)
+        Finally
+            If (Not (CompanySelect1) Is Nothing) Then
+                CompanySelect1.Close()
+            End If
+            dsDefault.CloseConnection(connCompanySelect1)
+        End Try
     End Function
 
     ''' <summary>
@@ -467,14 +506,14 @@ Partial Public Class CompanyDataAdapter
     ''' set and merges it into the given dataset.
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ICompanyDataAdapter.Fill
-        CompanySet = CType(dataSet, CompanyDataSet)
+        CompanySet = TryCast(dataSet, CompanyDataSet)
         If (Not (CompanySet) Is Nothing) Then
             Return Fill(CompanySet)
         Else
             CompanySet = New CompanyDataSet()
-            Fill(CompanySet)
+            Dim rowsAdded As Integer = Fill(CompanySet)
             dataSet.Merge(CompanySet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
@@ -496,7 +535,11 @@ Partial Public Class CompanyDataAdapter
 
     Overridable Function GetRecordCount() As Integer
         InitializeMembers()
-        GetRecordCount = GetInternalRecordCount()
+        Try
+            GetRecordCount = GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -505,6 +548,7 @@ Partial Public Class CompanyDataAdapter
     ''' </summary>
     Private Function GetInternalRecordCount() As Integer
         connCompanySelect2 = dsDefault.GetReadOnlyConnection()
+        Try
         cmCompanySelect2 = connCompanySelect2.GetCommand("SELECT COUNT(*) FROM [Company] (NOLOCK) ", False)
         CompanySelect2 = CType(cmCompanySelect2.FetchData(), IDataReader)
         If (CompanySelect2.IsDBNull(0)) Then
@@ -512,8 +556,12 @@ Partial Public Class CompanyDataAdapter
         Else
             GetInternalRecordCount = CompanySelect2.GetInt32(0)
         End If
-        CompanySelect2.Close()
-        dsDefault.CloseConnection(connCompanySelect2)
+        Finally
+            If (Not (CompanySelect2) Is Nothing) Then
+                CompanySelect2.Close()
+            End If
+            dsDefault.CloseConnection(connCompanySelect2)
+        End Try
     End Function
 
     ''' <summary>
@@ -533,14 +581,15 @@ Partial Public Class CompanyDataAdapter
     ''' <summary>
     ''' Saves the dataset's Company rows on one read-write connection. Unchanged rows are skipped,
     ''' Added rows are inserted, and other changed rows are deleted or updated depending on the flag
-    ''' read after ReadRowCompany. AcceptChanges runs before Commit. On any exception the
+    ''' read after ReadRowCompany. AcceptChanges runs after Commit. On any exception the
     ''' transaction is rolled back and the exception is thrown again, and Cleanup always runs. A
     ''' dataset that is not a CompanyDataSet fails in CType before the null check.
     ''' </summary>
     Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ICompanyDataAdapter.Update
+        Dim typedSet As CompanyDataSet = CType(dataSet, CompanyDataSet)
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CompanySet = CType(dataSet, CompanyDataSet)
+        CompanySet = typedSet
         If (Not (CompanySet) Is Nothing) Then
             Try
                 connDefault.BeginTransaction()
@@ -563,10 +612,10 @@ Partial Public Class CompanyDataAdapter
 
                     End If
                 Next
+                connDefault.Commit()
                 ' Resets row states only after every row has been written without an exception, so
                 ' rows stay marked as changed if an earlier statement throws.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
 
             Catch exp As Exception
                 connDefault.Rollback()
@@ -578,6 +627,7 @@ Partial Public Class CompanyDataAdapter
         Else
             ' Reached when the cast yields Nothing; the message comes from the "nulldset"
             ' resource.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
     End Function
