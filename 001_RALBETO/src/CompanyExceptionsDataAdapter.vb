@@ -123,8 +123,8 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 	End Property
 
 	public Overridable function FillSchema(ByVal dataSet as DataSet, byVal schemaType as SchemaType) as DataTable() implements IDataAdapter.FillSchema
-		Dim returnValue(dataSet.Tables.Count) as DataTable
-		dataSet.Tables.CopyTo(returnValue, dataSet.Tables.Count)
+		Dim returnValue(dataSet.Tables.Count - 1) as DataTable
+		dataSet.Tables.CopyTo(returnValue, 0)
 
 		return returnValue
 	End Function
@@ -150,7 +150,7 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 
 	''' <summary>
 	''' Fills with every matching row, because startRow 0 and maxRows -1 mean no skipping and no
-	''' limit; the result is always 0, not the number of rows added.
+	''' limit; the result is the number of rows added.
 	''' </summary>
 	public Overridable Overloads Function Fill(ByVal dataSet as CompanyExceptionsDataSet, ByVal lngCompanyID as Int32, ByVal lngProductID as Int32) as Integer Implements ICompanyExceptionsDataAdapter.Fill
 		Me.CompanyExceptionsSet = dataSet
@@ -160,13 +160,14 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 		AV8lngComp = lngCompanyID
 		AV9lngProd = lngProductID
 
+		Dim rowsBefore As Integer = dataSet.ProductException.Rows.Count
 		try
 			executePrivate(0, -1)
 		finally
 			' Cleanup runs in Finally, so the data store is disposed even when the query throws.
 			Me.Cleanup
 		end try
-		Return 0
+		Return dataSet.ProductException.Rows.Count - rowsBefore
 	End Function
 
 	''' <summary>
@@ -209,6 +210,8 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 		connProductExceptionSelect1 = dsDefault.GetReadOnlyConnection
 		cmProductExceptionSelect1 = connProductExceptionSelect1.GetCommand(scmdbuf, false)
 		cmProductExceptionSelect1.ErrorMask = DataStore.ERRORS_NONE
+		ProductExceptionSelect1 = Nothing
+		Try
 		ProductExceptionSelect1 = cmProductExceptionSelect1.FetchData()
 		' A NULL count is treated as zero rows.
 		if ProductExceptionSelect1.IsDBNull(0) then
@@ -216,8 +219,10 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 		else
 			m_RecordCount = ProductExceptionSelect1.GetInt32(0)
 		end if
-		ProductExceptionSelect1.Close()
+		Finally
+		If Not ProductExceptionSelect1 Is Nothing Then ProductExceptionSelect1.Close()
 		dsDefault.CloseConnection(connProductExceptionSelect1)
+		End Try
 		Return m_RecordCount
 	End Function
 
@@ -231,9 +236,9 @@ Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer 
       Return Fill(Me.CompanyExceptionsSet)
     Else
       Me.CompanyExceptionsSet = New CompanyExceptionsDataSet
-      Fill(Me.CompanyExceptionsSet)
+      Dim rowsAdded As Integer = Fill(Me.CompanyExceptionsSet)
       dataSet.Merge(Me.CompanyExceptionsSet)
-      return 0
+      return rowsAdded
     End If
   End Function
   
@@ -259,7 +264,7 @@ Public Overridable Overloads function FillPage(ByVal dataSet as DataSet, ByVal s
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As CompanyExceptionsDataSet) As Integer
 	if not (fillDataParameters is nothing) then
-		Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString),Int32.Parse(fillDataParameters(1).Value.ToString))
+		Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString),Int32.Parse(fillDataParameters(1).Value.ToString))
 	else
 		throw new ArgumentException
 	end if
