@@ -24,6 +24,7 @@ Public Class CompanyExceptionsDataReader : implements System.IDisposable
 	''' Each Open builds a new data store, so one instance supports one open reader at a time.
 	''' </summary>
 	Private Sub init_reader()
+		If Not Me.dsDefault Is Nothing Then Dispose()
 		Initialize()
 		dsDefault = New datastore(new sqlserverhandler(), Configuration.ConnectionString)
 		m_Disposed = False
@@ -59,12 +60,12 @@ Public Class CompanyExceptionsDataReader : implements System.IDisposable
 		If (Not Me.m_Disposed) Then
   			Me.m_Disposed = True
   			Try
-				Me.ProductExceptionSelect3.Close()
+				If Not Me.ProductExceptionSelect3 Is Nothing Then Me.ProductExceptionSelect3.Close()
 			Finally
 				Try
-					Me.connDefault.Close()
+					If Not Me.connDefault Is Nothing Then Me.connDefault.Close()
 				Finally
-					Cleanup
+					If Not Me.dsDefault Is Nothing Then Cleanup
 				end try
 			End Try
 	  	End If
