@@ -122,8 +122,8 @@ Public Class CompanyStatusDataAdapter
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, _
             ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim schemaAry(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(schemaAry, dataSet.Tables.Count)
+        Dim schemaAry(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(schemaAry, 0)
         Return schemaAry
     End Function
 
@@ -173,7 +173,7 @@ Public Class CompanyStatusDataAdapter
             Me.LoadTablecompanystatus
             ' Rows added while loading are in Added state. Accepting them marks them Unchanged, so
             ' a later Update does not treat them as inserts.
-            dataSet.AcceptChanges
+            If (Me.RcdFound50 = 1) Then Me.rowCompanyStatus.AcceptChanges
         Finally
             ' Disposes the DataStore even when the lookup throws.
             Cleanup
@@ -194,8 +194,8 @@ Public Class CompanyStatusDataAdapter
             ByVal dataSet As CompanyStatusDataSet,
             ByVal companyStatusID As Integer) As Integer
 
-        ' Turns a missing row into CompanyStatusNotFoundException. On success it returns 0, not a
-        ' row count.
+        ' Turns a missing row into CompanyStatusNotFoundException. On success it returns 1, the
+        ' one row loaded.
         If Not FillByCompanyStatusID(dataSet, companyStatusID) Then
 
             ' The message comes from resource key "inex", with the table name as its only format
@@ -207,7 +207,7 @@ Public Class CompanyStatusDataAdapter
                     New Object() {"CompanyStatus"}))
 
         End If
-        Return 0
+        Return 1
     End Function
 
     ''' <summary>
@@ -215,19 +215,21 @@ Public Class CompanyStatusDataAdapter
     ''' </summary>
     ''' <param name="dataSet">Reference to a CompanyStatusDataSet object</param>
     Public Overridable Function Fill(ByVal dataSet As CompanyStatusDataSet) As Integer
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' The key is parsed from the parameter value's text, so Value 7 becomes "7" and then
             ' 7. Text that is not an integer makes Integer.Parse throw.
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
                 Me.InitializeMembers()
                 Me.CompanyStatusSet = dataSet
+                Dim rowsBefore As Integer = dataSet.CompanyStatus.Rows.Count
                 ' A startRow of 0 with a negative maxRows selects every row with no TOP clause.
                 ' The load loop never stops on the count, because its counter starts at 0 and only
                 ' rises.
                 Me.LoadChildcompanystatus(0, -1)
                 dataSet.AcceptChanges
+                Return dataSet.CompanyStatus.Rows.Count - rowsBefore
             Finally
                 Cleanup
             End Try
@@ -239,17 +241,19 @@ Public Class CompanyStatusDataAdapter
     ''' See System.Data.IDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ICompanyStatusDataAdapter.Fill
-        ' The assignment converts the argument to CompanyStatusDataSet, so a dataset of another
-        ' type fails here. Because the field is typed, the next call goes to the typed Fill
-        ' overload.
-        CompanyStatusSet = dataSet
+        ' The field is set only when the argument is a CompanyStatusDataSet; a dataset of another
+        ' type leaves it Nothing and is merged below. Because the field is typed, the next call
+        ' goes to the typed Fill overload.
+        CompanyStatusSet = TryCast(dataSet, CompanyStatusDataSet)
         If Not CompanyStatusSet Is Nothing Then
             Return Fill(CompanyStatusSet)
+        ElseIf dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
         Else
             CompanyStatusSet = New CompanyStatusDataSet
-            Me.Fill(CompanyStatusSet)
+            Dim rowsAdded As Integer = Me.Fill(CompanyStatusSet)
             dataSet.Merge(CompanyStatusSet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
@@ -281,7 +285,11 @@ Public Class CompanyStatusDataAdapter
 		' Needed because GetInternalRecordCount uses dsDefault, which only InitializeMembers
 		' creates.
 		Me.InitializeMembers
-		Return GetInternalRecordCount
+		Try
+			Return GetInternalRecordCount
+		Finally
+			Cleanup
+		End Try
 	End Function
 
     ''' <summary>
@@ -332,13 +340,14 @@ Public Class CompanyStatusDataAdapter
 
         ' Every row in the table is handled inside one transaction. Any exception rolls back all
         ' of them and is rethrown, and the method returns 0 on success.
+        Dim typedSet As CompanyStatusDataSet = CType(dataSet, CompanyStatusDataSet)
         Me.InitializeMembers
 
         ' The connection is taken before the null check, using the caller's transaction if one was
         ' set.
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        CompanyStatusSet = dataSet
+        CompanyStatusSet = typedSet
         If Not Me.CompanyStatusSet Is Nothing Then
 
             Try
@@ -366,10 +375,10 @@ Public Class CompanyStatusDataAdapter
                         End If
                     End If
                 Next
+                Me.connDefault.Commit
                 ' Clears the row states, so a dataset saved without errors no longer shows these
                 ' rows as changed.
                 dataSet.AcceptChanges
-                Me.connDefault.Commit
             Catch e As Exception
                 ' Undoes every statement issued for every row in this call, then passes the same
                 ' exception object on.
@@ -382,6 +391,7 @@ Public Class CompanyStatusDataAdapter
         Else
             ' A Nothing dataset raises ArgumentException, with its message taken from resource key
             ' "nulldset".
+            Cleanup
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
