@@ -178,8 +178,8 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
     ''' </returns>
     ''' <remarks/>
     Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim adpResults(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(adpResults, dataSet.Tables.Count)
+        Dim adpResults(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(adpResults, 0)
         Return adpResults
     End Function
 #End Region
@@ -216,7 +216,9 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
             LoadTableCompanytype()
             ' Marks the loaded row Unchanged, so a later Update on the same dataset does not
             ' insert it again.
-            dataSet.AcceptChanges()
+            If RcdFound25 = 1 Then
+                rowCompanyType.AcceptChanges()
+            End If
         Finally
             ' Disposes the data store even when the load throws.
             Cleanup()
@@ -231,30 +233,32 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
     End Function
 
     ''' <summary>
-    ''' Turns a False from FillByCompanyTypeID into CompanyTypeNotFoundException. It returns 0
-    ''' whether or not a row was loaded.
+    ''' Turns a False from FillByCompanyTypeID into CompanyTypeNotFoundException. It returns 1,
+    ''' the one row loaded.
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As CompanyTypeDataSet, ByVal companyTypeID As Int16) As Integer
         If Not FillByCompanyTypeID(dataSet, companyTypeID) Then
             Throw New CompanyTypeNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, _
                                                                  resourceManager.GetString("inex"), "CompanyType"))
         End If
-        Return 0
+        Return 1
     End Function
 
     Overridable Function Fill(ByVal dataSet As CompanyTypeDataSet) As Integer
-        ' Once GetFillParameters has been called, the first parameter's Value must be set to
-        ' something that parses as a Short, otherwise an exception is thrown. A value of "12"
+        ' Once GetFillParameters has been called and its Value set, the first parameter's Value must
+        ' be something that parses as a Short, otherwise an exception is thrown. A value of "12"
         ' loads only record 12.
-        If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, Short.Parse(fillDataParameters(0).Value.ToString()))
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            Return Fill(dataSet, Short.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
                 InitializeMembers()
                 CompanyTypeSet = dataSet
+                Dim rowsBefore As Integer = dataSet.CompanyType.Rows.Count
                 ' A start of 0 and a maxRows of -1 load the whole table in key order.
                 LoadChildCompanytype(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.CompanyType.Rows.Count - rowsBefore
 
             Finally
                 Cleanup()
@@ -273,15 +277,15 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
     '''    given System.Data.DataSet.
     ''' </returns>        ''' <remarks/>
     Overridable Function Fill(ByVal dataSet As DataSet) As Integer
-        CompanyTypeSet = CType(dataSet, CompanyTypeDataSet)
+        CompanyTypeSet = TryCast(dataSet, CompanyTypeDataSet)
         If Not CompanyTypeSet Is Nothing Then
             ' A typed dataset is filled directly through the overload above.
             Return Fill(CompanyTypeSet)
         Else
             CompanyTypeSet = New CompanyTypeDataSet
-            Fill(CompanyTypeSet)
+            Dim rowsAdded As Integer = Fill(CompanyTypeSet)
             dataSet.Merge(CompanyTypeSet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
@@ -338,7 +342,11 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
         ' InitializeMembers is needed here because it creates the data store that the count
         ' query uses.
         InitializeMembers()
-        Return GetInternalRecordCount
+        Try
+            Return GetInternalRecordCount
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     Private Function GetInternalRecordCount() As Integer
@@ -383,9 +391,10 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
     ''' is saved or none of it is.
     ''' </summary>
     Overridable Function Update(ByVal dataSet As DataSet) As Integer
+        Dim typedSet As CompanyTypeDataSet = CType(dataSet, CompanyTypeDataSet)
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CompanyTypeSet = CType(dataSet, CompanyTypeDataSet)
+        CompanyTypeSet = typedSet
         If Not CompanyTypeSet Is Nothing Then
             Dim rowCompanyType As CompanyTypeDataSet.CompanyTypeRow
             Try
@@ -412,10 +421,9 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
                     End If
                 Next
 
+                connDefault.Commit()
                 'Accept Changes after update
                 dataSet.AcceptChanges()
-
-                connDefault.Commit()
 
             Catch e As Exception
                 'rollback if anything happens.
@@ -427,6 +435,7 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
             End Try
         Else
             ' Reached when no typed dataset was supplied.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
