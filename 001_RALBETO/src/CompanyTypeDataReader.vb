@@ -9,7 +9,7 @@ Imports Deklarit.Data
 ''' <summary>
 ''' Each call to Open or OpenByCompanyTypeID builds its own data store, connection and command, and
 ''' the reader it returns stays valid until Dispose or Close runs. Dispose closes that reader, then
-''' the connection, then the store, so call one Open method before disposing an instance.
+''' the connection, then the store, skipping any that an Open call never created.
 ''' </summary>
 Public Class CompanyTypeDataReader
     Implements System.IDisposable
@@ -25,6 +25,7 @@ Public Class CompanyTypeDataReader
     ''' Cleanup later releases.
     ''' </summary>
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
 
         Initialize()
 
@@ -80,10 +81,10 @@ Public Class CompanyTypeDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                CompanyTypeSelect5.Close()
+                If Not CompanyTypeSelect5 Is Nothing Then CompanyTypeSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -101,7 +102,7 @@ Public Class CompanyTypeDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
