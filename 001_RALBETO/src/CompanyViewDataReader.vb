@@ -30,6 +30,11 @@ Public Class CompanyViewDataReader
     End Sub
     Public Function Open(ByVal strCompanyName As String, ByVal intTruckRunNo As Int16, ByVal intDeliveryPriority As Int16, ByVal blnInactive As Boolean) As IDataReader
 
+        If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+            Dispose()
+        End If
+        CompanySelect3 = Nothing
+        connDefault = Nothing
         init_reader()
 
         connDefault = dsDefault.GetReadWriteConnection
@@ -72,10 +77,14 @@ Public Class CompanyViewDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                CompanySelect3.Close()
+                If CompanySelect3 IsNot Nothing Then
+                    CompanySelect3.Close()
+                End If
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
                     Cleanup()
                 End Try
@@ -86,7 +95,9 @@ Public Class CompanyViewDataReader
         Dispose()
     End Sub
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then
+            dsDefault.Dispose()
+        End If
     End Sub
 
     Private Sub Initialize()
