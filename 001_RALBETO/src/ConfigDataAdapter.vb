@@ -119,9 +119,9 @@ Public Class ConfigDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-		Dim tab As DataTable() = New DataTable(dataSet.Tables.Count) {}
+		Dim tab As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
 
-		dataSet.Tables.CopyTo(tab, dataSet.Tables.Count)
+		dataSet.Tables.CopyTo(tab, 0)
 
 		Return tab
 	End Function
@@ -155,7 +155,9 @@ Public Class ConfigDataAdapter
 		Try
 			LoadTableConfig()
 			
-			dataSet.AcceptChanges()
+			If RcdFound16 = 1 Then
+				rowConfig.AcceptChanges()
+			End If
 		Finally
 			Cleanup()
 		End Try
@@ -169,21 +171,21 @@ Public Class ConfigDataAdapter
 	End Function
 			
 	''' <summary>
-	''' Throws when the key is absent. The return value is always 0, not a row count.
+	''' Throws when the key is absent. Returns 1, the one row loaded.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As ConfigDataSet, ByVal fldConfigKey As String) As Integer
 			If Not FillByfldConfigKey(dataSet, fldConfigKey) Then
 			Throw New ConfigNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Config"))
 		End If
 
-		Return 0
+		Return 1
 	End Function
 	
 	Public Overridable Overloads Function Fill(ByVal dataSet As ConfigDataSet) As Integer
 		' Example: after GetFillParameters, setting the parameter's Value to "Theme" makes
 		' this call load only the Theme row, and it throws if that row is missing.
-		If Not Me.fillDataParameters Is Nothing Then
-			Fill(dataSet, fillDataParameters(0).Value.ToString())
+		If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
+			Return Fill(dataSet, fillDataParameters(0).Value.ToString())
 		Else
 			Try
 				InitializeMembers()
@@ -192,9 +194,11 @@ Public Class ConfigDataAdapter
 
 				' A start of 0 and a maximum of -1 make ScanStartConfig load the whole table
 				' with no TOP clause.
+				Dim rowsBefore As Integer = dataSet.Config.Rows.Count
 				LoadChildConfig(0, -1)
 
 				dataSet.AcceptChanges()
+				Return dataSet.Config.Rows.Count - rowsBefore
 			Finally
 				Cleanup()
 			End Try
@@ -204,15 +208,15 @@ Public Class ConfigDataAdapter
 	End Function
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IConfigDataAdapter.Fill
-		Me.ConfigSet = CType(dataSet, ConfigDataSet)
+		Me.ConfigSet = TryCast(dataSet, ConfigDataSet)
 		
 		If Not Me.ConfigSet Is Nothing Then
 			Return Fill(Me.ConfigSet)
 		Else
 			Me.ConfigSet = New ConfigDataSet
-			Fill(Me.ConfigSet)
+			Dim rowsLoaded As Integer = Fill(Me.ConfigSet)
 			dataSet.Merge(Me.ConfigSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
@@ -244,7 +248,11 @@ Public Class ConfigDataAdapter
 	Overridable Function GetRecordCount() As Integer
            InitializeMembers()
 
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCount() As Integer
@@ -280,11 +288,12 @@ Public Class ConfigDataAdapter
 	''' written.
 	''' </summary>
 	Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IConfigDataAdapter.Update
+		Dim typedSet As ConfigDataSet = CType(dataSet, ConfigDataSet)
 		InitializeMembers()
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		ConfigSet = CType(dataSet, ConfigDataSet)
+		ConfigSet = typedSet
 
 		If Not ConfigSet Is Nothing Then
                Try
@@ -309,10 +318,10 @@ Public Class ConfigDataAdapter
                        End If
                    Loop
 
+                   connDefault.Commit()
                    ' AcceptChanges marks saved rows Unchanged and removes deleted ones, so saving
                    ' the same dataset again does not repeat these statements.
                    dataSet.AcceptChanges()
-                   connDefault.Commit()
                Catch e As Exception
                    connDefault.Rollback()
                    Throw e
@@ -321,6 +330,7 @@ Public Class ConfigDataAdapter
                End Try
            Else
                ' Reached when dataSet is Nothing.
+               Cleanup()
                Throw New ArgumentException(resourceManager.GetString("nulldset"))
            End If
 
