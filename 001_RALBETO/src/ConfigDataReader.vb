@@ -20,6 +20,7 @@ Public Sub New()
 
 End Sub
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Uses the shared SMS.Configuration.ConnectionString at the moment of opening, so a
         ' provider change made between opens is picked up.
@@ -81,10 +82,10 @@ End Sub
         ' The nested Try/Finally blocks make sure the connection close and Cleanup still run even
         ' if closing the reader throws.
         Try
-            ConfigSelect5.Close()
+            If ConfigSelect5 IsNot Nothing Then ConfigSelect5.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
 
             Finally
                 Cleanup()
@@ -100,7 +101,7 @@ End Sub
     End Sub
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 
