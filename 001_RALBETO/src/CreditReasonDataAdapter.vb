@@ -256,7 +256,9 @@ Public Class CreditReasonDataAdapter
             LoadTableCreditreason()
             ' AcceptChanges marks the loaded row Unchanged, so a later Update on the same dataset
             ' does not insert it again.
-            dataSet.AcceptChanges()
+            If RcdFound45 = 1 Then
+                rowCreditReason.AcceptChanges()
+            End If
         Finally
             Cleanup()
         End Try
@@ -270,29 +272,31 @@ Public Class CreditReasonDataAdapter
     End Function
 
     ''' <summary>
-    ''' Missing keys raise CreditReasonNotFoundException using the "inex" resource text. The return
-    ''' value is always 0, not a row count.
+    ''' Missing keys raise CreditReasonNotFoundException using the "inex" resource text. Returns 1,
+    ''' the one row loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As CreditReasonDataSet, ByVal creditReasonID As Integer) As Integer
         If Not (FillByCreditReasonID(dataSet, creditReasonID)) Then
             Throw New CreditReasonNotFoundException(String.Format(CultureInfo.InvariantCulture, resManager.GetString("inex"), New Object() {"CreditReason"}))
         End If
-        Return 0
+        Return 1
     End Function
     ' Fill a whole dataset
     Public Overridable Function Fill(ByVal dataSet As CreditReasonDataSet) As Integer
         ' GetFillParameters creates the parameter without a value, so this branch needs the caller
         ' to set Value first. For example, a Value of 7 is parsed from "7" and loads only key 7.
-        If Not (fillDataParameters Is Nothing) Then
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+        If Not (fillDataParameters Is Nothing) AndAlso Not (fillDataParameters(0).Value Is Nothing) Then
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
         Else
             Try
                 InitializeMembers()
                 CreditReasonSet = dataSet
                 ' A startRow of 0 with a maxRows of -1 selects every row ordered by key, with no
                 ' TOP clause.
+                Dim rowsBefore As Integer = dataSet.CreditReason.Rows.Count
                 LoadChildCreditreason(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.CreditReason.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
@@ -309,9 +313,9 @@ Public Class CreditReasonDataAdapter
             Return Me.Fill(CreditReasonSet)
         Else
             Me.CreditReasonSet = New CreditReasonDataSet()
-            Fill(Me.CreditReasonSet)
+            Dim rowsLoaded As Integer = Fill(Me.CreditReasonSet)
             dataSet.Merge(Me.CreditReasonSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
     ' Implement Fill page
@@ -330,7 +334,11 @@ Public Class CreditReasonDataAdapter
     ' GetRecordCount
     Public Overridable Function GetRecordCount() As Integer
         InitializeMembers()
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -367,11 +375,12 @@ Public Class CreditReasonDataAdapter
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ICreditReasonDataAdapter.Update
         Dim row As CreditReasonDataSet.CreditReasonRow
         Dim ex As Exception
+        Dim typedSet As CreditReasonDataSet = CType(dataSet, CreditReasonDataSet)
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ' CType throws InvalidCastException for a DataSet that is not a CreditReasonDataSet, so
         ' the Nothing check below only catches a null argument.
-        CreditReasonSet = CType(dataSet, CreditReasonDataSet)
+        CreditReasonSet = typedSet
 
         If Not (Me.CreditReasonSet Is Nothing) Then
             Try
@@ -395,8 +404,8 @@ Public Class CreditReasonDataAdapter
                     End If
                 Next
 
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex
                 connDefault.Rollback()
                 Throw ex
@@ -404,6 +413,7 @@ Public Class CreditReasonDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resManager.GetString("nulldset"))
         End If
         Return 0
