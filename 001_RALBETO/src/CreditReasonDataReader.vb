@@ -19,12 +19,12 @@ Public Class CreditReasonDataReader
             ' last.
             Try
                 ' Release other disposable objects
-                Me.CreditReasonSelect5.Close()
+                If Me.CreditReasonSelect5 IsNot Nothing Then Me.CreditReasonSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If Me.dsDefault IsNot Nothing Then Cleanup()
                 End Try
             End Try
         End If
@@ -59,6 +59,7 @@ Public Class CreditReasonDataReader
     ''' disposed flag, so the instance can be opened again after a Close.
     ''' </summary>
     Private Sub init_reader()
+        If Me.dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
         Me.m_Disposed = False
