@@ -220,8 +220,8 @@ Public Class CreditsDataAdapter
     End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim ret(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(ret, dataSet.Tables.Count)
+		Dim ret(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(ret, 0)
 
 		Return ret
 	End Function
@@ -275,13 +275,13 @@ Public Class CreditsDataAdapter
             Throw New CreditsNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Credits"))
         End If
 
-        ' The value returned is always 0, whether or not rows were loaded.
-        Return 0 ' Warnings
+        ' Returns 1, the one credit loaded.
+        Return 1
 
     End Function
 
 	Public Overridable Function Fill(ByVal dataSet As CreditsDataSet) As Integer
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' Uses the value of the first fill parameter as the key; for example, a parameter
             ' value of 42 loads credit 42 and raises CreditsNotFoundException if it is absent.
             Dim creditID As Integer = Integer.Parse(fillDataParameters(0).Value.ToString)
@@ -297,9 +297,11 @@ Public Class CreditsDataAdapter
             Me.CreditsSet = dataSet
 
             ' Load child table(s)	
+            Dim rowsBefore As Integer = dataSet.Credits.Rows.Count
             LoadChildCredits(0, -1)
 
             dataSet.AcceptChanges()
+            Return dataSet.Credits.Rows.Count - rowsBefore
         Finally
             Cleanup()
         End Try
@@ -369,7 +371,11 @@ Public Class CreditsDataAdapter
     Public Overridable Function GetRecordCountByApprovedByID(ByVal approvedByID As Integer) As Integer
         InitializeMembers()
 
-        Return GetInternalRecordCountByApprovedByID(approvedByID)
+        Try
+            Return GetInternalRecordCountByApprovedByID(approvedByID)
+        Finally
+            Cleanup()
+        End Try
     End Function
     Private Function GetInternalRecordCountByApprovedByID(ByVal approvedByID As Integer) As Integer
         Dim recordCount As Integer
@@ -457,13 +463,17 @@ Public Class CreditsDataAdapter
     End Function
 
     ''' <summary>
-    ''' Unlike the fill methods, the count path never calls Cleanup; the connection is closed inside
+    ''' Like the fill methods, the count path calls Cleanup; the connection is closed inside
     ''' GetInternalRecordCountByOrderID.
     ''' </summary>
     Public Overridable Function GetRecordCountByOrderID(ByVal orderID As Integer) As Integer
         InitializeMembers()
 
-        Return GetInternalRecordCountByOrderID(orderID)
+        Try
+            Return GetInternalRecordCountByOrderID(orderID)
+        Finally
+            Cleanup()
+        End Try
     End Function
     ''' <summary>
     ''' The same COUNT pattern as the approver count, filtered on OrderID and likewise without the
@@ -499,17 +509,17 @@ Public Class CreditsDataAdapter
     End Function
 
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ICreditsDataAdapter.Fill
-		' Option Strict Off allows the untyped DataSet to be assigned to the typed field; the
-		' typed dataset is then filled with all credits through Fill(CreditsDataSet).
-		Me.CreditsSet = dataSet
+		' A typed dataset is assigned to the typed field and then filled with all credits
+		' through Fill(CreditsDataSet).
+		Me.CreditsSet = TryCast(dataSet, CreditsDataSet)
 		If (Not CreditsSet Is Nothing) Then
 			Return Fill(CreditsSet)
 		Else
 			' This branch fills a new typed dataset and merges its tables into the argument.
 			CreditsSet = New CreditsDataSet
-			Fill(CreditsSet)
+			Dim rowsLoaded As Integer = Fill(CreditsSet)
 			dataSet.Merge(CreditsSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
@@ -546,7 +556,11 @@ Public Class CreditsDataAdapter
     Public Overridable Function GetRecordCount() As Integer
         InitializeMembers()
 
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
     Private Function GetInternalRecordCount() As Integer
         Dim recordCount As Integer
@@ -587,6 +601,7 @@ Public Class CreditsDataAdapter
     ''' inside one transaction; any exception rolls everything back and is rethrown.
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, ICreditsDataAdapter.Update
+        Dim typedSet As CreditsDataSet = CType(dataSet, CreditsDataSet)
         ' Init
         InitializeMembers()
 
@@ -594,7 +609,7 @@ Public Class CreditsDataAdapter
         ' through Transaction or the one found in the thread slot.
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        CreditsSet = dataSet
+        CreditsSet = typedSet
 
         If Not CreditsSet Is Nothing Then
 
@@ -629,10 +644,10 @@ Public Class CreditsDataAdapter
                     End If
                 Next
 
-                ' AcceptChanges runs before the commit, so after success the dataset holds the
+                connDefault.Commit()
+                ' AcceptChanges runs after the commit, so after success the dataset holds the
                 ' identity values assigned on insert and no longer holds the deleted rows.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch e As Exception
                 ' Any failure, including a concurrency, lock, duplicate-key or foreign-key
                 ' exception, rolls back the whole batch, so a save is all or nothing across
@@ -646,6 +661,7 @@ Public Class CreditsDataAdapter
         Else
             ' A Nothing dataset is rejected with an ArgumentException; the message comes from the
             ' resource key "nulldset".
+            Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0	' Warnings
