@@ -202,7 +202,7 @@ Public Class CustomerSalesRptViewDataAdapter
     ' ----------------------------------------------
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         ' Returns the dataset's existing tables without reading any schema from the database.
-        Dim FillSchemaDataTable(dataSet.Tables.Count) As System.Data.DataTable
+        Dim FillSchemaDataTable(dataSet.Tables.Count - 1) As System.Data.DataTable
         dataSet.Tables.CopyTo(FillSchemaDataTable, 0)
         FillSchema = FillSchemaDataTable
     End Function
@@ -241,6 +241,7 @@ Public Class CustomerSalesRptViewDataAdapter
         AV10dtEndO = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
 
         orderString = GetOrderString(Order)
+        Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
         Try
             Call executePrivate(0, -1)
         Finally
@@ -248,8 +249,8 @@ Public Class CustomerSalesRptViewDataAdapter
             ' executePrivate also calls Cleanup on success.
             Call Cleanup()
         End Try
-        ' Always returns 0, not the number of rows loaded; GetRecordCount supplies the count.
-        Return 0
+        ' Returns the number of rows loaded; GetRecordCount supplies the total count.
+        Return dataSet.Orders.Rows.Count - rowsBefore
     End Function
 
     ' ----------------------------------------------
@@ -281,10 +282,10 @@ Public Class CustomerSalesRptViewDataAdapter
 
     ' ----------------------------------------------
     Private Function GetInternalRecordCount(ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date) As Integer
-        ' Always opens its own read-only connection. It does not use Transaction, Filter or Order,
+        ' Always opens its own read-only connection. It does not use Transaction or Order,
         ' and it passes the dates as given, without clearing milliseconds.
         connOrdersSelect1 = dsDefault.GetReadOnlyConnection
-        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM ([Orders] T1 LEFT JOIN [Company] T2 ON T2.[CompanyID] = T1.[CompanyID]) WHERE (T2.[CompanyName] like '%' + @strCompanyName + '%') AND (T1.[OrderedDate] >= @dtStartOrderDate and T1.[OrderedDate] <= @dtEndOrderDate) AND (T1.[OrderInactive] = 0) ", False)
+        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM ([Orders] T1 LEFT JOIN [Company] T2 ON T2.[CompanyID] = T1.[CompanyID]) WHERE " + filterString + " (T2.[CompanyName] like '%' + @strCompanyName + '%') AND (T1.[OrderedDate] >= @dtStartOrderDate and T1.[OrderedDate] <= @dtEndOrderDate) AND (T1.[OrderInactive] = 0) ", False)
         ' Parameters are added only while the command has none, so a reused command keeps its
         ' existing parameter objects.
         If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
@@ -301,6 +302,8 @@ Public Class CustomerSalesRptViewDataAdapter
         cmOrdersSelect1.SetParameterDateTimeObject(1, dtStartOrderDate)
         cmOrdersSelect1.SetParameterDateTimeObject(2, dtEndOrderDate)
         cmOrdersSelect1.ErrorMask = ErrorMask.DoNotEmitError
+        OrdersSelect1 = Nothing
+        Try
         OrdersSelect1 = cmOrdersSelect1.FetchData()
         ' A NULL count is read as 0.
         If OrdersSelect1.IsDBNull(0) Then
@@ -308,8 +311,10 @@ Public Class CustomerSalesRptViewDataAdapter
         Else
             m_RecordCount = OrdersSelect1.GetInt32(0)
         End If
-        OrdersSelect1.Close()
+        Finally
+        If Not OrdersSelect1 Is Nothing Then OrdersSelect1.Close()
         dsDefault.CloseConnection(connOrdersSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
@@ -320,16 +325,16 @@ Public Class CustomerSalesRptViewDataAdapter
     ' ----------------------------------------------
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, ICustomerSalesRptViewDataAdapter.Fill
         ' Delegates to the typed Fill overload, which gets its search values from
-        ' fillDataParameters. When dataSet is Nothing, a new typed dataset is filled and merged
-        ' into the argument instead.
-        CustomerSalesRptViewSet = dataSet
+        ' fillDataParameters. When dataSet is not a typed dataset, a new typed dataset is filled
+        ' and merged into the argument instead, if one was given.
+        CustomerSalesRptViewSet = TryCast(dataSet, CustomerSalesRptViewDataSet)
         If Not (CustomerSalesRptViewSet Is Nothing) Then
             Return Fill(CustomerSalesRptViewSet)
         Else
             CustomerSalesRptViewSet = New CustomerSalesRptViewDataSet
-            Fill(CustomerSalesRptViewSet)
-            dataSet.Merge(CustomerSalesRptViewSet)
-            Return Nothing
+            Dim rowsLoaded As Integer = Fill(CustomerSalesRptViewSet)
+            If Not (dataSet Is Nothing) Then dataSet.Merge(CustomerSalesRptViewSet)
+            Return rowsLoaded
         End If
     End Function
 
@@ -337,13 +342,13 @@ Public Class CustomerSalesRptViewDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
         ' Same routing as Fill(DataSet), but it calls the paged overload and passes startRow and
         ' maxRows through.
-        CustomerSalesRptViewSet = dataSet
+        CustomerSalesRptViewSet = TryCast(dataSet, CustomerSalesRptViewDataSet)
         If Not (CustomerSalesRptViewSet Is Nothing) Then
             Return FillPage(CustomerSalesRptViewSet, startRow, maxRows)
         Else
             CustomerSalesRptViewSet = New CustomerSalesRptViewDataSet()
             FillPage(CustomerSalesRptViewSet, startRow, maxRows)
-            dataSet.Merge(CustomerSalesRptViewSet)
+            If Not (dataSet Is Nothing) Then dataSet.Merge(CustomerSalesRptViewSet)
             Return Nothing
         End If
     End Function
@@ -354,7 +359,7 @@ Public Class CustomerSalesRptViewDataAdapter
         ' converted with ToString and then DateTime.Parse, so each Value must print as a parseable
         ' date.
         If Not (Me.fillDataParameters Is Nothing) Then
-            Call Fill(dataSet, Me.fillDataParameters(0).Value.ToString, DateTime.Parse(Me.fillDataParameters(1).Value.ToString), DateTime.Parse(Me.fillDataParameters(2).Value.ToString))
+            Return Fill(dataSet, Me.fillDataParameters(0).Value.ToString, DateTime.Parse(Me.fillDataParameters(1).Value.ToString), DateTime.Parse(Me.fillDataParameters(2).Value.ToString))
         Else
             Throw New ArgumentException()
         End If
