@@ -200,9 +200,11 @@ Public Class CypherDataAdapter
 
       Try
          LoadTableCypher()
-         ' Marks the loaded row Unchanged so a later Update skips it. It also accepts any edits
-         ' still pending in the caller's set.
-         dataSet.AcceptChanges()
+         ' Marks the loaded row Unchanged so a later Update skips it. Edits still pending in the
+         ' caller's set stay pending.
+         If RcdFound26 = 1 Then
+            rowCypher.AcceptChanges()
+         End If
       Finally
          Cleanup()
       End Try
@@ -217,24 +219,26 @@ Public Class CypherDataAdapter
 
    Public Overridable Overloads Function Fill(ByVal dataSet As CypherDataSet, ByVal cyhperType As String) As Integer Implements ICypherDataAdapter.FillByCyhperType
       ' Turns a miss into CypherNotFoundException, using the "inex" resource text formatted with
-      ' "Cypher". Finding the row always returns 0, not a row count.
+      ' "Cypher". Finding the row returns 1, the one row loaded.
       If Not FillByCyhperType(dataSet, cyhperType) Then Throw New CypherNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Cypher"))
-      Return 0
+      Return 1
    End Function
 
    Public Overridable Overloads Function Fill(ByVal dataSet As CypherDataSet) As Integer Implements ICypherDataAdapter.Fill
-      If Not fillDataParameters Is Nothing Then
+      If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
          ' Once GetFillParameters has been called, the first parameter's value is treated as a
          ' key. This path then loads one row and throws if it is absent.
-         Fill(dataSet, fillDataParameters(0).Value.ToString())
+         Return Fill(dataSet, fillDataParameters(0).Value.ToString())
       Else
          Try
             InitializeMembers()
             CypherSet = dataSet
             ' Passing startRow 0 and maxRows -1 makes ScanStartCypher select every row, and the
             ' loop in LoadDataCypher never reaches the -1 limit.
+            Dim rowsBefore As Integer = dataSet.Cypher.Rows.Count
             LoadChildCypher(0, -1)
             dataSet.AcceptChanges()
+            Return dataSet.Cypher.Rows.Count - rowsBefore
 
          Finally
             Cleanup()
@@ -252,9 +256,9 @@ Public Class CypherDataAdapter
       End If
 
       CypherSet = New CypherDataSet()
-      Fill(CypherSet)
+      Dim rowsLoaded As Integer = Fill(CypherSet)
       dataSet.Merge(CypherSet)
-      Return 0
+      Return rowsLoaded
    End Function
 
    ' Fill Page
@@ -290,26 +294,33 @@ Public Class CypherDataAdapter
    Public Overridable Function GetRecordCount() As Integer Implements ICypherDataAdapter.GetRecordCount
 
       InitializeMembers()
-      ' Runs a COUNT over the whole table without taking locks.
-      Return GetInternalRecordCount()
+      Try
+         ' Runs a COUNT over the whole table without taking locks.
+         Return GetInternalRecordCount()
+      Finally
+         Cleanup()
+      End Try
    End Function
 
    Private Function GetInternalRecordCount() As Integer
       connCypherSelect1 = dsDefault.GetReadOnlyConnection()
-      cmCypherSelect1 = connCypherSelect1.GetCommand("SELECT COUNT(*) FROM [Cypher] (NOLOCK) ", False)
-      CypherSelect1 = cmCypherSelect1.FetchData()
-
+      CypherSelect1 = Nothing
       Dim result As Int32
-      ' A NULL count is read as 0. The value is read straight after FetchData, which leaves the
-      ' reader on the result row.
-      If CypherSelect1.IsDBNull(0) Then
-         result = 0
-      Else
-         result = CypherSelect1.GetInt32(0)
-      End If
+      Try
+         cmCypherSelect1 = connCypherSelect1.GetCommand("SELECT COUNT(*) FROM [Cypher] (NOLOCK) ", False)
+         CypherSelect1 = cmCypherSelect1.FetchData()
 
-      CypherSelect1.Close()
-      dsDefault.CloseConnection(connCypherSelect1)
+         ' A NULL count is read as 0. The value is read straight after FetchData, which leaves the
+         ' reader on the result row.
+         If CypherSelect1.IsDBNull(0) Then
+            result = 0
+         Else
+            result = CypherSelect1.GetInt32(0)
+         End If
+      Finally
+         If Not CypherSelect1 Is Nothing Then CypherSelect1.Close()
+         dsDefault.CloseConnection(connCypherSelect1)
+      End Try
       Return result
 
    End Function
@@ -326,8 +337,8 @@ Public Class CypherDataAdapter
 
    Public Overridable Function GetFillParameters() As IDataParameter() Implements ICypherDataAdapter.GetFillParameters
       If fillDataParameters Is Nothing Then
-         ' The parameter is created with no value. The caller must set it before calling Fill,
-         ' because Fill reads the value with ToString.
+         ' The parameter is created with no value. Until the caller sets it, Fill loads every row;
+         ' once set, Fill reads the value with ToString.
          Dim personParam As New SqlParameter("CyhperType", VarChar)
 
          fillDataParameters = New SqlParameter() {personParam}
@@ -342,11 +353,12 @@ Public Class CypherDataAdapter
    '***************************************************************************
 
    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ICypherDataAdapter.Update
+      Dim typedSet As CypherDataSet = CType(dataSet, CypherDataSet)
       InitializeMembers()
 
       ' Joins the transaction found by Initialize or set through Transaction, if there is one.
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      CypherSet = dataSet
+      CypherSet = typedSet
 
       If Not CypherSet Is Nothing Then
          Dim row As CypherDataSet.CypherRow
@@ -374,9 +386,9 @@ Public Class CypherDataAdapter
                End If
             Next row
 
+            connDefault.Commit()
             ' Only accepts changes if no errors
             dataSet.AcceptChanges()
-            connDefault.Commit()
 
          Catch ex As Exception
             ' Any failure, including lock, concurrency, duplicate-key or delete-refusal
@@ -390,6 +402,7 @@ Public Class CypherDataAdapter
       Else
          ' A Nothing argument is refused before any transaction starts, using the "nulldset"
          ' resource text.
+         Cleanup()
          Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0
