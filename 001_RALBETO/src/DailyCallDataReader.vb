@@ -35,6 +35,9 @@ Public Class DailyCallDataReader
     ''' condition, and other values add none.
     ''' </summary>
     Public Function Open(ByVal dailyCall As Int32) As IDataReader
+        Dispose()
+        CompanyContactSelect3 = Nothing
+        connDefault = Nothing
         init_reader()
         connDefault = dsDefault.GetReadWriteConnection()
         scmdbuf = "SELECT T2.[CompanyName], T1.[CompanyContactID], T1.[CompanyContactFirstName], T1.[CompanyContactLastName], T1.[CompanyContactNo], T1.[CompanyContactMonday], T1.[CompanyContactTuesday], T1.[CompanyContactWednesday], T1.[CompanyContactThursday], T1.[CompanyContactFriday], T1.[CompanyContactCallTime], T1.[CompanyContactInactive], T1.[CompanyContactCompleted], T1.[CompanyID] FROM ([CompanyContact] T1 INNER JOIN [Company] T2 ON T2.[CompanyID] = T1.[CompanyID])"
@@ -82,10 +85,10 @@ Public Class DailyCallDataReader
             ' The nested Finally blocks make the connection close and the data store disposal run
             ' even if closing the reader throws.
             Try
-                CompanyContactSelect3.Close()
+                If Not CompanyContactSelect3 Is Nothing Then CompanyContactSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -101,7 +104,7 @@ Public Class DailyCallDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
