@@ -157,8 +157,8 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 		Dim dataTables As DataTable()
-		dataTables = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		dataTables = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
@@ -183,19 +183,20 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 
 	''' <summary>
 	''' Loads every detail line of intOrderID. A maxRows of -1 tells executePrivate to send no TOP
-	''' and to read to the end. The method returns 0 whatever the number of rows added.
+	''' and to read to the end. The method returns the number of rows added.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.Fill
 		Me.DailyCallsOrderDetailsViewSet = dataSet
 		Initialize()
 		' Assigned after Initialize, because Initialize resets AV8intOrde to 0.
 		Me.AV8intOrde = intOrderID
+		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 		Try
 			executePrivate(0, - 1)
 		Finally
 			Cleanup()
 		End Try
-		Return 0
+		Return dataSet.OrdersDetails.Rows.Count - rowsBefore
 	End Function
 
 	''' <summary>
@@ -233,9 +234,9 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 			If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
 				' The ID is written into the SQL text by StringUtil.Str, with length 5 and no
 				' decimals, instead of being passed as a parameter.
-				sWhereString = sWhereString + " and (T1.[OrderID] = " + Deklarit.Utils.StringUtil.Str(CDec(intOrderID), 5, 0) + ")"
+				sWhereString = sWhereString + " and (T1.[OrderID] = " + intOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
 			Else
-				sWhereString = sWhereString + "T1.[OrderID] = " + Deklarit.Utils.StringUtil.Str(CDec(intOrderID), 5, 0)
+				sWhereString = sWhereString + "T1.[OrderID] = " + intOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture)
 			End If
 		End If
 		If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
@@ -247,6 +248,8 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 		connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
 		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand(scmdbuf, False)
 		cmOrdersDetailsSelect1.ErrorMask = ErrorMask.NoRowsUpdated
+		OrdersDetailsSelect1 = Nothing
+		Try
 		OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
 		' A DBNull count is reported as 0.
 		If OrdersDetailsSelect1.IsDBNull(0) Then
@@ -254,8 +257,10 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 		Else
 			m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
 		End If
-		OrdersDetailsSelect1.Close()
+		Finally
+		If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
 		dsDefault.CloseConnection(connOrdersDetailsSelect1)
+		End Try
 		Return m_RecordCount
 	End Function
 
@@ -263,11 +268,12 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	''' Untyped IDataAdapter entry point. The order ID comes from the fill parameters.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.Fill, IDataAdapter.Fill
-		DailyCallsOrderDetailsViewSet = CType(dataSet, DailyCallsOrderDetailsViewDataSet)
+		DailyCallsOrderDetailsViewSet = TryCast(dataSet, DailyCallsOrderDetailsViewDataSet)
 		If DailyCallsOrderDetailsViewSet Is Nothing Then
 			DailyCallsOrderDetailsViewSet = New DailyCallsOrderDetailsViewDataSet()
-			Fill(DailyCallsOrderDetailsViewSet)
+			Dim rowsLoaded As Integer = Fill(DailyCallsOrderDetailsViewSet)
 			dataSet.Merge(CType(DailyCallsOrderDetailsViewSet, DataSet))
+			Return rowsLoaded
 		Else
       ' The typed overload reads the order ID from GetFillParameters, so that parameter's Value
       ' must be set first.
@@ -277,7 +283,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.FillPage
-        DailyCallsOrderDetailsViewSet = CType(dataSet, DailyCallsOrderDetailsViewDataSet)
+        DailyCallsOrderDetailsViewSet = TryCast(dataSet, DailyCallsOrderDetailsViewDataSet)
         If DailyCallsOrderDetailsViewSet Is Nothing Then
             DailyCallsOrderDetailsViewSet = New DailyCallsOrderDetailsViewDataSet()
             FillPage(DailyCallsOrderDetailsViewSet, startRow, maxRows)
@@ -294,7 +300,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As DailyCallsOrderDetailsViewDataSet) As Integer
 		If Not fillDataParameters Is Nothing Then
-			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+			Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 			Throw New ArgumentException()
 		End If
@@ -324,9 +330,9 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
         ' Same filter rule as the count: an ID of 0 leaves the query unfiltered.
         If AV8intOrde <> 0 Then
             If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
-                sWhereString = sWhereString + " and (T1.[OrderID] = " + StringUtil.Str(CType(AV8intOrde, Decimal), 5, 0) + ")"
+                sWhereString = sWhereString + " and (T1.[OrderID] = " + AV8intOrde.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
             Else
-                sWhereString = sWhereString + "T1.[OrderID] = " + StringUtil.Str(CType(AV8intOrde, Decimal), 5, 0)
+                sWhereString = sWhereString + "T1.[OrderID] = " + AV8intOrde.ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         End If
         If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
