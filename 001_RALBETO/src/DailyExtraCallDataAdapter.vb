@@ -175,7 +175,7 @@ Public Class DailyExtraCallDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
 		
-		Dim returnTables(dataSet.Tables.Count) As DataTable
+		Dim returnTables(dataSet.Tables.Count - 1) As DataTable
 		
 		dataSet.Tables.CopyTo(returnTables, 0)
 		
@@ -212,7 +212,7 @@ Public Class DailyExtraCallDataAdapter
    ''' <summary>
    ''' Points the shared DailyExtraCallSet field at the caller's dataset, resets the buffers,
    ''' stores the range and rebuilds orderString. It then reads every matching row. The return
-   ''' value is always 0, not the number of rows.
+   ''' value is the number of rows added.
    ''' </summary>
    Public Overridable Overloads Function Fill(ByVal dataSet As DailyExtraCallDataSet, ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime) As Integer Implements IDailyExtraCallDataAdapter.Fill
      'validate parameters
@@ -231,6 +231,7 @@ Public Class DailyExtraCallDataAdapter
      orderString = GetOrderString(Order)
 
      'execute find command
+     Dim rowsBefore As Integer = dataSet.CompanyContact.Rows.Count
      Try
        ' A maxRows of -1 selects the query without TOP, and the loop test recordCount <> -1 never
        ' ends the read early.
@@ -239,7 +240,7 @@ Public Class DailyExtraCallDataAdapter
        ' The Finally block runs Cleanup even when the query throws.
        Me.Cleanup()
      End Try
-     Return 0
+     Return dataSet.CompanyContact.Rows.Count - rowsBefore
    End Function
 
    ''' <summary>
@@ -277,7 +278,9 @@ Public Class DailyExtraCallDataAdapter
    Private Function GetInternalRecordCount(ByVal dtCallDateTimeStart As DateTime, ByVal dtCallDateTimeEnd As DateTime) As Integer
      ' Opens a read-only connection of its own and never checks Transaction.
      connCompanyContactSelect1 = dsDefault.GetReadOnlyConnection
-     cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand("SELECT COUNT(*) FROM ([CompanyContact] T1 INNER JOIN [Company] T2 ON T2.[CompanyID] = T1.[CompanyID]) WHERE (T1.[CompanyContactAnotherCallDateTime] >= @dtCallDateTimeStart and T1.[CompanyContactAnotherCallDateTime] <= @dtCallDateTimeEnd) AND (T1.[CompanyContactInactive] = 0) AND (T1.[CompanyContactCompleted] = 0) ", False)
+     CompanyContactSelect1 = Nothing
+     Try
+     cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand("SELECT COUNT(*) FROM ([CompanyContact] T1 INNER JOIN [Company] T2 ON T2.[CompanyID] = T1.[CompanyID]) WHERE " & filterString & " (T1.[CompanyContactAnotherCallDateTime] >= @dtCallDateTimeStart and T1.[CompanyContactAnotherCallDateTime] <= @dtCallDateTimeEnd) AND (T1.[CompanyContactInactive] = 0) AND (T1.[CompanyContactCompleted] = 0) ", False)
      'IF COMMAND HAS A PARAMETER
        If cmCompanyContactSelect1.IDbCommand.Parameters.Count = 0 Then
          cmCompanyContactSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dtCallDateTimeStart", SqlDbType.DateTime))
@@ -295,8 +298,10 @@ Public Class DailyExtraCallDataAdapter
        Else
          m_RecordCount = CompanyContactSelect1.GetInt32(0)
        End If
-     CompanyContactSelect1.Close()
-     dsDefault.CloseConnection(connCompanyContactSelect1)
+     Finally
+       If Not CompanyContactSelect1 Is Nothing Then CompanyContactSelect1.Close()
+       dsDefault.CloseConnection(connCompanyContactSelect1)
+     End Try
      Return m_RecordCount
    End Function
 
@@ -304,7 +309,7 @@ Public Class DailyExtraCallDataAdapter
 	''' <summary>
 	''' Implements IDataAdapter.Fill using the range held in fillDataParameters. A typed dataset
 	''' is filled directly. Any other dataset receives a temporary typed dataset through Merge,
-	''' and the result is then 0.
+	''' and the result is then the rows that dataset received.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IDailyExtraCallDataAdapter.Fill
 		
@@ -316,11 +321,11 @@ Public Class DailyExtraCallDataAdapter
 			Return Fill(DailyExtraCallSet)
 		Else
 			DailyExtraCallSet = New DailyExtraCallDataSet
-			Fill(DailyExtraCallSet)
+			Dim rowsLoaded As Integer = Fill(DailyExtraCallSet)
 			
 			dataSet.Merge(DailyExtraCallSet)
 			
-			Return 0
+			Return rowsLoaded
 		End If
 		
 	End Function
@@ -352,7 +357,7 @@ Public Class DailyExtraCallDataAdapter
    ''' </summary>
    Public Overridable Overloads Function Fill(ByVal dataSet As DailyExtraCallDataSet) As Integer
      If Not (fillDataParameters Is Nothing) Then
-       Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+       Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
      Else
        Throw New ArgumentException
      End If
