@@ -11,8 +11,9 @@ Public Class DefaultConfigurationProvider
 
     Public ReadOnly Property ConnectionString() As String Implements Deklarit.Configuration.IConfigurationProvider.ConnectionString
         Get
-            ' Read on every access from AppConfig.Config.Instance.SQLConnection rather than kept
-            ' in this object.
+            ' Uses the value given to SetConnectionString when one was set; otherwise read on
+            ' every access from AppConfig.Config.Instance.SQLConnection.
+            If Not String.IsNullOrEmpty(m_ConnectionString) Then Return m_ConnectionString
             Return AppConfig.Config.Instance.SQLConnection
 
         End Get
