@@ -90,7 +90,7 @@ Public Class DeliveriesDataDataAdapter
     ''' returns it.
     ''' </summary>
     Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim ret(dataSet.Tables.Count) As System.Data.DataTable
+        Dim ret(dataSet.Tables.Count - 1) As System.Data.DataTable
         dataSet.Tables.CopyTo(ret, 0)
         Return ret
     End Function
@@ -128,6 +128,7 @@ Public Class DeliveriesDataDataAdapter
         ' The ORDER BY text is rebuilt from Order on every call. Changes made to the Order
         ' list after construction therefore take effect on the next fill.
         Me.orderString = GetOrderString(Me.Order)
+        Dim rowsBefore As Integer = dataSet.Delivery.Rows.Count
         Try
             ' A maxRows of -1 means no limit. The SELECT has no TOP, and the read loop never
             ' reaches rows = -1.
@@ -135,8 +136,8 @@ Public Class DeliveriesDataDataAdapter
         Finally
             Cleanup()
         End Try
-        ' Always returns 0, not the number of rows loaded.
-        Return 0
+        ' Returns the number of deliveries loaded.
+        Return dataSet.Delivery.Rows.Count - rowsBefore
 
     End Function
 
@@ -165,7 +166,7 @@ Public Class DeliveriesDataDataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts joined Delivery/Vehicle rows in the date range only. Neither Filter nor Order
+    ''' Counts joined Delivery/Vehicle rows in the date range that pass Filter. Order does not
     ''' takes part. The dates are bound as given, without the ResetTime step that Fill applies.
     ''' </summary>
     Private Function GetInternalRecordCount(ByVal dteStartDate As Date, ByVal dteEndDate As Date) As Integer
@@ -173,7 +174,7 @@ Public Class DeliveriesDataDataAdapter
         ' Always uses a fresh read-only connection from the data store, even when a
         ' Transaction is set.
         connDeliverySelect1 = dsDefault.GetReadOnlyConnection()
-        cmDeliverySelect1 = connDeliverySelect1.GetCommand("SELECT COUNT(*) FROM ([Delivery] T1 INNER JOIN [Vehicle] T2 ON T2.[VehicleID] = T1.[VehicleID]) WHERE T1.[DeliveryDate] >= @dteStartDate and T1.[DeliveryDate] <= @dteEndDate ", False)
+        cmDeliverySelect1 = connDeliverySelect1.GetCommand("SELECT COUNT(*) FROM ([Delivery] T1 INNER JOIN [Vehicle] T2 ON T2.[VehicleID] = T1.[VehicleID]) WHERE " & filterString & " T1.[DeliveryDate] >= @dteStartDate and T1.[DeliveryDate] <= @dteEndDate ", False)
         ' Parameters are added only when the command has none. A command that already has its
         ' parameters is reused, and only its values are set below.
         If (cmDeliverySelect1.IDbCommand.Parameters.Count = 0) Then
@@ -183,6 +184,8 @@ Public Class DeliveriesDataDataAdapter
         cmDeliverySelect1.SetParameterDateObject(0, dteStartDate)
         cmDeliverySelect1.SetParameterDateObject(1, dteEndDate)
         cmDeliverySelect1.ErrorMask = ErrorMask.IgnoreNotFound
+        DeliverySelect1 = Nothing
+        Try
         DeliverySelect1 = cmDeliverySelect1.FetchData
         ' A NULL in the single result column is turned into a count of 0 before GetInt32 is
         ' called.
@@ -193,8 +196,10 @@ Public Class DeliveriesDataDataAdapter
         End If
 
         ' The reader is closed before its connection is handed back to the data store.
-        DeliverySelect1.Close()
+        Finally
+        If Not DeliverySelect1 Is Nothing Then DeliverySelect1.Close()
         dsDefault.CloseConnection(connDeliverySelect1)
+        End Try
 
         Return m_RecordCount
 
@@ -203,14 +208,14 @@ Public Class DeliveriesDataDataAdapter
     Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IDeliveriesDataDataAdapter.Fill
         ' Casts the untyped dataset and passes it to the overload that takes its dates from
         ' the fill parameters.
-        Me.DeliveriesDataSet = CType(dataSet, DeliveriesDataDataSet)
+        Me.DeliveriesDataSet = TryCast(dataSet, DeliveriesDataDataSet)
         If Not Me.DeliveriesDataSet Is Nothing Then
             Return Fill(Me.DeliveriesDataSet)
         Else
             Me.DeliveriesDataSet = New DeliveriesDataDataSet
-            Fill(Me.DeliveriesDataSet)
+            Dim rowsLoaded As Integer = Fill(Me.DeliveriesDataSet)
             dataSet.Merge(Me.DeliveriesDataSet)
-            Return 0
+            Return rowsLoaded
         End If
 
     End Function
@@ -218,7 +223,7 @@ Public Class DeliveriesDataDataAdapter
     Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDeliveriesDataDataAdapter.FillPage
         ' Casts the untyped dataset and passes it to the paging overload that takes its dates
         ' from the fill parameters.
-        Me.DeliveriesDataSet = CType(dataSet, DeliveriesDataDataSet)
+        Me.DeliveriesDataSet = TryCast(dataSet, DeliveriesDataDataSet)
         If Not Me.DeliveriesDataSet Is Nothing Then
             Return FillPage(Me.DeliveriesDataSet, startRow, maxRows)
         Else
@@ -235,7 +240,7 @@ Public Class DeliveriesDataDataAdapter
         ' ArgumentException is thrown. Each Value is turned to text and read back with
         ' Date.Parse, so its string form must parse under the current culture.
         If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString), _
+            Return Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString), _
                   Date.Parse(fillDataParameters(1).Value.ToString))
         Else
             Throw New System.ArgumentException
