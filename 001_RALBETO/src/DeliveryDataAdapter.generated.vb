@@ -236,14 +236,14 @@ Public Class DeliveryDataAdapter
     ''' <summary>
     ''' Turns a missing record into DeliveryNotFoundException; the message comes from a resource
     ''' format string filled in with the table name. When the record is found the result is
-    ''' always 0.
+    ''' 1, the one delivery loaded.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DeliveryDataSet, ByVal deliveryID As Integer) As Integer Implements IDeliveryDataAdapter.Fill
         If (Not FillByDeliveryID(dataSet, deliveryID)) Then
             Throw New DeliveryNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, Me.resourceManager.GetString("inex"), "Delivery"))
         End If
 
-        Return 0
+        Return 1
     End Function
 
     ''' <summary>
@@ -253,7 +253,7 @@ Public Class DeliveryDataAdapter
     ''' detail lines, since a maxRows of -1 means no limit.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DeliveryDataSet) As Integer Implements IDeliveryDataAdapter.Fill
-        If fillDataParameters IsNot Nothing Then
+        If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
             Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
         End If
 
@@ -261,8 +261,10 @@ Public Class DeliveryDataAdapter
             Me.InitializeMembers()
 
             Me.DeliverySet = dataSet
+            Dim rowsBefore As Integer = dataSet.Delivery.Rows.Count
             Me.LoadChildDelivery(0, -1)
             dataSet.AcceptChanges()
+            Return dataSet.Delivery.Rows.Count - rowsBefore
         Finally
             Me.Cleanup()
         End Try
@@ -323,7 +325,11 @@ Public Class DeliveryDataAdapter
     ''' </summary>
     Public Overridable Overloads Function GetRecordCountByEmployeeID(ByVal employeeID As Integer) As Integer Implements IDeliveryDataAdapter.GetRecordCountByEmployeeID
         Me.InitializeMembers()
-        Return Me.GetInternalRecordCountByEmployeeID(employeeID)
+        Try
+            Return Me.GetInternalRecordCountByEmployeeID(employeeID)
+        Finally
+            Me.Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -399,7 +405,11 @@ Public Class DeliveryDataAdapter
     ''' </summary>
     Public Overridable Overloads Function GetRecordCountByVehicleID(ByVal vehicleID As Integer) As Integer Implements IDeliveryDataAdapter.GetRecordCountByVehicleID
         Me.InitializeMembers()
-        Return Me.GetInternalRecordCountByVehicleID(vehicleID)
+        Try
+            Return Me.GetInternalRecordCountByVehicleID(vehicleID)
+        Finally
+            Me.Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -424,19 +434,22 @@ Public Class DeliveryDataAdapter
     End Function
 
     ''' <summary>
-    ''' CType throws for a dataset of any other type, so only a DeliveryDataSet or Nothing gets
-    ''' past the first line. A DeliveryDataSet is filled directly through the typed overload.
+    ''' A DeliveryDataSet is filled directly through the typed overload. Any other dataset is
+    ''' filled through a new DeliveryDataSet that is then merged into it.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IDeliveryDataAdapter.Fill
-        Me.DeliverySet = CType(dataSet, DeliveryDataSet)
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+        Me.DeliverySet = TryCast(dataSet, DeliveryDataSet)
 
         If Me.DeliverySet IsNot Nothing Then
             Return Me.Fill(Me.DeliverySet)
         Else
             Me.DeliverySet = New DeliveryDataSet
-            Me.Fill(DeliverySet)
+            Dim rowsLoaded As Integer = Me.Fill(DeliverySet)
             dataSet.Merge(Me.DeliverySet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
@@ -464,7 +477,11 @@ Public Class DeliveryDataAdapter
     ''' </summary>
     Public Overridable Overloads Function GetRecordCount() As Integer Implements IDeliveryDataAdapter.GetRecordCount
         Me.InitializeMembers()
-        Return Me.GetInternalRecordCount()
+        Try
+            Return Me.GetInternalRecordCount()
+        Finally
+            Me.Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -510,11 +527,12 @@ Public Class DeliveryDataAdapter
     ''' rolls the transaction back and is rethrown before AcceptChanges is reached.
     ''' </summary>
     Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IDeliveryDataAdapter.Update
+        Dim typedSet As DeliveryDataSet = CType(dataSet, DeliveryDataSet)
         Me.InitializeMembers()
 
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        Me.DeliverySet = CType(dataSet, DeliveryDataSet)
+        Me.DeliverySet = typedSet
 
         If ((Not Me.DeliverySet Is Nothing)) Then
             Try
@@ -534,8 +552,8 @@ Public Class DeliveryDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch e As Exception
                 Me.connDefault.Rollback()
                 Throw e
@@ -544,6 +562,7 @@ Public Class DeliveryDataAdapter
             End Try
         Else
             ' Reached when dataSet is Nothing, since any other type already failed in CType.
+            Me.Cleanup()
             Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
 
