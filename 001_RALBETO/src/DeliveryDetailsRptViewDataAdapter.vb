@@ -222,8 +222,8 @@ Public Class DeliveryDetailsRptViewDataAdapter
 
   Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) _
        As DataTable() Implements System.Data.IDataAdapter.FillSchema
-    Dim dataTables() As DataTable = New DataTable(dataSet.Tables.Count) {}
-    dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+    Dim dataTables() As DataTable = New DataTable(dataSet.Tables.Count - 1) {}
+    dataSet.Tables.CopyTo(dataTables, 0)
     Return dataTables
   End Function
 
@@ -261,7 +261,7 @@ Public Class DeliveryDetailsRptViewDataAdapter
   ''' <summary>
   ''' Fills every matching row: executePrivate gets start row 0 and maxRows -1, which it treats as
   ''' no limit. Initialize runs first and clears the per-row fields, then the arguments and the
-  ''' order text are stored for executePrivate. Always returns 0, not a row count.
+  ''' order text are stored for executePrivate. Returns the number of rows added.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As DeliveryDetailsRptViewDataSet, ByVal strCarPlate As String, ByVal dtDeliveryDate As DateTime) As Integer
     DeliveryDetailsRptViewSet = dataSet
@@ -271,12 +271,13 @@ Public Class DeliveryDetailsRptViewDataAdapter
     ' never before.
     AV9dtDeliv = Deklarit.Utils.DateTimeUtil.ResetTime(dtDeliveryDate)
     orderString = GetOrderString(Me.Order)
+    Dim rowsBefore As Integer = dataSet.DeliveryDetails.Rows.Count
     Try
       executePrivate(0, -1)
     Finally
       Cleanup()
     End Try
-    Return 0
+    Return dataSet.DeliveryDetails.Rows.Count - rowsBefore
   End Function
 
   ''' <summary>
@@ -324,7 +325,9 @@ Public Class DeliveryDetailsRptViewDataAdapter
   Private Function GetInternalRecordCount(ByVal strCarPlate As String, ByVal dtDeliveryDate As DateTime) As Integer
 
     connDeliveryDetailsSelect1 = dsDefault.GetReadOnlyConnection()
-    cmDeliveryDetailsSelect1 = connDeliveryDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((((([DeliveryDetails] T1 INNER JOIN [Orders] T2 ON T2.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T2.[CompanyID]) LEFT JOIN [Suburb] T4 ON T4.[SuburbID] = T3.[SuburbID]) LEFT JOIN [State] T5 ON T5.[StateID] = T3.[StateID]) INNER JOIN [Delivery] T6 ON T6.[DeliveryID] = T1.[DeliveryID]) INNER JOIN [Vehicle] T7 ON T7.[VehicleID] = T6.[VehicleID]) WHERE (T7.[CarPlate] = @strCarPlate) AND (T6.[DeliveryDate] = @dtDeliveryDate) ", False)
+    DeliveryDetailsSelect1 = Nothing
+    Try
+    cmDeliveryDetailsSelect1 = connDeliveryDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((((([DeliveryDetails] T1 INNER JOIN [Orders] T2 ON T2.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T2.[CompanyID]) LEFT JOIN [Suburb] T4 ON T4.[SuburbID] = T3.[SuburbID]) LEFT JOIN [State] T5 ON T5.[StateID] = T3.[StateID]) INNER JOIN [Delivery] T6 ON T6.[DeliveryID] = T1.[DeliveryID]) INNER JOIN [Vehicle] T7 ON T7.[VehicleID] = T6.[VehicleID]) WHERE " & filterString & " (T7.[CarPlate] = @strCarPlate) AND (T6.[DeliveryDate] = @dtDeliveryDate) ", False)
 
     ' Parameters are added only if the command has none, so a command that already carries them
     ' keeps them and just receives new values.
@@ -345,27 +348,29 @@ Public Class DeliveryDetailsRptViewDataAdapter
       m_RecordCount = DeliveryDetailsSelect1.GetInt32(0)
     End If
 
-    DeliveryDetailsSelect1.Close()
-    dsDefault.CloseConnection(connDeliveryDetailsSelect1)
+    Finally
+      If DeliveryDetailsSelect1 IsNot Nothing Then DeliveryDetailsSelect1.Close()
+      dsDefault.CloseConnection(connDeliveryDetailsSelect1)
+    End Try
 
     Return m_RecordCount
   End Function
 
   ''' <summary>
-  ''' CType either converts the argument or throws InvalidCastException, so the If branch is taken
-  ''' for any typed set; it then fills through the parameterless overload, which relies on values
+  ''' TryCast gives Nothing for an untyped set, so the If branch is taken only for a typed set;
+  ''' it then fills through the parameterless overload, which relies on values
   ''' set through GetFillParameters.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IDeliveryDetailsRptViewDataAdapter.Fill
-    DeliveryDetailsRptViewSet = CType(dataSet, DeliveryDetailsRptViewDataSet)
+    DeliveryDetailsRptViewSet = TryCast(dataSet, DeliveryDetailsRptViewDataSet)
 
     If DeliveryDetailsRptViewSet IsNot Nothing Then
       Return Fill(DeliveryDetailsRptViewSet)
     Else
       DeliveryDetailsRptViewSet = New DeliveryDetailsRptViewDataSet()
-      Fill(DeliveryDetailsRptViewSet)
+      Dim rowsLoaded As Integer = Fill(DeliveryDetailsRptViewSet)
       dataSet.Merge(DeliveryDetailsRptViewSet)
-      Return 0
+      Return rowsLoaded
     End If
 
   End Function
@@ -375,7 +380,7 @@ Public Class DeliveryDetailsRptViewDataAdapter
   ''' values.
   ''' </summary>
   Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDeliveryDetailsRptViewDataAdapter.FillPage
-    DeliveryDetailsRptViewSet = CType(dataSet, DeliveryDetailsRptViewDataSet)
+    DeliveryDetailsRptViewSet = TryCast(dataSet, DeliveryDetailsRptViewDataSet)
 
     If DeliveryDetailsRptViewSet IsNot Nothing Then
       Return FillPage(DeliveryDetailsRptViewSet, startRow, maxRows)
@@ -449,7 +454,7 @@ Public Class DeliveryDetailsRptViewDataAdapter
   Public Overridable Function Fill(ByVal dataSet As DeliveryDetailsRptViewDataSet) As Integer
 
     If Not fillDataParameters Is Nothing Then
-      Fill(dataSet, fillDataParameters(0).Value.ToString, DateTime.Parse(fillDataParameters(1).Value.ToString))
+      Return Fill(dataSet, fillDataParameters(0).Value.ToString, DateTime.Parse(fillDataParameters(1).Value.ToString))
     Else
       Throw New ArgumentException
     End If
