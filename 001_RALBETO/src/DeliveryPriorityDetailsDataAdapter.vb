@@ -169,8 +169,8 @@ Public Class DeliveryPriorityDetailsDataAdapter
    End Property
    
    Public Overridable Function FillSchema(ByVal dataSet As Global.System.Data.DataSet, ByVal schemaType As Global.System.Data.SchemaType) As Global.System.Data.DataTable() Implements Global.System.Data.IDataAdapter.FillSchema
-       Dim NewArray(dataSet.Tables.Count) As DataTable
-       dataSet.Tables.CopyTo(NewArray, dataSet.Tables.Count)
+       Dim NewArray(dataSet.Tables.Count - 1) As DataTable
+       dataSet.Tables.CopyTo(NewArray, 0)
        Return NewArray
    End Function
    
@@ -186,19 +186,19 @@ Public Class DeliveryPriorityDetailsDataAdapter
    End Function
    
    Public Overridable Function Fill(ByVal dataSet As Global.System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Fill, IDeliveryPriorityDetailsDataAdapter.Fill
-       Me.DeliveryPriorityDetailsSet = CType(dataSet, DeliveryPriorityDetailsDataSet)
+       Me.DeliveryPriorityDetailsSet = TryCast(dataSet, DeliveryPriorityDetailsDataSet)
        If (Not (Me.DeliveryPriorityDetailsSet) Is Nothing) Then
            Return Me.Fill(Me.DeliveryPriorityDetailsSet)
        Else
            Me.DeliveryPriorityDetailsSet = New DeliveryPriorityDetailsDataSet
-           Me.Fill(Me.DeliveryPriorityDetailsSet)
+           Dim rowsLoaded As Integer = Me.Fill(Me.DeliveryPriorityDetailsSet)
            dataSet.Merge(Me.DeliveryPriorityDetailsSet)
-           Return 0
+           Return rowsLoaded
        End If
    End Function
    
    Public Overridable Function FillPage(ByVal dataSet As Global.System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-       Me.DeliveryPriorityDetailsSet = CType(dataSet, DeliveryPriorityDetailsDataSet)
+       Me.DeliveryPriorityDetailsSet = TryCast(dataSet, DeliveryPriorityDetailsDataSet)
        If (Not (Me.DeliveryPriorityDetailsSet) Is Nothing) Then
            Return Me.FillPage(Me.DeliveryPriorityDetailsSet, startRow, maxRows)
        Else
@@ -215,12 +215,13 @@ Public Class DeliveryPriorityDetailsDataAdapter
        rowCompany = DeliveryPriorityDetailsSet.Company.NewCompanyRow
        Me.Initialize
        orderString = GetOrderString(Order)
+       Dim rowsBefore As Integer = dataSet.Company.Rows.Count
        Try 
            executePrivate(0, -1)
        Finally
            Cleanup()
        End Try
-       Return 0
+       Return dataSet.Company.Rows.Count - rowsBefore
    End Function
    
    Public Overridable Function FillPage(ByVal dataSet As DeliveryPriorityDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -245,17 +246,21 @@ Public Class DeliveryPriorityDetailsDataAdapter
        Me.connCompanySelect1 = Me.dsDefault.GetReadOnlyConnection
        Me.cmCompanySelect1 = Me.connCompanySelect1.GetCommand("SELECT COUNT(*) FROM ((([Company] T1 LEFT JOIN [CompanyType] T2 ON T2.[CompanyTypeID" & _
                "] = T1.[CompanyTypeID]) INNER JOIN [State] T3 ON T3.[StateID] = T1.[StateID]) INNER" & _
-               " JOIN [Suburb] T4 ON T4.[SuburbID] = T1.[SuburbID]) WHERE T1.[CompanyInactive] = 0" & _
+               " JOIN [Suburb] T4 ON T4.[SuburbID] = T1.[SuburbID]) WHERE " & filterString & " T1.[CompanyInactive] = 0" & _
                " ", False)
        Me.cmCompanySelect1.ErrorMask = ErrorMask.SQLError
+       Me.CompanySelect1 = Nothing
+       Try
        Me.CompanySelect1 = Me.cmCompanySelect1.FetchData
        If (CompanySelect1.IsDBNull(0) = True) Then
            m_RecordCount = 0
        Else
            m_RecordCount = Me.CompanySelect1.GetInt32(0)
        End If
-       Me.CompanySelect1.Close
+       Finally
+       If Not Me.CompanySelect1 Is Nothing Then Me.CompanySelect1.Close
        Me.dsDefault.CloseConnection(Me.connCompanySelect1)
+       End Try
        Return m_RecordCount
    End Function
    
