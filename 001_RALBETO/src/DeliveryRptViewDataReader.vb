@@ -146,6 +146,7 @@ Public Class DeliveryRptViewDataReader
     ''' reader opened again after Dispose can be disposed again.
     ''' </summary>
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order)
 
@@ -207,10 +208,10 @@ Public Class DeliveryRptViewDataReader
             ' Each close is nested in Finally, so the connection is still closed and the store
             ' still disposed even if an earlier step throws.
             Try
-                DeliveryDetailsSelect3.Close()
+                If Not DeliveryDetailsSelect3 Is Nothing Then DeliveryDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -282,7 +283,7 @@ Public Class DeliveryRptViewDataReader
     ''' Releases the store created by init_reader; the next Open creates a new one.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>
