@@ -127,7 +127,7 @@ Public Class DeliveryViewDataAdapter
 
     '** Default Fill/Update Implementation
     Public Overridable Function [FillSchema](ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim arrData(dataSet.Tables.Count) As DataTable
+        Dim arrData(dataSet.Tables.Count - 1) As DataTable
         dataSet.Tables.CopyTo(arrData, 0)
         Return arrData
     End Function
@@ -144,21 +144,21 @@ Public Class DeliveryViewDataAdapter
     End Function
 
     Public Overridable Function [Fill](ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IDeliveryViewDataAdapter.Fill
-        DeliveryViewSet = CType(dataSet, DeliveryViewDataSet)
+        If TypeOf dataSet Is DeliveryViewDataSet Then DeliveryViewSet = CType(dataSet, DeliveryViewDataSet) Else DeliveryViewSet = Nothing
         If (Not (DeliveryViewSet) Is Nothing) Then
             Return Fill(DeliveryViewSet)
         Else
             DeliveryViewSet = New DeliveryViewDataSet()
-            Fill(DeliveryViewSet)
+            Dim rowsLoaded As Integer = Fill(DeliveryViewSet)
             dataSet.Merge(DeliveryViewSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
 #End Region
 
     Public Overridable Function [FillPage](ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDeliveryViewDataAdapter.FillPage
-        DeliveryViewSet = CType(dataSet, DeliveryViewDataSet)
+        If TypeOf dataSet Is DeliveryViewDataSet Then DeliveryViewSet = CType(dataSet, DeliveryViewDataSet) Else DeliveryViewSet = Nothing
         If (Not (DeliveryViewSet) Is Nothing) Then
             Return FillPage(DeliveryViewSet, startRow, maxRows)
         Else
@@ -174,12 +174,13 @@ Public Class DeliveryViewDataAdapter
         rowDeliveryDetails = DeliveryViewSet.DeliveryDetails.NewDeliveryDetailsRow()
         Initialize()
         orderString = GetOrderString(Order)
+        Dim rowsBefore As Integer = dataSet.DeliveryDetails.Rows.Count
         Try
             executePrivate(0, -1)
         Finally
             Cleanup()
         End Try
-        Return 0
+        Return dataSet.DeliveryDetails.Rows.Count - rowsBefore
     End Function
 
     Public Overridable Function [FillPage](ByVal dataSet As DeliveryViewDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -202,16 +203,20 @@ Public Class DeliveryViewDataAdapter
 
     Private Function [GetInternalRecordCount]() As Integer
         connDeliveryDetailsSelect1 = dsDefault.GetReadOnlyConnection()
-        cmDeliveryDetailsSelect1 = connDeliveryDetailsSelect1.GetCommand("SELECT COUNT(*) FROM ((((((([DeliveryDetails] T1 INNER JOIN [Orders] T2 ON T2.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T2.[CompanyID]) LEFT JOIN [State] T4 ON T4.[StateID] = T3.[StateID]) LEFT JOIN [Suburb] T5 ON T5.[SuburbID] = T3.[SuburbID]) INNER JOIN [Delivery] T6 ON T6.[DeliveryID] = T1.[DeliveryID]) INNER JOIN [Employee] T7 ON T7.[EmployeeID] = T6.[EmployeeID]) INNER JOIN [Vehicle] T8 ON T8.[VehicleID] = T6.[VehicleID]) WHERE T2.[OrderPickup] = 0 ", False)
+        cmDeliveryDetailsSelect1 = connDeliveryDetailsSelect1.GetCommand("SELECT COUNT(*) FROM ((((((([DeliveryDetails] T1 INNER JOIN [Orders] T2 ON T2.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T2.[CompanyID]) LEFT JOIN [State] T4 ON T4.[StateID] = T3.[StateID]) LEFT JOIN [Suburb] T5 ON T5.[SuburbID] = T3.[SuburbID]) INNER JOIN [Delivery] T6 ON T6.[DeliveryID] = T1.[DeliveryID]) INNER JOIN [Employee] T7 ON T7.[EmployeeID] = T6.[EmployeeID]) INNER JOIN [Vehicle] T8 ON T8.[VehicleID] = T6.[VehicleID]) WHERE " & filterString & " T2.[OrderPickup] = 0 ", False)
         cmDeliveryDetailsSelect1.ErrorMask = ErrorMask.NoErrors
+        DeliveryDetailsSelect1 = Nothing
+        Try
         DeliveryDetailsSelect1 = cmDeliveryDetailsSelect1.FetchData()
         If (DeliveryDetailsSelect1.IsDBNull(0)) Then
             m_RecordCount = 0
         Else
             m_RecordCount = DeliveryDetailsSelect1.GetInt32(0)
         End If
-        DeliveryDetailsSelect1.Close()
+        Finally
+        If Not DeliveryDetailsSelect1 Is Nothing Then DeliveryDetailsSelect1.Close()
         dsDefault.CloseConnection(connDeliveryDetailsSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
