@@ -189,10 +189,11 @@ Public Class DeliveryViewDataReader
    ''' connection are closed.
    ''' </summary>
    Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
    End Sub
 
    Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Initialize()
       ' The sort text is rebuilt on every Open, so changes made to Order after construction still
       ' take effect.
@@ -236,12 +237,12 @@ Public Class DeliveryViewDataReader
          ' The flag is set before any cleanup, so a second Dispose or Close call does nothing.
          m_Disposed = True
          Try
-            DeliveryDetailsSelect3.Close()
+            If DeliveryDetailsSelect3 IsNot Nothing Then DeliveryDetailsSelect3.Close()
          Finally
             ' The nested Finally blocks still close the connection and dispose the store if
             ' closing the reader throws.
             Try
-               connDefault.Close()
+               If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                Cleanup()
             End Try
