@@ -88,8 +88,8 @@ Public Class EmployeeDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
 
         Return dataTables
     End Function
@@ -112,7 +112,9 @@ Public Class EmployeeDataAdapter
         rowEmployee.EmployeeID = employeeID
         Try
             LoadTableEmployee()
-            dataSet.AcceptChanges()
+            If RcdFound10 = 1 Then
+                rowEmployee.AcceptChanges()
+            End If
         Finally
             Cleanup()
         End Try
@@ -127,19 +129,21 @@ Public Class EmployeeDataAdapter
             Throw New EmployeeNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Employee"))
         End If
 
-        Return 0
+        Return 1
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As EmployeeDataSet) As Integer
 
-        If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
                 InitializeMembers()
                 EmployeeSet = dataSet
+                Dim rowsBefore As Integer = dataSet.Employee.Rows.Count
                 LoadChildEmployee(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.Employee.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
@@ -183,7 +187,11 @@ Public Class EmployeeDataAdapter
 
     Public Overridable Function GetRecordCountBySecurityLevelID(ByVal securityLevelID As Int32) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountBySecurityLevelID(securityLevelID)
+        Try
+            Return GetInternalRecordCountBySecurityLevelID(securityLevelID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     Private Function GetInternalRecordCountBySecurityLevelID(ByVal securityLevelID As Int32) As Integer
@@ -253,7 +261,11 @@ Public Class EmployeeDataAdapter
 
     Public Overridable Function GetRecordCountByEmployeePositionID(ByVal employeePositionID As Int32) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountByEmployeePositionID(employeePositionID)
+        Try
+            Return GetInternalRecordCountByEmployeePositionID(employeePositionID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     Private Function GetInternalRecordCountByEmployeePositionID(ByVal employeePositionID As Int32) As Integer
@@ -289,15 +301,15 @@ Public Class EmployeeDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IEmployeeDataAdapter.Fill, IDataAdapter.Fill
-        EmployeeSet = CType(dataSet, EmployeeDataSet)
+        EmployeeSet = TryCast(dataSet, EmployeeDataSet)
         If Not EmployeeSet Is Nothing Then
             Return Fill(EmployeeSet)
         End If
 
         EmployeeSet = New EmployeeDataSet()
-        Fill(EmployeeSet)
+        Dim rowsLoaded As Integer = Fill(EmployeeSet)
         dataSet.Merge(EmployeeSet)
-        Return 0
+        Return rowsLoaded
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As EmployeeDataSet, _
@@ -316,7 +328,11 @@ Public Class EmployeeDataAdapter
 
     Public Overridable Function GetRecordCount() As Integer
         InitializeMembers()
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     Private Function GetInternalRecordCount() As Integer
@@ -355,9 +371,10 @@ Public Class EmployeeDataAdapter
     End Function
 
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IEmployeeDataAdapter.Update, IDataAdapter.Update
+        Dim typedSet As EmployeeDataSet = CType(dataSet, EmployeeDataSet)
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        EmployeeSet = CType(dataSet, EmployeeDataSet)
+        EmployeeSet = typedSet
         If Not EmployeeSet Is Nothing Then
             Try
                 connDefault.BeginTransaction()
@@ -375,8 +392,8 @@ Public Class EmployeeDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -384,6 +401,7 @@ Public Class EmployeeDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
