@@ -208,9 +208,11 @@ Public Class EmployeePositionDataAdapter
         Try
             Me.LoadTableEmployeeposition()
 
-            ' Marks the loaded row Unchanged so a later Update does not insert it again; any other
-            ' pending changes in the caller's set are accepted too.
-            dataSet.AcceptChanges()
+            ' Marks the loaded row Unchanged so a later Update does not insert it again; other
+            ' pending changes in the caller's set stay pending.
+            If Me.RcdFound11 = 1 Then
+                Me.rowEmployeePosition.AcceptChanges()
+            End If
         Finally
             ' The DataStore is disposed even when the query throws; RcdFound11 is a field, so it
             ' can still be read afterwards.
@@ -228,7 +230,7 @@ Public Class EmployeePositionDataAdapter
 
     ''' <summary>
     ''' Turns a missing row into EmployeePositionNotFoundException, with the message taken from
-    ''' resource key "inex". It returns 0 on success, not a row count.
+    ''' resource key "inex". It returns 1 on success, the one row loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As EmployeePositionDataSet, _
                 ByVal employeePositionID As Integer) As Integer
@@ -238,16 +240,16 @@ Public Class EmployeePositionDataAdapter
             Throw New EmployeePositionNotFoundException(String.Format(CultureInfo.InvariantCulture, _
                 Me.resourceManager.GetString("inex"), "EmployeePosition"))
         Else
-            Return 0
+            Return 1
         End If
     End Function
 
     ''' <summary>
     ''' In parameter mode the ID is parsed from the Value's string form. An unset Value is Nothing,
-    ''' so the ToString call throws NullReferenceException.
+    ''' and then every row is loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As EmployeePositionDataSet) As Integer
-        If Me.fillDataParameters Is Nothing Then
+        If Me.fillDataParameters Is Nothing OrElse Me.fillDataParameters(0).Value Is Nothing Then
 
             Try
                 InitializeMembers()
@@ -256,16 +258,18 @@ Public Class EmployeePositionDataAdapter
 
                 ' startRow 0 with maxRows -1 selects the unbounded query, and rowsFetched can
                 ' never equal -1, so every row is loaded.
+                Dim rowsBefore As Integer = dataSet.EmployeePosition.Rows.Count
                 Me.LoadChildEmployeeposition(0, -1)
 
                 dataSet.AcceptChanges()
+                Return dataSet.EmployeePosition.Rows.Count - rowsBefore
             Finally
                 Me.Cleanup()
             End Try
         Else
             ' Goes through Fill by ID, so an ID that does not exist throws
             ' EmployeePositionNotFoundException.
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         End If
         Return 0
     End Function
@@ -281,10 +285,10 @@ Public Class EmployeePositionDataAdapter
             Return Fill(EmployeePositionSet)
         Else ' EmployeePositionSet is nothing
             EmployeePositionSet = New EmployeePositionDataSet()
-            Fill(EmployeePositionSet)
+            Dim rowsLoaded As Integer = Fill(EmployeePositionSet)
 
             dataSet.Merge(EmployeePositionSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
@@ -327,7 +331,11 @@ Public Class EmployeePositionDataAdapter
     Public Overridable Function GetRecordCount() As Integer
 
         InitializeMembers()
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Me.Cleanup()
+        End Try
 
     End Function
 
@@ -379,7 +387,12 @@ Public Class EmployeePositionDataAdapter
         InitializeMembers()
 
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        EmployeePositionSet = DirectCast(dataSet, EmployeePositionDataSet)
+        Try
+            EmployeePositionSet = DirectCast(dataSet, EmployeePositionDataSet)
+        Catch
+            Me.Cleanup()
+            Throw
+        End Try
         ' Check for EmployeePositionSet being nothing
         If Not (EmployeePositionSet Is Nothing) Then
 
@@ -412,12 +425,11 @@ Public Class EmployeePositionDataAdapter
                     End If
                 Next
 
+                ' Commit transaction
+                Me.connDefault.Commit()
                 ' Clears the row states so the same set can be saved again without resending these
                 ' rows; deleted rows leave the table here.
                 dataSet.AcceptChanges()
-
-                ' Commit transaction
-                Me.connDefault.Commit()
             Catch localException As Exception
                 ' Rollback transaction
                 Me.connDefault.Rollback()
@@ -429,6 +441,7 @@ Public Class EmployeePositionDataAdapter
             End Try
         Else
             ' The message comes from resource key "nulldset".
+            Me.Cleanup()
             Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
         ' Returns 0 however many rows were saved.
