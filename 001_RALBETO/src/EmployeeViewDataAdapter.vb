@@ -108,8 +108,8 @@ End Property
 Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) _
 As DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-Dim oDataTable(  dataSet.Tables.Count ) As DataTable
-dataSet.Tables.CopyTo(oDataTable , dataSet.Tables.Count)
+Dim oDataTable(  dataSet.Tables.Count - 1 ) As DataTable
+dataSet.Tables.CopyTo(oDataTable , 0)
 Return oDataTable
 
 End Function
@@ -151,12 +151,13 @@ AV9strLast = strLastName
 AV10strEmp = strEmployeePosition
 AV11blnIna = blnInactive
 AV12blnMas = blnMaster
+Dim rowsBefore As Integer = dataSet.Employee.Rows.Count
 Try
     executePrivate( 0, -1 )
 Finally
     Cleanup()
 end try
-Return 0
+Return dataSet.Employee.Rows.Count - rowsBefore
 End Function
 
 Public Overridable Function FillPage(ByVal dataSet As EmployeeViewDataSet, ByVal strFirstName As String, _
@@ -205,7 +206,9 @@ If  blnMaster Then
 End If
 scmdbuf = scmdbuf + sWhereString
 scmdbuf = scmdbuf & ""
+EmployeeSelect1 = Nothing
 connEmployeeSelect1 = dsDefault.GetReadOnlyConnection()
+Try
 cmEmployeeSelect1 = connEmployeeSelect1.GetCommand(scmdbuf, False)
 cmEmployeeSelect1.ErrorMask = ErrorMask.InvalidOperation
 EmployeeSelect1 = cmEmployeeSelect1.FetchData()
@@ -214,8 +217,12 @@ If  EmployeeSelect1.IsDBNull(0) Then
 Else
     m_RecordCount = EmployeeSelect1.GetInt32(0)
 End If
-EmployeeSelect1.Close()
+Finally
+If EmployeeSelect1 IsNot Nothing Then
+    EmployeeSelect1.Close()
+End If
 dsDefault.CloseConnection(connEmployeeSelect1)
+End Try
 Return m_RecordCount
 
 End Function
@@ -223,19 +230,19 @@ End Function
 
 Public Overridable Function Fill(ByVal dataSet As DataSet) As Int32 Implements IEmployeeViewDataAdapter.Fill, System.Data.IDataAdapter.Fill
 
-Me.EmployeeViewSet = CType(dataSet, EmployeeViewDataSet)
+Me.EmployeeViewSet = TryCast(dataSet, EmployeeViewDataSet)
     If Not (  Me.EmployeeViewSet Is Nothing )  Then
     Return Fill(Me.EmployeeViewSet)
 Else
     Me.EmployeeViewSet = new EmployeeViewDataSet()
-    Fill(Me.EmployeeViewSet)
+    Dim rowsLoaded As Integer = Fill(Me.EmployeeViewSet)
     dataSet.Merge(Me.EmployeeViewSet)
-    Return 0
+    Return rowsLoaded
 End If
 End Function
 
 Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Int32
-    Me.EmployeeViewSet = CType(dataSet, EmployeeViewDataSet)
+    Me.EmployeeViewSet = TryCast(dataSet, EmployeeViewDataSet)
     If Not (Me.EmployeeViewSet Is Nothing) Then
         Return FillPage(Me.EmployeeViewSet, startRow, maxRows)
     Else
@@ -249,7 +256,7 @@ End Function
 Public Overridable Function Fill(ByVal dataSet As EmployeeViewDataSet) As Int32
 
 If fillDataParameters IsNot Nothing   Then
-    Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), Boolean.Parse(fillDataParameters(3).Value.ToString()), Boolean.Parse(fillDataParameters(4).Value.ToString()) )
+    Return Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), Boolean.Parse(fillDataParameters(3).Value.ToString()), Boolean.Parse(fillDataParameters(4).Value.ToString()) )
 Else
         Throw New System.ArgumentException()
 End If
