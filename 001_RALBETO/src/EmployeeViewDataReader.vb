@@ -15,6 +15,7 @@ Private cmEmployeeSelect3 As ReadWriteCommand
 Private EmployeeSelect3 As IDataReader
 
 Private Sub init_reader()
+If Not dsDefault Is Nothing Then Dispose()
 
 Initialize()
 dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
@@ -54,12 +55,12 @@ Sub Dispose() Implements IDisposable.Dispose
 If Not m_Disposed Then
     m_Disposed = True
     Try
-        EmployeeSelect3.Close()
+        If Not EmployeeSelect3 Is Nothing Then EmployeeSelect3.Close()
     Finally
         Try
-            connDefault.Close()
+            If Not connDefault Is Nothing Then connDefault.Close()
         Finally
-           Cleanup()
+           If Not dsDefault Is Nothing Then Cleanup()
         End Try
     End Try
 End If
