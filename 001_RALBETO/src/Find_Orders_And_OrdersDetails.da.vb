@@ -169,8 +169,8 @@ Public Class SearchOrderItemsDataAdapter
 	End Property
 
   Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements ISearchOrderItemsDataAdapter.FillSchema, System.Data.IDataAdapter.FillSchema
-		Dim resultTables As DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(resultTables, dataSet.Tables.Count)
+		Dim resultTables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(resultTables, 0)
 		Return resultTables
 	End Function
 
@@ -199,7 +199,7 @@ Public Class SearchOrderItemsDataAdapter
   End Function
 
   ''' <summary>
-  ''' Loads every matching row into dataSet and always returns 0. Initialize must run before the
+  ''' Loads every matching row into dataSet and returns how many it added. Initialize must run before the
   ''' arguments are stored because it resets those same fields to empty values.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer Implements ISearchOrderItemsDataAdapter.Fill
@@ -212,6 +212,7 @@ Public Class SearchOrderItemsDataAdapter
     AV11dteEnd = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 	  ' Rebuilt here so the current Order list is used, not the one seen by the constructor.
 	  orderString = GetOrderString(Order)
+    Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
     Try
       ' A maxRows of -1 never equals the row counter, so the read loop runs to the end of the
       ' results.
@@ -220,7 +221,7 @@ Public Class SearchOrderItemsDataAdapter
       ' Runs even when the query throws, so the DataStore is released on both paths.
       Cleanup
     End Try
-    Return 0
+    Return dataSet.OrdersDetails.Rows.Count - rowsBefore
   End Function
 
   ''' <summary>
@@ -244,7 +245,7 @@ Public Class SearchOrderItemsDataAdapter
   End Function
 
 	''' <summary>
-	''' Counts matches for the same four search values; Filter and Order play no part in the count.
+	''' Counts matches for the same four search values and Filter; Order plays no part in the count.
 	''' </summary>
 	Public Overridable Function GetRecordCount( _
 	ByVal strSearchData As String, _
@@ -264,6 +265,8 @@ Public Class SearchOrderItemsDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCount(ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
     connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
+    OrdersDetailsSelect1 = Nothing
+    Try
     Dim scmdbuf As String
     scmdbuf = "SELECT COUNT(*) " + _
     "FROM " + _
@@ -272,6 +275,7 @@ Public Class SearchOrderItemsDataAdapter
     "INNER JOIN [Employee] T4 ON T4.[EmployeeID] = T3.[EmployeeID]) " + _
     "LEFT JOIN [Company] T5 ON T5.[CompanyID] = T3.[CompanyID]) " + _
     "WHERE " + _
+    filterString + " " + _
     "(T1.[OrderItemNote] like '%' + @strSearchData + '%') AND " + _
     "(T2.[ProductPLUCode] like '%' + @strProductCode + '%') AND " + _
     "(T3.[OrderCheckoutDate] >= @dteStartCheckoutDate and " + _
@@ -306,8 +310,12 @@ Public Class SearchOrderItemsDataAdapter
       m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
 
     End If
-    OrdersDetailsSelect1.Close()
-    dsDefault.CloseConnection(connOrdersDetailsSelect1)
+    Finally
+      If Not OrdersDetailsSelect1 Is Nothing Then
+        OrdersDetailsSelect1.Close()
+      End If
+      dsDefault.CloseConnection(connOrdersDetailsSelect1)
+    End Try
 
     Return m_RecordCount
   End Function
@@ -316,20 +324,20 @@ Public Class SearchOrderItemsDataAdapter
   ''' Casts to the typed dataset and fills it from the values stored in the GetFillParameters array.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ISearchOrderItemsDataAdapter.Fill
-    Me.SearchOrderItemsSet = CType(dataSet, SearchOrderItemsDataSet)
+    Me.SearchOrderItemsSet = TryCast(dataSet, SearchOrderItemsDataSet)
     If Not (Me.SearchOrderItemsSet Is Nothing) Then
       Return Fill(Me.SearchOrderItemsSet)
     Else
       Me.SearchOrderItemsSet = New SearchOrderItemsDataSet
-      Fill(Me.SearchOrderItemsSet)
+      Dim rowsLoaded As Integer = Fill(Me.SearchOrderItemsSet)
       dataSet.Merge(Me.SearchOrderItemsSet)
 
-      Return 0
+      Return rowsLoaded
     End If
   End Function
 
   Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-    Me.SearchOrderItemsSet = CType(dataSet, SearchOrderItemsDataSet)
+    Me.SearchOrderItemsSet = TryCast(dataSet, SearchOrderItemsDataSet)
     If Not (Me.SearchOrderItemsSet Is Nothing) Then
       Return FillPage(Me.SearchOrderItemsSet, startRow, maxRows)
     Else
@@ -347,7 +355,7 @@ Public Class SearchOrderItemsDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As SearchOrderItemsDataSet) As Integer
 		If Not fillDataParameters Is Nothing Then
-			Fill( _
+			Return Fill( _
         dataSet, _
       fillDataParameters(0).Value.ToString(),  _
       fillDataParameters(1).Value.ToString(),  _
