@@ -112,8 +112,8 @@ Public Class FreightCompanyDataAdapter
         ' to the array using the Tables properties (all tables + 1 position),
         ' then the Automatic Collection Resizing behaviour is used to add the
         ' Pending data table.
-        Dim dataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
 
         Return dataTables
     End Function
@@ -142,7 +142,9 @@ Public Class FreightCompanyDataAdapter
             LoadTableFreightcompany()
             ' Accepting changes marks the just-added row Unchanged, so a later Update on the same
             ' set does not send it back as an INSERT.
-            dataSet.AcceptChanges()
+            If RcdFound47 = 1 Then
+                rowFreightCompany.AcceptChanges()
+            End If
         Finally
             ' No resource allocation should occur in LoadTableGXX().
             ' Therefore, there is no need to implement cleanup.
@@ -163,22 +165,24 @@ Public Class FreightCompanyDataAdapter
             Throw New FreightCompanyNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "FreightCompany"))
         End If
 
-        ' Always returns 0 on success, not a row count.
-        Return 0
+        ' Returns 1 on success, the one row loaded.
+        Return 1
     End Function
     Public Overridable Overloads Function Fill(ByVal dataSet As FreightCompanyDataSet) As Integer Implements IFreightCompanyDataAdapter.Fill
-        If Not (fillDataParameters Is Nothing) Then
+        If Not (fillDataParameters Is Nothing) AndAlso Not (fillDataParameters(0).Value Is Nothing) Then
             ' The parameter's Value is turned to text and parsed, so it must hold something whose
             ' string form is a valid Integer.
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
                 InitializeMembers()
                 Me.FreightCompanySet = dataSet
 
                 ' Execute SELECT and INSERT statements for a level.
+                Dim rowsBefore As Integer = dataSet.FreightCompany.Rows.Count
                 LoadChildFreightcompany(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.FreightCompany.Rows.Count - rowsBefore
             Finally
 
                 ' No resource allocation should occur p in LoadChildXX().
@@ -197,11 +201,11 @@ Public Class FreightCompanyDataAdapter
             Return Fill(Me.FreightCompanySet)
         Else
             Me.FreightCompanySet = New FreightCompanyDataSet
-            Fill(Me.FreightCompanySet)
+            Dim rowsLoaded As Integer = Fill(Me.FreightCompanySet)
             ' Merge copies the loaded carrier rows into the caller's untyped set. The return value
-            ' is still 0 either way.
+            ' is the number of rows loaded either way.
             dataSet.Merge(Me.FreightCompanySet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
     ''' <summary>
@@ -227,7 +231,11 @@ Public Class FreightCompanyDataAdapter
     Public Overridable Function GetRecordCount() As Integer Implements IFreightCompanyDataAdapter.GetRecordCount
         InitializeMembers()
         ' InitializeMembers must run first because the count query uses the DataStore it creates.
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Me.Cleanup()
+        End Try
     End Function
     Private Function GetInternalRecordCount() As Integer
 		' The connection and reader live in fields rather than locals. They are closed at the end
@@ -270,7 +278,12 @@ Public Class FreightCompanyDataAdapter
 		connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		' CType throws here if the set is of another type. It does not yield Nothing, so the
 		' ArgumentException branch below is reached only when Nothing is passed.
-		Me.FreightCompanySet = CType(dataSet, FreightCompanyDataSet)
+		Try
+			Me.FreightCompanySet = CType(dataSet, FreightCompanyDataSet)
+		Catch
+			Cleanup()
+			Throw
+		End Try
 
         ' Execute INSERT, UPDATE and DELETE for each level.
         If Not Me.FreightCompanySet Is Nothing Then
@@ -302,11 +315,11 @@ Public Class FreightCompanyDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                 ' Reached only when every row succeeded. On any exception the catch below rolls
                 ' back the transaction and rethrows, leaving the DataSet's pending changes in
                 ' place so the caller can retry.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -315,6 +328,7 @@ Public Class FreightCompanyDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
