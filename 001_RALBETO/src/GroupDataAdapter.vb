@@ -143,7 +143,9 @@ Public Class GroupDataAdapter
 			LoadTableGroup()
 			' Marks the loaded row Unchanged, so a later Update skips it instead of inserting it
 			' again.
-			dataSet.AcceptChanges()
+			If RcdFound34 = 1 Then
+				rowGroup.AcceptChanges()
+			End If
 		Finally
 			Cleanup()
 		End Try
@@ -155,29 +157,30 @@ Public Class GroupDataAdapter
 		If Not FillByGroupID(dataSet, groupID) Then
 			Throw New GroupNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Group"))
 		End If
-		' Returns 0 whether or not a row was loaded; it does not return a row count.
-		Return 0
+		' Returns 1, the one row loaded.
+		Return 1
 	End Function
 
 	Public Overridable Function Fill(ByVal dataSet As GroupDataSet) As Integer
 		' The parameter's Value must hold an integer before this call, since its text goes through
 		' Integer.Parse.
-		If Not fillDataParameters Is Nothing Then
-			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+			Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
 				InitializeMembers()
 
 				GroupSet = dataSet
+				Dim rowsBefore As Integer = dataSet.Group.Rows.Count
 				' With startRow 0 and maxRows -1, ScanStartGroup builds the unbounded query, and
 				' LoadDataGroup's counter never equals -1, so every group is loaded.
 				Me.LoadChildGroup(0, -1)
 				dataSet.AcceptChanges()
+				Return dataSet.Group.Rows.Count - rowsBefore
 			Finally
 				Cleanup()
 			End Try
 		End If
-		Return 0
 	End Function
 
 	Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGroupDataAdapter.Fill
@@ -188,9 +191,9 @@ Public Class GroupDataAdapter
 			Return Fill(Me.GroupSet)
 		Else
 			Me.GroupSet = New GroupDataSet
-			Fill(Me.GroupSet)
+			Dim rowsLoaded As Integer = Fill(Me.GroupSet)
 			dataSet.Merge(Me.GroupSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
@@ -213,7 +216,11 @@ Public Class GroupDataAdapter
 
 	Public Overridable Function GetRecordCount() As Integer
 		InitializeMembers()
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCount() As Integer
@@ -256,13 +263,14 @@ Public Class GroupDataAdapter
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer _
 		Implements System.Data.IDataAdapter.Update, IGroupDataAdapter.Update
 
+		Dim typedSet As GroupDataSet = CType(dataSet, GroupDataSet)
 		InitializeMembers()
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		' CType throws for a DataSet that is not a GroupDataSet, so the Nothing branch below is
 		' reached only when dataSet itself is Nothing.
-		GroupSet = CType(dataSet, GroupDataSet)
+		GroupSet = typedSet
 
 		If Not GroupSet Is Nothing Then
 			Try
@@ -289,10 +297,10 @@ Public Class GroupDataAdapter
 						End If
 					End If
 				Next
+				connDefault.Commit()
 				' Accepting changes drops deleted rows and marks inserted and modified rows
 				' Unchanged, so a repeated Update call does not write them again.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch e As Exception
 				connDefault.Rollback()
 				Throw e
@@ -300,6 +308,7 @@ Public Class GroupDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0
