@@ -34,6 +34,9 @@ Public Class GroupDataReader
     ''' release that store.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
+        GroupSelect5 = Nothing
+        connDefault = Nothing
         Initialize()
         dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
         m_Disposed = False
@@ -90,10 +93,10 @@ Public Class GroupDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                Me.GroupSelect5.Close()
+                If Me.GroupSelect5 IsNot Nothing Then Me.GroupSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -110,7 +113,7 @@ Public Class GroupDataReader
     ''' Disposes the data store that init_reader created.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 
