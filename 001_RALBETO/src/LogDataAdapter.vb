@@ -234,8 +234,8 @@ Public Property MissingSchemaAction() As MissingSchemaAction Implements IDataAda
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-        Dim result As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(result, dataSet.Tables.Count)
+        Dim result As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(result, 0)
         Return result
 
     End Function
@@ -281,7 +281,9 @@ Public Property MissingSchemaAction() As MissingSchemaAction Implements IDataAda
             LoadTableLog()
             ' Marks the loaded row Unchanged, so a later Update on this dataset does not
             ' insert it again.
-            dataSet.AcceptChanges()
+            If RcdFound39 = 1 Then
+                rowLog.AcceptChanges()
+            End If
         Finally
             ' Disposing the DataStore in finally also releases it when the lookup throws.
             Cleanup()
@@ -311,8 +313,8 @@ Return false
             Throw New RALBETO.LogDataAdapter.LogNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Log"))
         End If
 
-        ' Always returns 0, not a row count.
-        Return 0
+        ' Returns 1, the one row loaded.
+        Return 1
 
     End Function
 
@@ -323,16 +325,17 @@ Return false
     Public Overridable Overloads Function Fill(ByVal dataSet As LogDataSet) As Integer
 
         ' Check first if fill consults only one row
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' Only the first fill parameter is used; its Value is turned into text and parsed
             ' as Int64, so the parameter must hold a numeric id.
-            Fill(dataSet, Int64.Parse(fillDataParameters(0).Value.ToString()))
+            Return Fill(dataSet, Int64.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
                 ' Setup sits inside Try here, so Cleanup in finally also runs if
                 ' InitializeMembers itself fails.
                 InitializeMembers()
                 LogSet = dataSet
+                Dim rowsBefore As Integer = dataSet.Log.Rows.Count
 
                 ' startRow 0 with maxRows -1 selects every row that has a matching LogType and
                 ' Employee, ordered by fldLogID.
@@ -340,12 +343,11 @@ Return false
                 ' Loaded rows become Unchanged, so they are not treated as inserts by a later
                 ' Update.
                 dataSet.AcceptChanges()
+                Return dataSet.Log.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
         End If
-
-        Return 0
 
     End Function
 
@@ -412,12 +414,16 @@ Return false
     ''' </summary>
     Public Overridable Function GetRecordCountByfldLogTypeID(ByVal fldLogTypeID As Int32) As Integer
 
-        ' No Cleanup follows this count, unlike the fill methods.
+        ' Cleanup follows this count, as it does the fill methods.
         InitializeMembers()
         ' The count comes from the Log table alone, while the fills inner-join LogType and
         ' Employee; a log row whose type or employee is missing is counted here but never
         ' filled.
-        Return GetInternalRecordCountByfldLogTypeID(fldLogTypeID)
+        Try
+            Return GetInternalRecordCountByfldLogTypeID(fldLogTypeID)
+        Finally
+            Cleanup()
+        End Try
 
     End Function
 
@@ -525,11 +531,15 @@ Return false
     ''' </summary>
     Public Overridable Function GetRecordCountByEmployeeID(ByVal employeeID As Int32) As Integer
 
-        ' Builds the DataStore that the count query needs; no Cleanup follows.
+        ' Builds the DataStore that the count query needs; Cleanup disposes it.
         InitializeMembers()
         ' Counts Log rows only, without the joins used when filling, so it can exceed the
         ' number of rows FillByEmployeeID loads.
-        Return GetInternalRecordCountByEmployeeID(employeeID)
+        Try
+            Return GetInternalRecordCountByEmployeeID(employeeID)
+        Finally
+            Cleanup()
+        End Try
 
     End Function
 
@@ -593,12 +603,12 @@ Return false
         ' A plain DataSet is filled through a temporary LogDataSet first.
         LogSet = New LogDataSet()
         ' Loads all rows, or the single keyed row when fillDataParameters has been set.
-        Fill(LogSet)
+        Dim rowsLoaded As Integer = Fill(LogSet)
         ' Merge copies the Log table and its rows into the caller's dataset, adding schema the
         ' target lacks.
         dataSet.Merge(LogSet)
-        ' Always returns 0, on both paths.
-        Return 0
+        ' Returns the number of rows loaded, on both paths.
+        Return rowsLoaded
     End Function
 
 #End Region
@@ -643,7 +653,11 @@ Return false
         ' Creates the DataStore that the count query uses.
         InitializeMembers()
         ' Counts every Log row, including rows that the joined fills would skip.
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
 
     End Function
 
@@ -722,6 +736,7 @@ Return false
     ''' <remarks>Start the recursive update at parent level</remarks>
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, ILogDataAdapter.Update
+        Dim typedSet As LogDataSet = DirectCast(dataSet, LogDataSet)
         ' Builds a new DataStore; Cleanup in the finally block disposes it after commit or
         ' rollback.
         InitializeMembers()
@@ -732,7 +747,7 @@ Return false
 
         ' DirectCast throws InvalidCastException for any other DataSet type, so only a Nothing
         ' argument reaches the ArgumentException below.
-        LogSet = DirectCast(dataSet, LogDataSet)
+        LogSet = typedSet
 
         If (Not LogSet Is Nothing) Then
 
@@ -767,12 +782,12 @@ Return false
                     End If
                 Next
 
-                ' Rows are accepted before Commit; when any row throws, the catch rolls back
+                ' Commits only once every changed row has been written without an exception.
+                connDefault.Commit()
+                ' Rows are accepted after Commit; when any row throws, the catch rolls back
                 ' and the dataset keeps its pending changes, so the same Update can be tried
                 ' again.
                 dataSet.AcceptChanges()
-                ' Commits only once every changed row has been written without an exception.
-                connDefault.Commit()
 
             Catch ex As Exception
                 ' Rollback also undoes rows written before the failing one, but fldLogID
@@ -788,6 +803,7 @@ Return false
 
         Else
             ' The message comes from the "nulldset" resource.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         ' Always returns 0, not the number of rows written.
