@@ -164,8 +164,8 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	#Region " Fill Dataset "
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
@@ -183,7 +183,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 
 	''' <summary>
 	''' Creates a detached row that carries only the key, lets LoadTableLogtype look the key up and
-	''' add the row when it is found, then marks the data set unchanged. The return value reports
+	''' add the row when it is found, then marks that row unchanged. The return value reports
 	''' whether the key existed: for example, key 7 with no matching row leaves the data set
 	''' untouched and returns False.
 	''' </summary>
@@ -203,7 +203,9 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 
 
 			' Cleanup
-			dataSet.AcceptChanges()
+			If RcdFound38 = 1 Then
+				rowLogType.AcceptChanges()
+			End If
 		Finally
 			Cleanup()
 		End Try
@@ -217,14 +219,14 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 
 	''' <summary>
 	''' Unlike FillByfldLogTypeID, a missing key raises LogTypeNotFoundException instead of
-	''' returning False. The result is always 0, whatever was loaded.
+	''' returning False. The result is 1, the row loaded.
 	''' </summary>
 	Overloads Overridable Function Fill(ByVal dataSet As LogTypeDataSet, ByVal fldLogTypeID As Int32) As Integer
 		If Not FillByfldLogTypeID(dataSet, fldLogTypeID) Then
 			Throw New LogTypeNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "LogType"))
 		End If
 
-		Return 0
+		Return 1
 	End Function
 
 
@@ -232,24 +234,24 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		' Before calling, the caller must set the first parameter's Value to text that parses as
 		' an integer, for example from GetFillParameters. That parameter switches this overload
 		' from loading every row to loading a single keyed record.
-		If Not fillDataParameters Is Nothing Then
-			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+			Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 			' Create Command
 			' Read Data
 			Try
 				Me.InitializeMembers()
 				LogTypeSet = dataSet
+				Dim rowsBefore As Integer = dataSet.LogType.Rows.Count
 				' A start row of 0 with a row limit of -1 loads every row, ordered by key.
 				LoadChildLogtype(0, -1)
 				' Cleanup
 				dataSet.AcceptChanges()
+				Return dataSet.LogType.Rows.Count - rowsBefore
 			Finally
 				Cleanup()
 			End Try
 		End If
-
-		Return 0
 	End Function
 
 	Overloads Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ILogTypeDataAdapter.Fill
@@ -260,11 +262,10 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 			Return Fill(LogTypeSet)
 		Else
 			LogTypeSet = New LogTypeDataSet
-			Fill(LogTypeSet)
+			Dim rowsLoaded As Integer = Fill(LogTypeSet)
 			dataSet.Merge(LogTypeSet)
+			Return rowsLoaded
 		End If
-
-		Return 0
 	End Function
 
 
@@ -294,7 +295,11 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	Public Overridable Function GetRecordCount() As Integer
 		Me.InitializeMembers()
 
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCount() As Integer
@@ -343,7 +348,12 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 
 		' CType throws InvalidCastException for a data set that is not a LogTypeDataSet, so only a
 		' Nothing argument reaches the ArgumentException branch.
-		LogTypeSet = CType(dataSet, LogTypeDataSet)
+		Try
+			LogTypeSet = CType(dataSet, LogTypeDataSet)
+		Catch
+			Cleanup()
+			Throw
+		End Try
 		If Not LogTypeSet Is Nothing Then
 
 			Dim tRow As LogTypeDataSet.LogTypeRow
@@ -374,10 +384,10 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 					End If
 				Next 
 
+				connDefault.Commit()
 				' Accepting the changes clears the Added, Modified and Deleted states, so a second
 				' Update on the same data set does not write the rows again.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch ex As Exception
 				connDefault.Rollback() 
 				Throw ex
@@ -385,6 +395,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 
