@@ -11,10 +11,15 @@ Public Class LogTypeDataReader
     End Sub
 
     ''' <summary>
-    ''' Builds a new DataStore from the configured connection string on each Open call and clears
-    ''' the disposed flag, so a later Dispose closes this newest reader and connection.
+    ''' Closes any earlier reader and connection, then builds a new DataStore from the configured
+    ''' connection string on each Open call and clears the disposed flag, so a later Dispose closes
+    ''' this newest reader and connection.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
+        LogTypeSelect5 = Nothing
+        connDefault = Nothing
+        dsDefault = Nothing
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
         m_Disposed = False
@@ -53,10 +58,10 @@ Public Class LogTypeDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                LogTypeSelect5.Close()
+                If LogTypeSelect5 IsNot Nothing Then LogTypeSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -72,7 +77,7 @@ Public Class LogTypeDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
