@@ -135,8 +135,8 @@ Public Class LogViewDataAdapter
            End Get
        End Property
        Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-           Dim tables(dataSet.Tables.Count) As System.Data.DataTable
-           dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+           Dim tables(dataSet.Tables.Count - 1) As System.Data.DataTable
+           dataSet.Tables.CopyTo(tables, 0)
            Return tables
        End Function
        ''' <summary>
@@ -163,10 +163,11 @@ Public Class LogViewDataAdapter
        End Function
        ''' <summary>
        ''' Loads every matching row. It passes maxRows -1, so executePrivate adds no TOP clause and
-       ''' its loop limit count = maxRows is never reached. It returns 0, not a row count.
+       ''' its loop limit count = maxRows is never reached. It returns the number of rows added.
        ''' </summary>
        Public Overridable Function Fill(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String) As Integer Implements ILogViewDataAdapter.Fill
            LogViewSet = dataSet
+           Dim rowsBefore As Integer = dataSet.Log.Rows.Count
            ' Initialize resets the filter fields, so the arguments must be stored after it, not
            ' before.
            Initialize()
@@ -180,7 +181,7 @@ Public Class LogViewDataAdapter
                ' Disposes the datastore even when the query throws.
                Cleanup()
            End Try
-           Return 0
+           Return dataSet.Log.Rows.Count - rowsBefore
        End Function
        ''' <summary>
        ''' Like Fill, but loads one page. startRow is the number of matching rows to skip and
@@ -232,6 +233,8 @@ Public Class LogViewDataAdapter
 		connLogSelect1 = dsDefault.GetReadOnlyConnection()
 		cmLogSelect1 = connLogSelect1.GetCommand(scmdbuf, False)
 		cmLogSelect1.ErrorMask = Deklarit.Data.ErrorMask.Fail
+		LogSelect1 = Nothing
+		Try
 		LogSelect1 = cmLogSelect1.FetchData()
 		' A DBNull count gives 0.
 		If LogSelect1.IsDBNull(0) Then
@@ -239,26 +242,28 @@ Public Class LogViewDataAdapter
 		Else
 			m_RecordCount = LogSelect1.GetInt32(0)
 		End If
-		LogSelect1.Close()
+		Finally
+		If Not LogSelect1 Is Nothing Then LogSelect1.Close()
 		dsDefault.CloseConnection(connLogSelect1)
+		End Try
 		Return m_RecordCount
 	End Function
        ''' <summary>
        ''' Uses the filter stored in fillDataParameters; a LogViewDataSet is filled directly.
        ''' </summary>
        Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ILogViewDataAdapter.Fill
-           LogViewSet = CType(dataSet, LogViewDataSet)
+           LogViewSet = TryCast(dataSet, LogViewDataSet)
            If LogViewSet IsNot Nothing Then
                Return Fill(LogViewSet)
            Else
                LogViewSet = New LogViewDataSet
-               Fill(LogViewSet)
+               Dim rowsLoaded As Integer = Fill(LogViewSet)
                dataSet.Merge(LogViewSet)
-               Return 0
+               Return rowsLoaded
            End If
        End Function
        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogViewDataAdapter.FillPage
-           LogViewSet = CType(dataSet, LogViewDataSet)
+           LogViewSet = TryCast(dataSet, LogViewDataSet)
            If LogViewSet IsNot Nothing Then
                Return FillPage(LogViewSet, startRow, maxRows)
            Else
@@ -275,7 +280,7 @@ Public Class LogViewDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As LogViewDataSet) As Integer
 		If fillDataParameters IsNot Nothing Then
-			Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString()), Date.Parse(fillDataParameters(1).Value.ToString()), Integer.Parse(fillDataParameters(2).Value.ToString()), fillDataParameters(3).Value.ToString())
+			Return Fill(dataSet, Date.Parse(fillDataParameters(0).Value.ToString()), Date.Parse(fillDataParameters(1).Value.ToString()), Integer.Parse(fillDataParameters(2).Value.ToString()), fillDataParameters(3).Value.ToString())
 		Else
 			Throw New System.ArgumentException()
 		End If
@@ -451,6 +456,7 @@ Public Class LogViewDataReader
 	''' Each Open makes a new datastore, which Dispose later disposes.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		'create datastore
 		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
@@ -489,10 +495,10 @@ Public Class LogViewDataReader
 		If (Not m_Disposed) Then
 			m_Disposed = True
 			Try
-				LogSelect3.Close()
+				If LogSelect3 IsNot Nothing Then LogSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -506,7 +512,7 @@ Public Class LogViewDataReader
 		Dispose()
 	End Sub
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 	Private Sub Initialize()
 		m_Disposed = False
