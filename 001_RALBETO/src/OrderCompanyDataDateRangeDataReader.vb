@@ -104,6 +104,7 @@ Public Class OrderCompanyDataDateRangeDataReader
     ''' string.
     ''' </summary>
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order)
         dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
@@ -140,12 +141,12 @@ Public Class OrderCompanyDataDateRangeDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                OrdersSelect3.Close()
+                If Not OrdersSelect3 Is Nothing Then OrdersSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If Not dsDefault Is Nothing Then Cleanup()
                 End Try
             End Try
         End If
