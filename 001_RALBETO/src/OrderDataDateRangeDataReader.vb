@@ -60,6 +60,7 @@ Public Class OrderDataDateRangeDataReader
 	''' created, and the disposed flag is cleared so the instance can be opened again after Close.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		orderString = GetOrderString(Order)
 		dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
@@ -112,10 +113,10 @@ Public Class OrderDataDateRangeDataReader
 			m_Disposed = True
 
 			Try
-				OrdersSelect3.Close()
+				If OrdersSelect3 IsNot Nothing Then OrdersSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -222,7 +223,7 @@ Public Class OrderDataDateRangeDataReader
 #Region "Private Helper Methods"
     Protected Sub Cleanup()
         ' Clean-up code here.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
