@@ -76,8 +76,8 @@ Public Class OrderShortagesDataAdapter
     End Property
     
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
     
@@ -120,7 +120,7 @@ Public Class OrderShortagesDataAdapter
     
     ''' <summary>
     ''' Fills all matching rows. Milliseconds are dropped from both dates before filtering. The
-    ''' result is always 0, not a row count; call GetRecordCount for the count.
+    ''' result is the number of rows loaded; call GetRecordCount for the total count.
     ''' </summary>
     Public Overridable Function Fill( ByVal dataSet As OrderShortagesDataSet, _
 				            ByVal dteStartDate As System.DateTime , _
@@ -128,6 +128,7 @@ Public Class OrderShortagesDataAdapter
 				            ByVal lngCompanyID As Integer , _
 				            ByVal strOrderNo As String ) As Integer
         OrderShortagesSet = dataSet
+        Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         ' Initialize clears the filter fields, so it must run before they are assigned below.
         Initialize()        
         AV8dteStar =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
@@ -143,7 +144,7 @@ Public Class OrderShortagesDataAdapter
             ' Runs even when the query throws, so the data store is disposed on every path.
             Cleanup()
         End Try
-        Return 0
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore
     End Function
     
     ''' <summary>
@@ -214,6 +215,8 @@ Public Class OrderShortagesDataAdapter
 		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand (scmdbuf, False)
 		cmOrdersDetailsSelect1.ErrorMask = Deklarit.Data.ErrorMask.Break Or Deklarit.Data.ErrorMask.Throw
 		        
+		OrdersDetailsSelect1 = Nothing
+		Try
 		OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
 		' A null first column is also mapped to a count of 0.
 		If OrdersDetailsSelect1.IsDBNull(0)
@@ -222,16 +225,18 @@ Public Class OrderShortagesDataAdapter
             m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
 		End If
         ' The reader is closed before its connection is handed back to the store.
-        OrdersDetailsSelect1.Close()     		
+		Finally
+        If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
         
         dsDefault.CloseConnection(connOrdersDetailsSelect1)
+		End Try
         
         Return m_RecordCount
     End Function
     
     ''' <summary>
     ''' IDataAdapter entry point. A typed set is filled directly from the cached fill parameters.
-    ''' Any other DataSet gets a new typed set, which is filled, merged into it, and 0 is returned.
+    ''' Any other DataSet gets a new typed set, which is filled, merged into it, and its row count is returned.
     ''' Both routes need GetFillParameters called and its values set first, or an ArgumentException
     ''' follows.
     ''' </summary>
@@ -241,9 +246,9 @@ Public Class OrderShortagesDataAdapter
             Return Fill( OrderShortagesSet )
         Else
             OrderShortagesSet = New OrderShortagesDataSet()
-            Fill(OrderShortagesSet)
+            Dim rowsLoaded As Integer = Fill(OrderShortagesSet)
             dataSet.Merge(OrderShortagesSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
     
@@ -269,7 +274,7 @@ Public Class OrderShortagesDataAdapter
     ''' </summary>
     Public Overridable Function Fill( ByVal dataSet As OrderShortagesDataSet ) As Integer
         If (Not fillDataParameters Is Nothing)
-	        Fill(dataSet, DateTime.Parse( fillDataParameters(0).Value.ToString()), DateTime.Parse( fillDataParameters(1).Value.ToString()), Int32.Parse( fillDataParameters(2).Value.ToString()), fillDataParameters(3).Value.ToString() )
+	        Return Fill(dataSet, DateTime.Parse( fillDataParameters(0).Value.ToString()), DateTime.Parse( fillDataParameters(1).Value.ToString()), Int32.Parse( fillDataParameters(2).Value.ToString()), fillDataParameters(3).Value.ToString() )
         Else
             ' Parameters were never requested, so there are no filter values to use.
             Throw New System.ArgumentException
