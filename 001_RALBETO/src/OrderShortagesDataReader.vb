@@ -9,8 +9,7 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' Builds a shortage query from the date range and optional filters, runs it and returns the live
 ''' reader. The connection opened by Open stays tied to that reader, and Dispose or Close releases
-''' the reader, the connection and the data store in that order. Dispose expects Open to have run
-''' first, since it closes the reader and connection that Open sets.
+''' the reader, the connection and the data store in that order, skipping any that Open never set.
 ''' </summary>
 Public Class OrderShortagesDataReader
    Implements IDisposable
@@ -40,6 +39,9 @@ Public Class OrderShortagesDataReader
 
    Public Function Open(ByVal dteStartDate As Date, ByVal dteEndDate As Date, _
                    ByVal lngCompanyID As Integer, ByVal strOrderNo As String) As IDataReader
+      If OrdersDetailsSelect3 IsNot Nothing AndAlso Not m_Disposed Then
+         Close()
+      End If
       init_reader()
       connDefault = dsDefault.GetReadWriteConnection()
 
@@ -87,10 +89,10 @@ Public Class OrderShortagesDataReader
          ' The nested Finally blocks still close the connection and dispose the data store when an
          ' earlier close throws.
          Try
-            OrdersDetailsSelect3.Close()
+            If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close()
          Finally
             Try
-               connDefault.Close()
+               If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                'Dispose all resources
                Cleanup()
@@ -106,7 +108,7 @@ Public Class OrderShortagesDataReader
 
 
    Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
    End Sub
 
    Private Sub Initialize()
