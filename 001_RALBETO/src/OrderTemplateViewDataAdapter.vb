@@ -117,8 +117,8 @@ Public Class OrderTemplateViewDataAdapter
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-		Dim aryDataTables(dataSet.Tables.Count) As DataTable
-	    dataSet.Tables.CopyTo(aryDataTables, dataSet.Tables.Count)
+		Dim aryDataTables(dataSet.Tables.Count - 1) As DataTable
+	    dataSet.Tables.CopyTo(aryDataTables, 0)
 
 		Return aryDataTables
 
@@ -151,11 +151,12 @@ Public Class OrderTemplateViewDataAdapter
 #Region "Public Methods"
 
 	''' <summary>
-	''' Always returns 0, not the number of rows added. Passing -1 as maxRows reads every row
+	''' Returns the number of rows added. Passing -1 as maxRows reads every row
 	''' that matches.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As OrderTemplateViewDataSet, ByVal lngCompanyID As Integer) As Integer Implements IOrderTemplateViewDataAdapter.Fill
 		OrderTemplateViewSet = dataSet
+		Dim rowsBefore As Integer = dataSet.OrderTemplates.Rows.Count
 
 		' Initialize clears AV8lngComp, so the company ID has to be assigned after it and not
 		' before.
@@ -169,7 +170,7 @@ Public Class OrderTemplateViewDataAdapter
 		Finally
 			Cleanup()
 		End Try
-		Fill = 0
+		Fill = dataSet.OrderTemplates.Rows.Count - rowsBefore
 		Return Fill
 
 	End Function
@@ -226,6 +227,8 @@ Public Class OrderTemplateViewDataAdapter
 		cmOrderTemplatesSelect1 = connOrderTemplatesSelect1.GetCommand(scmdbuf, False)
 		cmOrderTemplatesSelect1.ErrorMask = ErrorMask.IGNORE_RECORD_ALREADY_EXISTS
 
+		OrderTemplatesSelect1 = Nothing
+		Try
 		OrderTemplatesSelect1 = cmOrderTemplatesSelect1.FetchData()
 		' A NULL count is treated as 0. The column is read without calling Read first, so the
 		' reader from FetchData is expected to be on its first row already.
@@ -234,8 +237,10 @@ Public Class OrderTemplateViewDataAdapter
 		Else
 			m_RecordCount = OrderTemplatesSelect1.GetInt32(0)
 		End If
-		OrderTemplatesSelect1.Close()
+		Finally
+		If Not OrderTemplatesSelect1 Is Nothing Then OrderTemplatesSelect1.Close()
 	  dsDefault.CloseConnection(connOrderTemplatesSelect1)
+		End Try
 
 	  Return m_RecordCount
   End Function
@@ -245,19 +250,19 @@ Public Class OrderTemplateViewDataAdapter
 	''' called and its Value set first.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IOrderTemplateViewDataAdapter.Fill, IDataAdapter.Fill
-		OrderTemplateViewSet = dataSet
+		OrderTemplateViewSet = TryCast(dataSet, OrderTemplateViewDataSet)
 		If (Not (OrderTemplateViewSet) Is Nothing) Then
 			Return Fill(OrderTemplateViewSet)
 		Else
 			OrderTemplateViewSet = New OrderTemplateViewDataSet
-			Fill(OrderTemplateViewSet)
+			Dim rowsLoaded As Integer = Fill(OrderTemplateViewSet)
 			dataSet.Merge(OrderTemplateViewSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
 	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrderTemplateViewDataAdapter.FillPage
-		OrderTemplateViewSet = dataSet
+		OrderTemplateViewSet = TryCast(dataSet, OrderTemplateViewDataSet)
 		If (Not (OrderTemplateViewSet) Is Nothing) Then
 			Return FillPage(OrderTemplateViewSet, startRow, maxRows)
 		Else
@@ -275,7 +280,7 @@ Public Class OrderTemplateViewDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As OrderTemplateViewDataSet) As Integer Implements IOrderTemplateViewDataAdapter.Fill
 		If (Not (fillDataParameters) Is Nothing) Then
-			Fill(dataSet, CInt(Int32.Parse(fillDataParameters(0).Value.ToString)))
+			Return Fill(dataSet, CInt(Int32.Parse(fillDataParameters(0).Value.ToString)))
 
 		Else
 			Throw New ArgumentException
@@ -465,6 +470,7 @@ Public Class OrderTemplateViewDataReader
 	''' Each Open creates a new data store, which Dispose later disposes.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
 		m_Disposed = False
@@ -516,10 +522,10 @@ Public Class OrderTemplateViewDataReader
 			m_Disposed = True
 
 			Try
-				OrderTemplatesSelect3.Close()
+				If OrderTemplatesSelect3 IsNot Nothing Then OrderTemplatesSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -536,7 +542,7 @@ Public Class OrderTemplateViewDataReader
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
