@@ -236,7 +236,7 @@ Public Class OrderTemplatesDataAdapter
 	''' </summary>
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-		Dim tables(dataSet.Tables.Count) As DataTable
+		Dim tables(dataSet.Tables.Count - 1) As DataTable
 
 		dataSet.Tables.CopyTo(tables, 0)
 
@@ -309,8 +309,8 @@ Public Class OrderTemplatesDataAdapter
 
 
 	''' <summary>
-	''' Throws OrderTemplatesNotFoundException when the ID is absent and otherwise always returns 0,
-	''' not a row count. The message is formatted from the "inex" resource with the table name.
+	''' Throws OrderTemplatesNotFoundException when the ID is absent and otherwise returns 1, the
+	''' one template loaded. The message is formatted from the "inex" resource with the table name.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As OrderTemplatesDataSet, ByVal orderTemplateID As Integer) As Integer
 
@@ -318,7 +318,7 @@ Public Class OrderTemplatesDataAdapter
 			Throw New OrderTemplatesNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "OrderTemplates"))
 		End If
 
-		Return 0
+		Return 1
 
 	End Function
 
@@ -329,11 +329,11 @@ Public Class OrderTemplatesDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As OrderTemplatesDataSet) As Integer
 
-		If Not fillDataParameters Is Nothing Then
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 
-			' Element 0's Value must be set and its text must parse as an integer. Otherwise
-			' ToString or Integer.Parse throws before anything is loaded.
-			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+			' Element 0's Value is set and its text must parse as an integer. Otherwise
+			' Integer.Parse throws before anything is loaded.
+			Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
 
 		Else
 
@@ -344,10 +344,12 @@ Public Class OrderTemplatesDataAdapter
 
 				InitializeMembers()
 				Me.OrderTemplatesSet = dataSet
+				Dim rowsBefore As Integer = dataSet.OrderTemplates.Rows.Count
 
 				LoadChildOrdertemplates(0, -1)
 
 				dataSet.AcceptChanges()
+				Return dataSet.OrderTemplates.Rows.Count - rowsBefore
 
 			Finally
 
@@ -356,8 +358,6 @@ Public Class OrderTemplatesDataAdapter
 			End Try
 
 		End If
-
-		Return 0
 
 	End Function
 
@@ -435,7 +435,11 @@ Public Class OrderTemplatesDataAdapter
 	Public Overridable Function GetRecordCountByCompanyID(ByVal companyID As Integer) As Integer
 
 		InitializeMembers()
-		Return GetInternalRecordCountByCompanyID(companyID)
+		Try
+			Return GetInternalRecordCountByCompanyID(companyID)
+		Finally
+			Cleanup()
+		End Try
 
 	End Function
 
@@ -486,8 +490,8 @@ Public Class OrderTemplatesDataAdapter
 
 	''' <summary>
 	''' The IDataAdapter entry point. A typed dataset is filled directly. For a plain DataSet, a
-	''' fresh OrderTemplatesDataSet is filled and then merged into the caller's set, and 0 is
-	''' returned in both cases.
+	''' fresh OrderTemplatesDataSet is filled and then merged into the caller's set, and the number
+	''' of templates loaded is returned in both cases.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IOrderTemplatesDataAdapter.Fill
 
@@ -501,11 +505,11 @@ Public Class OrderTemplatesDataAdapter
 
 			Me.OrderTemplatesSet = New OrderTemplatesDataSet()
 
-			Fill(Me.OrderTemplatesSet)
+			Dim rowsLoaded As Integer = Fill(Me.OrderTemplatesSet)
 
 			dataSet.Merge(Me.OrderTemplatesSet)
 
-			Return 0
+			Return rowsLoaded
 
 		End If
 
@@ -548,7 +552,11 @@ Public Class OrderTemplatesDataAdapter
 	Public Overridable Function GetRecordCount() As Integer
 
 		InitializeMembers()
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup()
+		End Try
 
 	End Function
 
@@ -609,11 +617,12 @@ Public Class OrderTemplatesDataAdapter
 	''' </summary>
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IOrderTemplatesDataAdapter.Update
 
+		Dim typedSet As OrderTemplatesDataSet = CType(dataSet, OrderTemplatesDataSet)
 		InitializeMembers()
 		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		' CType on a dataset of another type throws InvalidCastException. The Else branch below is
 		' therefore reached only when dataSet is Nothing.
-		Me.OrderTemplatesSet = CType(dataSet, OrderTemplatesDataSet)
+		Me.OrderTemplatesSet = typedSet
 
 		If Not Me.OrderTemplatesSet Is Nothing Then
 
@@ -661,11 +670,10 @@ Public Class OrderTemplatesDataAdapter
 
 				Next
 
-				' Runs before Commit. Accepting changes turns every row to Unchanged and removes
+				Me.connDefault.Commit()
+				' Runs after Commit. Accepting changes turns every row to Unchanged and removes
 				' rows marked Deleted from their tables.
 				dataSet.AcceptChanges()
-
-				Me.connDefault.Commit()
 
 			Catch ex As Exception
 
@@ -682,6 +690,7 @@ Public Class OrderTemplatesDataAdapter
 
 		Else
 
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 
 		End If
