@@ -29,6 +29,7 @@ Implements System.IDisposable
 		
 		
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Call Dispose()
 			Call Initialize()
 			' Each call to Open builds a new data store from the configured connection string, and
 			' Cleanup disposes it.
@@ -104,7 +105,7 @@ Implements System.IDisposable
 			End If
 			
 			If Not (lngOrderID = 0) Then
-				sWhereString = sWhereString & " and (T1.[OrderID] = " & Deklarit.Utils.StringUtil.Str(lngOrderID, 5, 0) & ")"
+				sWhereString = sWhereString & " and (T1.[OrderID] = " & lngOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
 			End If
 			
 			scmdbuf = scmdbuf & sWhereString
@@ -127,10 +128,10 @@ Implements System.IDisposable
 				
 				Try
 					
-					OrdersSelect3.Close()
+					If OrdersSelect3 IsNot Nothing Then OrdersSelect3.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Call Cleanup()
 					End Try
@@ -143,7 +144,7 @@ Implements System.IDisposable
 		End Sub
 		
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 		
 		Private Sub Initialize()
