@@ -151,8 +151,8 @@ Public Class OrderZeroProductsDataAdapter
     Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 		Dim tables() As DataTable
 
-        ReDim tables(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        ReDim tables(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(tables, 0)
 
         FillSchema = tables
     End Function
@@ -182,6 +182,7 @@ Public Class OrderZeroProductsDataAdapter
             ) As Integer
 
 		OrderZeroProductsSet = dataSet
+		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 		Initialize()
 
 		AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
@@ -192,7 +193,7 @@ Public Class OrderZeroProductsDataAdapter
         Finally
 			Cleanup()
 		End Try
-		Return 0
+		Return dataSet.OrdersDetails.Rows.Count - rowsBefore
     End Function
 
     Public Overloads Overridable Function FillPage( _
@@ -225,7 +226,7 @@ Public Class OrderZeroProductsDataAdapter
                 ByVal dteEndCheckoutDate As Date _
             ) As Integer
         connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
-		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Orders] T3 ON T3.[OrderID] = T1.[OrderID]) INNER JOIN [Employee] T4 ON T4.[EmployeeID] = T3.[EmployeeID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T3.[CompanyID]) WHERE (T3.[OrderCheckoutDate] >= @dteStartCheckoutDate and T3.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[OrderItemQuantity] = 0) AND (T1.[OrderItemWeight] = 0) ", False)
+		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Orders] T3 ON T3.[OrderID] = T1.[OrderID]) INNER JOIN [Employee] T4 ON T4.[EmployeeID] = T3.[EmployeeID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T3.[CompanyID]) WHERE " + filterString + " (T3.[OrderCheckoutDate] >= @dteStartCheckoutDate and T3.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[OrderItemQuantity] = 0) AND (T1.[OrderItemWeight] = 0) ", False)
 		If cmOrdersDetailsSelect1.IDbCommand.Parameters.Count = 0 Then
 			cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
 			cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
@@ -233,32 +234,36 @@ Public Class OrderZeroProductsDataAdapter
 		cmOrdersDetailsSelect1.SetParameterDateTimeObject(0, dteStartCheckoutDate)
 		cmOrdersDetailsSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
 		cmOrdersDetailsSelect1.ErrorMask = ErrorMask.FetchNotRequired
+		OrdersDetailsSelect1 = Nothing
+		Try
 		OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
 		If OrdersDetailsSelect1.IsDBNull(0) Then
 			m_RecordCount = 0
 		Else
 			m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
 		End If
-		OrdersDetailsSelect1.Close()
+		Finally
+		If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
 		dsDefault.CloseConnection(connOrdersDetailsSelect1)
+		End Try
         GetInternalRecordCount = m_RecordCount
     End Function
 
 	Public Overloads Overridable Function Fill(ByVal dataSet As [DataSet]) As Integer Implements IDataAdapter.Fill, IOrderZeroProductsDataAdapter.Fill
-		OrderZeroProductsSet = CType(dataSet, OrderZeroProductsDataSet)
+		OrderZeroProductsSet = TryCast(dataSet, OrderZeroProductsDataSet)
 
 		If Not OrderZeroProductsSet Is Nothing Then
 			Return Fill(OrderZeroProductsSet)
 		Else
 			OrderZeroProductsSet = New OrderZeroProductsDataSet()
-			Me.Fill(OrderZeroProductsSet)
+			Dim rowsLoaded As Integer = Me.Fill(OrderZeroProductsSet)
 			dataSet.Merge(OrderZeroProductsSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
 	Public Overloads Overridable Function FillPage(dataSet As DataSet, startRow As Integer, maxRows As Integer) As Integer
-		OrderZeroProductsSet = CType(dataSet, OrderZeroProductsDataSet)
+		OrderZeroProductsSet = TryCast(dataSet, OrderZeroProductsDataSet)
 
         If Not OrderZeroProductsSet Is Nothing Then
             Return FillPage(OrderZeroProductsSet, startRow, maxRows)
@@ -273,7 +278,7 @@ Public Class OrderZeroProductsDataAdapter
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As OrderZeroProductsDataSet) As Integer
 		If Not fillDataParameters Is Nothing Then
-			Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+			Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
 		Else
 			Throw New ArgumentException
 		End If
