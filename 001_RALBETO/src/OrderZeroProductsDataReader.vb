@@ -62,6 +62,7 @@ Public Class OrderZeroProductsDataReader
 	' Private members
 	'*******************************************************************************
 	Private Sub init_reader()
+		Me.Dispose()
 		Initialize()
 		' Rebuilt on every Open so that sort attributes added to Order after construction take
 		' effect.
@@ -141,10 +142,16 @@ Public Class OrderZeroProductsDataReader
 			' The nested Finally blocks make the connection close and the data store disposal run
 			' even if an earlier close throws.
 			Try
-				OrdersDetailsSelect3.Close()
+				If Not OrdersDetailsSelect3 Is Nothing Then
+					OrdersDetailsSelect3.Close()
+					OrdersDetailsSelect3 = Nothing
+				End If
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then
+						connDefault.Close()
+						connDefault = Nothing
+					End If
 				Finally
 					Cleanup()
 				End Try
@@ -279,7 +286,10 @@ Public Class OrderZeroProductsDataReader
 	''' Dispose calls this last, after closing the reader and the connection.
 	''' </summary>
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then
+			dsDefault.Dispose()
+			dsDefault = Nothing
+		End If
 	End Sub
 
 	'*Deklarit
