@@ -206,8 +206,8 @@ Public Class OrderZeroProductsNoNADataAdapter
  Public Overridable Function FillSchema(ByVal dataSet As DataSet, _
    ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-  Dim tables As DataTable() = New DataTable(dataSet.Tables.Count) {}
-  dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+  Dim tables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+  dataSet.Tables.CopyTo(tables, 0)
   Return tables
  End Function
 
@@ -230,7 +230,7 @@ Public Class OrderZeroProductsNoNADataAdapter
 
  Public Overridable Function Fill(ByVal dataSet As OrderZeroProductsNoNADataSet) As Integer
   If (Me.fillDataParameters Is Nothing) = False Then
-   Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+   Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
   Else
    Throw New ArgumentException
   End If
@@ -255,6 +255,7 @@ Public Class OrderZeroProductsNoNADataAdapter
  Public Overridable Function Fill(ByVal dataSet As OrderZeroProductsNoNADataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer Implements IOrderZeroProductsNoNADataAdapter.Fill
   ' Save a reference to the data set.
   Me.OrderZeroProductsNoNASet = dataSet
+  Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 
   Initialize()
 
@@ -270,7 +271,7 @@ Public Class OrderZeroProductsNoNADataAdapter
    Cleanup()
   End Try
 
-  Return 0
+  Return dataSet.OrdersDetails.Rows.Count - rowsBefore
  End Function
 
  Public Overridable Function FillPage(ByVal dataSet As OrderZeroProductsNoNADataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrderZeroProductsNoNADataAdapter.FillPage
@@ -300,8 +301,9 @@ Public Class OrderZeroProductsNoNADataAdapter
 
  Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
   Me.connOrdersDetailsSelect1 = Me.dsDefault.GetReadOnlyConnection()
+  Try
 
-  Me.cmOrdersDetailsSelect1 = Me.connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Orders] T3 ON T3.[OrderID] = T1.[OrderID]) INNER JOIN [Employee] T4 ON T4.[EmployeeID] = T3.[EmployeeID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T3.[CompanyID]) WHERE (T3.[OrderCheckoutDate] >= @dteStartCheckoutDate and T3.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[OrderItemNote] like '%Not Available%') AND (T1.[OrderItemNote] like '%N/A%') AND (T1.[OrderItemQuantity] = 0) AND (T1.[OrderItemWeight] = 0) ", False)
+  Me.cmOrdersDetailsSelect1 = Me.connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM (((([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Orders] T3 ON T3.[OrderID] = T1.[OrderID]) INNER JOIN [Employee] T4 ON T4.[EmployeeID] = T3.[EmployeeID]) LEFT JOIN [Company] T5 ON T5.[CompanyID] = T3.[CompanyID]) WHERE " + filterString + " (T3.[OrderCheckoutDate] >= @dteStartCheckoutDate and T3.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[OrderItemNote] like '%Not Available%') AND (T1.[OrderItemNote] like '%N/A%') AND (T1.[OrderItemQuantity] = 0) AND (T1.[OrderItemWeight] = 0) ", False)
 
   If (Me.cmOrdersDetailsSelect1.IDbCommand.Parameters.Count = 0) Then
    Me.cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
@@ -317,8 +319,10 @@ Public Class OrderZeroProductsNoNADataAdapter
   Else
    Me.m_RecordCount = Me.OrdersDetailsSelect1.GetInt32(0)
   End If
-  Me.OrdersDetailsSelect1.Close()
-  Me.dsDefault.CloseConnection(Me.connOrdersDetailsSelect1)
+  Finally
+   If (Not Me.OrdersDetailsSelect1 Is Nothing) Then Me.OrdersDetailsSelect1.Close()
+   Me.dsDefault.CloseConnection(Me.connOrdersDetailsSelect1)
+  End Try
   Return Me.m_RecordCount
  End Function
 
@@ -329,7 +333,7 @@ Public Class OrderZeroProductsNoNADataAdapter
 
 
   ' Save a reference to the data set.
-  Me.OrderZeroProductsNoNASet = CType(dataSet, OrderZeroProductsNoNADataSet)
+  If TypeOf dataSet Is OrderZeroProductsNoNADataSet Then Me.OrderZeroProductsNoNASet = CType(dataSet, OrderZeroProductsNoNADataSet) Else Me.OrderZeroProductsNoNASet = Nothing
 
   ' Fill the OrderZeroProductsNoNA DataSet.
   If (Not Me.OrderZeroProductsNoNASet Is Nothing) Then
@@ -338,15 +342,15 @@ Public Class OrderZeroProductsNoNADataAdapter
    ' Create a new data set, fill it, and merge it with the output
    ' DataSet.
    Me.OrderZeroProductsNoNASet = New OrderZeroProductsNoNADataSet
-   Me.Fill(Me.OrderZeroProductsNoNASet)
+   Dim rowsLoaded As Integer = Me.Fill(Me.OrderZeroProductsNoNASet)
    dataSet.Merge(CType(Me.OrderZeroProductsNoNASet, DataSet))
-   Return 0
+   Return rowsLoaded
   End If
  End Function
 
  Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
   ' Save a reference to the data set.
-  Me.OrderZeroProductsNoNASet = CType(dataSet, OrderZeroProductsNoNADataSet)
+  If TypeOf dataSet Is OrderZeroProductsNoNADataSet Then Me.OrderZeroProductsNoNASet = CType(dataSet, OrderZeroProductsNoNADataSet) Else Me.OrderZeroProductsNoNASet = Nothing
 
   ' Fill the OrderZeroProductsNoNA DataSet.
   If (Not Me.OrderZeroProductsNoNASet Is Nothing) Then
