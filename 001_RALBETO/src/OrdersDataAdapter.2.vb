@@ -157,7 +157,6 @@ Partial Public Class OrdersDataAdapter
     Else
       m_ItemTotalPrice = rowOrdersDetails.OrderItemWeight * rowOrdersDetails.ItemUnitPrice
     End If
-    m__ItemTotalPricePrevious  = m_ItemTotalPrice  
     rowOrdersDetails.ItemTotalPrice = m_ItemTotalPrice
     If Gx_mode = StatementType.Insert Then 
       ' Example: order baseline 100.00 plus a new line priced 12.00 gives 112.00.
