@@ -249,9 +249,9 @@ Partial Public Class OrdersDataAdapter
 
     ''' <summary>
     ''' Adds up OrderItemWeight over the order's lines into OrderTotalItemPickedWeight, starting
-    ''' from 0, so an order with no lines gets 0. Each running total is converted to Int32, and
-    ''' Convert.ToInt32 rounds a Decimal half to even. For example, 0 + 2.5 gives 2, and then 2
-    ''' + 1.4 gives 3.
+    ''' from 0, so an order with no lines gets 0. The sum is kept in Decimal and converted to
+    ''' Int32 once at the end, and Convert.ToInt32 rounds a Decimal half to even. For example,
+    ''' 2.5 + 1.4 gives 3.9, which becomes 4.
     ''' </summary>
     Private Sub GetOrderTotalItemPickedWeight(OrderID As Integer)
         rowOrders.OrderTotalItemPickedWeight = 0
@@ -271,10 +271,12 @@ Partial Public Class OrdersDataAdapter
 
         ' HasMoreRows is tested first so that no column is read after the last row; the
         ' OrderID test also stops the loop at the first row that belongs to another order.
+        Dim pickedWeight As Decimal = 0D
         While cmdOrdersDetails.HasMoreRows AndAlso OrdersDetails.GetInt32(0) = OrderID
-            rowOrders.OrderTotalItemPickedWeight = Convert.ToInt32(rowOrders.OrderTotalItemPickedWeight + OrdersDetails.GetDecimal(2))
+            pickedWeight += OrdersDetails.GetDecimal(2)
             cmdOrdersDetails.HasMoreRows = OrdersDetails.Read()
         End While
+        rowOrders.OrderTotalItemPickedWeight = Convert.ToInt32(pickedWeight)
 
         ' The reader is closed before its connection is released, the same order used in
         ' ScanEndOrders.
