@@ -198,8 +198,8 @@ Partial Public Class OrdersDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -248,14 +248,14 @@ Partial Public Class OrdersDataAdapter
 
     ''' <summary>
     ''' Turns a missing order into an OrdersNotFoundException, with the message from the "inex"
-    ''' resource formatted under the invariant culture using "Orders". On success it always returns
-    ''' 0, not a row count.
+    ''' resource formatted under the invariant culture using "Orders". On success it returns 1, the
+    ''' one order loaded.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As OrdersDataSet, ByVal orderID As Integer) As Integer
         If Not FillByOrderID(dataSet, orderID) Then _
             Throw New OrdersNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), New Object() {"Orders"}))
 
-        Return 0
+        Return 1
     End Function
 
     ''' <summary>
@@ -264,23 +264,23 @@ Partial Public Class OrdersDataAdapter
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As RALBETO.OrdersDataSet) As Integer
 
-        If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
         Else
             Try
                 InitializeMembers()
                 Me.OrdersSet = dataSet
+                Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
 
                 ' Start row 0 with maxRows -1 is the pair every non-paged Fill passes. The
                 ' FillPage variants pass the caller's startRow and maxRows instead.
                 LoadChildOrders(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.Orders.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
         End If
-
-        Return 0
     End Function
 
     ''' <summary>
@@ -335,7 +335,11 @@ Partial Public Class OrdersDataAdapter
     ''' </summary>
     Public Overridable Function GetRecordCountByFreightCompanyID(ByVal freightCompanyID As Integer) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountByFreightCompanyID(freightCompanyID)
+        Try
+            Return GetInternalRecordCountByFreightCompanyID(freightCompanyID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -346,30 +350,37 @@ Partial Public Class OrdersDataAdapter
     ''' </summary>
     Private Function GetInternalRecordCountByFreightCompanyID(ByVal freightCompanyID As Integer) As Integer
         connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
-        ' With NOLOCK, the count reads without taking shared locks and can include uncommitted
-        ' changes. It can therefore differ from what a later Fill returns.
-        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM [Orders] (NOLOCK) WHERE [FreightCompanyID] = @FreightCompanyID ", False)
+        OrdersSelect1 = Nothing
+        Try
+            ' With NOLOCK, the count reads without taking shared locks and can include uncommitted
+            ' changes. It can therefore differ from what a later Fill returns.
+            cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM [Orders] (NOLOCK) WHERE [FreightCompanyID] = @FreightCompanyID ", False)
 
-        ' The parameter is added only when the command has none, so a command that already carries
-        ' @FreightCompanyID keeps that one parameter. SetParameter(0, ...) then replaces only its
-        ' value.
-        If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then cmOrdersSelect1.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@FreightCompanyID", SqlDbType.Int))
-        cmOrdersSelect1.SetParameter(0, freightCompanyID)
+            ' The parameter is added only when the command has none, so a command that already carries
+            ' @FreightCompanyID keeps that one parameter. SetParameter(0, ...) then replaces only its
+            ' value.
+            If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then cmOrdersSelect1.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@FreightCompanyID", SqlDbType.Int))
+            cmOrdersSelect1.SetParameter(0, freightCompanyID)
 
-        OrdersSelect1 = cmOrdersSelect1.FetchData()
-        ' A NULL in the first column yields 0; otherwise the count is read as Int32. Both branches
-        ' close the reader and return the connection before returning.
-        If OrdersSelect1.IsDBNull(0) Then
-            Dim RecordCount As Integer = 0
-            OrdersSelect1.Close()
+            OrdersSelect1 = cmOrdersSelect1.FetchData()
+            ' A NULL in the first column yields 0; otherwise the count is read as Int32. Both branches
+            ' close the reader and return the connection before returning.
+            If OrdersSelect1.IsDBNull(0) Then
+                Dim RecordCount As Integer = 0
+                OrdersSelect1.Close()
+                dsDefault.CloseConnection(connOrdersSelect1)
+                Return RecordCount
+            Else
+                Dim RecordCount As Integer = OrdersSelect1.GetInt32(0)
+                OrdersSelect1.Close()
+                dsDefault.CloseConnection(connOrdersSelect1)
+                Return RecordCount
+            End If
+        Catch
+            If Not OrdersSelect1 Is Nothing Then OrdersSelect1.Close()
             dsDefault.CloseConnection(connOrdersSelect1)
-            Return RecordCount
-        Else
-            Dim RecordCount As Integer = OrdersSelect1.GetInt32(0)
-            OrdersSelect1.Close()
-            dsDefault.CloseConnection(connOrdersSelect1)
-            Return RecordCount
-        End If
+            Throw
+        End Try
     End Function
 
 
@@ -414,7 +425,11 @@ Partial Public Class OrdersDataAdapter
 
     Public Overridable Function GetRecordCountBySalesRepID(ByVal salesRepID As Integer) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountBySalesRepID(salesRepID)
+        Try
+            Return GetInternalRecordCountBySalesRepID(salesRepID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -483,7 +498,11 @@ Partial Public Class OrdersDataAdapter
 
     Public Overridable Function GetRecordCountByCreditReasonID(ByVal creditReasonID As Integer) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountByCreditReasonID(creditReasonID)
+        Try
+            Return GetInternalRecordCountByCreditReasonID(creditReasonID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -549,7 +568,11 @@ Partial Public Class OrdersDataAdapter
 
     Public Overridable Function GetRecordCountByOrdersLocationID(ByVal ordersLocationID As Integer) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountByOrdersLocationID(ordersLocationID)
+        Try
+            Return GetInternalRecordCountByOrdersLocationID(ordersLocationID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -614,7 +637,11 @@ Partial Public Class OrdersDataAdapter
 
     Public Overridable Function GetRecordCountByCompanyID(ByVal companyID As Integer) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountByCompanyID(companyID)
+        Try
+            Return GetInternalRecordCountByCompanyID(companyID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -679,7 +706,11 @@ Partial Public Class OrdersDataAdapter
 
     Public Overridable Function GetRecordCountByEmployeeID(ByVal employeeID As Integer) As Integer
         InitializeMembers()
-        Return GetInternalRecordCountByEmployeeID(employeeID)
+        Try
+            Return GetInternalRecordCountByEmployeeID(employeeID)
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -706,20 +737,20 @@ Partial Public Class OrdersDataAdapter
 
 
     ''' <summary>
-    ''' The IDataAdapter entry point. A non-null dataset is assigned to the typed OrdersSet field
+    ''' The IDataAdapter entry point. A dataset that is an OrdersDataSet is assigned to the typed OrdersSet field
     ''' and passed to the typed Fill overload, which loads all orders unless fillDataParameters is
     ''' set.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IOrdersDataAdapter.Fill
-        Me.OrdersSet = dataSet
+        Me.OrdersSet = TryCast(dataSet, RALBETO.OrdersDataSet)
         If Not (Me.OrdersSet Is Nothing) Then
             Return Fill(Me.OrdersSet)
         End If
 
         Me.OrdersSet = New RALBETO.OrdersDataSet
-        Fill(Me.OrdersSet)
+        Dim rowsLoaded As Integer = Fill(Me.OrdersSet)
         dataSet.Merge(Me.OrdersSet)
-        Return 0
+        Return rowsLoaded
     End Function
 
     ''' <summary>
@@ -745,7 +776,11 @@ Partial Public Class OrdersDataAdapter
     ''' </summary>
     Public Overridable Function GetRecordCount() As Integer
         InitializeMembers()
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
 
@@ -790,12 +825,13 @@ Partial Public Class OrdersDataAdapter
     ''' rolls back all of the work and is rethrown. The method always returns 0.
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IOrdersDataAdapter.Update
+        Dim typedSet As RALBETO.OrdersDataSet = CType(dataSet, RALBETO.OrdersDataSet)
         InitializeMembers()
         ' The connection is created with daCurrentTransaction, so a transaction set earlier
         ' through the Transaction property reaches the save.
         connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
-        OrdersSet = dataSet
+        OrdersSet = typedSet
 
         If Not OrdersSet Is Nothing Then
             Try
@@ -831,11 +867,11 @@ Partial Public Class OrdersDataAdapter
 
                 Next rowOrders
 
-                ' Changes are accepted in the dataset before the commit, so after a successful
+                connDefault.Commit()
+
+                ' Changes are accepted in the dataset after the commit, so after a successful
                 ' call the rows report Unchanged.
                 dataSet.AcceptChanges()
-
-                connDefault.Commit()
 
             Catch e As Exception
                 ' Rollback discards every insert, update and delete made in this call, not just
@@ -850,6 +886,7 @@ Partial Public Class OrdersDataAdapter
         Else
 
             ' Thrown when the dataset is Nothing; its message comes from the "nulldset" resource.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
 
         End If
