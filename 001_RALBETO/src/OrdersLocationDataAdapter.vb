@@ -122,9 +122,9 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
         End Property
 
   Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-    Dim tables(dataSet.Tables.Count) As DataTable
+    Dim tables(dataSet.Tables.Count - 1) As DataTable
     
-    dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+    dataSet.Tables.CopyTo(tables, 0)
     Return tables
   End Function
 
@@ -152,7 +152,9 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
     Try 
       LoadTableOrderslocation()
       ' Marks the loaded row Unchanged so that a later Update does not treat it as an insert.
-      dataSet.AcceptChanges()
+      If RcdFound44 = 1 Then
+        rowOrdersLocation.AcceptChanges()
+      End If
     Finally
       Cleanup()
     End Try 
@@ -170,27 +172,28 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
     if FillByOrdersLocationID(dataSet, ordersLocationID) = false
       Throw new OrdersLocationNotFoundException(String.Format(CultureInfo.InvariantCulture, ResourceManager.GetString( "inex" ), "OrdersLocation"))
     End If
-    Return 0
+    Return 1
   End Function
 
 
   Public Overridable Function Fill( ByVal dataSet As OrdersLocationDataSet ) as Int32
     ' The parameter Value is parsed from its string form, so it must hold an integer; a missing
     ' row then throws through Fill(dataSet, id).
-    If fillDataParameters IsNot Nothing
-      Fill( dataSet, Integer.Parse(fillDataParameters(0).Value.ToString) )
+    If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing
+      Return Fill( dataSet, Integer.Parse(fillDataParameters(0).Value.ToString) )
     Else
       Try 
         InitializeMembers()
         OrdersLocationSet = dataSet
+        Dim rowsBefore As Integer = dataSet.OrdersLocation.Rows.Count
         ' Start row 0 and maxRows -1 select every row with no TOP clause and no row limit.
         LoadChildOrderslocation( 0, -1 )
         dataSet.AcceptChanges()
+        Return dataSet.OrdersLocation.Rows.Count - rowsBefore
       Finally
         Cleanup()
       End Try
     End If
-    Return 0 
   End Function
 
   Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer  Implements IDataAdapter.Fill, IOrdersLocationDataAdapter.Fill
@@ -202,9 +205,9 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
       Return fill(OrdersLocationSet)
     Else
       OrdersLocationSet = New OrdersLocationDataSet
-      Fill(OrdersLocationSet)
+      Dim rowsLoaded As Integer = Fill(OrdersLocationSet)
       dataSet.Merge(OrdersLocationSet )
-      Return 0
+      Return rowsLoaded
     End If
   End Function
 
@@ -231,7 +234,11 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
 
   Public Overridable Function GetRecordCount() As Int32
     InitializeMembers()
-    Return GetInternalRecordCount()
+    Try
+      Return GetInternalRecordCount()
+    Finally
+      Cleanup()
+    End Try
   End Function
   Private Function GetInternalRecordCount() As Int32
     connOrdersLocationSelect1 = dsDefault.GetReadOnlyConnection()
@@ -269,6 +276,7 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
 
   Public Overridable Function Update( ByVal dataSet as System.Data.DataSet ) as Int32 Implements IDataAdapter.Update, IOrdersLocationDataAdapter.Update
 
+    Dim typedSet As OrdersLocationDataSet = DirectCast(dataSet, OrdersLocationDataSet)
     InitializeMembers()
 
     ' The read-write connection uses the transaction set on this adapter, or the one found in the
@@ -277,7 +285,7 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
 
     ' A null dataSet reaches the ArgumentException below; a DataSet that is not an
     ' OrdersLocationDataSet makes DirectCast throw InvalidCastException first.
-    OrdersLocationSet = DirectCast(dataSet, OrdersLocationDataSet)
+    OrdersLocationSet = typedSet
     If (OrdersLocationSet Is Nothing = False) Then
       Try
         connDefault.BeginTransaction()
@@ -300,8 +308,8 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
         Next
         ' Runs only after every row has succeeded; if any row throws, the rollback undoes all
         ' statements and the rows keep their pending states.
-        dataSet.AcceptChanges()
         connDefault.Commit()
+        dataSet.AcceptChanges()
       Catch exception As Exception
         connDefault.Rollback()
         Throw exception
@@ -309,6 +317,7 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
         CleanUp()
       End Try
     Else
+      Cleanup()
       Throw New System.ArgumentException(ResourceManager.GetString("nulldset"))
     End If
     Return 0 
