@@ -257,18 +257,19 @@ Public Class OrdersZeroValueDataAdapter
   ''' table count.
   ''' </summary>
   Public Overridable	Function FillSchema(ByVal dataSet	As DataSet,	ByVal schemaType As	SchemaType) As	DataTable() Implements IDataAdapter.FillSchema
-    Dim result() As	DataTable		 =	new	DataTable(dataSet.Tables.Count)	{}
-    dataSet.Tables.CopyTo(result,	dataSet.Tables.Count)
+    Dim result() As	DataTable		 =	new	DataTable(dataSet.Tables.Count - 1)	{}
+    dataSet.Tables.CopyTo(result,	0)
     Return result
   End	Function
 
   ''' <summary>
   ''' Main entry point for a full load. It resets state, strips milliseconds from both dates,
-  ''' rebuilds the sort suffix from Order, then reads with no paging (maxRows = -1). It always
-  ''' returns 0, not the number of rows added.
+  ''' rebuilds the sort suffix from Order, then reads with no paging (maxRows = -1). It
+  ''' returns the number of rows added.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As OrdersZeroValueDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer Implements IOrdersZeroValueDataAdapter.Fill
     OrdersZeroValueSet = dataSet
+    Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
     Initialize()
     ' Milliseconds are cleared so that, for example, 10:15:30.750 is bound as 10:15:30.000.
     AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
@@ -280,11 +281,11 @@ Public Class OrdersZeroValueDataAdapter
     Finally
       Cleanup()
     End Try
-    Return 0
+    Return dataSet.Orders.Rows.Count - rowsBefore
   End Function
 
   ''' <summary>
-  ''' Same as Fill, but passes startRow and maxRows on to executePrivate. It also always returns 0.
+  ''' Same as Fill, but passes startRow and maxRows on to executePrivate. It always returns 0.
   ''' </summary>
   Public Overridable Function FillPage(ByVal dataSet As OrdersZeroValueDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrdersZeroValueDataAdapter.FillPage
     OrdersZeroValueSet = dataSet
@@ -310,7 +311,7 @@ Public Class OrdersZeroValueDataAdapter
 
   Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
     connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
-    cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate ", False)
+    cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE " & filterString & " T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate ", False)
     ' A command handed back by GetCommand may already carry its parameters, so they are added only
     ' when the collection is empty.
     If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
@@ -320,6 +321,8 @@ Public Class OrdersZeroValueDataAdapter
     cmOrdersSelect1.SetParameterDateTimeObject(0, dteStartCheckoutDate)
     cmOrdersSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
     cmOrdersSelect1.ErrorMask = ErrorMask.Lock
+    OrdersSelect1 = Nothing
+    Try
     OrdersSelect1 = cmOrdersSelect1.FetchData()
     ' COUNT(*) is read from the first column of the first row that FetchData positions on.
     If OrdersSelect1.IsDBNull(0) Then
@@ -327,8 +330,10 @@ Public Class OrdersZeroValueDataAdapter
     Else
       m_RecordCount = OrdersSelect1.GetInt32(0)
     End If
-    OrdersSelect1.Close()
+    Finally
+    If Not OrdersSelect1 Is Nothing Then OrdersSelect1.Close()
     dsDefault.CloseConnection(connOrdersSelect1)
+    End Try
     Return m_RecordCount
   End Function
 
@@ -338,12 +343,12 @@ Public Class OrdersZeroValueDataAdapter
   ''' GetFillParameters.
   ''' </summary>
   Public	Overridable	Function Fill(ByVal	dataSet	As DataSet)	As Integer Implements	IDataAdapter.Fill, IOrdersZeroValueDataAdapter.Fill
-    OrdersZeroValueSet = CType(dataSet,	OrdersZeroValueDataSet)
+    OrdersZeroValueSet = TryCast(dataSet,	OrdersZeroValueDataSet)
     If OrdersZeroValueSet	Is Nothing Then
       OrdersZeroValueSet = New OrdersZeroValueDataSet()
-      Fill(OrdersZeroValueSet)
+      Dim rowsLoaded As Integer = Fill(OrdersZeroValueSet)
       dataSet.Merge(OrdersZeroValueSet)
-      Return	0
+      Return	rowsLoaded
     Else
       Return Fill(OrdersZeroValueSet)
     End	If
@@ -353,7 +358,7 @@ Public Class OrdersZeroValueDataAdapter
   ''' Paged version of Fill(DataSet), with the same typed-or-merge branching.
   ''' </summary>
   Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrdersZeroValueDataAdapter.FillPage
-    OrdersZeroValueSet = CType(dataSet, OrdersZeroValueDataSet)
+    OrdersZeroValueSet = TryCast(dataSet, OrdersZeroValueDataSet)
     If OrdersZeroValueSet Is Nothing Then
       OrdersZeroValueSet = New OrdersZeroValueDataSet()
       FillPage(OrdersZeroValueSet, startRow, maxRows)
@@ -370,7 +375,7 @@ Public Class OrdersZeroValueDataAdapter
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As OrdersZeroValueDataSet) As Integer Implements IOrdersZeroValueDataAdapter.Fill
     If Not fillDataParameters Is Nothing Then
-      Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+      Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
     Else
       Throw New ArgumentException()
     End If
@@ -431,9 +436,9 @@ Public Class OrdersZeroValueDataAdapter
     cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
     cmOrdersSelect2.ErrorMask = ErrorMask.Lock
     OrdersSelect2 = cmOrdersSelect2.FetchData()
-    ' Advances the reader one row per decrement until startRow reaches 0 or rows run out, before
-    ' any row is collected.
-    Do While cmOrdersSelect2.HasMoreRows AndAlso startRow > 0
+    ' For the unpaged query, advances the reader one row per decrement until startRow reaches 0 or
+    ' rows run out, before any row is collected.
+    Do While cmOrdersSelect2.HasMoreRows AndAlso startRow > 0 AndAlso maxRows < 0
       cmOrdersSelect2.HasMoreRows = OrdersSelect2.Read()
       startRow -= 1
     Loop
