@@ -26,6 +26,7 @@ Public Class OrdersZeroValueDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order)
         dsDefault = New DataStore(New Deklarit.Data.SqlServerHandler(), Configuration.ConnectionString)
@@ -52,10 +53,10 @@ Public Class OrdersZeroValueDataReader
         If m_Disposed Then Return
         m_Disposed = True
         Try
-            OrdersSelect3.Close()
+            If OrdersSelect3 IsNot Nothing Then OrdersSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -124,7 +125,7 @@ Public Class OrdersZeroValueDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
