@@ -131,7 +131,7 @@ Public Class ProductAreaDataAdapter
 	''' Returns the dataset's existing tables; no schema is read from the database.
 	''' </summary>
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet,ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dataTable(dataSet.Tables.Count) As DataTable
+		Dim dataTable(dataSet.Tables.Count - 1) As DataTable
 		dataSet.Tables.CopyTo(dataTable, 0)
 		Return dataTable
 	End Function 
@@ -160,7 +160,9 @@ Public Class ProductAreaDataAdapter
 		rowProductArea.ProductAreaID = productAreaID
 		Try
 			LoadTableProductarea()
-			dataSet.AcceptChanges()
+			If RcdFound36 = 1 Then
+				rowProductArea.AcceptChanges()
+			End If
 		Finally
 			Cleanup()
 		End Try
@@ -176,27 +178,28 @@ Public Class ProductAreaDataAdapter
 			' from the resource manager, formatted with the table name.
 			Throw New ProductAreaNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture,resourceManager.GetString("inex"),"ProductArea"))
 		End If
-		Return 0
+		Return 1
 	End Function
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As ProductAreaDataSet) As Int32
 		' The parameter value passes through ToString and Int32.Parse, so it must hold integer
 		' text.
-		If fillDataParameters IsNot Nothing Then
-			Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
+		If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
+			Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
 				InitializeMembers()
 				Me.ProductAreaSet = dataSet
+				Dim rowsBefore As Int32 = dataSet.ProductArea.Rows.Count
 				' A startRow of 0 with a maxRows of -1 selects the whole table in ID order,
 				' with no TOP clause.
 				LoadChildProductarea(0,-1)
 				dataSet.AcceptChanges()
+				Return dataSet.ProductArea.Rows.Count - rowsBefore
 			Finally
 				Cleanup()
 			End Try
 		End If
-		Return 0
 	End Function
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Int32  Implements IDataAdapter.Fill, IProductAreaDataAdapter.Fill
@@ -207,9 +210,9 @@ Public Class ProductAreaDataAdapter
 			Return Fill(Me.ProductAreaSet)
 		End If
 		Me.ProductAreaSet = New ProductAreaDataSet()
-		Fill(Me.ProductAreaSet)
+		Dim rowsLoaded As Int32 = Fill(Me.ProductAreaSet)
 		dataSet.Merge(Me.ProductAreaSet)
-		Return 0
+		Return rowsLoaded
 	End Function
 
 	''' <summary>
@@ -230,7 +233,11 @@ Public Class ProductAreaDataAdapter
 
 	Public Overridable Overloads Function GetRecordCount() As Int32
 		InitializeMembers()
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCount() As Int32
@@ -266,9 +273,10 @@ Public Class ProductAreaDataAdapter
 	End Function 
 
 	Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Int32 Implements IDataAdapter.Update, IProductAreaDataAdapter.Update
+		Dim typedSet As ProductAreaDataSet = CType(dataSet, ProductAreaDataSet)
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.ProductAreaSet = CType(dataSet, ProductAreaDataSet)
+		Me.ProductAreaSet = typedSet
 		If Not Me.ProductAreaSet Is Nothing Then
 			Try
 				' Every insert, update and delete of one call runs in this single transaction,
@@ -292,8 +300,8 @@ Public Class ProductAreaDataAdapter
 				Next rowProductArea
 				' AcceptChanges clears the Added, Modified and Deleted states, so a later
 				' Update does not save the same rows again.
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				connDefault.Rollback()
 				' don't clear the dataset on update error so the user can still use the
@@ -304,6 +312,7 @@ Public Class ProductAreaDataAdapter
 			End Try
 		Else
 			' Reached when Nothing is passed, since CType of Nothing gives Nothing.
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If 
 		Return 0
