@@ -313,11 +313,12 @@ Public Class ProductCompanySaleDataAdapter
 
     ''' <summary>
     ''' Loads every matching line. Rows are added to those already in the dataset, and the
-    ''' return value is always 0, not the row count.
+    ''' return value is the number of rows added.
     ''' </summary>
     Public Overloads Overridable Function Fill(ByVal dataSet As ProductCompanySaleDataSet, ByVal lngProductID As Integer, ByVal dteStartDate As DateTime, ByVal dteEndDate As DateTime) As Integer
 
         ProductCompanySaleSet = dataSet
+        Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         'initialize then load parameters
         Initialize()
         AV8lngProd = lngProductID
@@ -334,7 +335,7 @@ Public Class ProductCompanySaleDataAdapter
             ' fill.
             Cleanup()
         End Try
-        Return 0
+        Return dataSet.OrdersDetails.Rows.Count - rowsBefore
     End Function
 
     ''' <summary>
@@ -361,8 +362,8 @@ Public Class ProductCompanySaleDataAdapter
 
 
     ''' <summary>
-    ''' Counts matching lines for the product and date range, ignoring Filter and paging. This
-    ''' makes it suitable for sizing pages only when no filter is set.
+    ''' Counts matching lines for the product, date range and Filter, ignoring paging. This
+    ''' makes it suitable for sizing pages.
     ''' </summary>
     Public Overloads Overridable Function GetRecordCount(ByVal lngProductID As Integer, ByVal dteStartDate As DateTime, ByVal dteEndDate As DateTime) As Integer
         Return GetInternalRecordCount(lngProductID, dteStartDate, dteEndDate)
@@ -372,7 +373,7 @@ Public Class ProductCompanySaleDataAdapter
         connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
         ' The LEFT JOIN to Company keeps lines whose order has no matching company, while the
         ' INNER JOINs drop lines without an order or a product.
-        cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM ((([OrdersDetails] T1 INNER JOIN [Orders] T2 ON T2.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T2.[CompanyID]) INNER JOIN [Product] T4 ON T4.[ProductID] = T1.[ProductID]) WHERE (T2.[OrderedDate] >= @dteStartDate and T2.[OrderedDate] <= @dteEndDate) AND (T1.[ProductID] = @lngProductID) ", False)
+        cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT COUNT(*) FROM ((([OrdersDetails] T1 INNER JOIN [Orders] T2 ON T2.[OrderID] = T1.[OrderID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T2.[CompanyID]) INNER JOIN [Product] T4 ON T4.[ProductID] = T1.[ProductID]) WHERE " + filterString + " (T2.[OrderedDate] >= @dteStartDate and T2.[OrderedDate] <= @dteEndDate) AND (T1.[ProductID] = @lngProductID) ", False)
         ' Parameters are added only when the command has none, so a command that already
         ' carries them gets no duplicates. Positions 0, 1 and 2 follow the order added here,
         ' not the order in the SQL text.
@@ -386,6 +387,8 @@ Public Class ProductCompanySaleDataAdapter
         cmOrdersDetailsSelect1.SetParameter(2, lngProductID)
 
         cmOrdersDetailsSelect1.ErrorMask = ErrorMask.ThrowException
+        OrdersDetailsSelect1 = Nothing
+        Try
         OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
         ' A NULL count is read as 0.
         If OrdersDetailsSelect1.IsDBNull(0) Then
@@ -394,8 +397,10 @@ Public Class ProductCompanySaleDataAdapter
             m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
         End If
         ' The reader is closed before its connection is handed back to the data store.
-        OrdersDetailsSelect1.Close()
+        Finally
+        If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
         dsDefault.CloseConnection(connOrdersDetailsSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
@@ -404,15 +409,15 @@ Public Class ProductCompanySaleDataAdapter
     ''' GetFillParameters. Otherwise a fresh typed set is filled and merged into the given one.
     ''' </summary>
     Public Overloads Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IProductCompanySaleDataAdapter.Fill
-        ProductCompanySaleSet = dataSet
+        ProductCompanySaleSet = TryCast(dataSet, ProductCompanySaleDataSet)
         If Not ProductCompanySaleSet Is Nothing Then
             Return Fill(ProductCompanySaleSet)
         End If
 
         ProductCompanySaleSet = New ProductCompanySaleDataSet()
-        Fill(ProductCompanySaleSet)
+        Dim rowsLoaded As Integer = Fill(ProductCompanySaleSet)
         dataSet.Merge(ProductCompanySaleSet)
-        Return 0
+        Return rowsLoaded
 
     End Function
 
@@ -423,7 +428,7 @@ Public Class ProductCompanySaleDataAdapter
     ''' parameters in the same way.
     ''' </summary>
     Public Overloads Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-        ProductCompanySaleSet = dataSet
+        ProductCompanySaleSet = TryCast(dataSet, ProductCompanySaleDataSet)
         If Not ProductCompanySaleSet Is Nothing Then
             Return FillPage(ProductCompanySaleSet, startRow, maxRows)
         End If
@@ -442,7 +447,7 @@ Public Class ProductCompanySaleDataAdapter
     Public Overloads Overridable Function Fill(ByVal dataSet As ProductCompanySaleDataSet) As Integer
 
         If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), DateTime.Parse(fillDataParameters(2).Value.ToString()))
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), DateTime.Parse(fillDataParameters(2).Value.ToString()))
         Else
             Throw New ArgumentException()
         End If
