@@ -84,6 +84,7 @@ End Class 'end class OrderAttribute
 
     Private Sub init_reader()
 
+        Dispose()
         Initialize()
         orderString = GetOrderString(Order)
 
@@ -124,12 +125,18 @@ End Class 'end class OrderAttribute
             m_Disposed = True
             Try
                 ' Close the DataReader
-                OrdersDetailsSelect3.Close()
+                If Not OrdersDetailsSelect3 Is Nothing Then
+                    OrdersDetailsSelect3.Close()
+                    OrdersDetailsSelect3 = Nothing
+                End If
 
             Finally
                 Try
                     ' Close our shared connections
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then
+                        connDefault.Close()
+                        connDefault = Nothing
+                    End If
 
                 Finally
                     ' Release the DataStore
@@ -196,7 +203,10 @@ End Class 'end class OrderAttribute
 
     Protected Sub Cleanup()
         ' Dispose all DataStore objects
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then
+            dsDefault.Dispose()
+            dsDefault = Nothing
+        End If
 
     End Sub
 
