@@ -272,6 +272,7 @@ Public Class ProductCompanyTypeViewDataAdapter
         ' Initialize runs before the search text is stored because Initialize clears AV8strComp;
         ' it also resets per-row state and picks up an ambient transaction.
         Me.ProductCompanyTypeViewSet = dataSet
+        Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Initialize()
         AV8strComp = strCompanyType
         ' Rebuilt here so that changes made to Order since construction take effect.
@@ -284,8 +285,8 @@ Public Class ProductCompanyTypeViewDataAdapter
             ' Runs in Finally so the data store is disposed even if the query throws.
             Cleanup()
         End Try
-        ' Always returns 0, not the number of rows loaded; GetRecordCount gives the total.
-        Return 0
+        ' Returns the number of rows loaded; GetRecordCount gives the total.
+        Return dataSet.Product.Rows.Count - rowsBefore
     End Function
 
     '''<Summary>
@@ -329,9 +330,11 @@ Public Class ProductCompanyTypeViewDataAdapter
                                As Integer
 
         connProductSelect1 = dsDefault.GetReadOnlyConnection()
+        ProductSelect1 = Nothing
+        Try
 
         cmProductSelect1 = connProductSelect1.GetCommand("SELECT COUNT(*) " & _
-           "FROM ((([Product] T1 INNER JOIN [ProductType] T2 ON T2.[ProductTypeID] = T1.[ProductTypeID]) INNER JOIN [ProductPackaging] T3 ON T3.[ProductPackagingID] = T1.[ProductPackagingID]) LEFT JOIN [CompanyType] T4 ON T4.[CompanyTypeID] = T1.[CompanyTypeID]) WHERE (T4.[CompanyTypeDesc] like '%' + @strCompanyType + '%') AND (T1.[ProductInactive] = 0) ", False)
+           "FROM ((([Product] T1 INNER JOIN [ProductType] T2 ON T2.[ProductTypeID] = T1.[ProductTypeID]) INNER JOIN [ProductPackaging] T3 ON T3.[ProductPackagingID] = T1.[ProductPackagingID]) LEFT JOIN [CompanyType] T4 ON T4.[CompanyTypeID] = T1.[CompanyTypeID]) WHERE " & filterString & " (T4.[CompanyTypeDesc] like '%' + @strCompanyType + '%') AND (T1.[ProductInactive] = 0) ", False)
 
         ' The parameter is added only when the command does not already carry one, so a reused
         ' command is not given a duplicate.
@@ -351,8 +354,10 @@ Public Class ProductCompanyTypeViewDataAdapter
         ProductSelect1 = cmProductSelect1.FetchData()
         ' A NULL count is treated as zero.
         If (ProductSelect1.IsDBNull(0)) Then m_RecordCount = 0 Else m_RecordCount = ProductSelect1.GetInt32(0)
-        ProductSelect1.Close()
-        dsDefault.CloseConnection(connProductSelect1)
+        Finally
+            If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+            dsDefault.CloseConnection(connProductSelect1)
+        End Try
 
         Return m_RecordCount
 
@@ -364,14 +369,14 @@ Public Class ProductCompanyTypeViewDataAdapter
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IProductCompanyTypeViewDataAdapter.Fill
         ' Casts to the typed dataset and delegates to the parameterized Fill, which takes the
         ' search text from the cached fill parameter.
-        ProductCompanyTypeViewSet = CType(dataSet, ProductCompanyTypeViewDataSet)
+        ProductCompanyTypeViewSet = TryCast(dataSet, ProductCompanyTypeViewDataSet)
         If Not ProductCompanyTypeViewSet Is Nothing Then
             Return Fill(ProductCompanyTypeViewSet)
         Else
             ProductCompanyTypeViewSet = New ProductCompanyTypeViewDataSet()
-            Fill(ProductCompanyTypeViewSet)
+            Dim rowsLoaded As Integer = Fill(ProductCompanyTypeViewSet)
             dataSet.Merge(ProductCompanyTypeViewSet)
-            Return 0
+            Return rowsLoaded
         End If
 
     End Function
@@ -384,7 +389,7 @@ Public Class ProductCompanyTypeViewDataAdapter
                                ByVal maxRows As Integer) As Integer
 
         ' Same cast and delegation as Fill(DataSet), forwarding the page window.
-        ProductCompanyTypeViewSet = CType(dataSet, ProductCompanyTypeViewDataSet)
+        ProductCompanyTypeViewSet = TryCast(dataSet, ProductCompanyTypeViewDataSet)
         If Not ProductCompanyTypeViewSet Is Nothing Then
             Return FillPage(ProductCompanyTypeViewSet, startRow, maxRows)
         Else
@@ -404,7 +409,7 @@ Public Class ProductCompanyTypeViewDataAdapter
         ' Requires GetFillParameters to have been called first; otherwise ArgumentException is
         ' thrown. The parameter's Value is converted to text and used as the search text.
         If (Not Me.fillDataParameters Is Nothing) Then
-            Call Fill(dataSet, _
+            Return Fill(dataSet, _
                      Me.fillDataParameters(0).Value.ToString())
         Else
             Throw New ArgumentException()
