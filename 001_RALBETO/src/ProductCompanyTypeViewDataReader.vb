@@ -23,6 +23,7 @@ Public Class ProductCompanyTypeViewDataReader
     ''' the current Order list and creates a new DataStore, which Cleanup later disposes.
     ''' </summary>
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
         Initialize()
         orderstring = GetOrderString(Me.Order)
         dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
@@ -79,10 +80,10 @@ Public Class ProductCompanyTypeViewDataReader
         If Not Me.m_Disposed Then
             m_Disposed = True
             Try
-                ProductSelect3.Close()
+                If Not ProductSelect3 Is Nothing Then ProductSelect3.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Not Me.connDefault Is Nothing Then Me.connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -224,7 +225,7 @@ Public Class ProductCompanyTypeViewDataReader
     Protected Sub Cleanup()
         ' Releases the DataStore created by init_reader. It runs last in Dispose, after the reader
         ' and the connection are closed.
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     '========================================================================================
