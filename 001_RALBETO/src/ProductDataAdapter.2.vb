@@ -21,10 +21,11 @@ Partial Public Class ProductDataAdapter
 	''' both cases.
 	''' </summary>
 	Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IProductDataAdapter.Update
+		Dim typedSet As ProductDataSet = CType(dataSet, ProductDataSet)
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		ProductSet = CType(dataSet, ProductDataSet)
+		ProductSet = typedSet
 		If Not (ProductSet Is Nothing) Then
 			Try
 				connDefault.BeginTransaction()
@@ -53,8 +54,8 @@ Partial Public Class ProductDataAdapter
 
 				' A failure in any row's statement jumps to the Catch before this line, so the
 				' dataset's pending changes survive a failed row for a retry.
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 
 			Catch ex As Exception
 				' Undoes every statement issued in this call before the exception is passed
@@ -68,6 +69,7 @@ Partial Public Class ProductDataAdapter
 		Else
 			' Reached only when dataSet is Nothing; a DataSet of another type already fails in
 			' the CType above.
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0
