@@ -319,15 +319,18 @@ Partial Public Class ProductDataAdapter
         ' Both flags are Booleans, so And gives a logical result. The identity is read only when
         ' neither a foreign key error nor a duplicate key was reported. Otherwise rowProduct keeps
         ' whatever ProductID it already held.
+        Try
         If Not command.ForeignKeyError And Not command.DupKey Then
             ' SCOPE_IDENTITY() returns a numeric(38,0) value in SQL Server, so it is read as
             ' Decimal and then narrowed. For example, 1057D becomes 1057. A value above
             ' 2,147,483,647 would make Convert.ToInt32 throw OverflowException.
             rowProduct.ProductID = Convert.ToInt32(reader.GetDecimal(0))
-            ' Closed right after the single identity value has been read on this path.
-            reader.Close()
 
         End If
+        Finally
+            ' Closed on every path, whether or not the identity value was read.
+            reader.Close()
+        End Try
         If command.DupKey Then
         End If
         ' Evaluated independently of the branch above. Integrity error handling runs only when the
