@@ -246,7 +246,7 @@ Partial Public Class ProductDataAdapter
 
   ''' <summary>
   ''' Strict form of FillByProductID: a missing key becomes a ProductNotFoundException. On success
-  ''' it always returns 0, not a row count.
+  ''' it returns 1, the one product loaded.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As ProductDataSet, ByVal productID As Integer) As Integer
     If Not FillByProductID(dataSet, productID) Then
@@ -254,30 +254,31 @@ Partial Public Class ProductDataAdapter
       ' argument. InvariantCulture keeps the formatting the same on every machine.
       Throw New ProductNotFoundException(String.Format(CultureInfo.InvariantCulture, Me.resourceManager.GetString("inex"), New Object(0) {"Product"}))
     End If
-    Return 0
+    Return 1
   End Function
 
   Public Overridable Function Fill(ByVal dataSet As ProductDataSet) As Integer
     ' Setting the Value of the parameter from GetFillParameters switches this call from a
     ' whole-table load to a single-product load.
-    If fillDataParameters IsNot Nothing Then
+    If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
       ' The parameter's Value must be set, and its text must parse as an integer. For example, a
       ' Value of 42 loads product 42, and if no product 42 exists a ProductNotFoundException is
       ' thrown.
-      Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+      Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
     Else
       Try
         Me.InitializeMembers()
         ProductSet = dataSet
+        Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         ' Start row 0 and max rows -1 form the unpaged call, the same pair the FillBy methods
         ' pass; FillPage passes real bounds instead.
         LoadChildProduct(0, -1)
         dataSet.AcceptChanges()
+        Return dataSet.Product.Rows.Count - rowsBefore
       Finally
         Me.Cleanup()
       End Try
     End If
-    Return 0
   End Function
 
 
@@ -327,7 +328,11 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Public Overridable Function GetRecordCountByUnitOfMeasureID(ByVal unitOfMeasureID As Integer) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByUnitOfMeasureID(unitOfMeasureID)
+    Try
+      Return GetInternalRecordCountByUnitOfMeasureID(unitOfMeasureID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -337,31 +342,35 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByUnitOfMeasureID(ByVal unitOfMeasureID As Integer) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    ' NOLOCK reads without shared locks, so the count can include rows from uncommitted
-    ' transactions and may differ from a later page load.
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [UnitOfMeasureID] = @UnitOfMeasureID ")), False)
-    ' The parameter is added only when the command has none yet, so a command returned with its
-    ' parameter list already in place doesn't get a second @UnitOfMeasureID.
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@UnitOfMeasureID", SqlDbType.Int))
-    End If
-    ' Sets the value by position 0, which relies on @UnitOfMeasureID being the command's only
-    ' parameter.
-    cmProductSelect1.SetParameter(0, unitOfMeasureID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      ' NOLOCK reads without shared locks, so the count can include rows from uncommitted
+      ' transactions and may differ from a later page load.
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [UnitOfMeasureID] = @UnitOfMeasureID ")), False)
+      ' The parameter is added only when the command has none yet, so a command returned with its
+      ' parameter list already in place doesn't get a second @UnitOfMeasureID.
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@UnitOfMeasureID", SqlDbType.Int))
+      End If
+      ' Sets the value by position 0, which relies on @UnitOfMeasureID being the command's only
+      ' parameter.
+      cmProductSelect1.SetParameter(0, unitOfMeasureID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    ' COUNT(*) returns a single row. A DBNull in it is treated as zero, so the result is never
-    ' negative and never Nothing.
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ' The reader is closed before the connection is handed back to the DataStore, in that order.
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      ' COUNT(*) returns a single row. A DBNull in it is treated as zero, so the result is never
+      ' negative and never Nothing.
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      ' The reader is closed before the connection is handed back to the DataStore, in that order.
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -402,29 +411,37 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByProductGroupID(ByVal productGroupID As Integer) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByProductGroupID(productGroupID)
+    Try
+      Return GetInternalRecordCountByProductGroupID(productGroupID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   Private Function GetInternalRecordCountByProductGroupID(ByVal productGroupID As Integer) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    ' The SQL differs from the other filtered counts only in the column named in the WHERE
-    ' clause.
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductGroupID] = @ProductGroupID ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductGroupID", SqlDbType.Int))
-    End If
-    cmProductSelect1.SetParameter(0, productGroupID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      ' The SQL differs from the other filtered counts only in the column named in the WHERE
+      ' clause.
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductGroupID] = @ProductGroupID ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductGroupID", SqlDbType.Int))
+      End If
+      cmProductSelect1.SetParameter(0, productGroupID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -465,7 +482,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByProductAreaID(ByVal productAreaID As Integer) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByProductAreaID(productAreaID)
+    Try
+      Return GetInternalRecordCountByProductAreaID(productAreaID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -474,22 +495,26 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByProductAreaID(ByVal productAreaID As Integer) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductAreaID] = @ProductAreaID ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductAreaID", SqlDbType.Int))
-    End If
-    cmProductSelect1.SetParameter(0, productAreaID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductAreaID] = @ProductAreaID ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductAreaID", SqlDbType.Int))
+      End If
+      cmProductSelect1.SetParameter(0, productAreaID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -529,7 +554,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountBySpecieCode(ByVal specieCode As Int16) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountBySpecieCode(specieCode)
+    Try
+      Return GetInternalRecordCountBySpecieCode(specieCode)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -538,22 +567,26 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountBySpecieCode(ByVal specieCode As Int16) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [SpecieCode] = @SpecieCode ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@SpecieCode", SqlDbType.SmallInt))
-    End If
-    cmProductSelect1.SetParameter(0, specieCode)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [SpecieCode] = @SpecieCode ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@SpecieCode", SqlDbType.SmallInt))
+      End If
+      cmProductSelect1.SetParameter(0, specieCode)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -593,7 +626,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByProductLocationID(ByVal productLocationID As Integer) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByProductLocationID(productLocationID)
+    Try
+      Return GetInternalRecordCountByProductLocationID(productLocationID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -602,22 +639,26 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByProductLocationID(ByVal productLocationID As Integer) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductLocationID] = @ProductLocationID ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductLocationID", SqlDbType.Int))
-    End If
-    cmProductSelect1.SetParameter(0, productLocationID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductLocationID] = @ProductLocationID ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductLocationID", SqlDbType.Int))
+      End If
+      cmProductSelect1.SetParameter(0, productLocationID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -658,7 +699,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByCyhperType(ByVal cyhperType As String) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByCyhperType(cyhperType)
+    Try
+      Return GetInternalRecordCountByCyhperType(cyhperType)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -667,25 +712,29 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByCyhperType(ByVal cyhperType As String) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [CyhperType] = @CyhperType ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      ' The parameter's size of 20 makes ADO.NET send at most 20 characters. A 25-character
-      ' argument is compared using only its first 20, so it can match a row the load step would
-      ' not.
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@CyhperType", SqlDbType.VarChar, 20))
-    End If
-    cmProductSelect1.SetParameter(0, cyhperType)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [CyhperType] = @CyhperType ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        ' The parameter's size of 20 makes ADO.NET send at most 20 characters. A 25-character
+        ' argument is compared using only its first 20, so it can match a row the load step would
+        ' not.
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@CyhperType", SqlDbType.VarChar, 20))
+      End If
+      cmProductSelect1.SetParameter(0, cyhperType)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -725,7 +774,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByCompanyTypeID(ByVal companyTypeID As Int16) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByCompanyTypeID(companyTypeID)
+    Try
+      Return GetInternalRecordCountByCompanyTypeID(companyTypeID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -733,22 +786,26 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByCompanyTypeID(ByVal companyTypeID As Int16) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [CompanyTypeID] = @CompanyTypeID ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@CompanyTypeID", SqlDbType.SmallInt))
-    End If
-    cmProductSelect1.SetParameter(0, companyTypeID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [CompanyTypeID] = @CompanyTypeID ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@CompanyTypeID", SqlDbType.SmallInt))
+      End If
+      cmProductSelect1.SetParameter(0, companyTypeID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -788,7 +845,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByProductTypeID(ByVal productTypeID As Integer) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByProductTypeID(productTypeID)
+    Try
+      Return GetInternalRecordCountByProductTypeID(productTypeID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -796,22 +857,26 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByProductTypeID(ByVal productTypeID As Integer) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductTypeID] = @ProductTypeID ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductTypeID", SqlDbType.Int))
-    End If
-    cmProductSelect1.SetParameter(0, productTypeID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductTypeID] = @ProductTypeID ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductTypeID", SqlDbType.Int))
+      End If
+      cmProductSelect1.SetParameter(0, productTypeID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
@@ -851,7 +916,11 @@ Partial Public Class ProductDataAdapter
 
   Public Overridable Function GetRecordCountByProductPackagingID(ByVal productPackagingID As Integer) As Integer
     Me.InitializeMembers()
-    Return GetInternalRecordCountByProductPackagingID(productPackagingID)
+    Try
+      Return GetInternalRecordCountByProductPackagingID(productPackagingID)
+    Finally
+      Me.Cleanup()
+    End Try
   End Function
 
   ''' <summary>
@@ -860,34 +929,41 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCountByProductPackagingID(ByVal productPackagingID As Integer) As Integer
     connProductSelect1 = dsDefault.GetReadOnlyConnection()
-    cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductPackagingID] = @ProductPackagingID ")), False)
-    If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductPackagingID", SqlDbType.Int))
-    End If
-    cmProductSelect1.SetParameter(0, productPackagingID)
-    ProductSelect1 = cmProductSelect1.FetchData()
+    ProductSelect1 = Nothing
+    Try
+      cmProductSelect1 = connProductSelect1.GetCommand(String.Concat(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " WHERE [ProductPackagingID] = @ProductPackagingID ")), False)
+      If cmProductSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmProductSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ProductPackagingID", SqlDbType.Int))
+      End If
+      cmProductSelect1.SetParameter(0, productPackagingID)
+      ProductSelect1 = cmProductSelect1.FetchData()
 
-    Dim intCount As Integer
-    If ProductSelect1.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect1.GetInt32(0)
-    End If
-    ProductSelect1.Close()
-    dsDefault.CloseConnection(connProductSelect1)
-    Return intCount
+      Dim intCount As Integer
+      If ProductSelect1.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect1.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+      dsDefault.CloseConnection(connProductSelect1)
+    End Try
   End Function
 
 
   ''' <summary>
-  ''' The untyped IDataAdapter entry point. Because Option Strict is Off, the assignment below
-  ''' converts the incoming DataSet to ProductDataSet at run time.
+  ''' The untyped IDataAdapter entry point. The assignment below uses TryCast, so a DataSet that
+  ''' is not a ProductDataSet leaves ProductSet as Nothing.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IProductDataAdapter.Fill
     'CODE REGION NOT FOUND
     'BEGIN MANUAL CODE REGION
     'Incoming type Unknown
-    ProductSet = dataSet
+    If dataSet Is Nothing Then
+      Throw New ArgumentNullException("dataSet")
+    End If
+    ProductSet = TryCast(dataSet, ProductDataSet)
     ' A non-Nothing set goes to the typed Fill(ProductDataSet) overload, because ProductSet is
     ' declared as ProductDataSet.
     If Not ProductSet Is Nothing Then
@@ -895,9 +971,9 @@ Partial Public Class ProductDataAdapter
     Else
       ' This branch builds a new typed set, fills it, and merges its rows into the caller's set.
       ProductSet = New ProductDataSet
-      Me.Fill(ProductSet)
+      Dim rowsLoaded As Integer = Me.Fill(ProductSet)
       dataSet.Merge(ProductSet)
-      Return 0
+      Return rowsLoaded
     End If
     'END MANUAL CODE REGION
   End Function
@@ -925,7 +1001,11 @@ Partial Public Class ProductDataAdapter
   Public Overridable Function GetRecordCount() As Integer
     Me.InitializeMembers()
 
-    Return GetInternalRecordCount()
+    Try
+      Return GetInternalRecordCount()
+    Finally
+      Me.Cleanup()
+    End Try
 
   End Function
 
@@ -935,21 +1015,25 @@ Partial Public Class ProductDataAdapter
   ''' </summary>
   Private Function GetInternalRecordCount() As Integer
     connProductSelect2 = dsDefault.GetReadOnlyConnection()
-    ' The trailing space from String.Concat leaves the statement unchanged. NOLOCK here has the
-    ' same effect on accuracy as in the filtered counts.
-    cmProductSelect2 = connProductSelect2.GetCommand(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " "), False)
-    ProductSelect2 = cmProductSelect2.FetchData()
+    ProductSelect2 = Nothing
+    Try
+      ' The trailing space from String.Concat leaves the statement unchanged. NOLOCK here has the
+      ' same effect on accuracy as in the filtered counts.
+      cmProductSelect2 = connProductSelect2.GetCommand(String.Concat("SELECT COUNT(*) FROM [Product] (NOLOCK)", " "), False)
+      ProductSelect2 = cmProductSelect2.FetchData()
 
-    Dim intCount As Integer
-    ' A DBNull count becomes zero, the same as in the filtered counts.
-    If ProductSelect2.IsDBNull(0) Then
-      intCount = 0
-    Else
-      intCount = ProductSelect2.GetInt32(0)
-    End If
-    ProductSelect2.Close()
-    dsDefault.CloseConnection(connProductSelect2)
-    Return intCount
+      Dim intCount As Integer
+      ' A DBNull count becomes zero, the same as in the filtered counts.
+      If ProductSelect2.IsDBNull(0) Then
+        intCount = 0
+      Else
+        intCount = ProductSelect2.GetInt32(0)
+      End If
+      Return intCount
+    Finally
+      If ProductSelect2 IsNot Nothing Then ProductSelect2.Close()
+      dsDefault.CloseConnection(connProductSelect2)
+    End Try
 
   End Function
 
