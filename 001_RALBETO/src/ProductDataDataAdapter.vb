@@ -181,20 +181,20 @@ Public Class ProductDataDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IProductDataDataAdapter.Fill
-        Me.ProductDataSet = dataSet
+        If TypeOf dataSet Is ProductDataDataSet Then Me.ProductDataSet = CType(dataSet, ProductDataDataSet) Else Me.ProductDataSet = Nothing
         If Not (Me.ProductDataSet Is Nothing) Then
             Return Fill(Me.ProductDataSet)
         Else
             Me.ProductDataSet = New ProductDataDataSet()
-            Fill(Me.ProductDataSet)
+            Dim rowsLoaded As Integer = Fill(Me.ProductDataSet)
             dataSet.Merge(Me.ProductDataSet)
 
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-        Me.ProductDataSet = dataSet
+        If TypeOf dataSet Is ProductDataDataSet Then Me.ProductDataSet = CType(dataSet, ProductDataDataSet) Else Me.ProductDataSet = Nothing
         If Not (Me.ProductDataSet Is Nothing) Then
             Return FillPage(Me.ProductDataSet, startRow, maxRows)
 
@@ -212,13 +212,14 @@ Public Class ProductDataDataAdapter
         rowProduct = Me.ProductDataSet.Product.NewProductRow
         Initialize()
         orderString = GetOrderString(Order)
+        Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Try
             executePrivate(0, -1)
         Finally
             Cleanup()
         End Try
 
-        Return 0
+        Return dataSet.Product.Rows.Count - rowsBefore
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As ProductDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -241,16 +242,20 @@ Public Class ProductDataDataAdapter
 
     Private Function GetInternalRecordCount() As Integer
         connProductSelect1 = dsDefault.GetReadOnlyConnection()
-        cmProductSelect1 = connProductSelect1.GetCommand("SELECT COUNT(*) FROM ((((((([Product] T1 INNER JOIN [ProductType] T2 ON T2.[ProductTypeID] = T1.[ProductTypeID]) INNER JOIN [ProductPackaging] T3 ON T3.[ProductPackagingID] = T1.[ProductPackagingID]) LEFT JOIN [CompanyType] T4 ON T4.[CompanyTypeID] = T1.[CompanyTypeID]) LEFT JOIN [ProductLocation] T5 ON T5.[ProductLocationID] = T1.[ProductLocationID]) LEFT JOIN [ProductArea] T6 ON T6.[ProductAreaID] = T1.[ProductAreaID]) LEFT JOIN [Specie] T7 ON T7.[SpecieCode] = T1.[SpecieCode]) LEFT JOIN [ProductGroup] T8 ON T8.[ProductGroupID] = T1.[ProductGroupID]) ", False)
+        cmProductSelect1 = connProductSelect1.GetCommand("SELECT COUNT(*) FROM ((((((([Product] T1 INNER JOIN [ProductType] T2 ON T2.[ProductTypeID] = T1.[ProductTypeID]) INNER JOIN [ProductPackaging] T3 ON T3.[ProductPackagingID] = T1.[ProductPackagingID]) LEFT JOIN [CompanyType] T4 ON T4.[CompanyTypeID] = T1.[CompanyTypeID]) LEFT JOIN [ProductLocation] T5 ON T5.[ProductLocationID] = T1.[ProductLocationID]) LEFT JOIN [ProductArea] T6 ON T6.[ProductAreaID] = T1.[ProductAreaID]) LEFT JOIN [Specie] T7 ON T7.[SpecieCode] = T1.[SpecieCode]) LEFT JOIN [ProductGroup] T8 ON T8.[ProductGroupID] = T1.[ProductGroupID]) " & filterString, False)
         cmProductSelect1.ErrorMask = ErrorMask.RecordValid
+        ProductSelect1 = Nothing
+        Try
         ProductSelect1 = cmProductSelect1.FetchData()
         If ProductSelect1.IsDBNull(0) Then
             m_RecordCount = 0
         Else
             m_RecordCount = ProductSelect1.GetInt32(0)
         End If
-        ProductSelect1.Close()
+        Finally
+        If Not ProductSelect1 Is Nothing Then ProductSelect1.Close()
         dsDefault.CloseConnection(connProductSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
