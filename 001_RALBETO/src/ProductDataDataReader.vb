@@ -14,6 +14,7 @@ Public Class ProductDataDataReader
 	Private orderArray As ArrayList
 	Private m_Disposed As Boolean
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose
 
 		Initialize()
 		orderString = GetOrderString(Order)
@@ -39,10 +40,10 @@ Public Class ProductDataDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				ProductSelect3.Close
+				If ProductSelect3 IsNot Nothing Then ProductSelect3.Close
 			Finally
 				Try
-					connDefault.Close
+					If connDefault IsNot Nothing Then connDefault.Close
 				Finally
 					Cleanup
 				End Try
@@ -150,7 +151,7 @@ Public Class ProductDataDataReader
 	End Function
 	#End Region
 	Protected Sub Cleanup
-		dsDefault.Dispose
+		If dsDefault IsNot Nothing Then dsDefault.Dispose
 	End Sub
 	Private Sub Initialize
 		m_Disposed = False
