@@ -45,6 +45,7 @@ Public Class ProductExceptionsDataReader
     ''' close its connection too.
     ''' </summary>
     Public Function Open() As System.Data.IDataReader
+        Dispose()
         init_reader()
         connDefault = dsDefault.GetReadWriteConnection
         cmProductExceptionSelect3 = connDefault.GetCommand("SELECT T3.[CompanyName], T2.[ProductPLUCode], T2.[ProductDescription], T1.[ExceptionPrice], T1.[ExceptionStartDate], T1.[ExceptionEndDate], T1.[ExceptionDateRequired], T1.[ExceptionActive], T1.[ProductID], T1.[CompanyID] FROM (([ProductException] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID])" & filterString & "  " & Me.orderString & "  ", False)
@@ -61,10 +62,10 @@ Public Class ProductExceptionsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ProductExceptionSelect3.Close()
+                If ProductExceptionSelect3 IsNot Nothing Then ProductExceptionSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -169,7 +170,7 @@ Public Class ProductExceptionsDataReader
     ''' Disposes the store created by the last Open.
     ''' </summary>
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
     ''' <summary>
