@@ -140,7 +140,9 @@ Public Class ProductGroupDataAdapter
 			' The row is added only when it was found. AcceptChanges then marks it Unchanged, so a
 			' later Update does not treat it as an insert.
 			LoadTableProductgroup()
-			dataSet.AcceptChanges()
+			If RcdFound37 = 1 Then
+				Me.rowProductGroup.AcceptChanges()
+			End If
 		Finally
 			Cleanup()
 		End Try
@@ -154,13 +156,13 @@ Public Class ProductGroupDataAdapter
 
 	''' <summary>
 	''' Turns a False result into ProductGroupNotFoundException, with the message formatted from the
-	''' "inex" resource and the entity name. It returns 0, not a row count.
+	''' "inex" resource and the entity name. It returns 1, the one row loaded.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As ProductGroupDataSet, ByVal productGroupID as Integer) As Integer
 		If Not FillByProductGroupID(dataSet, productGroupID)	Then
 			Throw New ProductGroupNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "ProductGroup"))
 		End If
-		Return 0
+		Return 1
 	End Function
 
 	''' <summary>
@@ -169,21 +171,22 @@ Public Class ProductGroupDataAdapter
 	''' value of 7 loads group 7 alone, or throws if group 7 does not exist.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As ProductGroupDataSet) As Integer
-		If Not (fillDataParameters Is Nothing) Then
-			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+		If Not (fillDataParameters Is Nothing) AndAlso Not (fillDataParameters(0).Value Is Nothing) Then
+			Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 		Try
 		  InitializeMembers()
       Me.ProductGroupSet = dataSet
+      Dim rowsBefore As Integer = dataSet.ProductGroup.Rows.Count
       ' Passing startRow 0 and maxRows -1 picks the unpaged query in ScanStartProductgroup, and
       ' the row limit in LoadDataProductgroup is never reached.
       LoadChildProductgroup(0, -1)
       dataSet.AcceptChanges()
+      Return dataSet.ProductGroup.Rows.Count - rowsBefore
 		Finally
 		  Cleanup()
 		End Try
 		End If
-		Return 0
 	End Function
 
 	''' <summary>
@@ -196,9 +199,9 @@ Public Class ProductGroupDataAdapter
 		  Return Fill(Me.ProductGroupSet)
 	  Else
 		  Me.ProductGroupSet = New ProductGroupDataSet
-		  Fill(Me.ProductGroupSet)
+		  Dim rowsLoaded As Integer = Fill(Me.ProductGroupSet)
 		  dataSet.Merge(Me.ProductGroupSet)
-		  Return 0
+		  Return rowsLoaded
 	  End If
 	End Function
 
@@ -226,7 +229,11 @@ Public Class ProductGroupDataAdapter
 	''' </summary>
 	Public Overridable Function GetRecordCount() As Integer
 		InitializeMembers()
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup()
+		End Try
 	End Function
 
 	Private Function GetInternalRecordCount() As Integer
@@ -267,13 +274,18 @@ Public Class ProductGroupDataAdapter
 		Dim rowProductGroup As ProductGroupDataSet.ProductGroupRow
 
 		InitializeMembers()
-		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		' CType throws InvalidCastException for a DataSet of another type, so the Nothing branch
 		' below is reached only when the argument itself is Nothing.
-		ProductGroupSet = CType(dataSet, ProductGroupDataSet)
+		Try
+			ProductGroupSet = CType(dataSet, ProductGroupDataSet)
+		Catch
+			Cleanup()
+			Throw
+		End Try
 
 		If Not (Me.ProductGroupSet Is Nothing) Then
+			connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			Try
 				connDefault.BeginTransaction()
 
@@ -295,8 +307,8 @@ Public Class ProductGroupDataAdapter
 				    End If
 				End If
 		    Next
-		    dataSet.AcceptChanges()
 				connDefault.Commit()
+		    dataSet.AcceptChanges()
 			Catch e As Exception
 				' Rolls back every statement already run in this call. Because AcceptChanges was
 				' not reached, the dataset still holds its pending changes and can be saved again.
@@ -307,6 +319,7 @@ Public Class ProductGroupDataAdapter
 			End Try
 
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 
