@@ -27,6 +27,10 @@ Public Class ProductGroupDataReader
     ''' fields.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
+        ProductGroupSelect5 = Nothing
+        connDefault = Nothing
+        dsDefault = Nothing
         Initialize()
         dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
         m_Disposed = False
@@ -81,7 +85,7 @@ Public Class ProductGroupDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
@@ -98,10 +102,10 @@ Public Class ProductGroupDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ProductGroupSelect5.Close()
+                If ProductGroupSelect5 IsNot Nothing Then ProductGroupSelect5.Close()
             Finally
                 Try
-                    CType(connDefault, Connection).Close()
+                    If connDefault IsNot Nothing Then CType(connDefault, Connection).Close()
                 Finally
                     Cleanup()
                 End Try
