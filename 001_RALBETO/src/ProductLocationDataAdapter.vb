@@ -142,8 +142,8 @@ Public Class ProductLocationDataAdapter
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema, IProductLocationDataAdapter.FillSchema
-			Dim datatables(dataSet.Tables.Count) As System.Data.DataTable
-			dataSet.Tables.CopyTo(datatables, dataSet.Tables.Count)
+			Dim datatables(dataSet.Tables.Count - 1) As System.Data.DataTable
+			dataSet.Tables.CopyTo(datatables, 0)
 			Return datatables
 		End Function
 
@@ -180,7 +180,9 @@ Public Class ProductLocationDataAdapter
 
 				' Marks the loaded row Unchanged, so a later Update does not treat it as a new row
 				' and try to insert it again.
-				dataSet.AcceptChanges()
+				If RcdFound27 = 1 Then
+					rowProductLocation.AcceptChanges()
+				End If
 			Finally
 
 				Cleanup()
@@ -200,6 +202,7 @@ Public Class ProductLocationDataAdapter
 			If Not Me.FillByProductLocationID(dataSet, productLocationID) Then
 				Throw New ProductLocationNotFoundException(String.Format(CultureInfo.InvariantCulture, resManager.GetString("inex"), "ProductLocation"))
 			End If
+			Return 1
 		End Function
 
 		''' <summary>
@@ -208,16 +211,18 @@ Public Class ProductLocationDataAdapter
 		''' limit in both the scan and the load loop.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As ProductLocationDataSet) As Integer Implements IProductLocationDataAdapter.Fill
-			If Not (fillDataParameters Is Nothing) Then
-				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+			If Not (fillDataParameters Is Nothing) AndAlso Not (fillDataParameters(0).Value Is Nothing) Then
+				Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 			Else
 
 				Try
 					InitializeMembers()
 					Me.ProductLocationSet = dataSet
+					Dim rowsBefore As Integer = dataSet.ProductLocation.Rows.Count
 					LoadChildProductlocation(0, -1)
 
 					dataSet.AcceptChanges()
+					Return dataSet.ProductLocation.Rows.Count - rowsBefore
 				Finally
 					Cleanup()
 				End Try
@@ -236,8 +241,9 @@ Public Class ProductLocationDataAdapter
 				Return Fill(Me.ProductLocationSet)
 			Else
 				Me.ProductLocationSet = New ProductLocationDataSet()
-				Fill(Me.ProductLocationSet)
+				Dim rowsLoaded As Integer = Fill(Me.ProductLocationSet)
 				dataSet.Merge(Me.ProductLocationSet)
+				Return rowsLoaded
 			End If
 		End Function
 
@@ -264,7 +270,11 @@ Public Class ProductLocationDataAdapter
 		''' </summary>
 		Public Overridable Overloads Function GetRecordCount() As Integer Implements IProductLocationDataAdapter.GetRecordCount
 			InitializeMembers()
-			Return GetInternalRecordCount()
+			Try
+				Return GetInternalRecordCount()
+			Finally
+				Cleanup()
+			End Try
 		End Function
 
 		Private Function GetInternalRecordCount() As Integer
@@ -304,6 +314,7 @@ Public Class ProductLocationDataAdapter
 		''' back all the work and is thrown again. A Nothing set raises ArgumentException.
 		''' </summary>
 		Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, IProductLocationDataAdapter.Update
+			Dim typedSet As ProductLocationDataSet = CType(dataSet, ProductLocationDataSet)
 			InitializeMembers()
 
 
@@ -311,7 +322,7 @@ Public Class ProductLocationDataAdapter
 			' daCurrentTransaction from the thread slot before the connection is requested.
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-			Me.ProductLocationSet = dataSet
+			Me.ProductLocationSet = typedSet
 			If Not (Me.ProductLocationSet Is Nothing) Then
 				Try
 
@@ -342,11 +353,11 @@ Public Class ProductLocationDataAdapter
 						End If
 					Next
 
-					' Accepting changes only after every row has been saved means a failure
-					' partway leaves the set's row states untouched, so the caller can retry.
-					dataSet.AcceptChanges()
-
 					connDefault.Commit()
+
+					' Accepting changes only after the commit succeeds means a failure
+					' leaves the set's row states untouched, so the caller can retry.
+					dataSet.AcceptChanges()
 				Catch e As System.Exception
 					' Undoes every statement run in this call, including rows saved before the one
 					' that failed.
@@ -357,6 +368,7 @@ Public Class ProductLocationDataAdapter
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New System.ArgumentException(resManager.GetString("nulldset"))
 			End If
 		End Function
