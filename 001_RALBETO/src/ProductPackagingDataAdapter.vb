@@ -140,9 +140,9 @@ Public Class ProductPackagingDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema, IProductPackagingDataAdapter.FillSchema
-        Dim table(dataSet.Tables.Count) As DataTable
+        Dim table(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(table, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(table, 0)
         Return table
     End Function
 
@@ -179,8 +179,10 @@ Public Class ProductPackagingDataAdapter
 
             
             ' Accepting changes makes the loaded row Unchanged, so a later Update does not insert
-            ' it again; any pending edits already in dataSet are accepted as well.
-            dataSet.AcceptChanges
+            ' it again; pending edits already in dataSet are left as they are.
+            If RcdFound2 = 1 Then
+                rowProductPackaging.AcceptChanges
+            End If
         Finally
             Me.Cleanup
         End Try
@@ -198,27 +200,27 @@ Public Class ProductPackagingDataAdapter
             ' The message comes from the "inex" resource, formatted with the table name.
             Throw New ProductPackagingDataAdapter.ProductPackagingNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "ProductPackaging"))
         End If
-        Return 0
+        Return 1
     End Function
 
     Public Overridable Function Fill(ByVal dataSet        As ProductPackagingDataSet) As Integer
         ' In single-key mode the parameter Value is turned into a string and parsed as an integer.
         ' For example, a Value of 7 loads only row 7 and throws if that row does not exist.
-        If Me.fillDataParameters IsNot Nothing
-            Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString))
-            Return 0
+        If Me.fillDataParameters IsNot Nothing AndAlso Me.fillDataParameters(0).Value IsNot Nothing
+            Return Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString))
         End If
         Try
             Me.InitializeMembers
             ProductPackagingSet = dataSet
+            Dim rowsBefore As Integer = dataSet.ProductPackaging.Rows.Count
             ' startRow 0 with maxRows -1 selects every row, ordered by ProductPackagingID.
             Me.LoadChildProductpackaging  (0, -1 )
             
             dataSet.AcceptChanges
+            Return dataSet.ProductPackaging.Rows.Count - rowsBefore
         Finally
             Me.Cleanup
         End Try
-        Return 0
     End Function
 
     Public Overridable Function Fill(ByVal dataSet       As DataSet) As Integer  Implements IDataAdapter.Fill, IProductPackagingDataAdapter.Fill
@@ -230,9 +232,9 @@ Public Class ProductPackagingDataAdapter
             Return Fill(ProductPackagingSet)
         Else
             ProductPackagingSet = New ProductPackagingDataSet
-            Fill(ProductPackagingSet)
+            Dim rowsLoaded As Integer = Fill(ProductPackagingSet)
             dataSet.Merge ( ProductPackagingSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
@@ -259,7 +261,11 @@ Public Class ProductPackagingDataAdapter
 
     Public Overridable Function GetRecordCount() As Integer
         Me.InitializeMembers()
-        Return Me.GetInternalRecordCount()
+        Try
+            Return Me.GetInternalRecordCount()
+        Finally
+            Me.Cleanup
+        End Try
     End Function
     private Function GetInternalRecordCount() As Integer
         connProductPackagingSelect1 = dsDefault.GetReadOnlyConnection
@@ -283,7 +289,7 @@ Public Class ProductPackagingDataAdapter
     Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IProductPackagingDataAdapter.GetFillParameters
         If Me.fillDataParameters Is Nothing
             ' Created lazily with one Int parameter and no Value. Because the array is kept in
-            ' fillDataParameters, Fill(dataSet) switches to single-key mode from then on.
+            ' fillDataParameters, Fill(dataSet) switches to single-key mode once its Value is set.
             Dim Parameters As SqlParameter() = New SqlParameter( 0 ) { New SqlParameter("ProductPackagingID", SqlDbType.Int)}
             Me.fillDataParameters = Parameters
         End If
@@ -297,6 +303,7 @@ Public Class ProductPackagingDataAdapter
     ''' ArgumentException; a DataSet of another type fails at the cast.
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet       As DataSet)  As Integer Implements IDataAdapter.Update, IProductPackagingDataAdapter.Update
+        Dim typedSet As ProductPackagingDataSet = CType(dataSet, ProductPackagingDataSet)
         Me.InitializeMembers()
         
         
@@ -304,7 +311,7 @@ Public Class ProductPackagingDataAdapter
         ' Every insert, update, delete and concurrency check in the loop runs on this one
         ' connection, so they all share its transaction.
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.ProductPackagingSet=CType(DataSet, ProductPackagingDataSet)
+        Me.ProductPackagingSet=typedSet
 
         If Me.ProductPackagingSet IsNot Nothing Then
 
@@ -326,10 +333,10 @@ Public Class ProductPackagingDataAdapter
                     End If
                 Next
 
-                ' Changes are accepted before the commit. If the commit throws, the catch rolls
-                ' back while the dataset already shows the rows as Unchanged.
-                dataSet.AcceptChanges
                 connDefault.Commit
+                ' Changes are accepted after the commit. If the commit throws, the catch rolls
+                ' back while the dataset still shows the rows as changed.
+                dataSet.AcceptChanges
             Catch e As Exception
                 connDefault.Rollback
                 Throw(e)
@@ -341,6 +348,7 @@ Public Class ProductPackagingDataAdapter
             End Try
 
         Else
+            Me.Cleanup
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
