@@ -215,8 +215,8 @@ Public Class ProductSearchViewDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, _
                     ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim sdt(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(sdt, dataSet.Tables.Count)
+        Dim sdt(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(sdt, 0)
         Return sdt
     End Function
 
@@ -248,7 +248,7 @@ Public Class ProductSearchViewDataAdapter
 
     ''' <summary>
     ''' Fills every matching row. A maxRows of -1 means no TOP clause and a read loop that never
-    ''' reaches its row limit. The function returns 0, not the number of rows added.
+    ''' reaches its row limit. The function returns the number of rows added.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As ProductSearchViewDataSet, _
                     ByVal strProductPLUCode As String, _
@@ -262,6 +262,7 @@ Public Class ProductSearchViewDataAdapter
         AV8strProd = strProductPLUCode
         AV9lngProd = lngProductEANBarcode
         AV10strPro = strProductAccountingCode
+        Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Try
             ' Start 0 and max -1 select the unpaged SELECT branch in executePrivate.
             executePrivate(0, -1)
@@ -270,7 +271,7 @@ Public Class ProductSearchViewDataAdapter
             ' Cleanup at its own end on the normal path.
             Me.Cleanup()
         End Try
-        Return 0
+        Return dataSet.Product.Rows.Count - rowsBefore
     End Function
 
     ''' <summary>
@@ -378,35 +379,44 @@ Public Class ProductSearchViewDataAdapter
         scmdbuf = scmdbuf & ""
         ' Always opens its own read-only connection, outside any Transaction.
         connProductSelect1 = dsDefault.GetReadOnlyConnection()
-        cmProductSelect1 = connProductSelect1.GetCommand(scmdbuf, False)
-        cmProductSelect1.ErrorMask = Deklarit.Data.ErrorMask.IgnoreNoRecord
-        ProductSelect1 = cmProductSelect1.FetchData()
-        ' A null count is read as 0.
-        If ProductSelect1.IsDBNull(0) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = ProductSelect1.GetInt32(0)
-        End If
-        ' The reader and the connection are both closed before the count is returned.
-        ProductSelect1.Close() : dsDefault.CloseConnection(connProductSelect1)
+        ProductSelect1 = Nothing
+        Try
+            cmProductSelect1 = connProductSelect1.GetCommand(scmdbuf, False)
+            cmProductSelect1.ErrorMask = Deklarit.Data.ErrorMask.IgnoreNoRecord
+            ProductSelect1 = cmProductSelect1.FetchData()
+            ' A null count is read as 0.
+            If ProductSelect1.IsDBNull(0) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = ProductSelect1.GetInt32(0)
+            End If
+        Finally
+            ' The reader and the connection are both closed before the count is returned.
+            If Not (ProductSelect1 Is Nothing) Then ProductSelect1.Close()
+            dsDefault.CloseConnection(connProductSelect1)
+        End Try
 
         Return m_RecordCount
     End Function
 
     ''' <summary>
-    ''' IDataAdapter entry point. The given DataSet is assigned to the typed
-    ''' ProductSearchViewSet field, which Option Strict Off allows. The call then goes to the
+    ''' IDataAdapter entry point. The given DataSet is cast with TryCast to the typed
+    ''' ProductSearchViewSet field; a plain DataSet is filled through a new typed set and
+    ''' merged. The call then goes to the
     ''' typed Fill overload, which reads its filters from the fill parameters.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IProductSearchViewDataAdapter.Fill
-        ProductSearchViewSet = dataSet
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+        ProductSearchViewSet = TryCast(dataSet, ProductSearchViewDataSet)
         If Not (ProductSearchViewSet Is Nothing) Then
             Return Fill(ProductSearchViewSet)
         Else
             ProductSearchViewSet = New RALBETO.ProductSearchViewDataSet()
-            Fill(ProductSearchViewSet)
+            Dim rowsLoaded As Integer = Fill(ProductSearchViewSet)
             dataSet.Merge(ProductSearchViewSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
@@ -415,7 +425,7 @@ Public Class ProductSearchViewDataAdapter
     ''' from the fill parameters.
     ''' </summary>
     Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-        ProductSearchViewSet = dataSet
+        ProductSearchViewSet = TryCast(dataSet, ProductSearchViewDataSet)
         If Not (ProductSearchViewSet Is Nothing) Then
             Return FillPage(ProductSearchViewSet, startRow, maxRows)
         Else
@@ -433,7 +443,7 @@ Public Class ProductSearchViewDataAdapter
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As ProductSearchViewDataSet) As Integer
         If Not (fillDataParameters Is Nothing) Then
-            Fill(dataSet, fillDataParameters(0).Value.ToString(), Long.Parse(fillDataParameters(1).Value.ToString()), fillDataParameters(2).Value.ToString())
+            Return Fill(dataSet, fillDataParameters(0).Value.ToString(), Long.Parse(fillDataParameters(1).Value.ToString()), fillDataParameters(2).Value.ToString())
         Else
             Throw New ArgumentException()
         End If
