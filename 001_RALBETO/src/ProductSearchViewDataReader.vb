@@ -24,6 +24,10 @@ Public Class ProductSearchViewDataReader
     ''' DataStore for SQL Server from Configuration.ConnectionString.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then
+            Call Dispose()
+        End If
+        ProductSelect3 = Nothing
         Call Initialize()
         dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
         m_Disposed = False
@@ -144,11 +148,13 @@ Public Class ProductSearchViewDataReader
 
             Try
 
-                ProductSelect3.Close()
+                If ProductSelect3 IsNot Nothing Then
+                    ProductSelect3.Close()
+                End If
 
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Call Cleanup()
                 End Try
@@ -167,7 +173,7 @@ Public Class ProductSearchViewDataReader
     ''' </summary>
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
     ''' <summary>
