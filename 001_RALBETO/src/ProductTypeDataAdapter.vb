@@ -185,7 +185,9 @@ Public Class ProductTypeDataAdapter
             LoadTableProducttype()
             ' Marks the loaded row Unchanged, so a later Update on the same set does not write it
             ' back.
-            dataSet.AcceptChanges()
+            If RcdFound3 = 1 Then
+                rowProductType.AcceptChanges()
+            End If
         Finally
             ' Runs even when loading throws, disposing the DataStore and its connections.
             Cleanup()
@@ -202,7 +204,7 @@ Public Class ProductTypeDataAdapter
 
 
     ''' <summary>
-    ''' Returns 0 in every case, not a row count; the loaded row ends up in dataSet.ProductType.
+    ''' Returns 1, the one row loaded; the loaded row ends up in dataSet.ProductType.
     ''' </summary>
     Public Overloads Overridable Function Fill(ByVal dataSet As ProductTypeDataSet, _
                                     ByVal productTypeID As Integer) As Integer
@@ -212,7 +214,7 @@ Public Class ProductTypeDataAdapter
             Throw New ProductTypeNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), New Object(0) {"ProductType"}))
         End If
 
-        Return 0
+        Return 1
     End Function
 
     ''' <summary>
@@ -224,45 +226,46 @@ Public Class ProductTypeDataAdapter
         ' primary key or unique key.  It is determined to be configured by 
         ' key if the fill data parameters have been set.
 
-        If Not (fillDataParameters Is Nothing) Then
+        If Not (fillDataParameters Is Nothing) AndAlso Not (fillDataParameters(0).Value Is Nothing) Then
             ' Parses the first parameter's Value as text, so the caller sets it after
             ' GetFillParameters; for example, Value 7 loads row 7 or throws
             ' ProductTypeNotFoundException.
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
 
                 InitializeMembers()
                 ProductTypeSet = dataSet
+                Dim rowsBefore As Integer = dataSet.ProductType.Rows.Count
                 ' startRow 0 with maxRows -1 selects the whole table, because
                 ' LoadDataProducttype's row counter never reaches -1.
                 LoadChildProducttype(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.ProductType.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
         End If
-
-        Return 0
     End Function
 
     Public Overloads Overridable Function Fill(ByVal dataSet As DataSet) As Integer _
         Implements System.Data.IDataAdapter.Fill, IProductTypeDataAdapter.Fill
 
-        ' CType requires the argument to be a ProductTypeDataSet or Nothing; a typed set is passed
-        ' on to the typed Fill.
-        ProductTypeSet = CType(dataSet, ProductTypeDataSet)
+        ' A typed set is passed on to the typed Fill; any other DataSet gets the merge below.
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+        ProductTypeSet = TryCast(dataSet, ProductTypeDataSet)
 
         If Not (ProductTypeSet Is Nothing) Then
             Return Fill(ProductTypeSet)
         Else
             ProductTypeSet = New ProductTypeDataSet()
-            Fill(ProductTypeSet)
+            Dim rowsLoaded As Integer = Fill(ProductTypeSet)
             ' Copies the rows loaded into the new typed set into the caller's set.
             dataSet.Merge(ProductTypeSet)
+            Return rowsLoaded
         End If
-
-        Return 0
     End Function
 #End Region 'Fill
 
@@ -296,18 +299,24 @@ Public Class ProductTypeDataAdapter
         Dim recordCount As Integer
 
         InitializeMembers()
-        recordCount = GetInternalRecordCount()
+        Try
+            recordCount = GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
 
         Return recordCount
     End Function
 
     Private Function GetInternalRecordCount() As Integer
         connProductTypeSelect1 = dsDefault.GetReadOnlyConnection()
+        ProductTypeSelect1 = Nothing
+        Dim count_ As Integer
+        Try
         ' NOLOCK reads without taking shared locks, so the count can include rows written by
         ' transactions that have not committed.
         cmProductTypeSelect1 = connProductTypeSelect1.GetCommand("SELECT COUNT(*) FROM [ProductType] (NOLOCK) ", False)
         ProductTypeSelect1 = cmProductTypeSelect1.FetchData()
-        Dim count_ As Integer
         ' Maps a NULL result to 0; on an empty table COUNT(*) already gives 0.
         If ProductTypeSelect1.IsDBNull(0) Then
             count_ = 0
@@ -315,8 +324,12 @@ Public Class ProductTypeDataAdapter
             count_ = ProductTypeSelect1.GetInt32(0)
         End If
 
-        ProductTypeSelect1.Close()
-        dsDefault.CloseConnection(connProductTypeSelect1)
+        Finally
+            If ProductTypeSelect1 IsNot Nothing Then
+                ProductTypeSelect1.Close()
+            End If
+            dsDefault.CloseConnection(connProductTypeSelect1)
+        End Try
 
         Return (count_)
     End Function
@@ -341,11 +354,12 @@ Public Class ProductTypeDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet _
         ) As Integer Implements System.Data.IDataAdapter.Update, IProductTypeDataAdapter.Update
+        Dim typedSet As ProductTypeDataSet = CType(dataSet, ProductTypeDataSet)
         InitializeMembers()
         ' When daCurrentTransaction is set, whether explicitly or from the thread slot, the
         ' connection works inside it.
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ProductTypeSet = CType(dataSet, ProductTypeDataSet)
+        ProductTypeSet = typedSet
 
         If Not (ProductTypeSet Is Nothing) Then
             Try
@@ -375,10 +389,10 @@ Public Class ProductTypeDataAdapter
 
                     End If
                 Next
-                ' Runs before Commit, so inserted rows keep their new ProductTypeID and all
+                connDefault.Commit()
+                ' Runs after Commit, so inserted rows keep their new ProductTypeID and all
                 ' written rows become Unchanged.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch e As Exception
                 ' Undoes every row written so far in this call, including rows before the one that
                 ' failed.
@@ -389,6 +403,7 @@ Public Class ProductTypeDataAdapter
             End Try
         Else
             ' Reached when dataSet is Nothing; the message comes from the "nulldset" resource.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
