@@ -40,6 +40,7 @@ Implements IDisposable
     '              variables from Initialize().
     ' -----------------------------------------------------------------------
     Private Sub init_reader() 
+        If Not m_Disposed AndAlso ProductTypeSelect5 IsNot Nothing Then Dispose()
         ' Resets the disposed flag so that Dispose does its work again after another Open.
         Initialize()
         dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
@@ -122,12 +123,12 @@ Implements IDisposable
             Try
 		        ' Closes the reader first; because of CloseConnection, this also closes its
 		        ' connection.
-		        ProductTypeSelect5.Close()
+		        If ProductTypeSelect5 IsNot Nothing Then ProductTypeSelect5.Close()
             Finally
 				' Nested Try/Finally blocks make the connection close and the store disposal run
 				' even when an earlier step throws.
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 				    Cleanup()
 				End Try
@@ -143,7 +144,7 @@ Implements IDisposable
     ' ----------------------------------------------------------------------
     Protected Sub Cleanup() 
 	    ' Called only from Dispose, after the reader and connection are closed.
-	    dsDefault.Dispose()
+	    If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 #Region " Close "
