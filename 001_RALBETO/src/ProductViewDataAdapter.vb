@@ -91,9 +91,9 @@ Public Class ProductViewDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim a As DataTable() = New DataTable(dataSet.Tables.Count) {}
+		Dim a As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
 
-		dataSet.Tables.CopyTo(a, dataSet.Tables.Count)
+		dataSet.Tables.CopyTo(a, 0)
 
 		Return a
 	End Function
@@ -153,6 +153,7 @@ Public Class ProductViewDataAdapter
 		AV12blnIna = blnInactive
 		AV13intPro = intProductType
 
+		Dim rowsBefore As Integer = dataSet.Product.Rows.Count
 		' Execute the code
 		Try
 			' startRow 0 with maxRows -1 selects without TOP, and the read loop never reaches -1,
@@ -164,9 +165,8 @@ Public Class ProductViewDataAdapter
 			Cleanup()
 		End Try
 
-		' Always returns 0, not the number of rows; the count comes from GetRecordCount or from
-		' the filled table.
-		Return 0
+		' Returns the number of rows this call added to the table.
+		Return dataSet.Product.Rows.Count - rowsBefore
 	End Function
 
 	''' <summary>
@@ -264,19 +264,25 @@ Public Class ProductViewDataAdapter
 		scmdbuf = scmdbuf & ""
 
 		connProductSelect1 = dsDefault.GetReadOnlyConnection()
-		cmProductSelect1 = connProductSelect1.GetCommand(scmdbuf, False)
-		cmProductSelect1.ErrorMask = ErrorMask.SkipSecurityCheckedColumns
+		ProductSelect1 = Nothing
+		Try
+			cmProductSelect1 = connProductSelect1.GetCommand(scmdbuf, False)
+			cmProductSelect1.ErrorMask = ErrorMask.SkipSecurityCheckedColumns
 
-		ProductSelect1 = cmProductSelect1.FetchData()
-		' A null count is reported as 0.
-		If ProductSelect1.IsDBNull(0) Then
-			m_RecordCount = 0
-		Else
-			m_RecordCount = ProductSelect1.GetInt32(0)
-		End If
-		' The reader is closed before its connection is handed back to the data store.
-		ProductSelect1.Close()
-		dsDefault.CloseConnection(connProductSelect1)
+			ProductSelect1 = cmProductSelect1.FetchData()
+			' A null count is reported as 0.
+			If ProductSelect1.IsDBNull(0) Then
+				m_RecordCount = 0
+			Else
+				m_RecordCount = ProductSelect1.GetInt32(0)
+			End If
+		Finally
+			' The reader is closed before its connection is handed back to the data store.
+			If Not ProductSelect1 Is Nothing Then
+				ProductSelect1.Close()
+			End If
+			dsDefault.CloseConnection(connProductSelect1)
+		End Try
 		Return m_RecordCount
 
 	End Function
@@ -316,10 +322,10 @@ Public Class ProductViewDataAdapter
 		If (ProductViewSet Is Nothing) Then
 			ProductViewSet = New ProductViewDataSet()
 
-			Fill(ProductViewSet)
+			Dim rowsLoaded As Integer = Fill(ProductViewSet)
 			' Merge copies the filled Product table, schema and rows, into the caller's data set.
 			dataSet.Merge(ProductViewSet)
-			Return 0
+			Return rowsLoaded
 		End If
 
 		Return Fill(ProductViewSet)
@@ -350,7 +356,7 @@ Public Class ProductViewDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As ProductViewDataSet) As Integer
 		If (Not fillDataParameters Is Nothing) Then
-			Fill( _
+			Return Fill( _
 				dataSet, _
 				CType(fillDataParameters(0).Value.ToString(), String), _
 				Long.Parse(fillDataParameters(1).Value.ToString()), _
