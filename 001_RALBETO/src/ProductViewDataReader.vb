@@ -29,6 +29,7 @@ Public Class ProductViewDataReader
     ''' be opened again after it has been disposed.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
         m_Disposed = False
@@ -83,12 +84,12 @@ Public Class ProductViewDataReader
         If Not Me.m_Disposed Then
             m_Disposed = True
             Try
-                ProductSelect3.Close()
+                If ProductSelect3 IsNot Nothing Then ProductSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then Cleanup()
                 End Try
             End Try
         End If
