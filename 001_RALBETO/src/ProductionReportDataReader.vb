@@ -107,6 +107,7 @@ Public Class ProductionReportDataReader
 	''' each Open gets its own store, and a disposed instance can be opened again.
 	''' </summary>
 	Private Sub init_reader()
+		If Not dsDefault Is Nothing Then Dispose()
 		Me.Initialize 
        
 		' Rebuilt here so that sort keys added to Order after construction take effect on the next
@@ -213,7 +214,7 @@ Public Class ProductionReportDataReader
             Try 
             
                 ' Close IDataReader
-                OrdersDetailsSelect3.Close()
+                If Not OrdersDetailsSelect3 Is Nothing Then OrdersDetailsSelect3.Close()
             
             Finally
             
@@ -222,7 +223,7 @@ Public Class ProductionReportDataReader
                 Try 
             
                     ' Close ReadWriteConnection
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
             
                 Finally
                 
@@ -312,7 +313,7 @@ Public Class ProductionReportDataReader
 	Protected Sub Cleanup()
 
 		' Dispose DataStores
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then dsDefault.Dispose()
 	End Sub
 	
 	Private Sub Initialize()
