@@ -22,6 +22,7 @@ Public Class ProductionRetailReportDataReader
 
 
 	Private Sub init_reader()
+		Dispose ()
 		Initialize ()
 
 		' The sort text is rebuilt here as well as in the constructor, so changes made to
@@ -96,10 +97,10 @@ Public Class ProductionRetailReportDataReader
 		If m_Disposed Then Return
 		m_Disposed = True
 		Try
-			OrdersDetailsSelect3.Close ()
+			If Not OrdersDetailsSelect3 Is Nothing Then OrdersDetailsSelect3.Close ()
 		Finally
 			Try 
-				connDefault.Close ()
+				If Not connDefault Is Nothing Then connDefault.Close ()
 			Finally
 				Cleanup ()
 			End Try
@@ -249,7 +250,7 @@ Public Class ProductionRetailReportDataReader
 	''' the connection fails.
 	''' </summary>
 	Protected Sub Cleanup()
-		dsDefault.Dispose ()
+		If Not dsDefault Is Nothing Then dsDefault.Dispose ()
 	End Sub
 
 	Private Sub Initialize()
