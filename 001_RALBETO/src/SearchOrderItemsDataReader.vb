@@ -114,6 +114,7 @@ Public Class SearchOrderItemsDataReader
   End Sub
 
   Private Sub init_reader()
+    Dispose()
     Initialize()
     Me.orderString = Me.GetOrderString(Me.Order)
     dsDefault = New Deklarit.Data.DataStore(New SqlServerHandler(), RALBETO.Configuration.ConnectionString)
@@ -189,10 +190,10 @@ Public Class SearchOrderItemsDataReader
       ' The nested Finally blocks make sure the connection is closed and the DataStore is disposed
       ' even if an earlier close throws.
       Try
-        OrdersDetailsSelect3.Close()
+        If Not OrdersDetailsSelect3 Is Nothing Then OrdersDetailsSelect3.Close()
       Finally
         Try
-          Me.connDefault.Close()
+          If Not Me.connDefault Is Nothing Then Me.connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -260,7 +261,7 @@ Public Class SearchOrderItemsDataReader
   End Function
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If Not dsDefault Is Nothing Then dsDefault.Dispose()
   End Sub
 
   Private dsDefault As Deklarit.Data.DataStore
