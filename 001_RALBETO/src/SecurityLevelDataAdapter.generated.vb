@@ -254,8 +254,8 @@ Public Class SecurityLevelDataAdapter
         If Not FillBySecurityLevelID(dataSet, securityLevelID) Then
             Throw New SecurityLevelNotFoundException(String.Format(CultureInfo.InvariantCulture, resManager.GetString("inex"), "SecurityLevel"))
         End If
-        ' Returns 0 whether or not detail rows were found.
-        Return 0
+        ' Returns 1, the one level loaded, whether or not detail rows were found.
+        Return 1
     End Function
 
 
@@ -265,21 +265,22 @@ Public Class SecurityLevelDataAdapter
     Public Overridable Function Fill(ByVal dataSet As SecurityLevelDataSet) As Integer
         ' Single-level mode: the ID is read by parsing the string form of parameter 0's Value,
         ' so that Value must be set to integer text or an integer before calling.
-        If Me.fillDataParameters IsNot Nothing Then
-            Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+        If Me.fillDataParameters IsNot Nothing AndAlso Me.fillDataParameters(0).Value IsNot Nothing Then
+            Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
         Else
             Try
                 InitializeMembers()
                 SecurityLevelSet = dataSet
+                Dim rowsBefore As Integer = dataSet.SecurityLevel.Rows.Count
                 ' startRow 0 with maxRows -1 makes ScanStartSecuritylevel build the unpaged
                 ' query, so every level and all its detail rows are loaded.
                 LoadChildSecuritylevel(0, -1)
                 dataSet.AcceptChanges()
+                Return dataSet.SecurityLevel.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
         End If
-        Return 0
     End Function
 
     ''' <summary>
@@ -289,14 +290,14 @@ Public Class SecurityLevelDataAdapter
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ISecurityLevelDataAdapter.Fill
         ' The cast result is stored in the shared field and then handed to the typed overload,
         ' which loads all levels or only the one named by fillDataParameters.
-        SecurityLevelSet = CType(dataSet, SecurityLevelDataSet)
+        SecurityLevelSet = TryCast(dataSet, SecurityLevelDataSet)
         If (SecurityLevelSet IsNot Nothing) Then
             Return Fill(SecurityLevelSet)
         Else
             SecurityLevelSet = New SecurityLevelDataSet
-            Fill(SecurityLevelSet)
+            Dim rowsLoaded As Integer = Fill(SecurityLevelSet)
             dataSet.Merge(SecurityLevelSet)
-            Return 0
+            Return rowsLoaded
         End If
     End Function
 
@@ -334,7 +335,11 @@ Public Class SecurityLevelDataAdapter
     ''' </summary>
     Public Overridable Function GetRecordCount() As Integer
         InitializeMembers()
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -344,26 +349,31 @@ Public Class SecurityLevelDataAdapter
     Private Function GetInternalRecordCount() As Integer
         ' Get the default connection.
         connSecurityLevelSelect1 = dsDefault.GetReadOnlyConnection()
+        SecurityLevelSelect1 = Nothing
 
-        ' Define the command.
-        cmSecurityLevelSelect1 = connSecurityLevelSelect1.GetCommand("SELECT COUNT(*) FROM [SecurityLevel] (NOLOCK) ", False)
-
-        ' Put data into the command and fetch using the SQL reader.
-        SecurityLevelSelect1 = cmSecurityLevelSelect1.FetchData()
-
-        ' Scan and load data.
         Dim count As Int32
-        ' A NULL in the first column gives 0 instead of a failing GetInt32.
-        If SecurityLevelSelect1.IsDBNull(0) Then
-            count = 0
-        Else
-            count = SecurityLevelSelect1.GetInt32(0)
-        End If
+        Try
+            ' Define the command.
+            cmSecurityLevelSelect1 = connSecurityLevelSelect1.GetCommand("SELECT COUNT(*) FROM [SecurityLevel] (NOLOCK) ", False)
 
-        ' Clean up.
-        SecurityLevelSelect1.Close()
-        ' The reader is closed before its connection is released.
-        dsDefault.CloseConnection(connSecurityLevelSelect1)
+            ' Put data into the command and fetch using the SQL reader.
+            SecurityLevelSelect1 = cmSecurityLevelSelect1.FetchData()
+
+            ' Scan and load data.
+            ' A NULL in the first column gives 0 instead of a failing GetInt32.
+            If SecurityLevelSelect1.IsDBNull(0) Then
+                count = 0
+            Else
+                count = SecurityLevelSelect1.GetInt32(0)
+            End If
+        Finally
+            ' Clean up.
+            If SecurityLevelSelect1 IsNot Nothing Then
+                SecurityLevelSelect1.Close()
+            End If
+            ' The reader is closed before its connection is released.
+            dsDefault.CloseConnection(connSecurityLevelSelect1)
+        End Try
 
         Return count
     End Function
@@ -387,12 +397,13 @@ Public Class SecurityLevelDataAdapter
     ''' transaction; a row whose SecurityLevelID matches no changed level is never written.
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ISecurityLevelDataAdapter.Update
+        Dim typedSet As SecurityLevelDataSet = CType(dataSet, SecurityLevelDataSet)
         InitializeMembers()
         ' InitializeMembers has already run Initialize, which may take the transaction from
         ' the thread slot, so this connection gets the final daCurrentTransaction value.
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
-        SecurityLevelSet = CType(dataSet, SecurityLevelDataSet)
+        SecurityLevelSet = typedSet
         If (SecurityLevelSet IsNot Nothing) Then
             Try
                 ' The transaction begins before any write, so one failure anywhere rolls back
@@ -424,10 +435,10 @@ Public Class SecurityLevelDataAdapter
                     End If
                 Next
 
-                ' Runs inside the Try, so an exception from accepting changes also reaches the
-                ' Catch and rolls back the database work.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                ' Runs after the commit, so a failed commit leaves the rows' pending changes for a
+                ' retry.
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 ' Rolls back every statement run on connDefault since BeginTransaction, then
                 ' passes the exception to the caller.
@@ -440,6 +451,7 @@ Public Class SecurityLevelDataAdapter
 
         Else
             ' Reached when the cast gives Nothing; the message is the "nulldset" resource.
+            Cleanup()
             Throw New ArgumentException(resManager.GetString("nulldset"))
         End If
 
