@@ -598,42 +598,41 @@ Public Class SpecialsDataAdapter
     'In lieu of Shared
     Public Overridable Overloads Function Fill(ByVal dataSet As SpecialsDataSet, ByVal specialID As Integer) As Integer
         ' Unlike FillBySpecialID, a missing row is an error here. When a row is found, the return
-        ' value is always 0.
+        ' value is 1.
         If Not (Me.FillBySpecialID(dataSet, specialID)) Then
             Throw New SpecialsNotFoundException(String.Format(CultureInfo.InvariantCulture, _
                                              resourceManager.GetString("inex"), _
                                               New Object() {"Specials"}))
         End If
 
-        Return 0
+        Return 1
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As SpecialsDataSet) As Integer
         ' A parameter array from GetFillParameters switches this call to a single-row load. Its
         ' Value is converted to text and parsed, so it must hold an integer.
-        If (Not fillDataParameters Is Nothing) Then
-            Me.Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+        If (Not fillDataParameters Is Nothing) AndAlso (Not fillDataParameters(0).Value Is Nothing) Then
+            Return Me.Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
         Else
             Try
                 InitializeMembers()
                 SpecialsSet = dataSet
+                Dim rowsBefore As Integer = dataSet.Specials.Rows.Count
                 ' startRow 0 with maxRows -1 makes ScanStartSpecials omit TOP, so every Specials
                 ' row and its children are loaded.
                 LoadChildSpecials(0, - 1)
                 dataSet.AcceptChanges()
+                Return dataSet.Specials.Rows.Count - rowsBefore
             Finally
                 Cleanup()
             End Try
         End If
-
-
-        Return 0
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements ISpecialsDataAdapter.Fill, IDataAdapter.Fill
-        ' CType throws InvalidCastException for any other DataSet type. Only a SpecialsDataSet
-        ' reaches the typed overload.
-        SpecialsSet = CType(dataSet, SpecialsDataSet)
+        ' TryCast gives Nothing for any other DataSet type; that set gets the rows by Merge from
+        ' a temporary SpecialsDataSet.
+        SpecialsSet = TryCast(dataSet, SpecialsDataSet)
 
         If (Not SpecialsSet Is Nothing) Then
             Return Fill(SpecialsSet)
@@ -641,11 +640,11 @@ Public Class SpecialsDataAdapter
 
         SpecialsSet = New SpecialsDataSet
 
-        Fill(SpecialsSet)
+        Dim rowsLoaded As Integer = Fill(SpecialsSet)
 
         dataSet.Merge(SpecialsSet)
 
-        Return 0
+        Return rowsLoaded
 
     End Function
 
@@ -674,7 +673,11 @@ Public Class SpecialsDataAdapter
         ' dataset and any paging.
         InitializeMembers()
 
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     ''' <summary>
@@ -732,13 +735,14 @@ Public Class SpecialsDataAdapter
         Dim ex As Exception
         Dim daRows As IEnumerator
 
+        Dim typedSet As SpecialsDataSet = CType(dataSet, SpecialsDataSet)
         InitializeMembers()
 
         ' The connection is obtained with any outside transaction, so the BeginTransaction below
         ' runs on that connection.
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        SpecialsSet = CType(dataSet, SpecialsDataSet)
+        SpecialsSet = typedSet
 
         If Not (SpecialsSet Is Nothing) Then
 
@@ -780,10 +784,10 @@ Public Class SpecialsDataAdapter
                         CType(daRows, IDisposable).Dispose()
                     End If
                 End Try
-                ' Row states are reset before Commit, so after a successful save the dataset holds
+                connDefault.Commit()
+                ' Row states are reset after Commit, so after a successful save the dataset holds
                 ' no pending changes.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch ex
                 ' Any failure, including the lock, changed-data, duplicate-key and foreign-key
                 ' exceptions, undoes every statement sent in this call.
@@ -796,6 +800,7 @@ Public Class SpecialsDataAdapter
         Else
             ' Reached only when dataSet is Nothing. Any other non-SpecialsDataSet fails at the
             ' CType above.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
