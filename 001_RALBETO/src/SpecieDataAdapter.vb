@@ -301,9 +301,11 @@ Public Class SpecieDataAdapter
 
         Try
             LoadTableSpecie()
-            ' AcceptChanges marks the loaded rows Unchanged, so a later Update does not write them
+            ' AcceptChanges marks the loaded row Unchanged, so a later Update does not write it
             ' back.
-            dataSet.AcceptChanges()
+            If RcdFound35 = 1 Then
+                rowSpecie.AcceptChanges()
+            End If
         Finally
             Cleanup()
         End Try
@@ -316,24 +318,24 @@ Public Class SpecieDataAdapter
     End Function
 
     ''' <summary>
-    ''' Turns a missing row into SpecieNotFoundException; on success it returns 0, not a row count.
+    ''' Turns a missing row into SpecieNotFoundException; on success it returns 1, the one row loaded.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As SpecieDataSet, ByVal specieCode As Int16) As Integer
         If Not FillBySpecieCode(dataSet, specieCode) Then
             Throw New SpecieNotFoundException(String.Format(CultureInfo.InvariantCulture, _
               resourceManager.GetString("inex"), "Specie"))
         End If
-        Return 0
+        Return 1
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As SpecieDataSet) As Integer
         ' Once GetFillParameters has been called, a whole-set fill becomes a key lookup on the
         ' parameter's value, which must be text that Int16.Parse accepts.
-        If (Not fillDataParameters Is Nothing) Then
-            Fill(dataSet, Int16.Parse(fillDataParameters(0).Value.ToString()))
-            Return 0
+        If (Not fillDataParameters Is Nothing) AndAlso (Not fillDataParameters(0).Value Is Nothing) Then
+            Return Fill(dataSet, Int16.Parse(fillDataParameters(0).Value.ToString()))
         End If
 
+        Dim rowsBefore As Integer = dataSet.Specie.Rows.Count
         Try
             InitializeMembers()
             SpecieSet = dataSet
@@ -345,7 +347,7 @@ Public Class SpecieDataAdapter
             Cleanup()
         End Try
 
-        Return 0
+        Return dataSet.Specie.Rows.Count - rowsBefore
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ISpecieDataAdapter.Fill
@@ -357,9 +359,9 @@ Public Class SpecieDataAdapter
         End If
 
         SpecieSet = New SpecieDataSet()
-        Fill(SpecieSet)
+        Dim rowsLoaded As Integer = Fill(SpecieSet)
         dataSet.Merge(SpecieSet)
-        Return 0
+        Return rowsLoaded
     End Function
 
     ''' <summary>
@@ -380,7 +382,11 @@ Public Class SpecieDataAdapter
 
     Public Overridable Function GetRecordCount() As Integer
         InitializeMembers()
-        Return GetInternalRecordCount()
+        Try
+            Return GetInternalRecordCount()
+        Finally
+            Cleanup()
+        End Try
     End Function
 
     Private Function GetInternalRecordCount() As Integer
@@ -424,11 +430,12 @@ Public Class SpecieDataAdapter
     ''' only after all rows succeeded.
     ''' </summary>
     Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ISpecieDataAdapter.Update
+        Dim typedSet As SpecieDataSet = CType(dataSet, SpecieDataSet)
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ' CType throws for a DataSet that is not a SpecieDataSet, so the Else branch is reached
         ' only for Nothing.
-        SpecieSet = CType(dataSet, SpecieDataSet)
+        SpecieSet = typedSet
         If Not (SpecieSet Is Nothing) Then
             Try
                 connDefault.BeginTransaction()
@@ -449,8 +456,8 @@ Public Class SpecieDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -458,6 +465,7 @@ Public Class SpecieDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
