@@ -127,7 +127,9 @@ Public Class StateDataAdapter
     rowState.StateID = stateID
     Try
       LoadTableState()
-      dataSet.AcceptChanges()
+      If RcdFound20 = 1 Then
+        rowState.AcceptChanges()
+      End If
     Finally
       Cleanup()
     End Try
@@ -141,34 +143,35 @@ Public Class StateDataAdapter
   End Function
 
   ''' <summary>
-  ''' Turns a False result from FillByStateID into StateNotFoundException. On success it always
-  ''' returns 0, not a row count.
+  ''' Turns a False result from FillByStateID into StateNotFoundException. On success it
+  ''' returns 1, the one row loaded.
   ''' </summary>
   Overridable Function Fill(ByVal dataSet As StateDataSet, ByVal stateID As Integer) As Integer Implements IStateDataAdapter.Fill
     If Not FillByStateID(dataSet, stateID) Then
       Throw New StateNotFoundException(String.Format(CultureInfo.InvariantCulture, resManager.GetString("inex"), "State"))
     Else
-      Return 0
+      Return 1
     End If
   End Function
   Overridable Function Fill(ByVal dataSet As StateDataSet) As Integer
     ' When GetFillParameters has been called, the first parameter's value is parsed as a StateID.
     ' For example, a value of 7 loads only state 7, and throws if state 7 is missing.
-    If Not fillDataParameters Is Nothing Then
-      Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
+    If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+      Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
     Else
       Try
         InitializeMembers()
         StateSet = dataSet
+        Dim rowsBefore As Integer = dataSet.State.Rows.Count
         ' Start row 0 with maxRows -1 makes ScanStartState build the unpaged query, so every state
         ' is loaded in ascending StateID order.
         LoadChildState(0, -1)
         dataSet.AcceptChanges()
+        Return dataSet.State.Rows.Count - rowsBefore
       Finally
         Cleanup()
       End Try
     End If
-    Return 0
   End Function
   '  This procedure fills all DataTables in a Dataset
   Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IStateDataAdapter.Fill
@@ -177,9 +180,9 @@ Public Class StateDataAdapter
     StateSet = TryCast(dataSet, StateDataSet)
     If Not (StateSet Is Nothing) Then Return Fill(StateSet)
     StateSet = New StateDataSet
-    Fill(StateSet)
+    Dim rowsLoaded As Integer = Fill(StateSet)
     dataSet.Merge(StateSet)
-    Return 0
+    Return rowsLoaded
   End Function
   ''' <summary>
   ''' Loads one page of states ordered by StateID. See ScanStartState for how startRow and maxRows
@@ -201,7 +204,11 @@ Public Class StateDataAdapter
   ''' </summary>
   Overridable Function GetRecordCount() As Integer
     InitializeMembers()
-    Return GetInternalRecordCount()
+    Try
+      Return GetInternalRecordCount()
+    Finally
+      Cleanup()
+    End Try
   End Function
   Private Function GetInternalRecordCount() As Integer 'Change Access Mode to Public if DataAdapter required to be shared between Client/Server !
     connStateSelect1 = dsDefault.GetReadOnlyConnection
@@ -233,11 +240,12 @@ Public Class StateDataAdapter
   End Function
   Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IStateDataAdapter.Update, System.Data.IDataAdapter.Update
 
+    Dim typedSet As StateDataSet = CType(dataSet, StateDataSet)
     InitializeMembers()
     ' The read-write connection is opened before the null check below, using the transaction that
     ' Initialize may have taken from the thread slot.
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    StateSet = dataSet
+    StateSet = typedSet
     If Not (StateSet Is Nothing) Then
       Try
         ' All statements for all changed rows run in this one transaction, so they commit or roll
@@ -259,10 +267,10 @@ Public Class StateDataAdapter
             End If
           End If
         Next
+        connDefault.Commit()
         ' Runs only after every row statement has succeeded. AcceptChanges turns Added and
         ' Modified rows into Unchanged and removes Deleted ones.
         dataSet.AcceptChanges()
-        connDefault.Commit()
       Catch ex As Exception
         ' Any exception from a row statement, a concurrency check, a delete check or an event
         ' handler undoes every row written in this call.
@@ -272,6 +280,7 @@ Public Class StateDataAdapter
         Cleanup()
       End Try
     Else
+      Cleanup()
       Throw New ArgumentException(resManager.GetString("nulldset"))
     End If
     Return 0
