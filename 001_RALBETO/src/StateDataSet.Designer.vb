@@ -21,6 +21,7 @@ Public Class StateDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
@@ -67,10 +68,10 @@ Public Class StateDataReader
         If Not m_Disposed Then
             m_Disposed = True ' Prevent duplicate dispose.
             Try
-                StateSelect5.Close()
+                If StateSelect5 IsNot Nothing Then StateSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -87,7 +88,7 @@ Public Class StateDataReader
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 
