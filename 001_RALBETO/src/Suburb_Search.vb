@@ -132,8 +132,8 @@ Public Class SuburbSearchDataAdapter
     End Get
   End Property
   Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-    Dim dataTableArray(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(dataTableArray, dataSet.Tables.Count)
+    Dim dataTableArray(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(dataTableArray, 0)
     Return dataTableArray
   End Function
   ''' <summary>
@@ -156,19 +156,20 @@ Public Class SuburbSearchDataAdapter
   End Function
   ''' <summary>
   ''' Fills every match. The -1 row limit never equals the row counter in executePrivate, so no
-  ''' limit applies. The return value is always 0, not the number of rows.
+  ''' limit applies. The return value is the number of rows added.
   ''' </summary>
   Public Overridable Overloads Function Fill(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String) As Integer Implements ISuburbSearchDataAdapter.Fill
     SuburbSearchSet = dataSet
     Me.Initialize()
     Me.AV8txtSear = txtSearchSuburb
     orderString = GetOrderString(Order)
+    Dim rowsBefore As Integer = dataSet.Suburb.Rows.Count
     Try
       executePrivate(0, -1)
     Finally
       Me.Cleanup()
     End Try
-    Return 0
+    Return dataSet.Suburb.Rows.Count - rowsBefore
   End Function
   ''' <summary>
   ''' startRow is the number of matching rows to skip and maxRows is the page size. Both are counted
@@ -191,12 +192,11 @@ Public Class SuburbSearchDataAdapter
     Return GetInternalRecordCount(txtSearchSuburb)
   End Function
   ''' <summary>
-  ''' Counts with its own select. That select has no Filter text and does not use Transaction, so
-  ''' the count can differ from the rows a filtered fill returns.
+  ''' Counts with its own select, with the same Filter text as the fill. It does not use Transaction.
   ''' </summary>
   Private Function GetInternalRecordCount(ByVal txtSearchSuburb As String) As Integer
     connSuburbSelect1 = dsDefault.GetReadOnlyConnection()
-    cmSuburbSelect1 = connSuburbSelect1.GetCommand("SELECT COUNT(*) FROM [Suburb] WHERE [SuburbName] like '%' + @txtSearchSuburb + '%' ", False)
+    cmSuburbSelect1 = connSuburbSelect1.GetCommand("SELECT COUNT(*) FROM [Suburb] WHERE " + filterString + " [SuburbName] like '%' + @txtSearchSuburb + '%' ", False)
     If cmSuburbSelect1.IDbCommand.Parameters.Count = 0 Then
       cmSuburbSelect1.IDbCommand.Parameters.Add(New SqlParameter("@txtSearchSuburb", SqlDbType.VarChar, 50))
     End If
@@ -207,6 +207,8 @@ Public Class SuburbSearchDataAdapter
     cmSuburbSelect1.SetParameter(0, lV8txtSear)
     ' A search with no matches still succeeds. COUNT(*) then gives 0.
     cmSuburbSelect1.ErrorMask = ErrorMask.NoRowsIsSuccess
+    SuburbSelect1 = Nothing
+    Try
     SuburbSelect1 = cmSuburbSelect1.FetchData()
     ' A null first column is read as a count of 0.
     If SuburbSelect1.IsDBNull(0) Then
@@ -214,8 +216,10 @@ Public Class SuburbSearchDataAdapter
     Else
       m_RecordCount = SuburbSelect1.GetInt32(0)
     End If
-    SuburbSelect1.Close()
+    Finally
+    If Not SuburbSelect1 Is Nothing Then SuburbSelect1.Close()
     dsDefault.CloseConnection(connSuburbSelect1)
+    End Try
     Return m_RecordCount
   End Function
   ''' <summary>
@@ -225,18 +229,18 @@ Public Class SuburbSearchDataAdapter
   ''' </summary>
   Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, ISuburbSearchDataAdapter.Fill
     ' Backward compatibility
-    SuburbSearchSet = CType(dataSet, SuburbSearchDataSet)
+    SuburbSearchSet = TryCast(dataSet, SuburbSearchDataSet)
     If Not SuburbSearchSet Is Nothing Then
       Return Fill(SuburbSearchSet)
     End If
     SuburbSearchSet = New SuburbSearchDataSet
-    Fill(SuburbSearchSet)
+    Dim rowsLoaded As Integer = Fill(SuburbSearchSet)
     dataSet.Merge(SuburbSearchSet)
-    Return 0
+    Return rowsLoaded
   End Function
   Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
     ' Implementation of the Fill method for pages
-    SuburbSearchSet = CType(dataSet, SuburbSearchDataSet)
+    SuburbSearchSet = TryCast(dataSet, SuburbSearchDataSet)
     If Not SuburbSearchSet Is Nothing Then
       Return FillPage(SuburbSearchSet, startRow, maxRows)
     End If
@@ -251,7 +255,7 @@ Public Class SuburbSearchDataAdapter
   ''' </summary>
   Public Overridable Overloads Function Fill(ByVal dataSet As SuburbSearchDataSet) As Integer
     If Not fillDataParameters Is Nothing Then
-      Fill(dataSet, fillDataParameters(0).Value.ToString)
+      Return Fill(dataSet, fillDataParameters(0).Value.ToString)
     Else
       Throw New ArgumentException
     End If
@@ -478,6 +482,7 @@ Public Class SuburbSearchDataReader
   ''' Each Open creates a fresh data store and rebuilds the ORDER BY text from Order.
   ''' </summary>
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     orderString = GetOrderString(Order)
     dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
@@ -511,10 +516,10 @@ Public Class SuburbSearchDataReader
     If Not m_Disposed Then
       m_Disposed = True
       Try
-        SuburbSelect3.Close()
+        If SuburbSelect3 IsNot Nothing Then SuburbSelect3.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -535,7 +540,7 @@ Public Class SuburbSearchDataReader
     Return attributeNames(CInt(attribute))
   End Function
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
   ''' <summary>
   ''' Clears the disposed flag so that a new Open can be disposed again.
