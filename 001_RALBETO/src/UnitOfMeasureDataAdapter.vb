@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Each public Fill, FillPage, GetRecordCount and Update call starts by building a fresh data store
-''' through InitializeMembers. Fill, FillPage and Update also dispose that store in Cleanup when
+''' through InitializeMembers. Fill, FillPage, GetRecordCount and Update also dispose that store in Cleanup when
 ''' they finish. The working state of a call lives in instance fields, so one call must finish
 ''' before the next begins. Deriving from MarshalByRefObject lets callers in another application
 ''' domain use the instance by reference.
@@ -154,8 +154,8 @@ Public Class UnitOfMeasureDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
 
         Return tables
     End Function
@@ -189,7 +189,9 @@ Public Class UnitOfMeasureDataAdapter
                 Me.LoadTableUnitofmeasure()
                 ' AcceptChanges marks the loaded row Unchanged, so a later Update on this dataset
                 ' does not treat it as an insert.
-                dataSet.AcceptChanges()
+                If Me.RcdFound46 = 1 Then
+                    Me.rowUnitOfMeasure.AcceptChanges()
+                End If
             End If
 
         Finally
@@ -208,13 +210,13 @@ Public Class UnitOfMeasureDataAdapter
 
     ''' <summary>
     ''' Throws UnitOfMeasureNotFoundException with a resource-formatted message when the ID is
-    ''' absent; on success the return value is always 0.
+    ''' absent; on success the return value is 1, the one row loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As UnitOfMeasureDataSet, ByVal unitOfMeasureID As Integer) As Integer
         If Not Me.FillByUnitOfMeasureID(dataSet, unitOfMeasureID) Then
             Throw New UnitOfMeasureNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "UnitOfMeasure"))
         End If
-        Return 0
+        Return 1
     End Function
 
     ''' <summary>
@@ -223,16 +225,18 @@ Public Class UnitOfMeasureDataAdapter
     ''' every row ordered by UnitOfMeasureID.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As UnitOfMeasureDataSet) As Integer
-        If Not Me.fillDataParameters Is Nothing Then
-            Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString))
+        If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
+            Return Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString))
         Else
 
             Try
                 Me.InitializeMembers()
                 Me.UnitOfMeasureSet = dataSet
+                Dim rowsBefore As Integer = dataSet.UnitOfMeasure.Rows.Count
                 If True Then
                     Me.LoadChildUnitofmeasure(0, -1)
                     dataSet.AcceptChanges()
+                    Return dataSet.UnitOfMeasure.Rows.Count - rowsBefore
 
                 End If
 
@@ -255,9 +259,9 @@ Public Class UnitOfMeasureDataAdapter
             Return Me.Fill(Me.UnitOfMeasureSet)
         Else
             Me.UnitOfMeasureSet = New UnitOfMeasureDataSet()
-            Me.Fill(Me.UnitOfMeasureSet)
+            Dim rowsLoaded As Integer = Me.Fill(Me.UnitOfMeasureSet)
             dataSet.Merge(Me.UnitOfMeasureSet)
-            Return 0
+            Return rowsLoaded
         End If
 
     End Function
@@ -290,7 +294,11 @@ Public Class UnitOfMeasureDataAdapter
     Public Overridable Function GetRecordCount() As Integer
 
         Me.InitializeMembers()
-        Return Me.GetInternalRecordCount()
+        Try
+            Return Me.GetInternalRecordCount()
+        Finally
+            Me.Cleanup()
+        End Try
     End Function
 
     Private Function GetInternalRecordCount() As Integer
@@ -332,12 +340,13 @@ Public Class UnitOfMeasureDataAdapter
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IUnitOfMeasureDataAdapter.Update
         Dim row As UnitOfMeasureDataSet.UnitOfMeasureRow
 
+        Dim typedSet As UnitOfMeasureDataSet = CType(dataSet, UnitOfMeasureDataSet)
         Me.InitializeMembers()
         ' Uses the transaction from the property or the thread slot when one is set;
         ' BeginTransaction below is called on this connection either way.
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
-        Me.UnitOfMeasureSet = CType(dataSet, UnitOfMeasureDataSet)
+        Me.UnitOfMeasureSet = typedSet
         If Not (Me.UnitOfMeasureSet Is Nothing) Then
 
             Try
@@ -363,11 +372,10 @@ Public Class UnitOfMeasureDataAdapter
                     End If
                 Next
 
-                ' AcceptChanges runs only after every row was written and before Commit. Any
+                Me.connDefault.Commit()
+                ' AcceptChanges runs only after every row was written and after Commit. Any
                 ' exception skips it, rolls back the transaction and is rethrown.
                 dataSet.AcceptChanges()
-
-                Me.connDefault.Commit()
 
             Catch ex As Exception
                 Me.connDefault.Rollback()
@@ -377,6 +385,7 @@ Public Class UnitOfMeasureDataAdapter
             End Try
 
         Else
+            Me.Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
@@ -790,7 +799,7 @@ Public Class UnitOfMeasureDataAdapter
     End Sub
 
     ''' <summary>
-    ''' Disposes the store created by InitializeMembers; Fill, FillPage and Update call it in
+    ''' Disposes the store created by InitializeMembers; Fill, FillPage, GetRecordCount and Update call it in
     ''' Finally blocks so the store is released on failure too.
     ''' </summary>
     Protected Sub Cleanup()
