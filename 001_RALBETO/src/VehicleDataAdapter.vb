@@ -16,7 +16,7 @@ Imports security = Microsoft.Practices.EnterpriseLibrary.Security.Cryptography
 ''' <summary>
 ''' Loads Vehicle rows into a typed VehicleDataSet and writes its pending changes back to SQL
 ''' Server. Every public load, count or save first calls InitializeMembers, which builds a fresh
-''' DataStore. Loads and saves dispose that store in Cleanup from a Finally block. The fields below
+''' DataStore. Loads, counts and saves dispose that store in Cleanup from a Finally block. The fields below
 ''' therefore hold per-call state, and one instance should not serve overlapping calls.
 ''' </summary>
 Public Class VehicleDataAdapter
@@ -162,8 +162,8 @@ Public Class VehicleDataAdapter
       ''' dataSet.Tables.
       ''' </summary>
       Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-          Dim tables(dataSet.Tables.Count) as DataTable ' add one for the Vehicle table
-          dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+          Dim tables(dataSet.Tables.Count - 1) as DataTable
+          dataSet.Tables.CopyTo(tables, 0)
           Return tables
       End Function
 
@@ -200,9 +200,11 @@ Public Class VehicleDataAdapter
          ' Fill on Primary Key
          Try
             Me.LoadTableVehicle()
-            ' Accepts every pending change in the whole dataset, not just the loaded row, so
-            ' earlier unsaved edits in dataSet are no longer seen by Update.
-            DataSet.AcceptChanges()
+            ' Accepts only the loaded row, so earlier unsaved edits in dataSet are still seen
+            ' by Update.
+            If Me.RcdFound9 = 1 Then
+               Me.rowVehicle.AcceptChanges()
+            End If
          Finally
             Me.Cleanup()
          End Try
@@ -215,25 +217,26 @@ Public Class VehicleDataAdapter
 
         ''' <summary>
         ''' Wraps FillByVehicleID and turns a miss into VehicleNotFoundException, using the "inex"
-        ''' resource formatted with "Vehicle". It returns 0 on success, not a row count.
+        ''' resource formatted with "Vehicle". It returns 1 on success, the one row loaded.
         ''' </summary>
         Public Overridable Function Fill(dataSet As VehicleDataSet, vehicleID As Integer) As Integer
 
             If Not FillByVehicleID(dataSet, vehicleID) Then
                 Throw New VehicleNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Vehicle"))
             End If
-            Return 0
+            Return 1
       End Function
 
       Public Overridable Function Fill(dataSet As VehicleDataSet) As Integer
             ' Fill record according to info in FillDataParameters.	
-            If Not Me.fillDataParameters Is Nothing Then
+            If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
                 ' The parameter's Value is converted through its string form, so it must parse as
                 ' an Integer.
                 Return Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString()))
             End If
 
             ' Fill on last call Parameters;
+         Dim rowsBefore As Integer = dataSet.Vehicle.Rows.Count
          Try
                 InitializeMembers()
 
@@ -247,7 +250,7 @@ Public Class VehicleDataAdapter
          End Try
 
          ' normal return
-         Return 0
+         Return dataSet.Vehicle.Rows.Count - rowsBefore
       End Function
 
       ''' <summary>
@@ -262,10 +265,10 @@ Public Class VehicleDataAdapter
          Else
             ' this is the first call, no typed vehicleset specified, so make our own
             Me.VehicleSet = New VehicleDataSet
-            Fill(Me.VehicleSet)
+            Dim rowsLoaded As Integer = Fill(Me.VehicleSet)
             dataSet.Merge(Me.VehicleSet)
             ' done; 
-            Return 0
+            Return rowsLoaded
          End If
       End Function
 
@@ -311,7 +314,11 @@ Public Class VehicleDataAdapter
 
             InitializeMembers()
 
-            Return GetInternalRecordCount()
+            Try
+               Return GetInternalRecordCount()
+            Finally
+               Cleanup()
+            End Try
       End Function
 
 
@@ -352,11 +359,12 @@ Public Class VehicleDataAdapter
       ''' </summary>
       Public Overridable Function Update(dataSet As DataSet) As Integer
 
+            Dim typedSet As VehicleDataSet = CType(dataSet, VehicleDataSet)
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection (Me.daCurrentTransaction )
 
-            Me.VehicleSet = CType(dataSet, VehicleDataSet)
+            Me.VehicleSet = typedSet
 
         if (Not Me.VehicleSet Is Nothing) then
             Try
@@ -389,10 +397,10 @@ Public Class VehicleDataAdapter
                         DirectCast(EnumVehicle, IDisposable).Dispose()
                     End If
                 End Try
+                    connDefault.Commit ()
                 ' Runs only after every row succeeded. Inserted rows, now holding their new
                 ' VehicleID, become Unchanged, and deleted rows leave the table.
                 DataSet.AcceptChanges()
-                    connDefault.Commit ()
             Catch ex As Exception
                 ' Undoes every row already written in this call, including inserts whose new
                 ' VehicleID was written back into the dataset.
@@ -403,6 +411,7 @@ Public Class VehicleDataAdapter
                 End Try
             Else
                 ' This is an error, so throw an exception!
+            Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString ("nulldset"))
         End If
 
