@@ -149,8 +149,8 @@ Public Class CustomerSaleSummaryDataAdapter
                                          ByVal schemaType As SchemaType) _
                                          As DataTable() _
                                          Implements IDataAdapter.FillSchema
-    Dim tables(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+    Dim tables(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(tables, 0)
     Return tables
   End Function
 
@@ -180,13 +180,14 @@ Public Class CustomerSaleSummaryDataAdapter
 
     OrderString = CustomerSaleSummaryDataAdapter.GetOrderString(Me.Order)
 
+    Dim rowsBefore As Int32 = CustomerSaleSummarySet.Orders.Rows.Count
     Try
       'open connection
       executePrivate(0, -1)
     Finally
       Cleanup()
     End Try
-    Return 0
+    Return CustomerSaleSummarySet.Orders.Rows.Count - rowsBefore
   End Function
 
   'Deklarit FillPage method.
@@ -226,28 +227,34 @@ Public Class CustomerSaleSummaryDataAdapter
     Dim filterStr As String = "T1.[OrderedDate] >= @dtStartOrderDate and "
     filterStr += "T1.[OrderedDate] <= @dtEndOrderDate "
     connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
-    cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) " _
-                        & "FROM ([Orders] T1 LEFT JOIN [Company] T2 ON " _
-                        & "T2.[CompanyID] = T1.[CompanyID]) " _
-                        & "WHERE " + filterStr, False)
+    OrdersSelect1 = Nothing
+    Try
+      cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) " _
+                          & "FROM ([Orders] T1 LEFT JOIN [Company] T2 ON " _
+                          & "T2.[CompanyID] = T1.[CompanyID]) " _
+                          & "WHERE " + filterString + filterStr, False)
 
-    If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
-      cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dtStartOrderDate", SqlDbType.DateTime))
-      cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dtEndOrderDate", SqlDbType.DateTime))
-    End If
-    cmOrdersSelect1.SetParameterDateTimeObject(0, dtStartOrderDate)
-    cmOrdersSelect1.SetParameterDateTimeObject(1, dtEndOrderDate)
-    cmOrdersSelect1.ErrorMask = ErrorMask.SuppressMessageBoxAndThrow
+      If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
+        cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dtStartOrderDate", SqlDbType.DateTime))
+        cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dtEndOrderDate", SqlDbType.DateTime))
+      End If
+      cmOrdersSelect1.SetParameterDateTimeObject(0, dtStartOrderDate)
+      cmOrdersSelect1.SetParameterDateTimeObject(1, dtEndOrderDate)
+      cmOrdersSelect1.ErrorMask = ErrorMask.SuppressMessageBoxAndThrow
 
-    OrdersSelect1 = cmOrdersSelect1.FetchData()
+      OrdersSelect1 = cmOrdersSelect1.FetchData()
 
-    If (OrdersSelect1.IsDBNull(0)) Then
-      m_RecordCount = 0
-    Else
-      m_RecordCount = OrdersSelect1.GetInt32(0)
-    End If
-    OrdersSelect1.Close()
-    dsDefault.CloseConnection(connOrdersSelect1)
+      If (OrdersSelect1.IsDBNull(0)) Then
+        m_RecordCount = 0
+      Else
+        m_RecordCount = OrdersSelect1.GetInt32(0)
+      End If
+    Finally
+      If OrdersSelect1 IsNot Nothing Then
+        OrdersSelect1.Close()
+      End If
+      dsDefault.CloseConnection(connOrdersSelect1)
+    End Try
     Return m_RecordCount
   End Function
 
@@ -261,9 +268,9 @@ Public Class CustomerSaleSummaryDataAdapter
     End If
 
     CustomerSaleSummarySet = New CustomerSaleSummaryDataSet()
-    Fill(CustomerSaleSummarySet)
+    Dim rowsAdded As Int32 = Fill(CustomerSaleSummarySet)
     dataSet.Merge(CustomerSaleSummarySet)
-    Return 0
+    Return rowsAdded
   End Function
 
   ' Dataset fill method.
@@ -285,7 +292,7 @@ Public Class CustomerSaleSummaryDataAdapter
   ' Parameterized Fill method (no currency update).
   Public Overridable Function Fill(ByVal dataSet As CustomerSaleSummaryDataSet) As Int32
     If (Not fillDataParameters Is Nothing) Then
-      Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+      Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
     Else
       Throw New ArgumentException
     End If
