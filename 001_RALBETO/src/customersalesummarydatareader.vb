@@ -30,6 +30,7 @@ Public Class CustomerSaleSummaryDataReader
     {"T1.[OrderID]", "T1.[OrderNo]", "T2.[CompanyName]", "T1.[OrderedDate]"}
 
   Private Sub init_reader()
+    Dispose()
     Initialize()
     OrderString = CustomerSaleSummaryDataReader.GetOrderString(Me.Order)
     dsDefault = New DataStore _
@@ -72,10 +73,10 @@ Public Class CustomerSaleSummaryDataReader
     If Not m_Disposed Then
       m_Disposed = True
       Try
-        OrdersSelect3.Close()
+        If Not OrdersSelect3 Is Nothing Then OrdersSelect3.Close()
       Finally
         Try
-          connDefault.Close()
+          If Not connDefault Is Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -159,7 +160,7 @@ Public Class CustomerSaleSummaryDataReader
   End Function
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If Not dsDefault Is Nothing Then dsDefault.Dispose()
   End Sub
 
   Private Sub Initialize()
