@@ -172,8 +172,8 @@ Public Class dvProductSaleSummaryDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim returnTableArray(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(returnTableArray, dataSet.Tables.Count)
+		Dim returnTableArray(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(returnTableArray, 0)
 		Return returnTableArray
 	End Function
 	
@@ -204,7 +204,7 @@ Public Class dvProductSaleSummaryDataAdapter
 	End Function
 
 	''' <summary>
-	''' The return value is always 0, not the number of rows loaded. executePrivate(0, -1) loads
+	''' The return value is the number of rows loaded. executePrivate(0, -1) loads
 	''' every matching row, because a maxRows of -1 adds no TOP and the read loop's counter never
 	''' equals -1.
 	''' </summary>
@@ -218,6 +218,7 @@ Public Class dvProductSaleSummaryDataAdapter
 		AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartDate)
 		AV9dteEndD = DateTimeUtil.ResetMilliseconds(dteEndDate)
 		AV10lngCom = lngCompanyID
+		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 
 		Try
 			executePrivate(0, -1)
@@ -226,7 +227,7 @@ Public Class dvProductSaleSummaryDataAdapter
 			' and failure.
 			Cleanup
 		End Try
-		Return 0
+		Return dataSet.OrdersDetails.Rows.Count - rowsBefore
 	End Function
 	
 	''' <summary>
@@ -280,6 +281,8 @@ Public Class dvProductSaleSummaryDataAdapter
 		connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
 		cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand(scmdbuf, false)
 		cmOrdersDetailsSelect1.ErrorMask = ErrorMask.GxNoMask
+		OrdersDetailsSelect1 = Nothing
+		Try
 		OrdersDetailsSelect1 =cmOrdersDetailsSelect1.FetchData()
 		' COUNT(*) returns a single row, so the code reads column 0 of the current row without
 		' first calling Read.
@@ -289,8 +292,10 @@ Public Class dvProductSaleSummaryDataAdapter
 			m_RecordCount = OrdersDetailsSelect1.GetInt32(0)
 		End If
 		
-		OrdersDetailsSelect1.Close()
+		Finally
+		If Not OrdersDetailsSelect1 Is Nothing Then OrdersDetailsSelect1.Close()
 		dsDefault.CloseConnection(connOrdersDetailsSelect1)
+		End Try
 		Return m_RecordCount
 	
 	End Function
@@ -307,10 +312,9 @@ Public Class dvProductSaleSummaryDataAdapter
 
 		Else
 			dvProductSaleSummarySet = new dvProductSaleSummaryDataSet
-			Fill(dvProductSaleSummarySet)
+			Dim rowsLoaded As Integer = Fill(dvProductSaleSummarySet)
 			dataSet.Merge(dvProductSaleSummarySet)
-			' Always return 0
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
@@ -342,7 +346,7 @@ Public Class dvProductSaleSummaryDataAdapter
 		' Without fillDataParameters there is no date range or company to query, so the call
 		' throws ArgumentException.
 		If Not ( fillDataParameters Is Nothing ) Then
-			Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), Int32.Parse(fillDataParameters(2).Value.ToString()))
+			Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), Int32.Parse(fillDataParameters(2).Value.ToString()))
 		Else
 			Throw New ArgumentException
 		End If
