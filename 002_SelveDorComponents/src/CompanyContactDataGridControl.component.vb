@@ -26,7 +26,7 @@ Public Class CompanyContactDataGrid
 	''' </summary>
 	Protected daCompanyContactDataAdapter1 As ICompanyContactDataAdapter
 	''' <summary>
-	''' Wraps the CompanyContact table of the data set created in the constructor and serves as the
+	''' Wraps the CompanyContact table of the current data set and serves as the
 	''' grid's DataSource.
 	''' </summary>
 	Protected dv1 As DataView
@@ -80,6 +80,9 @@ Public Class CompanyContactDataGrid
 		Set(ds As CompanyContactDataSet)
 			' Fill and ReFill load into whatever instance this holds.
 			dsCompanyContactDataSet1 = ds
+			If Not ds Is Nothing Then
+				dv1.Table = ds.CompanyContact
+			End If
 		End Set
 	End Property
 
