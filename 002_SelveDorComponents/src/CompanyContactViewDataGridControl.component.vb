@@ -66,6 +66,7 @@ Public Class CompanyContactViewDataGrid
 		Set(ds As CompanyContactViewDataSet)
 			' Fill and ReFill load into whatever data set this holds.
 			dsCompanyContactViewDataSet1 = ds
+			dv1.Table = dsCompanyContactViewDataSet1.CompanyContact
 		End Set
 	End Property
 
