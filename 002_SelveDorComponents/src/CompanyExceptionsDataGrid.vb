@@ -72,10 +72,10 @@ Public Class CompanyExceptionsDataGrid
             Return dsCompanyExceptionsDataSet1
         End Get
         Set(ByVal Value As RALBETO.CompanyExceptionsDataSet)
-            ' Replacing the set changes what Fill and ReFill load. However, dv1 still points at
-            ' the ProductException table of the set it was built with, so the grid shows that
-            ' table until dv1.Table is reassigned.
+            ' Replacing the set changes what Fill and ReFill load, and dv1 is pointed at the
+            ' ProductException table of the new set so the grid shows that table.
             dsCompanyExceptionsDataSet1 = Value
+            dv1.Table = dsCompanyExceptionsDataSet1.ProductException
         End Set
     End Property
 
