@@ -56,9 +56,10 @@ Public Class CompanyTypeDataGrid
             Return dsCompanyTypeDataSet1
         End Get
         Set(ByVal Value As RALBETO.CompanyTypeDataSet)
-            ' Replacing the set changes what Fill and ReFill load, but dv1 still shows the
-            ' CompanyType table of the set created in the constructor.
+            ' Replacing the set changes what Fill and ReFill load, and dv1 is rebound to the
+            ' CompanyType table of the new set.
             dsCompanyTypeDataSet1 = Value
+            dv1.Table = dsCompanyTypeDataSet1.CompanyType
         End Set
     End Property
 
