@@ -57,6 +57,9 @@ Public Class CompanyViewDataGrid
         End Get
         Set(ByVal Value As CompanyViewDataSet)
             dsCompanyViewDataSet1 = Value
+            If Value IsNot Nothing Then
+                dv1.Table = dsCompanyViewDataSet1.Company
+            End If
         End Set
     End Property
 
