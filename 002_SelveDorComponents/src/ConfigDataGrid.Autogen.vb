@@ -52,6 +52,9 @@ Public Class ConfigDataGrid
         End Get
         Set(ByVal Value As ConfigDataSet)
             dsConfigDataSet1 = Value
+            If Value IsNot Nothing Then
+                dv1.Table = Value.Config
+            End If
         End Set
     End Property
 
