@@ -65,6 +65,7 @@ Public Class CypherDataGrid
         End Get
         Set(ByVal Value As RALBETO.CypherDataSet)
             dsCypherDataSet1 = Value
+            dv1.Table = dsCypherDataSet1.Cypher
         End Set
     End Property
 
