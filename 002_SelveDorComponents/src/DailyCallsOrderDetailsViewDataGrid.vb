@@ -89,6 +89,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 		End Get
 		Set(ByVal value As RALBETO.DailyCallsOrderDetailsViewDataSet)
 			dsDailyCallsOrderDetailsViewDataSet1 = value
+			dv1.Table = dsDailyCallsOrderDetailsViewDataSet1.OrdersDetails
 		End Set
 	End Property
 
