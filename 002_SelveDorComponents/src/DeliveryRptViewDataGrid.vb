@@ -76,8 +76,8 @@ Public Class DeliveryRptViewDataGrid
 #Region "Designer properties"
 
     ''' <summary>
-    ''' Setting this only replaces the field. Fill and ReFill then load into the new data set,
-    ''' while dv1 stays on the table of the data set made in the constructor.
+    ''' Setting this replaces the field and points dv1 at the new data set's DeliveryDetails
+    ''' table, so Fill and ReFill load into the table the grid shows.
     ''' </summary>
     <Category("Deklarit Work With "), Browsable(False)> _
     Public Overridable Property DataSet() As RALBETO.DeliveryRptViewDataSet
@@ -86,6 +86,9 @@ Public Class DeliveryRptViewDataGrid
         End Get
         Set(ByVal value As RALBETO.DeliveryRptViewDataSet)
             dsDeliveryRptViewDataSet1 = value
+            If Not (value Is Nothing) Then
+                dv1.Table = value.DeliveryDetails
+            End If
         End Set
     End Property
 
