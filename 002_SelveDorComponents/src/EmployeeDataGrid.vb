@@ -72,6 +72,7 @@ Partial Public Class EmployeeDataGrid
         End Get
         Set(ByVal Value As RALBETO.EmployeeDataSet)
             dsEmployeeDataSet1 = Value
+            dv1.Table = dsEmployeeDataSet1.Employee
         End Set
     End Property
 
