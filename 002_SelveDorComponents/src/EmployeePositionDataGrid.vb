@@ -85,9 +85,12 @@ Public Class EmployeePositionDataGrid
             Return dsEmployeePositionDataSet1
         End Get
         Set(ByVal value As RALBETO.EmployeePositionDataSet)
-            ' Only the field changes. dv1 keeps viewing the table of the dataset created in the
-            ' constructor, while Fill and ReFill load into the new dataset.
+            ' dv1 is pointed at the new dataset's table, so the rows that Fill and ReFill load
+            ' into it are the rows the grid shows.
             dsEmployeePositionDataSet1 = value
+            If Not value Is Nothing Then
+                dv1.Table = value.EmployeePosition
+            End If
         End Set
     End Property
 
