@@ -85,9 +85,11 @@ Public Class EmployeeViewDataGrid
             Return dsEmployeeViewDataSet1
         End Get
         Set(ByVal value As RALBETO.EmployeeViewDataSet)
-            ' Only the field is replaced; dv1 stays on the Employee table of the dataset built in
-            ' the constructor.
+            ' The field is replaced and dv1 is moved to the Employee table of the new dataset.
             dsEmployeeViewDataSet1 = value
+            If Not value Is Nothing Then
+                dv1.Table = value.Employee
+            End If
         End Set
     End Property
 
