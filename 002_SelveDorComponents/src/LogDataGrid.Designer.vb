@@ -57,6 +57,9 @@ Public Class LogDataGrid
         End Get
         Set(ByVal Value As LogDataSet)
             Me.dsLogDataSet1 = Value
+            If Not Value Is Nothing Then
+                Me.dv1.Table = Value.Log
+            End If
         End Set
     End Property
 
