@@ -73,9 +73,9 @@ Public Class LogViewDataGrid
                 Return dsLogViewDataSet1
             End Get
             Set(ByVal Value As LogViewDataSet)
-                ' Replacing the data set does not rebind dv1, which still wraps the Log table
-                ' created in the constructor.
+                ' Replacing the data set also rebinds dv1 to the new set's Log table.
                 dsLogViewDataSet1 = Value
+                dv1.Table = dsLogViewDataSet1.Log
             End Set
         End Property
 
