@@ -36,6 +36,9 @@ System.ComponentModel.Browsable(False)> Public Overridable Property DataSet() As
   End Get
   Set
     dsOrderRptViewDataSet1 = Value
+    If Not (dsOrderRptViewDataSet1 Is Nothing) Then
+      dv1.Table = dsOrderRptViewDataSet1.OrdersDetails
+    End If
   End Set
 End Property
 
