@@ -60,6 +60,7 @@ Public Partial Class OrderTemplateViewDataGrid
             End Get
             Set(ByVal Value As RALBETO.OrderTemplateViewDataSet)
                 Me.dsOrderTemplateViewDataSet1 = (Value)
+                Me.dv1.Table = Me.dsOrderTemplateViewDataSet1.OrderTemplates
             End Set
         End Property
 
