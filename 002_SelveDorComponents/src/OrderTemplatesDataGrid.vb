@@ -75,6 +75,7 @@ Public Partial Class OrderTemplatesDataGrid
             End Get
             Set(ByVal Value As RALBETO.OrderTemplatesDataSet)
                 Me.dsOrderTemplatesDataSet1 = (Value)
+                Me.dv1.Table = Me.dsOrderTemplatesDataSet1.OrderTemplates
             End Set
         End Property
 
