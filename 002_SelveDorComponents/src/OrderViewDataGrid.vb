@@ -89,7 +89,7 @@ Public Class OrderViewDataGrid
 #Region " Prozperties : Place here the properties you need to add  "
 	''' <summary>
 	''' Hidden from the property window. Setting this replaces the dataset that Fill and ReFill load
-	''' into, while dv1.Table and the grid's DataSource keep the table bound in the constructor.
+	''' into, and points dv1.Table at its Orders table so the grid shows what they load.
 	''' </summary>
 	<System.ComponentModel.Browsable(False), System.ComponentModel.Category("Deklarit Work With ")> _
 	Public Overridable Property DataSet() As RALBETO.OrderViewDataSet
@@ -98,6 +98,7 @@ Public Class OrderViewDataGrid
 		End Get
 		Set(ByVal Value As RALBETO.OrderViewDataSet)
 			dsOrderViewDataSet1 = Value
+			dv1.Table = dsOrderViewDataSet1.Orders
 		End Set
 	End Property
 	
