@@ -85,8 +85,8 @@ Public Class CompanyContactViewDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim retval(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(retval, dataSet.Tables.Count)
+        Dim retval(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(retval, 0)
         Return retval
     End Function
 
@@ -119,12 +119,13 @@ Public Class CompanyContactViewDataAdapter
         AV9strFirs = strFirstName
         AV10strLas = strLastName
         AV11blnIna = blnInactive
+        Dim rowsBefore As Integer = dataSet.CompanyContact.Rows.Count
         Try
              executePrivate(0, -1)
         Finally
              Cleanup()
         End Try
-        Return 0
+        Return dataSet.CompanyContact.Rows.Count - rowsBefore
     End Function    'Overloaded FillPage
     Public Overloads Overridable Function _
             FillPage(ByVal dataSet As CompanyContactViewDataSet _
@@ -188,16 +189,20 @@ sWhereString = ""
 
         scmdbuf = scmdbuf & ""
         connCompanyContactSelect1 = dsDefault.GetReadOnlyConnection()
-        cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand(scmdbuf, False)
-        cmCompanyContactSelect1.ErrorMask = ErrorMask.ReturnEmptyDataSet
-        CompanyContactSelect1 = cmCompanyContactSelect1.FetchData()
-        If CompanyContactSelect1.IsDBNull(0) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = CompanyContactSelect1.GetInt32(0)
-        End If
-        CompanyContactSelect1.Close()
-        dsDefault.CloseConnection(connCompanyContactSelect1)
+        CompanyContactSelect1 = Nothing
+        Try
+            cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand(scmdbuf, False)
+            cmCompanyContactSelect1.ErrorMask = ErrorMask.ReturnEmptyDataSet
+            CompanyContactSelect1 = cmCompanyContactSelect1.FetchData()
+            If CompanyContactSelect1.IsDBNull(0) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = CompanyContactSelect1.GetInt32(0)
+            End If
+        Finally
+            If CompanyContactSelect1 IsNot Nothing Then CompanyContactSelect1.Close()
+            dsDefault.CloseConnection(connCompanyContactSelect1)
+        End Try
         Return m_RecordCount
     End Function
 #End Region
@@ -209,9 +214,9 @@ sWhereString = ""
             Return Fill(CompanyContactViewSet)
         Else
             CompanyContactViewSet = New CompanyContactViewDataSet
-            Fill(CompanyContactViewSet)
+            Dim rowsAdded As Integer = Fill(CompanyContactViewSet)
             dataSet.Merge(CType(CompanyContactViewSet, DataSet))
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
@@ -234,7 +239,7 @@ sWhereString = ""
     End Function
     Public Overloads Overridable Function Fill(ByVal dataSet As CompanyContactViewDataSet) As Integer
         If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, fillDataParameters(0).Value.ToString, fillDataParameters(1).Value.ToString, fillDataParameters(2).Value.ToString, Boolean.Parse(fillDataParameters(3).Value.ToString))
+            Return Fill(dataSet, fillDataParameters(0).Value.ToString, fillDataParameters(1).Value.ToString, fillDataParameters(2).Value.ToString, Boolean.Parse(fillDataParameters(3).Value.ToString))
         Else
             Throw New ArgumentException
         End If
