@@ -184,8 +184,8 @@ Public Class DailyCallDataAdapter
     ''' Not supported for filling; only supported for updates.
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim schemaTable() As DataTable = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(schemaTable, dataSet.Tables.Count)
+        Dim schemaTable() As DataTable = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(schemaTable, 0)
         Return schemaTable
     End Function
 
@@ -220,6 +220,7 @@ Public Class DailyCallDataAdapter
         Initialize()
         AV8DailyCa = dailyCall
 
+        Dim rowsBefore As Integer = dataSet.CompanyContact.Rows.Count
         Try
             ' startRow 0 with maxRows -1 means no TOP clause and no row limit in the read loop.
             executePrivate(0, -1)
@@ -227,8 +228,8 @@ Public Class DailyCallDataAdapter
             ' Runs even when the query throws, so the data store is disposed on every path.
             Cleanup()
         End Try
-        ' The return value is always 0; GetRecordCount gives the number of matching rows.
-        Return 0
+        ' Returns the rows loaded; GetRecordCount gives the number of matching rows.
+        Return dataSet.CompanyContact.Rows.Count - rowsBefore
     End Function
     
 
@@ -295,20 +296,23 @@ Public Class DailyCallDataAdapter
         scmdbuf += ""
 
         connCompanyContactSelect1 = dsDefault.GetReadOnlyConnection()
-        cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand(scmdbuf, False)
-        cmCompanyContactSelect1.ErrorMask = ErrorMask.DB_ERR
-        ' The reader returned here carries the single COUNT(*) value in column 0.
-        CompanyContactSelect1 = cmCompanyContactSelect1.FetchData()
+        CompanyContactSelect1 = Nothing
+        Try
+            cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand(scmdbuf, False)
+            cmCompanyContactSelect1.ErrorMask = ErrorMask.DB_ERR
+            ' The reader returned here carries the single COUNT(*) value in column 0.
+            CompanyContactSelect1 = cmCompanyContactSelect1.FetchData()
 
-        ' A DBNull count is treated as 0.
-        If CompanyContactSelect1.IsDBNull(0) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = CType(CompanyContactSelect1.GetInt32(0), Int32)
-        End If
-
-        CompanyContactSelect1.Close()
-        dsDefault.CloseConnection(connCompanyContactSelect1)
+            ' A DBNull count is treated as 0.
+            If CompanyContactSelect1.IsDBNull(0) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = CType(CompanyContactSelect1.GetInt32(0), Int32)
+            End If
+        Finally
+            If CompanyContactSelect1 IsNot Nothing Then CompanyContactSelect1.Close()
+            dsDefault.CloseConnection(connCompanyContactSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
@@ -323,9 +327,9 @@ Public Class DailyCallDataAdapter
         DailyCallSet = TryCast(dataSet, DailyCallDataSet)
         If (DailyCallSet Is Nothing) Then
             DailyCallSet = New DailyCallDataSet()
-            Fill(DailyCallSet)
+            Dim rowsLoaded As Integer = Fill(DailyCallSet)
             dataSet.Merge(DailyCallSet)
-            Return 0
+            Return rowsLoaded
         Else
             Return Fill(DailyCallSet)
         End If
@@ -366,7 +370,7 @@ Public Class DailyCallDataAdapter
         ' is converted to text and parsed as Int32, so a non-numeric Value makes Int32.Parse throw
         ' FormatException.
         If fillDataParameters IsNot Nothing Then
-            Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
+            Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Throw New ArgumentException()
         End If
