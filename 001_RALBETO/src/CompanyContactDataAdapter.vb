@@ -136,7 +136,9 @@ End Property
 			Me.LoadTableCompanycontact()
 			' AcceptChanges marks the loaded row Unchanged. Otherwise the row would stay Added,
 			' and a later Update would try to insert it again.
-			dataSet.AcceptChanges
+			If RcdFound19 = 1 Then
+				rowCompanyContact.AcceptChanges
+			End If
 		Finally
 			' Disposes dsDefault even when the load throws. RcdFound19 is not touched by Cleanup,
 			' so it can still be tested afterwards.
@@ -151,12 +153,12 @@ End Property
 	' Overload FILL with all primary keys parameters
 	Public Overridable Function Fill(ByVal dataSet As CompanyContactDataSet, ByVal companyContactID as Integer) as Integer
 		' Turns a False result into CompanyContactNotFoundException, whose message comes from the
-		' "inex" resource formatted with the table name. The Integer return value is always 0 and
-		' is not a row count.
+		' "inex" resource formatted with the table name. The Integer return value is 1, the one
+		' row loaded.
 		If Not FillByCompanyContactID(dataSet, companyContactID) Then
 			Throw New CompanyContactNotFoundException(string.Format(System.Globalization.CultureInfo.InvariantCulture, resManager.GetString("inex"), "CompanyContact"))
 		End If
-		Return 0
+		Return 1
 	End Function
 	''' <summary>
 	''' If fillDataParameters is set, loads only the record whose key is in element 0; for example,
@@ -164,15 +166,17 @@ End Property
 	''' CompanyContactID order, with startRow 0 and maxRows -1 meaning no paging.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As CompanyContactDataSet) as Integer
-		if fillDataParameters IsNot Nothing Then
-			' Fails if Value is Nothing or if its text is not an integer.
-			Me.Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
+		if fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
+			' Fails if the Value's text is not an integer.
+			Return Me.Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
 				InitializeMembers()
 				Me.CompanyContactSet = dataSet
+				Dim rowsBefore As Integer = dataSet.CompanyContact.Rows.Count
 				LoadChildCompanycontact(0, -1)
 				dataSet.AcceptChanges
+				Return dataSet.CompanyContact.Rows.Count - rowsBefore
 			Finally
 				Cleanup
 			End Try
@@ -217,19 +221,25 @@ End Property
 		Return 0
 	End Function
 	''' <summary>
-	''' Counts one company's contacts. It does not call Cleanup; the helper closes its own reader
-	''' and connection.
+	''' Counts one company's contacts. The helper closes its own reader and connection, and Cleanup
+	''' disposes the store.
 	''' </summary>
 	Public Overridable Function GetRecordCountByCompanyID(ByVal companyID as Integer) as Integer
 		InitializeMembers()
-		Return GetInternalRecordCountByCompanyID(companyID)
+		Try
+			Return GetInternalRecordCountByCompanyID(companyID)
+		Finally
+			Cleanup
+		End Try
 	End Function
 	Private Function GetInternalRecordCountByCompanyID(ByVal companyID as Integer) As Integer
 	connCompanyContactSelect1 = dsDefault.GetReadOnlyConnection()
+		Dim toReturn as Integer
+		CompanyContactSelect1 = Nothing
+		Try
 			' NOLOCK reads without shared locks, so the count can include rows that other
 			' transactions have not yet committed.
 			cmCompanyContactSelect1 = connCompanyContactSelect1.GetCommand("SELECT COUNT(*) FROM [CompanyContact] (NOLOCK) WHERE [CompanyID] = @CompanyID ", False)
-		Dim toReturn as Integer
               ' The parameter is added only to an empty collection, so a command that GetCommand
               ' returns with its parameter already present does not get a second one.
               If cmCompanyContactSelect1.IDbCommand.Parameters.Count = 0 Then cmCompanyContactSelect1.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@CompanyID", System.Data.SqlDbType.Int))
@@ -242,9 +252,10 @@ End Property
             Else
                 toReturn = CompanyContactSelect1.GetInt32(0)
 			End If
-			CompanyContactSelect1.Close
-
-    dsDefault.CloseConnection(connCompanyContactSelect1)
+		Finally
+			If CompanyContactSelect1 IsNot Nothing Then CompanyContactSelect1.Close
+			dsDefault.CloseConnection(connCompanyContactSelect1)
+		End Try
 
     Return toReturn
   End Function
@@ -254,17 +265,17 @@ End Property
   ''' <summary>
   ''' Entry point for IDataAdapter. A typed CompanyContactDataSet is filled in place through
   ''' Fill(CompanyContactDataSet), so fillDataParameters decides between loading one record and
-  ''' loading all rows. CType throws InvalidCastException for any other DataSet type.
+  ''' loading all rows. Any other DataSet gets the rows of a new typed set merged into it.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) as Integer Implements IDataAdapter.Fill, ICompanyContactDataAdapter.Fill
-		Me.CompanyContactSet = CType(dataSet, CompanyContactDataSet)
+		Me.CompanyContactSet = TryCast(dataSet, CompanyContactDataSet)
 		If Me.CompanyContactSet isnot Nothing  Then
 			Return Fill(Me.CompanyContactSet)
 		Else
 			Me.CompanyContactSet = new CompanyContactDataSet()
-			Fill(Me.CompanyContactSet)
+			Dim rowsAdded As Integer = Fill(Me.CompanyContactSet)
 			dataSet.Merge(Me.CompanyContactSet)
-			Return 0
+			Return rowsAdded
 		End If
   End Function
 #End Region
@@ -288,29 +299,36 @@ End Property
 
 	#Region "CompanyContact Record Count"
 	''' <summary>
-	''' Counts all contacts. Like GetRecordCountByCompanyID, it closes its own reader and connection
-	''' instead of calling Cleanup.
+	''' Counts all contacts. Like GetRecordCountByCompanyID, it closes its own reader and connection,
+	''' and Cleanup disposes the store.
 	''' </summary>
 	Public Overridable Function GetRecordCount() as Integer
 		InitializeMembers()
-		Return GetInternalRecordCount()
+		Try
+			Return GetInternalRecordCount()
+		Finally
+			Cleanup
+		End Try
   End Function
   Private Function GetInternalRecordCount() As Integer
 		connCompanyContactSelect2 = dsDefault.GetReadOnlyConnection()
+		Dim toReturn as Integer
+		CompanyContactSelect2 = Nothing
+		Try
 			' Same NOLOCK count as the per-company version, but without a WHERE clause and
 			' therefore without parameters.
 			cmCompanyContactSelect2 = connCompanyContactSelect2.GetCommand("SELECT COUNT(*) FROM [CompanyContact] (NOLOCK) ", False)
               
             CompanyContactSelect2 = cmCompanyContactSelect2.FetchData()
-			Dim toReturn as Integer
             If CompanyContactSelect2.IsDBNull(0) Then
                 toReturn = 0
             Else
                 toReturn = CompanyContactSelect2.GetInt32(0)
 			End If
-			CompanyContactSelect2.Close
-
-    dsDefault.CloseConnection(connCompanyContactSelect2)
+		Finally
+			If CompanyContactSelect2 IsNot Nothing Then CompanyContactSelect2.Close
+			dsDefault.CloseConnection(connCompanyContactSelect2)
+		End Try
 
     Return toReturn
   End Function
@@ -337,10 +355,11 @@ End Property
   ''' only after all rows succeed, and the return value is always 0.
   ''' </summary>
   Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, ICompanyContactDataAdapter.Update
+		Dim typedSet As CompanyContactDataSet = CType(dataSet, CompanyContactDataSet)
 		InitializeMembers
 		' Binds the write connection to daCurrentTransaction before the local BeginTransaction.
 		Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.CompanyContactSet = CType(dataSet, CompanyContactDataSet)
+		Me.CompanyContactSet = typedSet
 		if Me.CompanyContactSet isnot Nothing Then
 			Try		    
 				connDefault.BeginTransaction
@@ -365,10 +384,10 @@ End Property
             End If
           End If
 				Next
-				' AcceptChanges clears the pending state so the dataset matches what is about to
-				' be committed. Rows marked Deleted leave the table at this point.
-				dataSet.AcceptChanges
+				' AcceptChanges clears the pending state so the dataset matches what was
+				' committed. Rows marked Deleted leave the table at this point.
 				connDefault.Commit
+				dataSet.AcceptChanges
 			Catch e As Exception
 				connDefault.Rollback
 
@@ -379,6 +398,7 @@ End Property
 		Else
 			' Reached only when dataSet is Nothing, because CType throws for a dataset of another
 			' type.
+			Cleanup()
 			Throw New ArgumentException(resManager.GetString("nulldset"))
 		End If
     Return 0
