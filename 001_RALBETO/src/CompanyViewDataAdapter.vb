@@ -157,7 +157,7 @@ Public Class CompanyViewDataAdapter
 
     ''' <summary>
     ''' Full fill: passing maxRows -1 to executePrivate selects every matching row with no TOP
-    ''' clause and no cap on the read loop. The return value is always 0, not a row count.
+    ''' clause and no cap on the read loop. The return value is the number of rows added.
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As CompanyViewDataSet, ByVal strCompanyName As String, ByVal intTruckRunNo As Short, ByVal intDeliveryPriority As Short, ByVal blnInactive As Boolean) As Integer Implements ICompanyViewDataAdapter.Fill
         Me.CompanyViewSet = dataSet
@@ -172,13 +172,14 @@ Public Class CompanyViewDataAdapter
         AV11blnIna = blnInactive
 
         ' Cleanup runs in the Finally block so dsDefault is disposed even when the query throws.
+        Dim rowsBefore As Integer = dataSet.Company.Rows.Count
         Try
             executePrivate(0, -1)
         Finally
             Me.Cleanup()
         End Try
 
-        Return 0
+        Return dataSet.Company.Rows.Count - rowsBefore
     End Function
 
     ''' <summary>
@@ -244,30 +245,32 @@ Public Class CompanyViewDataAdapter
         scmdbuf += sWhereString
         scmdbuf += ""
         connCompanySelect1 = dsDefault.GetReadOnlyConnection
-        cmCompanySelect1 = connCompanySelect1.GetCommand(scmdbuf, False)
-        cmCompanySelect1.ErrorMask = 1
-        ' Always uses a fresh read-only connection from dsDefault, even when a transaction is set.
-        CompanySelect1 = cmCompanySelect1.FetchData
+        CompanySelect1 = Nothing
+        Try
+            cmCompanySelect1 = connCompanySelect1.GetCommand(scmdbuf, False)
+            cmCompanySelect1.ErrorMask = 1
+            ' Always uses a fresh read-only connection from dsDefault, even when a transaction is set.
+            CompanySelect1 = cmCompanySelect1.FetchData
 
-        ' Reads the single COUNT(*) value; a NULL result is reported as 0.
-        If CompanySelect1.IsDBNull(0) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = CompanySelect1.GetInt32(0)
-        End If
-
-        CompanySelect1.Close()
-        dsDefault.CloseConnection(connCompanySelect1)
+            ' Reads the single COUNT(*) value; a NULL result is reported as 0.
+            If CompanySelect1.IsDBNull(0) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = CompanySelect1.GetInt32(0)
+            End If
+        Finally
+            If CompanySelect1 IsNot Nothing Then CompanySelect1.Close()
+            dsDefault.CloseConnection(connCompanySelect1)
+        End Try
         Return m_RecordCount
     End Function
 
     ''' <summary>
-    ''' Assigning the DataSet to the typed field relies on Option Strict Off for a late-bound
-    ''' conversion. The first branch fills the typed set in place using the values in
-    ''' fillDataParameters.
+    ''' A CompanyViewDataSet is filled in place using the values in fillDataParameters; any other
+    ''' DataSet gets the rows of a new typed set merged into it.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements ICompanyViewDataAdapter.Fill, IDataAdapter.Fill
-        Me.CompanyViewSet = dataSet
+        Me.CompanyViewSet = TryCast(dataSet, CompanyViewDataSet)
 
         ' When the typed set is Nothing, a new CompanyViewDataSet is filled and then merged into
         ' the caller's dataset.
@@ -275,14 +278,14 @@ Public Class CompanyViewDataAdapter
             Return Fill(Me.CompanyViewSet)
         Else
             Me.CompanyViewSet = New CompanyViewDataSet
-            Fill(Me.CompanyViewSet)
+            Dim rowsAdded As Integer = Fill(Me.CompanyViewSet)
             dataSet.Merge(CompanyViewSet)
-            Return 0
+            Return rowsAdded
         End If
     End Function
 
     Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-        Me.CompanyViewSet = dataSet
+        Me.CompanyViewSet = TryCast(dataSet, CompanyViewDataSet)
 
         If (Not (Me.CompanyViewSet) Is Nothing) Then
             Return FillPage(Me.CompanyViewSet, startRow, maxRows)
@@ -300,7 +303,7 @@ Public Class CompanyViewDataAdapter
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As CompanyViewDataSet) As Integer
         If (Not (fillDataParameters) Is Nothing) Then
-            Fill(dataSet, fillDataParameters(0).Value.ToString, Short.Parse(fillDataParameters(1).Value.ToString), Short.Parse(fillDataParameters(2).Value.ToString), Boolean.Parse(fillDataParameters(3).Value.ToString))
+            Return Fill(dataSet, fillDataParameters(0).Value.ToString, Short.Parse(fillDataParameters(1).Value.ToString), Short.Parse(fillDataParameters(2).Value.ToString), Boolean.Parse(fillDataParameters(3).Value.ToString))
         Else
             Throw New ArgumentException
         End If
