@@ -190,11 +190,12 @@ Inherits MarshalByRefObject
 
 	''' <summary>
 	''' Loads every order whose checkout date lies between the two dates, inclusive at both ends. It
-	''' returns 0 whatever the number of rows loaded; GetRecordCount gives the count.
+	''' returns the number of rows loaded; GetRecordCount gives the total count.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As OrderDataDateRangeDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
 
 		Me.OrderDataDateRangeSet = dataSet
+		Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
 
 		Initialize()
         ' Milliseconds are dropped from both bounds before they are used as query parameters.
@@ -215,7 +216,7 @@ Inherits MarshalByRefObject
 			Cleanup()
 		End Try
 
-		Return 0
+		Return dataSet.Orders.Rows.Count - rowsBefore
 
 	End Function
 
@@ -257,31 +258,32 @@ Inherits MarshalByRefObject
 		''' </summary>
 		Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer
 			connOrdersSelect1 = dsDefault.GetReadOnlyConnection
+			OrdersSelect1 = Nothing
+			Try
+				cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE " + filterString + " T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate ", False)
 
-			cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate ", False)
+				If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
+					cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
+					cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
+				End If
 
-			If cmOrdersSelect1.IDbCommand.Parameters.Count = 0 Then
-				cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
-				cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
-			End If
+				cmOrdersSelect1.SetParameterDateTimeObject(0, dteStartCheckoutDate)
+				cmOrdersSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
 
-			cmOrdersSelect1.SetParameterDateTimeObject(0, dteStartCheckoutDate)
-			cmOrdersSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
+				cmOrdersSelect1.ErrorMask = DB_ERROR.DB_NOT_FOUND
 
-			cmOrdersSelect1.ErrorMask = DB_ERROR.DB_NOT_FOUND
+				OrdersSelect1 = cmOrdersSelect1.FetchData
 
-			OrdersSelect1 = cmOrdersSelect1.FetchData
-
-			' A NULL count is reported as 0.
-			If OrdersSelect1.IsDBNull(0) Then
-				m_RecordCount = 0
-			Else
-				m_RecordCount = OrdersSelect1.GetInt32(0)
-			End If
-
-			OrdersSelect1.Close()
-
-			dsDefault.CloseConnection(connOrdersSelect1)
+				' A NULL count is reported as 0.
+				If OrdersSelect1.IsDBNull(0) Then
+					m_RecordCount = 0
+				Else
+					m_RecordCount = OrdersSelect1.GetInt32(0)
+				End If
+			Finally
+				If OrdersSelect1 IsNot Nothing Then OrdersSelect1.Close()
+				dsDefault.CloseConnection(connOrdersSelect1)
+			End Try
 
 			Return m_RecordCount
 		End Function
@@ -293,20 +295,20 @@ Inherits MarshalByRefObject
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IOrderDataDateRangeDataAdapter.Fill
 
-		Me.OrderDataDateRangeSet = dataSet
+		Me.OrderDataDateRangeSet = TryCast(dataSet, OrderDataDateRangeDataSet)
 
 		If Not OrderDataDateRangeSet Is Nothing Then
 			Return Me.Fill(Me.OrderDataDateRangeSet)
 		Else
-			' Reached only when dataSet is Nothing. The fresh typed set is filled, and its rows
-			' are then merged into dataSet.
+			' Reached for an untyped dataSet. The fresh typed set is filled, and its rows are
+			' then merged into dataSet.
 			Me.OrderDataDateRangeSet = New OrderDataDateRangeDataSet
 		End If
 
-		Me.Fill(Me.OrderDataDateRangeSet)
+		Dim rowsLoaded As Integer = Me.Fill(Me.OrderDataDateRangeSet)
 		dataSet.Merge(Me.OrderDataDateRangeSet)
 
-		Return 0
+		Return rowsLoaded
 
 	End Function
 
@@ -316,7 +318,7 @@ Inherits MarshalByRefObject
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 
-		Me.OrderDataDateRangeSet = dataSet
+		Me.OrderDataDateRangeSet = TryCast(dataSet, OrderDataDateRangeDataSet)
 
 		If Not OrderDataDateRangeSet Is Nothing Then
 			Return Me.FillPage(OrderDataDateRangeSet, startRow, maxRows)
@@ -336,7 +338,7 @@ Inherits MarshalByRefObject
 		If Not Me.fillDataParameters Is Nothing Then
             ' Parsing goes through the string form of each parameter Value, so a Value that cannot
             ' be parsed as a date throws a FormatException here.
-            Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
+            Return Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
 		Else
 			' Without GetFillParameters having been called there is no date range to use.
 			Throw New ArgumentException
