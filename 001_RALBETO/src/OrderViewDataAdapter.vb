@@ -24,7 +24,7 @@ Public Class OrderViewDataAdapter
    Private OrderViewSet As OrderViewDataSet
 
    ''' <summary>
-   ''' Set only by GetInternalRecordCount. Fill and FillPage return 0 and never report a row count
+   ''' Set only by GetInternalRecordCount. Fill and FillPage never report a row count
    ''' through it.
    ''' </summary>
    Private m_RecordCount As Int32
@@ -292,11 +292,12 @@ Public Class OrderViewDataAdapter
 
 #Region "Fill with parameters"
    ''' <summary>
-   ''' Fills all matching orders. Returns 0 whatever the number of rows added. Cleanup runs in the
+   ''' Fills all matching orders. Returns the number of rows added. Cleanup runs in the
    ''' Finally block even when the query fails.
    ''' </summary>
    Public Overridable Function Fill(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32) As Integer Implements IOrderViewDataAdapter.Fill
       OrderViewSet = dataSet
+      Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
       ' Must run before the assignments below, because it zeroes every AV field and all per-row
       ' state.
       Initialize()
@@ -321,7 +322,7 @@ Public Class OrderViewDataAdapter
       Finally
          Cleanup()
       End Try
-      Return 0
+      Return dataSet.Orders.Rows.Count - rowsBefore
    End Function
 
    ''' <summary>
@@ -444,25 +445,29 @@ Public Class OrderViewDataAdapter
       End If
 
       If (lngOrderID <> 0) Then
-         sWhereString += " and (T1.[OrderID] = " + Str(CDec(lngOrderID), 5, 0) + ")"
+         sWhereString += " and (T1.[OrderID] = " + lngOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
       End If
 
       scmdbuf += sWhereString
       scmdbuf += ""
       ' Always runs on its own read-only connection, outside any transaction set on this adapter.
       connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
-      cmOrdersSelect1 = connOrdersSelect1.GetCommand(scmdbuf, False)
-      CType(cmOrdersSelect1, Command).ErrorMask = ErrorMask.NotFound
-      OrdersSelect1 = cmOrdersSelect1.FetchData()
-      ' A DBNull count is treated as 0.
-      If OrdersSelect1.IsDBNull(0) Then
-         m_RecordCount = 0
-      Else
-         m_RecordCount = OrdersSelect1.GetInt32(0)
-      End If
-      ' The reader is closed before the connection is returned to the store.
-      OrdersSelect1.Close()
-      dsDefault.CloseConnection(connOrdersSelect1)
+      OrdersSelect1 = Nothing
+      Try
+         cmOrdersSelect1 = connOrdersSelect1.GetCommand(scmdbuf, False)
+         CType(cmOrdersSelect1, Command).ErrorMask = ErrorMask.NotFound
+         OrdersSelect1 = cmOrdersSelect1.FetchData()
+         ' A DBNull count is treated as 0.
+         If OrdersSelect1.IsDBNull(0) Then
+            m_RecordCount = 0
+         Else
+            m_RecordCount = OrdersSelect1.GetInt32(0)
+         End If
+      Finally
+         ' The reader is closed before the connection is returned to the store.
+         If OrdersSelect1 IsNot Nothing Then OrdersSelect1.Close()
+         dsDefault.CloseConnection(connOrdersSelect1)
+      End Try
       Return m_RecordCount
 
    End Function
@@ -510,14 +515,14 @@ Public Class OrderViewDataAdapter
    ''' </summary>
    Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill,
                                                                                     IOrderViewDataAdapter.Fill
-      OrderViewSet = CType(dataSet, OrderViewDataSet)
+      OrderViewSet = TryCast(dataSet, OrderViewDataSet)
       If OrderViewSet IsNot Nothing Then
          Return Fill(CType(OrderViewSet, OrderViewDataSet))
       Else
          OrderViewSet = New OrderViewDataSet()
-         Fill(CType(OrderViewSet, OrderViewDataSet))
+         Dim rowsLoaded As Integer = Fill(CType(OrderViewSet, OrderViewDataSet))
          dataSet.Merge(OrderViewSet)
-         Return 0
+         Return rowsLoaded
       End If
    End Function
 
@@ -525,7 +530,7 @@ Public Class OrderViewDataAdapter
    ''' Paged counterpart of Fill(DataSet). It passes startRow and maxRows on to the typed FillPage.
    ''' </summary>
    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
-      OrderViewSet = CType(dataSet, OrderViewDataSet)
+      OrderViewSet = TryCast(dataSet, OrderViewDataSet)
       If OrderViewSet IsNot Nothing Then
          Return FillPage(CType(OrderViewSet, OrderViewDataSet), startRow, maxRows)
       Else
@@ -547,7 +552,7 @@ Public Class OrderViewDataAdapter
    ''' </summary>
    Public Overridable Function Fill(ByVal dataSet As OrderViewDataSet) As Integer
       If fillDataParameters IsNot Nothing Then
-         Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString),
+         Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString),
               fillDataParameters(1).Value.ToString,
               fillDataParameters(2).Value.ToString, DateTime.Parse(fillDataParameters(3).Value.ToString),
               DateTime.Parse(fillDataParameters(4).Value.ToString),
@@ -663,7 +668,7 @@ Public Class OrderViewDataAdapter
       End If
 
       If (AV8lngOrde <> 0) Then
-         sWhereString += " and (T1.[OrderID] = " + Str(CDec(AV8lngOrde), 5, 0) + ")"
+         sWhereString += " and (T1.[OrderID] = " + AV8lngOrde.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
       End If
 
       sDynWhereString += sWhereString
@@ -920,8 +925,8 @@ Public Class OrderViewDataAdapter
 
    ''' <summary>
    ''' Sums OrderItemWeight (column 3) into the picked weight and OrderItemQuantity (column 2) into
-   ''' the picked count for one order. Both totals are Int32, and CInt rounds each running sum after
-   ''' every line, so fractional weights lose their decimals step by step.
+   ''' the picked count for one order. Both totals are Int32; the weight is summed in Decimal and
+   ''' rounded once by CInt, while the count is rounded by CInt after every line.
    ''' </summary>
    Protected Sub GetOrderTotalItemPickedWeight(ByVal OrderID As Int32)
       m_OrderTotalItemPickedWeight = 0
@@ -937,11 +942,13 @@ Public Class OrderViewDataAdapter
       CType(cmOrdersDetailsSelect3, Command).SetParameter(0, OrderID)
       CType(cmOrdersDetailsSelect3, Command).ErrorMask = ErrorMask.NotFound
       OrdersDetailsSelect3 = cmOrdersDetailsSelect3.FetchData()
+      Dim pickedWeight As Decimal = 0D
       Do While CType(cmOrdersDetailsSelect3, Command).HasMoreRows AndAlso (OrdersDetailsSelect3.GetInt32(0) = OrderID)
-         m_OrderTotalItemPickedWeight = CInt(m_OrderTotalItemPickedWeight + OrdersDetailsSelect3.GetDecimal(3))
+         pickedWeight += OrdersDetailsSelect3.GetDecimal(3)
          m_OrderTotalItemPicked = CInt(m_OrderTotalItemPicked + OrdersDetailsSelect3.GetDecimal(2))
          CType(cmOrdersDetailsSelect3, Command).HasMoreRows = OrdersDetailsSelect3.Read()
       Loop
+      m_OrderTotalItemPickedWeight = CInt(pickedWeight)
       OrdersDetailsSelect3.Close()
       dsDefault.CloseConnection(connOrdersDetailsSelect3)
    End Sub
