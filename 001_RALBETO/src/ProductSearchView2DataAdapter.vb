@@ -124,7 +124,7 @@ Public Class ProductSearchView2DataAdapter
 
     ''' <summary>
     ''' Sets the target dataset, resets state, copies the criteria into the AV fields and loads
-    ''' every matching row. Returns 0 whatever number of rows was loaded. Cleanup in the Finally
+    ''' every matching row. Returns the number of rows loaded. Cleanup in the Finally
     ''' runs even if the query throws.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As ProductSearchView2DataSet, ByVal strProductPLUCode As String, ByVal strProductDescription As String, ByVal lngProductEANBarcode As Long, ByVal strProductAccountingCode As String, ByVal blnInactive As Boolean) As Integer Implements RALBETO.IProductSearchView2DataAdapter.Fill
@@ -138,6 +138,7 @@ Public Class ProductSearchView2DataAdapter
         AV10lngPro = lngProductEANBarcode
         AV11strPro = strProductAccountingCode
         AV12blnIna = blnInactive
+        Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Try
             ' A negative maxRows selects the unpaged query, and the row counter never equals
             ' -1, so all matching rows are loaded.
@@ -145,7 +146,7 @@ Public Class ProductSearchView2DataAdapter
         Finally
             Cleanup()
         End Try
-        Return 0
+        Return dataSet.Product.Rows.Count - rowsBefore
     End Function
 
     ''' <summary>
@@ -221,41 +222,44 @@ Public Class ProductSearchView2DataAdapter
         scmdbuf &= ""
 
         connProductSelect1 = dsDefault.GetReadOnlyConnection
-        cmProductSelect1 = connProductSelect1.GetCommand(scmdbuf, False)
-        cmProductSelect1.ErrorMask = Deklarit.Data.ErrorMask.Status
+        ProductSelect1 = Nothing
+        Try
+            cmProductSelect1 = connProductSelect1.GetCommand(scmdbuf, False)
+            cmProductSelect1.ErrorMask = Deklarit.Data.ErrorMask.Status
 
-        ' The query returns a single row holding the count in column 0.
-        ProductSelect1 = cmProductSelect1.FetchData
+            ' The query returns a single row holding the count in column 0.
+            ProductSelect1 = cmProductSelect1.FetchData
 
-        ' A DBNull result is reported as 0.
-        If ProductSelect1.IsDBNull(0) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = ProductSelect1.GetInt32(0)
-        End If
-
-        ' The reader is closed before its connection is handed back to the data store.
-        ProductSelect1.Close()
-        dsDefault.CloseConnection(connProductSelect1)
+            ' A DBNull result is reported as 0.
+            If ProductSelect1.IsDBNull(0) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = ProductSelect1.GetInt32(0)
+            End If
+        Finally
+            ' The reader is closed before its connection is handed back to the data store.
+            If ProductSelect1 IsNot Nothing Then ProductSelect1.Close()
+            dsDefault.CloseConnection(connProductSelect1)
+        End Try
 
         Return m_RecordCount
 
     End Function
 
     ''' <summary>
-    ''' CType throws InvalidCastException if the DataSet is not a ProductSearchView2DataSet. A
-    ''' typed dataset is filled using the criteria held in fillDataParameters.
+    ''' A typed dataset is filled using the criteria held in fillDataParameters; any other
+    ''' DataSet gets the rows of a new typed set merged into it.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer
-        Me.ProductSearchView2Set = CType(dataSet, ProductSearchView2DataSet)
+        Me.ProductSearchView2Set = TryCast(dataSet, ProductSearchView2DataSet)
 
         If Not (Me.ProductSearchView2Set Is Nothing) Then
             Return Fill(Me.ProductSearchView2Set)
         Else
             Me.ProductSearchView2Set = New ProductSearchView2DataSet
-            Fill(Me.ProductSearchView2Set)
+            Dim rowsLoaded As Integer = Fill(Me.ProductSearchView2Set)
             dataSet.Merge(Me.ProductSearchView2Set)
-            Return 0
+            Return rowsLoaded
         End If
 
     End Function
@@ -280,7 +284,7 @@ Public Class ProductSearchView2DataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements RALBETO.IProductSearchView2DataAdapter.FillPage
 
-        Me.ProductSearchView2Set = CType(dataSet, ProductSearchView2DataSet)
+        Me.ProductSearchView2Set = TryCast(dataSet, ProductSearchView2DataSet)
 
         If Not (Me.ProductSearchView2Set Is Nothing) Then
             Return FillPage(Me.ProductSearchView2Set, startRow, maxRows)
@@ -300,7 +304,7 @@ Public Class ProductSearchView2DataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As ProductSearchView2DataSet) As Integer
         If Not (Me.fillDataParameters Is Nothing) Then
-            Fill(dataSet, Me.fillDataParameters(0).Value.ToString, Me.fillDataParameters(1).Value.ToString, Int64.Parse(Me.fillDataParameters(2).Value.ToString), Me.fillDataParameters(3).Value.ToString, Boolean.Parse(Me.fillDataParameters(4).Value.ToString))
+            Return Fill(dataSet, Me.fillDataParameters(0).Value.ToString, Me.fillDataParameters(1).Value.ToString, Int64.Parse(Me.fillDataParameters(2).Value.ToString), Me.fillDataParameters(3).Value.ToString, Boolean.Parse(Me.fillDataParameters(4).Value.ToString))
         Else
             Throw New ArgumentException
         End If
