@@ -617,7 +617,7 @@ Inherits InvalidDeleteException
 End Class
 
 ''' <summary>
-''' Disposes the DataStore built by InitializeMembers. The Fill methods, FillPage and Update call it
+''' Disposes the DataStore built by InitializeMembers. The Fill methods, FillPage, GetRecordCount and Update call it
 ''' in their Finally blocks.
 ''' </summary>
 Protected Sub Cleanup()
@@ -683,7 +683,9 @@ Public Overridable Function FillBySuburbID(ByVal dataSet As SuburbDataSet, _
     rowSuburb.SuburbID = suburbID
     Try
         LoadTableSuburb()
-        dataSet.AcceptChanges()
+        If (RcdFound5 = 1) Then
+            rowSuburb.AcceptChanges()
+        End If
     Finally
         Cleanup()
     End Try
@@ -695,14 +697,14 @@ Public Overridable Function FillBySuburbID(ByVal dataSet As SuburbDataSet, _
 End Function
 
 ''' <summary>
-''' Returns 0 whether or not a row was loaded, and reports a missing row only by throwing.
+''' Returns 1, the one row loaded, and reports a missing row only by throwing.
 ''' </summary>
 Public Overridable Overloads Function Fill(ByVal dataSet As SuburbDataSet, ByVal suburbID As Integer) As Integer
     If Not FillBySuburbID(dataSet, suburbID) Then
         Throw New SuburbNotFoundException( _
         String.Format(Globalization.CultureInfo.InvariantCulture, resManager.GetString("inex"), "Suburb"))
     End If
-    Return 0
+    Return 1
 End Function
 
 ''' <summary>
@@ -710,33 +712,34 @@ End Function
 ''' SuburbID order.
 ''' </summary>
 Public Overridable Overloads Function Fill(ByVal dataSet As SuburbDataSet) As Integer
-    If (Not fillDataParameters Is Nothing) Then
-        Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
+    If (Not fillDataParameters Is Nothing) AndAlso (Not fillDataParameters(0).Value Is Nothing) Then
+        Return Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
     Else
         Try
             InitializeMembers()
             SuburbSet = dataSet
+            Dim rowsBefore As Integer = dataSet.Suburb.Rows.Count
             LoadChildSuburb(0, -1)
             dataSet.AcceptChanges()
+            Return dataSet.Suburb.Rows.Count - rowsBefore
         Finally
             Cleanup()
         End Try
     End If
-    Return 0
 End Function
 
 ''' <summary>
 ''' A SuburbDataSet passed in is filled in place through the typed overload.
 ''' </summary>
 Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ISuburbDataAdapter.Fill
-    SuburbSet = CType(dataSet, SuburbDataSet)
+    SuburbSet = TryCast(dataSet, SuburbDataSet)
     If (Not SuburbSet Is Nothing) Then
         Return Fill(SuburbSet)
     Else
         SuburbSet = New SuburbDataSet
-        Fill(SuburbSet)
+        Dim rowsLoaded As Integer = Fill(SuburbSet)
         dataSet.Merge(SuburbSet)
-        Return 0
+        Return rowsLoaded
     End If
 End Function
 
@@ -758,7 +761,11 @@ End Function
 
 Public Overridable Function GetRecordCount() As Integer
     InitializeMembers()
-    Return GetInternalRecordCount()
+    Try
+        Return GetInternalRecordCount()
+    Finally
+        Cleanup()
+    End Try
 End Function
 
 ''' <summary>
@@ -766,16 +773,20 @@ End Function
 ''' </summary>
 Private Function GetInternalRecordCount() As Integer
     connSuburbSelect1 = dsDefault.GetReadOnlyConnection()
-    cmSuburbSelect1 = connSuburbSelect1.GetCommand("SELECT COUNT(*) FROM [Suburb] (NOLOCK) ", False)
-    SuburbSelect1 = cmSuburbSelect1.FetchData()
+    SuburbSelect1 = Nothing
     Dim number As Integer
-    If SuburbSelect1.IsDBNull(0) Then
-        number = 0
-    Else
-        number = SuburbSelect1.GetInt32(0)
-    End If
-    SuburbSelect1.Close()
-    dsDefault.CloseConnection(connSuburbSelect1)
+    Try
+        cmSuburbSelect1 = connSuburbSelect1.GetCommand("SELECT COUNT(*) FROM [Suburb] (NOLOCK) ", False)
+        SuburbSelect1 = cmSuburbSelect1.FetchData()
+        If SuburbSelect1.IsDBNull(0) Then
+            number = 0
+        Else
+            number = SuburbSelect1.GetInt32(0)
+        End If
+    Finally
+        If SuburbSelect1 IsNot Nothing Then SuburbSelect1.Close()
+        dsDefault.CloseConnection(connSuburbSelect1)
+    End Try
     Return number
 End Function
 
@@ -796,9 +807,10 @@ End Function
 ''' any row rolls back all of them and is rethrown. A Nothing dataset raises ArgumentException.
 ''' </summary>
 Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ISuburbDataAdapter.Update
+    Dim typedSet As SuburbDataSet = CType(dataSet, SuburbDataSet)
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    SuburbSet = CType(dataSet, SuburbDataSet)
+    SuburbSet = typedSet
     If (Not SuburbSet Is Nothing) Then
         Try
             connDefault.BeginTransaction()
@@ -820,10 +832,10 @@ Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implemen
                     End If
                 End If
             Next
-            ' Runs only after every row was saved, which marks the dataset's rows unchanged before
-            ' the transaction commits.
-            dataSet.AcceptChanges()
+            ' Runs only after every row was saved and the transaction committed, which marks the
+            ' dataset's rows unchanged.
             connDefault.Commit()
+            dataSet.AcceptChanges()
         Catch ex As Exception
             connDefault.Rollback()
             Throw ex
@@ -831,6 +843,7 @@ Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implemen
             Cleanup()
         End Try
     Else
+        Cleanup()
         Throw New ArgumentException(resManager.GetString("nulldset"))
     End If
     Return 0
