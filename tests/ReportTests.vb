@@ -184,6 +184,53 @@ Public Class ReportTests
         Assert.Equal({2}, Ids(New AccountingExportProductGroupDataReader().Open(JanStart, JanEnd, 2), "OrderID"))
     End Sub
 
+    ''' <summary>The OrderIDs a plain DataSet gets through an adapter's IDataAdapter Fill, with the fill parameters set to values.</summary>
+    Private Shared Function PlainIds(adapter As IDataAdapter, table As String, ParamArray values As Object()) As Integer()
+        Dim p = adapter.GetFillParameters()
+        For i = 0 To values.Length - 1
+            p(i).Value = values(i)
+        Next
+        Dim ds As New DataSet()
+        adapter.Fill(ds)
+        Return Ids(ds.Tables(table), "OrderID")
+    End Function
+
+    <Fact>
+    Public Sub AccountingExportsFillAPlainDataSet()
+        Seed()
+        Assert.Equal({1, 2}, PlainIds(New AccountingExportDataAdapter(), "Orders", JanStart, JanEnd))
+        Assert.Equal({1, 3}, PlainIds(New AccountingExportGroupDataAdapter(), "Orders", JanStart, JanEnd, 1))
+        Assert.Equal({1, 2, 3}, PlainIds(New AccountingExportCompanyProductDataAdapter(), "OrdersDetails", JanStart, JanEnd, 2))
+        Assert.Equal({1}, PlainIds(New AccountingExportGroupProductDataAdapter(), "OrdersDetails", JanStart, JanEnd, 1))
+        Assert.Equal({1, 1, 2, 3}, PlainIds(New AccountingExportProductDataAdapter(), "OrdersDetails", JanStart, JanEnd))
+        Assert.Equal({2}, PlainIds(New AccountingExportProductCompanyDataAdapter(), "OrdersDetails", JanStart, JanEnd, 2))
+        Dim group As New AccountingExportGroupDataAdapter(), page As New DataSet()
+        Dim p = group.GetFillParameters()
+        p(0).Value = JanStart : p(1).Value = JanEnd : p(2).Value = 1
+        group.FillPage(page, 0, 1)
+        Assert.Equal({1}, Ids(page.Tables("Orders"), "OrderID"))
+    End Sub
+
+    ''' <summary>Acme's January orders are 1, 3 (nothing supplied) and 5: the page after the first two holds order 5.</summary>
+    <Fact>
+    Public Sub AccountingExport2PageAfterStartRowOrders()
+        Dim db = Seed()
+        AddOrder(db, 5, 1, "2026-01-20", {1, 1D, 1D, 10D, True, 1D})
+        Dim ds As New AccountingExport2DataSet()
+        Call New AccountingExport2DataAdapter().FillPage(ds, JanStart, JanEnd, 2, 10)
+        Assert.Equal({5}, Ids(ds.Orders, "OrderID"))
+    End Sub
+
+    <Fact>
+    Public Sub AccountingExportProduct2CountsWhatItsFilterKeeps()
+        Seed()
+        Dim da As New AccountingExportProduct2DataAdapter() With {.Filter = "T1.[ProductID] = 2"}
+        Dim ds As New AccountingExportProduct2DataSet()
+        da.Fill(ds, JanStart, JanEnd)
+        Assert.Equal({1, 3}, Ids(ds.OrdersDetails, "OrderID"))
+        Assert.Equal(2, da.GetRecordCount(JanStart, JanEnd))
+    End Sub
+
     <Fact>
     Public Sub CustomerSalesRptViewFindsActiveOrdersByCompanyName()
         Seed()
