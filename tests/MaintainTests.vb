@@ -108,6 +108,8 @@ Public Class MaintainTests
     Public Sub CompanyIsMaintained()
         Seed()
         Dim a As New CompanyDataAdapter()
+        ' Asking for the fill parameters without giving one a value leaves Fill loading every company.
+        a.GetFillParameters()
         Dim saved = Maintain(Of CompanyDataSet)(a, "Company",
             Sub(ds, i)
                 Dim c = ds.Company.NewCompanyRow()
@@ -175,6 +177,10 @@ Public Class MaintainTests
         Dim one As New ConfigDataSet()
         Assert.True(a.FillByfldConfigKey(one, "Key2"))
         Assert.Equal("Value2", one.Config(0).fldConfigValue)
+        ' Through IDataAdapter an untyped DataSet gets the rows merged in.
+        Dim plain As New DataSet()
+        CType(a, IDataAdapter).Fill(plain)
+        Assert.Equal({"Changed", "Value2"}, plain.Tables("Config").Rows.Cast(Of DataRow)().Select(Function(row) row("fldConfigValue")))
         Dim r As New ConfigDataReader()
         Assert.Equal({"Key1|Changed", "Key2|Value2"}, Read(r.Open()))
         Assert.Equal("Key2|Value2", Read(r.OpenByfldConfigKey("Key2")).Single())
