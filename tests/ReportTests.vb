@@ -250,6 +250,7 @@ Public Class ReportTests
         Assert.Equal({1, 2}, Ids(ds.Company, "CompanyID"))
         Assert.Equal("Carlton", ds.Company(0)("SuburbName"))
         Assert.Equal({1, 2}, Ids(New DeliveryPriorityDetailsDataReader().Open(), "CompanyID"))
+        Assert.Equal(1, New DeliveryPriorityDetailsDataAdapter() With {.Filter = "T1.[CompanyName] = 'Bolt'"}.GetRecordCount())
     End Sub
 
     <Fact>

@@ -119,6 +119,8 @@ Public Class ViewTests
         Using reader As New DeliveryViewDataReader()
             Assert.Equal({"O1", "O3"}, Col(reader.Open(), "OrderNo"))
         End Using
+        da.Filter = "T2.[OrderNo] = 'O3'"
+        Assert.Equal(1, da.GetRecordCount())
     End Sub
 
     <Fact>
