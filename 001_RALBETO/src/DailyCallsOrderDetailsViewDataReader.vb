@@ -27,6 +27,7 @@ Public Class DailyCallsOrderDetailsViewDataReader : Implements IDisposable
     ''' Each Open builds a new DataStore, so nothing from an earlier Open is reused.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
         Initialize()
 		' Set up datastore
         dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString) 
@@ -44,9 +45,9 @@ Public Class DailyCallsOrderDetailsViewDataReader : Implements IDisposable
 		' As in the adapter, an ID of 0 leaves the query unfiltered.
 		If intOrderID <> 0 Then
 			If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
-				sWhereString = sWhereString + " and (T1.[OrderID] = " + Deklarit.Utils.StringUtil.Str(CDec(intOrderID), 5, 0) + ")"
+				sWhereString = sWhereString + " and (T1.[OrderID] = " + intOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
 			Else
-				sWhereString = sWhereString + "T1.[OrderID] = " + Deklarit.Utils.StringUtil.Str(CDec(intOrderID), 5, 0)
+				sWhereString = sWhereString + "T1.[OrderID] = " + intOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture)
 			End If
 		End If
 		If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
@@ -72,11 +73,11 @@ Public Class DailyCallsOrderDetailsViewDataReader : Implements IDisposable
             ' closing the reader throws.
             Try
 				' Close reader
-				OrdersDetailsSelect3.Close()
+				If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close()
 			Finally
 				Try
 					' Close connection
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
                     ' Clean up
                     Cleanup()
@@ -93,7 +94,7 @@ Public Class DailyCallsOrderDetailsViewDataReader : Implements IDisposable
 	End Sub
 
 	Protected Sub Cleanup()
-		Me.dsDefault.Dispose()
+		If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
