@@ -38,6 +38,7 @@ Implements IDisposable
     End Sub
 
     Private Sub init_reader()
+        Dispose()
         Initialize()
         orderString = GetOrderString(Order)
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
@@ -75,10 +76,10 @@ cmCompanySelect3.ErrorMask = Deklarit.Data.ErrorMask.ThrowExceptions
         If m_Disposed = False Then
             m_Disposed = True
             Try
-                Me.CompanySelect3.Close()
+                If Me.CompanySelect3 IsNot Nothing Then Me.CompanySelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -142,7 +143,7 @@ cmCompanySelect3.ErrorMask = Deklarit.Data.ErrorMask.ThrowExceptions
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
