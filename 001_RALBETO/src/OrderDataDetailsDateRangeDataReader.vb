@@ -102,6 +102,7 @@ Public Class OrderDataDetailsDateRangeDataReader
     ''' query. A new DataStore is made each time and released by Cleanup.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
         Initialize()
         Me.orderString = GetOrderString(Me.Order)
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
@@ -176,17 +177,16 @@ Public Class OrderDataDetailsDateRangeDataReader
 
     ''' <summary>
     ''' Each later step sits in a Finally, so the connection and DataStore are released even if
-    ''' closing the reader throws. Dispose relies on Open having run, because it closes the reader
-    ''' and connection that Open assigned.
+    ''' closing the reader throws. A reader or connection that Open never assigned is skipped.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not Me.m_Disposed Then
             Me.m_Disposed = True
             Try
-                OrdersDetailsSelect3.Close()
+                If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -299,7 +299,7 @@ Public Class OrderDataDetailsDateRangeDataReader
     ''' Frees the DataStore that init_reader created. Dispose calls it as the last step.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
