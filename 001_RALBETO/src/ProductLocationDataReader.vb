@@ -20,6 +20,7 @@ Public Class ProductLocationDataReader : Implements IDisposable
 	#End Region
 
 	Private Sub init_reader()
+		Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlServerHandler, Configuration.ConnectionString)
 		m_Disposed = false
@@ -66,10 +67,10 @@ Public Class ProductLocationDataReader : Implements IDisposable
 			Try
 				' The nested Finally blocks make the connection close and the DataStore disposal
 				' run even when closing the reader throws.
-				ProductLocationSelect5.Close()
+				If ProductLocationSelect5 IsNot Nothing Then ProductLocationSelect5.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -83,7 +84,7 @@ Public Class ProductLocationDataReader : Implements IDisposable
 	End Sub
  
 	protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
