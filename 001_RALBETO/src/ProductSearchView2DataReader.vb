@@ -36,6 +36,7 @@ Public Class ProductSearchView2DataReader
     ''' Creates a new data store for each Open and clears the disposed flag.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServerHandler, Configuration.ConnectionString)
         m_Disposed = False
@@ -99,10 +100,10 @@ Public Class ProductSearchView2DataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ProductSelect3.Close()
+                If ProductSelect3 IsNot Nothing Then ProductSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -118,7 +119,7 @@ Public Class ProductSearchView2DataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>
