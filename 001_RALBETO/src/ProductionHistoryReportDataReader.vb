@@ -84,6 +84,7 @@ Public Class ProductionHistoryReportDataReader
 
     #Region "Open Function"
     Private Sub init_reader()
+        Dispose()
         Initialize()
         ' The sort string is built again here so that changes made to Order after construction
         ' reach the query.
@@ -167,10 +168,10 @@ Public Class ProductionHistoryReportDataReader
         If Not m_Disposed Then
             m_Disposed = true
             Try
-                OrdersDetailsSelect3.Close
+                If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -237,7 +238,7 @@ Public Class ProductionHistoryReportDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
