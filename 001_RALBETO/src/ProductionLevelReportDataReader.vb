@@ -29,6 +29,7 @@ Implements IDisposable
     ''' from the configured connection string.
     ''' </summary>
     Private Sub init_reader()
+        Dispose()
         Initialize()
         orderString = GetOrderString(Order)
         dsDefault = New DataStore(New SqlServerHandler(), Configuration.ConnectionString)
@@ -131,10 +132,10 @@ Implements IDisposable
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                OrdersDetailsSelect3.Close()
+                If OrdersDetailsSelect3 IsNot Nothing Then OrdersDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -307,7 +308,7 @@ Implements IDisposable
     ''' before this runs.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
