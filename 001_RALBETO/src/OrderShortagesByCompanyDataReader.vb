@@ -46,6 +46,7 @@ Implements IDisposable
     End Sub
 
     Private Sub init_reader()
+        Dispose()
         Initialize()
 
         ' The sort text is rebuilt here because Order may have been changed after construction;
