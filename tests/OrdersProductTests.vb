@@ -185,6 +185,23 @@ Public Class OrdersProductTests
     End Sub
 
     <Fact>
+    Public Sub AnOrdersPickedWeightIsTheSumOfItsLinesWeights()
+        Dim db = Seeded()
+        Dim levels = String.Concat(Enumerable.Range(1, 20).Select(Function(i) ", PriceLvl" & i))
+        db.Exec("INSERT INTO Product (ProductID, ProductPLUCode, ProductDescription, ProductTypeID, ProductPackagingID, CyhperType, ProductEANBarcode, " &
+                "ProductAccountingCode, ProductPrice, ProductInactive, ProductWeightBased" & levels & ") SELECT 8, 'P8', 'Lamb', 1, 1, 'N', 2, 'A', 9, 0, 1" & levels & " FROM Product WHERE ProductID = 7")
+        db.Exec("INSERT INTO Orders (OrderID, OrderNote, OrderDelivery, OrderHalfPackaged, OrderPackaged, OrderPickup, OrderNo, OrderedDate, " &
+                "OrderInstructions, OrderCheckoutDate, OrderInactive, EmployeeID, CompanyID) VALUES (5, '', 0, 0, 0, 0, 'A1', '2026-01-02 00:00:00', '', '2026-01-03 00:00:00', 0, 1, 1)")
+        For Each product In {7, 8}
+            db.Exec("INSERT INTO OrdersDetails (OrderID, ProductID, InPickingList, OrderItemWeightBased, OrderItemType, ItemUnitPrice, ItemQuantity, OrderItemQuantity, OrderItemWeight, " &
+                    "ProductPick, PriceChangeReason, OrderItemNote) VALUES (5, @p0, 0, 1, 'N', 10, 1, 1, 1.4, 0, '', '')", product)
+        Next
+        Dim ds As New OrdersDataSet()
+        Call New OrdersDataAdapter().Fill(ds, 5)
+        Assert.Equal(3, ds.Orders(0).OrderTotalItemPickedWeight)
+    End Sub
+
+    <Fact>
     Public Sub ACallerFillsTheOrderReportAndReadsTheTypedRowsBack()
         Dim ds As New OrderReportDataSet()
         Dim r = ds.OrdersDetails.NewOrdersDetailsRow()
