@@ -208,6 +208,7 @@ Public Class ViewTests
         Assert.Equal({"P1", "P2"}, Col(ds.Product, "ProductPLUCode"))
         da.FillPage(page, 1, 1)
         Assert.Equal({"P2"}, Col(page.Product, "ProductPLUCode"))
+        Assert.Equal(2, da.GetRecordCount())
         Using reader As New ProductDataDataReader() With {.Filter = "T1.[ProductInactive] = 0"}
             Assert.Equal({"P1", "P2"}, Col(reader.Open(), "ProductPLUCode"))
         End Using
