@@ -301,6 +301,11 @@ Public Class MaintainTests
         Dim r As New ProductLocationDataReader()
         Assert.Equal({saved.ProductLocation(0).ProductLocationID & "|Cold room|True", id & "|Shelf 2|True"}, Read(r.Open()))
         Assert.Equal(id & "|Shelf 2|True", Read(r.OpenByProductLocationID(id)).Single())
+        ' Loading a second row by key keeps the first row's unsaved edit for the next Update.
+        one.ProductLocation(0).ProductLocationDescription = "Dry store"
+        Assert.Equal(1, a.Fill(one, saved.ProductLocation(0).ProductLocationID))
+        a.Update(one)
+        Assert.Equal(id & "|Dry store|True", Read(r.OpenByProductLocationID(id)).Single())
     End Sub
 
     <Fact>
