@@ -149,6 +149,19 @@ Public Class OrdersProductTests
     End Sub
 
     <Fact>
+    Public Sub ProductsAreFilledThroughIDataAdapter()
+        Seeded()
+        Dim da As New ProductDataAdapter()
+        da.GetFillParameters()
+        Dim typed As New ProductDataSet()
+        da.Fill(typed)
+        Assert.Equal(1, typed.Product.Rows.Count)
+        Dim plain As New DataSet()
+        CType(New ProductDataAdapter(), IDataAdapter).Fill(plain)
+        Assert.Equal("P7", plain.Tables("Product").Rows(0)("ProductPLUCode"))
+    End Sub
+
+    <Fact>
     Public Sub AProductInAMissingLocationOrOnASpecialIsRefused()
         Dim db = Seeded()
         Dim da As New ProductDataAdapter()
