@@ -321,6 +321,7 @@ Public Class OrderCompanyDataDateRangeDataAdapter
         ' Initialize clears AV8dteStar, AV9dteEndC and AV10lngCom, so it must run before they are
         ' assigned here.
         OrderCompanyDataDateRangeSet = dataSet
+        Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
 
         Initialize()
 
@@ -339,9 +340,8 @@ Public Class OrderCompanyDataDateRangeDataAdapter
             Cleanup()
         End Try
 
-        ' Returns 0 whatever the number of rows loaded; read the Orders table or call
-        ' GetRecordCount for counts.
-        Return 0
+        ' Returns the number of rows loaded; call GetRecordCount for the total count.
+        Return dataSet.Orders.Rows.Count - rowsBefore
 
     End Function
 
@@ -376,30 +376,34 @@ Public Class OrderCompanyDataDateRangeDataAdapter
 
     Private Function GetInternalRecordCount(ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngCompanyID As Integer) As Integer
         connOrdersSelect1 = dsDefault.GetReadOnlyConnection()
-        ' Counts with the same joins, date range and company as executePrivate, but without
-        ' filterString, on a new connection that ignores Transaction; the dates are bound without
-        ' ResetMilliseconds.
-        cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE (T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[CompanyID] = @lngCompanyID) ", False)
-        If (cmOrdersSelect1.IDbCommand.Parameters.Count = 0) Then
-            cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
-            cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
-            cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@lngCompanyID", SqlDbType.Int))
-        End If
+        OrdersSelect1 = Nothing
+        Try
+            ' Counts with the same joins, date range, company and filterString as executePrivate,
+            ' on a new connection that ignores Transaction; the dates are bound without
+            ' ResetMilliseconds.
+            cmOrdersSelect1 = connOrdersSelect1.GetCommand("SELECT COUNT(*) FROM (([Orders] T1 INNER JOIN [Employee] T2 ON T2.[EmployeeID] = T1.[EmployeeID]) LEFT JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) WHERE " + filterString + " (T1.[OrderCheckoutDate] >= @dteStartCheckoutDate and T1.[OrderCheckoutDate] <= @dteEndCheckoutDate) AND (T1.[CompanyID] = @lngCompanyID) ", False)
+            If (cmOrdersSelect1.IDbCommand.Parameters.Count = 0) Then
+                cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
+                cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
+                cmOrdersSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@lngCompanyID", SqlDbType.Int))
+            End If
 
-        cmOrdersSelect1.SetParameterDateTimeObject(0, dteStartCheckoutDate)
-        cmOrdersSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
-        cmOrdersSelect1.SetParameter(2, lngCompanyID)
-        cmOrdersSelect1.ErrorMask = CType(1, ErrorMask)
+            cmOrdersSelect1.SetParameterDateTimeObject(0, dteStartCheckoutDate)
+            cmOrdersSelect1.SetParameterDateTimeObject(1, dteEndCheckoutDate)
+            cmOrdersSelect1.SetParameter(2, lngCompanyID)
+            cmOrdersSelect1.ErrorMask = CType(1, ErrorMask)
 
-        OrdersSelect1 = cmOrdersSelect1.FetchData
-        ' The COUNT result is checked for DBNull before being read, with null counted as 0.
-        If (OrdersSelect1.IsDBNull(0)) Then
-            m_RecordCount = 0
-        Else
-            m_RecordCount = OrdersSelect1.GetInt32(0)
-        End If
-        OrdersSelect1.Close()
-        dsDefault.CloseConnection(connOrdersSelect1)
+            OrdersSelect1 = cmOrdersSelect1.FetchData
+            ' The COUNT result is checked for DBNull before being read, with null counted as 0.
+            If (OrdersSelect1.IsDBNull(0)) Then
+                m_RecordCount = 0
+            Else
+                m_RecordCount = OrdersSelect1.GetInt32(0)
+            End If
+        Finally
+            If OrdersSelect1 IsNot Nothing Then OrdersSelect1.Close()
+            dsDefault.CloseConnection(connOrdersSelect1)
+        End Try
 
         Return (m_RecordCount)
     End Function
@@ -419,12 +423,12 @@ Public Class OrderCompanyDataDateRangeDataAdapter
 
         OrderCompanyDataDateRangeSet = New OrderCompanyDataDateRangeDataSet()
 
-        Fill(OrderCompanyDataDateRangeSet)
+        Dim rowsLoaded As Integer = Fill(OrderCompanyDataDateRangeSet)
 
         ' Merge copies the Orders table and its rows into the caller's dataset.
         dataSet.Merge(OrderCompanyDataDateRangeSet)
 
-        Return 0
+        Return rowsLoaded
 
     End Function
 
@@ -454,7 +458,7 @@ Public Class OrderCompanyDataDateRangeDataAdapter
         ' dates must be text that DateTime.Parse accepts under the current culture. A parameter
         ' whose Value is Nothing throws NullReferenceException.
         If (fillDataParameters IsNot Nothing) Then
-            Fill(dataSet, _
+            Return Fill(dataSet, _
                 DateTime.Parse(fillDataParameters(0).Value.ToString()), _
                 DateTime.Parse(fillDataParameters(1).Value.ToString()), _
                 Integer.Parse(fillDataParameters(2).Value.ToString()))
