@@ -319,5 +319,10 @@ Public Class ViewTests
         Using reader As New SuburbSearchDataReader()
             Assert.Equal({"North Ryde", "North Sydney"}, Col(reader.Open("North"), "SuburbName"))
         End Using
+        ' Through IDataAdapter into a plain DataSet, which gets the rows merged in.
+        da.GetFillParameters()(0).Value = "North"
+        Dim plain As New DataSet()
+        CType(da, IDataAdapter).Fill(plain)
+        Assert.Equal({"North Ryde", "North Sydney"}, Col(plain.Tables("Suburb"), "SuburbName"))
     End Sub
 End Class
