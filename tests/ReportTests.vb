@@ -357,6 +357,11 @@ Public Class ReportTests
         Assert.Equal({1, 2, 3}, Ids(ds.Orders, "OrderID"))
         Assert.Equal(37D, ds.Orders(0).OrderTotalCost)
         Assert.Equal({1, 2, 3}, Ids(New CustomerSaleSummaryDataReader().Open(JanStart, JanEnd), "OrderID"))
+        ' Through IDataAdapter, Fill gives the number of rows it loaded.
+        Dim da As New CustomerSaleSummaryDataAdapter()
+        da.GetFillParameters()(0).Value = JanStart
+        da.GetFillParameters()(1).Value = JanEnd
+        Assert.Equal(3, CType(da, IDataAdapter).Fill(New DataSet()))
     End Sub
 
     <Fact>
