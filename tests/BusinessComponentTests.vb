@@ -287,6 +287,7 @@ Public Class BusinessComponentTests
             Sub(ds, i) ds.Vehicle.Rows.Add(Nothing, "PLATE" & i, "Van", "", 100 * i, False),
             Sub(ds) ds.Vehicle(0).VehicleCapacity = 50)
         Assert.Equal(50, saved.Vehicle(0).VehicleCapacity)
+        Assert.Equal(New DataTable() {saved.Vehicle}, a.FillSchema(saved, SchemaType.Source))
     End Sub
 
     <Fact>
