@@ -48,6 +48,7 @@ Public Class CallTransactionDataGrid
 		End Get
 		Set(ds As CallTransactionDataSet)
 			dsCallTransactionDataSet1 = ds
+			dv1.Table = dsCallTransactionDataSet1.CallTransaction
 		End Set
 	End Property
 
