@@ -27,8 +27,7 @@ Public Class CompanyDataGrid
 #Region "DataSet and DataAdapter"
     ''' <summary>
     ''' Filled by Fill and ReFill and shown through dv1. Replacing it through the DataSet
-    ''' property does not rebind dv1, which keeps the Company table it was given in the
-    ''' constructor.
+    ''' property rebinds dv1 to the Company table of the new set.
     ''' </summary>
     Protected dsCompanyDataSet1 As RALBETO.CompanyDataSet
     ''' <summary>
@@ -142,6 +141,7 @@ Public Class CompanyDataGrid
         End Get
         Set(ByVal Value As RALBETO.CompanyDataSet)
             dsCompanyDataSet1 = Value
+            dv1.Table = dsCompanyDataSet1.Company
         End Set
     End Property
 
