@@ -75,7 +75,7 @@ Public Class CustomerSalesRptViewDataGrid
 
 #Region " Properties "
     ''' <summary>
-    ''' The setter only replaces the field; it does not rebind dv1.
+    ''' The setter replaces the field and rebinds dv1 to the new set's Orders table.
     ''' </summary>
     <System.ComponentModel.Category("Deklarit Work With "), System.ComponentModel.Browsable(False)> _
     Public Overridable Property DataSet() As RALBETO.CustomerSalesRptViewDataSet
@@ -84,6 +84,7 @@ Public Class CustomerSalesRptViewDataGrid
         End Get
         Set(ByVal Value As RALBETO.CustomerSalesRptViewDataSet)
             dsCustomerSalesRptViewDataSet1 = Value
+            dv1.Table = dsCustomerSalesRptViewDataSet1.Orders
         End Set
     End Property
 
