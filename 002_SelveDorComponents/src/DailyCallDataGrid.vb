@@ -88,6 +88,7 @@ Public Class DailyCallDataGrid
 		End Get
 		Set(ByVal value As RALBETO.DailyCallDataSet)
 			Me.dsDailyCallDataSet1 = value
+			dv1.Table = dsDailyCallDataSet1.CompanyContact
 		End Set
 	End Property
 
