@@ -81,6 +81,7 @@ Public Class DailyExtraCallDataGrid
 		End Get
 		Set(Value As DailyExtraCallDataSet)
 			Me.dsDailyExtraCallDataSet1 = value
+			dv1.Table = dsDailyExtraCallDataSet1.CompanyContact
 		End Set
 	End Property
 	<System.ComponentModel.Browsable(False)> _
