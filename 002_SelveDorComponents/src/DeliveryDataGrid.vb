@@ -91,8 +91,8 @@ Public Class DeliveryDataGrid
 #Region "Designer properties"
 
     ''' <summary>
-    ''' Setting this only replaces the field. Fill and ReFill then load into the new data set,
-    ''' while dv1 stays on the Delivery table of the data set made in the constructor.
+    ''' Setting this replaces the field and points dv1 at the new data set's Delivery table, so
+    ''' Fill and ReFill load into the table the grid shows.
     ''' </summary>
     <Browsable(False), Category("Deklarit Work With ")> _
     Public Overridable Property DataSet() As RALBETO.DeliveryDataSet
@@ -101,6 +101,7 @@ Public Class DeliveryDataGrid
         End Get
         Set(ByVal value As RALBETO.DeliveryDataSet)
             dsDeliveryDataSet1 = value
+            dv1.Table = dsDeliveryDataSet1.Delivery
         End Set
     End Property
 
