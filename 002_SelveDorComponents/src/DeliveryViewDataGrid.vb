@@ -69,6 +69,7 @@ Partial Public Class DeliveryViewDataGrid
         End Get
         Set(ByVal Value As RALBETO.DeliveryViewDataSet)
             dsDeliveryViewDataSet1 = Value
+            dv1.Table = dsDeliveryViewDataSet1.DeliveryDetails
         End Set
     End Property
 
