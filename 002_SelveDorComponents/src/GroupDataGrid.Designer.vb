@@ -49,6 +49,7 @@ Public Class GroupDataGrid
         End Get
         Set(ByVal Value As GroupDataSet)
             Me.dsGroupDataSet1 = Value
+            dv1.Table = dsGroupDataSet1.Group
         End Set
     End Property
 
