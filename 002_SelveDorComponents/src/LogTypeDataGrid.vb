@@ -65,9 +65,9 @@ Public Class LogTypeDataGrid
                 Return dsLogTypeDataSet1
             End Get
             Set(ByVal Value As LogTypeDataSet)
-                ' Only the field is replaced; dv1 still wraps the LogType table of the data set
-                ' created in the constructor, so the grid keeps showing that table.
+                ' Replacing the data set also rebinds dv1 to the new set's LogType table.
                 dsLogTypeDataSet1 = Value
+                dv1.Table = dsLogTypeDataSet1.LogType
             End Set
         End Property
 
