@@ -89,9 +89,10 @@ Public Class OrderListRptViewDataGrid
             Return Me.dsOrderListRptViewDataSet1
         End Get
         Set(ByVal Value As RALBETO.OrderListRptViewDataSet)
-            ' Only the field is replaced; Fill and ReFill load into whatever instance this
-            ' holds at the time they run.
+            ' Fill and ReFill load into whatever instance this holds at the time they run, and
+            ' dv1 is rebound to its OrdersDetails table so the grid shows what they load.
             dsOrderListRptViewDataSet1 = Value
+            dv1.Table = dsOrderListRptViewDataSet1.OrdersDetails
         End Set
     End Property
     <System.ComponentModel.Category("Deklarit Work With "), System.ComponentModel.Browsable(False)> _
