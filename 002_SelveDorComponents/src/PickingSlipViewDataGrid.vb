@@ -88,6 +88,7 @@ Public Class PickingSlipViewDataGrid
         End Get
         Set(ByVal Value As RALBETO.PickingSlipViewDataSet)
             Me.dsPickingSlipViewDataSet1 = Value
+            dv1.Table = Me.dsPickingSlipViewDataSet1.OrdersDetails
         End Set
     End Property
 
