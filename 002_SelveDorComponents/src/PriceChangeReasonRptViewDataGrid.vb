@@ -81,9 +81,10 @@ Public Class PriceChangeReasonRptViewDataGrid
         End Get
         Set(ByVal value As PriceChangeReasonRptViewDataSet)
 
-            ' Only the field is replaced: dv1 and the grid keep showing the table of the previous
-            ' dataset, while Fill and ReFill write into the new one.
+            ' dv1 is rebound to the new dataset's table, so the grid shows what Fill and ReFill
+            ' write into it.
             dsPriceChangeReasonRptViewDataSet1 = value
+            dv1.Table = dsPriceChangeReasonRptViewDataSet1.OrdersDetails
         End Set
     End Property
     <Browsable(False)> _
