@@ -63,9 +63,9 @@ Public Class ProductAreaDataGrid
         End Get
         Set(ByVal value As ProductAreaDataSet)
 
-            ' Only the field changes; dv1 and the grid still show the table of the dataset created
-            ' in the constructor.
+            ' dv1 is rebound to the new dataset's table, so the grid shows what Fill loads.
             dsProductAreaDataSet1 = value
+            dv1.Table = dsProductAreaDataSet1.ProductArea
         End Set
     End Property
     <Browsable(False)> _
