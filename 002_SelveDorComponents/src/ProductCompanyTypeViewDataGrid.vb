@@ -71,6 +71,7 @@ Public Class ProductCompanyTypeViewDataGrid
         End Get
         Set(ByVal Value As RALBETO.ProductCompanyTypeViewDataSet)
             dsProductCompanyTypeViewDataSet1 = Value
+            dv1.Table = dsProductCompanyTypeViewDataSet1.Product()
         End Set
     End Property
 
