@@ -115,9 +115,10 @@ Public Class ProductDataGrid
             Return Me.dsProductDataSet1
         End Get
         Set(ByVal Value As RALBETO.ProductDataSet)
-            ' Replaces the dataset used by later Fill and ReFill calls. dv1 was bound in New, and
-            ' this setter does not change it.
+            ' Replaces the dataset used by later Fill and ReFill calls, and rebinds dv1 to its
+            ' Product table as New does.
             Me.dsProductDataSet1 = Value
+            dv1.Table = dsProductDataSet1.Product
         End Set
     End Property
 
