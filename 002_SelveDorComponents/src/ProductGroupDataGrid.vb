@@ -72,9 +72,10 @@ Public Class ProductGroupDataGrid
             Return dsProductGroupDataSet1
         End Get
         Set(ByVal Value As RALBETO.ProductGroupDataSet)
-            ' Only the field is replaced. dv1 and the grid's DataSource keep the table of the
-            ' previous dataset, while Fill and ReFill load into the new one.
+            ' dv1 is rebound to the new dataset's table, so the grid shows what Fill and ReFill
+            ' load into it.
             dsProductGroupDataSet1 = Value
+            dv1.Table = dsProductGroupDataSet1.ProductGroup
         End Set
     End Property
 
