@@ -72,9 +72,9 @@ Public Class ProductLocationDataGrid
             Return dsProductLocationDataSet1
         End Get
         Set(ByVal Value As RALBETO.ProductLocationDataSet)
-            ' Assigning a new dataset changes only the field. The view and DataSource still show
-            ' the table of the previous dataset, while loads go to the new one.
+            ' Assigning a new dataset also rebinds the view to its table, so loads into it show.
             dsProductLocationDataSet1 = Value
+            dv1.Table = dsProductLocationDataSet1.ProductLocation
         End Set
     End Property
 
