@@ -73,9 +73,9 @@ Public Class ProductPackagingDataGrid
             Return dsProductPackagingDataSet1
         End Get
         Set(ByVal Value As RALBETO.ProductPackagingDataSet)
-            ' Replaces only the field, so the view keeps showing the earlier dataset's table while
-            ' Fill and ReFill use the new one.
+            ' The view is rebound to the new dataset's table, which Fill and ReFill load into.
             dsProductPackagingDataSet1 = Value
+            dv1.Table = dsProductPackagingDataSet1.ProductPackaging
         End Set
     End Property
 
