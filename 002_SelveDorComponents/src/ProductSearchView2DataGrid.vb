@@ -91,6 +91,7 @@ Public Class ProductSearchView2DataGrid
         End Get
         Set(ByVal Value As RALBETO.ProductSearchView2DataSet)
             dsProductSearchView2DataSet1 = Value
+            dv1.Table = dsProductSearchView2DataSet1.Product
         End Set
     End Property
 
