@@ -122,10 +122,10 @@ Public Class ProductSearchViewDataGrid
             Return dsProductSearchViewDataSet1
         End Get
         Set(ByVal Value As RALBETO.ProductSearchViewDataSet)
-            ' Assigning a new data set changes what Fill and ReFill write into, but dv1 stays
-            ' on the Product table of the constructor's data set and SetGridProperties is not
-            ' called again.
+            ' Assigning a new data set changes what Fill and ReFill write into, and dv1 is
+            ' rebound to its Product table; SetGridProperties is not called again.
             dsProductSearchViewDataSet1 = Value
+            dv1.Table = dsProductSearchViewDataSet1.Product
         End Set
     End Property
 
