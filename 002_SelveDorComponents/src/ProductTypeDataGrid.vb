@@ -96,9 +96,10 @@ Public Class ProductTypeDataGrid
             Return dsProductTypeDataSet1
         End Get
         Set(ByVal Value As RALBETO.ProductTypeDataSet)
-            ' Replacing the data set redirects Fill and ReFill, but dv1 and SetGridProperties
-            ' keep the data set created in the constructor.
+            ' Replacing the data set redirects Fill and ReFill and rebinds dv1 to its table;
+            ' SetGridProperties keeps the data set created in the constructor.
             dsProductTypeDataSet1 = Value
+            dv1.Table = dsProductTypeDataSet1.ProductType
         End Set
     End Property
 
