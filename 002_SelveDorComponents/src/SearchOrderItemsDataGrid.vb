@@ -81,8 +81,8 @@ Public Class SearchOrderItemsDataGrid
     End Sub
 
     ''' <summary>
-    ''' The setter only swaps the field. dv1 stays on the table it was given in the constructor,
-    ''' while Fill and ReFill write into whichever data set is held when they run.
+    ''' The setter swaps the field and rebinds dv1 to the new set's table, into which Fill and
+    ''' ReFill write.
     ''' </summary>
     <Category("Deklarit Work With "), Browsable(False)> _
     Overridable Property DataSet() As RALBETO.SearchOrderItemsDataSet
@@ -91,6 +91,7 @@ Public Class SearchOrderItemsDataGrid
         End Get
         Set(ByVal Value As RALBETO.SearchOrderItemsDataSet)
             dsSearchOrderItemsDataSet1 = Value
+            dv1.Table = dsSearchOrderItemsDataSet1.OrdersDetails
         End Set
     End Property
 
