@@ -15,7 +15,7 @@ Public Class SecurityLevelDataGrid
     ''' </summary>
     Protected daSecurityLevelDataAdapter1 As RALBETO.ISecurityLevelDataAdapter
     ''' <summary>
-    ''' View over the SecurityLevel table of the dataset built in the constructor; the grid is bound
+    ''' View over the SecurityLevel table of the current dataset; the grid is bound
     ''' to this view, so rows that Fill and ReFill load into that table appear in the grid.
     ''' </summary>
     Protected dv1 As DataView
@@ -66,9 +66,10 @@ Public Class SecurityLevelDataGrid
             Return dsSecurityLevelDataSet1
         End Get
         Set(ByVal dataSet As RALBETO.SecurityLevelDataSet)
-            ' Replacing the dataset here does not rebind dv1, which keeps viewing the table
-            ' created in the constructor, while Fill and ReFill load into the dataset set here.
+            ' Replacing the dataset here also rebinds dv1 to its table, which Fill and ReFill
+            ' load into.
             dsSecurityLevelDataSet1 = dataSet
+            dv1.Table = dsSecurityLevelDataSet1.SecurityLevel()
         End Set
     End Property
 
