@@ -64,9 +64,9 @@ Public Class SpecialsDataGrid
             Return dsSpecialsDataSet1
         End Get
         Set(ByVal dataSet As RALBETO.SpecialsDataSet)
-            ' dv1 is not rebound by this setter; it keeps viewing the constructor's table while
-            ' later fills go into the dataset assigned here.
+            ' dv1 is rebound to the table of the dataset assigned here, which later fills go into.
             dsSpecialsDataSet1 = dataSet
+            dv1.Table = dsSpecialsDataSet1.Specials()
         End Set
     End Property
 
