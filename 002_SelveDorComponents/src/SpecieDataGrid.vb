@@ -28,8 +28,8 @@ Public Class SpecieDataGrid
     ''' </summary>
     Protected daSpecieDataAdapter1 As ISpecieDataAdapter
     ''' <summary>
-    ''' The view over dsSpecieDataSet1.Specie that the grid displays; it is bound once in the
-    ''' constructor and is not rebound when the DataSet property is set.
+    ''' The view over dsSpecieDataSet1.Specie that the grid displays; it is bound in the
+    ''' constructor and rebound when the DataSet property is set.
     ''' </summary>
     Protected dv1 As DataView
 
@@ -75,8 +75,8 @@ Public Class SpecieDataGrid
 #Region "Component build-in Properties"
 
     ''' <summary>
-    ''' Setting this only swaps the field: dv1 and the SetGridProperties call still refer to the
-    ''' dataset built in the constructor, while Fill and ReFill load into the new one.
+    ''' Setting this swaps the field and rebinds dv1 to the new dataset, which Fill and ReFill
+    ''' load into; the SetGridProperties call still refers to the dataset built in the constructor.
     ''' </summary>
     <Category("Deklarit Work With "), _
     Browsable(False)> _
@@ -86,6 +86,7 @@ Public Class SpecieDataGrid
         End Get
         Set(ByVal Value As SpecieDataSet)
             dsSpecieDataSet1 = Value
+            dv1.Table = dsSpecieDataSet1.Specie
         End Set
     End Property
 
