@@ -28,8 +28,8 @@ Public Class SuburbDataGrid
     ''' </summary>
     Protected daSuburbDataAdapter1 As ISuburbDataAdapter
     ''' <summary>
-    ''' The view over dsSuburbDataSet1.Suburb that the grid displays; it is bound once in the
-    ''' constructor and is not rebound when the DataSet property is set.
+    ''' The view over dsSuburbDataSet1.Suburb that the grid displays; it is bound in the
+    ''' constructor and rebound when the DataSet property is set.
     ''' </summary>
     Protected dv1 As DataView
 
@@ -71,8 +71,8 @@ Public Class SuburbDataGrid
 #Region "Component build-in Properties"
 
     ''' <summary>
-    ''' Setting this only swaps the field: dv1 and the SetGridProperties call still refer to the
-    ''' dataset built in the constructor, while Fill and ReFill load into the new one.
+    ''' Setting this swaps the field and rebinds dv1 to the new dataset, which Fill and ReFill
+    ''' load into; the SetGridProperties call still refers to the dataset built in the constructor.
     ''' </summary>
     <Category("Deklarit Work With "), _
     Browsable(False)> _
@@ -82,6 +82,7 @@ Public Class SuburbDataGrid
         End Get
         Set(ByVal Value As SuburbDataSet)
             dsSuburbDataSet1 = Value
+            dv1.Table = dsSuburbDataSet1.Suburb
         End Set
     End Property
 
