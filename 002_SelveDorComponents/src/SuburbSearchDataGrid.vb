@@ -89,6 +89,7 @@ Public Class SuburbSearchDataGrid
             End Get
             Set(ByVal Value As RALBETO.SuburbSearchDataSet)
                 dsSuburbSearchDataSet1 = Value
+                dv1.Table = dsSuburbSearchDataSet1.Suburb
             End Set
         End Property
 
