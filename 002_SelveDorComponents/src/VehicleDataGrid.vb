@@ -63,8 +63,9 @@ Public Class VehicleDataGrid
             Return dsVehicleDataSet1
         End Get
         Set(ByVal value As RALBETO.VehicleDataSet)
-            ' Only the field is replaced; dv1 and the grid's data source are not rebound here.
+            ' dv1 is rebound to the new dataset's table; the grid's data source stays dv1.
             dsVehicleDataSet1 = value
+            dv1.Table = Me.dsVehicleDataSet1.Vehicle
         End Set
     End Property
 
