@@ -147,6 +147,32 @@ Public Class GridTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' The bare grids of the theory above with their expected column and pairs.
+    ''' </summary>
+    Public Shared Function BareGrids() As IEnumerable(Of Object())
+        Return GetType(GridTests).GetMethod(NameOf(EachGridAndItsWrappersShowTheSeededRow)).GetCustomAttributes(Of InlineDataAttribute)() _
+            .Select(Function(a) a.GetData(Nothing).First()) _
+            .Select(Function(row) row.Take(1).Concat(row.Skip(2)).ToArray())
+    End Function
+
+    ''' <summary>
+    ''' A grid opened without filling, then given a new data set through its DataSet property and
+    ''' filled, shows the seeded row loaded into that set.
+    ''' </summary>
+    <Theory>
+    <MemberData(NameOf(BareGrids))>
+    Public Sub AGridGivenANewDataSetShowsWhatFillLoadsIntoIt(grid As String, expect As String, ParamArray pairs() As String)
+        Seed()
+        Dim column = expect.Split("="c)
+        Using form = Open(grid & "DataGrid", pairs.Concat({"FillAtStartup=False"}).ToArray())
+            Dim control = form.Controls(0)
+            CallByName(control, "DataSet", CallType.Let, Activator.CreateInstance(CallByName(control, "DataSet", CallType.Get).GetType()))
+            CallByName(control, "Fill", CallType.Method)
+            Assert.Equal(grid & ": " & column(1), grid & ": " & String.Join(", ", Shown(form, column(0))))
+        End Using
+    End Sub
+
     ''' <summary>The delivery report wrapper's Postcode column shows the suburb's postcode.</summary>
     <Fact>
     Public Sub TheDeliveryReportWrapperShowsThePostcode()
