@@ -14,8 +14,7 @@ Public Class OrdersDataGrid
 	
 	''' <summary>
 	''' Strongly typed DataSet that every fill writes into. The constructor binds the grid to its
-	''' Orders table through dv1, so replacing it through the DataSet property leaves dv1 on the
-	''' Orders table of the instance created here.
+	''' Orders table through dv1; replacing it through the DataSet property rebinds dv1 to the new set.
 	''' </summary>
 	Protected dsOrdersDataSet1 As RALBETO.OrdersDataSet
 	
@@ -121,7 +120,7 @@ Public Class OrdersDataGrid
 
 	''' <summary>
 	''' Exposes the same instance that Fill writes to; Browsable(False) keeps it out of the property
-	''' grid. Setting it does not rebind dv1.
+	''' grid. Setting it rebinds dv1 to the new set's Orders table.
 	''' </summary>
 	<Category("Deklarit Work With "), Browsable(False)> Public Overridable Property DataSet() As RALBETO.OrdersDataSet
 		Get
@@ -129,6 +128,7 @@ Public Class OrdersDataGrid
 		End Get
 		Set(ByVal Value As RALBETO.OrdersDataSet)
 			dsOrdersDataSet1 = Value
+			dv1.Table = dsOrdersDataSet1.Orders
 		End Set
 	End Property
 
