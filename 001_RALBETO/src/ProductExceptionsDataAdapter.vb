@@ -190,7 +190,7 @@ Public Class ProductExceptionsDataAdapter
 	''' <summary>
 	''' A typed dataset is filled directly. Any other dataset gets a fresh typed set that is filled
 	''' and then merged in, so its tables and columns come from ProductExceptionsDataSet. The return
-	''' value is always 0, not the row count.
+	''' value is the number of rows loaded.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IProductExceptionsDataAdapter.Fill
 		ProductExceptionsSet = TryCast(dataSet, ProductExceptionsDataSet)
@@ -198,9 +198,9 @@ Public Class ProductExceptionsDataAdapter
 			Return Fill(ProductExceptionsSet)
 		Else
 			ProductExceptionsSet = New ProductExceptionsDataSet
-			Fill(ProductExceptionsSet)
+			Dim rowsLoaded As Integer = Fill(ProductExceptionsSet)
 			dataSet.Merge(ProductExceptionsSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function
 
@@ -228,12 +228,13 @@ Public Class ProductExceptionsDataAdapter
         rowProductException = ProductExceptionsSet.ProductException.NewProductExceptionRow
         Initialize()
         Me.orderString = GetOrderString(Me.Order)
+        Dim rowsBefore As Integer = dataSet.ProductException.Rows.Count
         Try
             executePrivate(0, -1)
         Finally
             Cleanup()
         End Try
-        Return 0
+        Return dataSet.ProductException.Rows.Count - rowsBefore
     End Function
 
     ''' <summary>
@@ -258,21 +259,25 @@ Public Class ProductExceptionsDataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts every row of the three-table join on its own read-only connection; neither the filter
-    ''' nor the transaction is applied to this query. A NULL result is reported as 0.
+    ''' Counts the rows of the three-table join that pass the filter on its own read-only connection;
+    ''' the transaction is not applied to this query. A NULL result is reported as 0.
     ''' </summary>
     Private Function GetInternalRecordCount() As Integer
         connProductExceptionSelect1 = dsDefault.GetReadOnlyConnection
-        cmProductExceptionSelect1 = connProductExceptionSelect1.GetCommand("SELECT COUNT(*) FROM (([ProductException] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) ", False)
+        cmProductExceptionSelect1 = connProductExceptionSelect1.GetCommand("SELECT COUNT(*) FROM (([ProductException] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [Company] T3 ON T3.[CompanyID] = T1.[CompanyID]) " & filterString, False)
         cmProductExceptionSelect1.ErrorMask = Deklarit.Data.ErrorMask.NHSE_OVERFLOW
+        ProductExceptionSelect1 = Nothing
+        Try
         ProductExceptionSelect1 = cmProductExceptionSelect1.FetchData
         If (ProductExceptionSelect1.IsDBNull(0)) Then
             m_RecordCount = 0
         Else
             m_RecordCount = ProductExceptionSelect1.GetInt32(0)
         End If
-        ProductExceptionSelect1.Close()
+        Finally
+        If Not ProductExceptionSelect1 Is Nothing Then ProductExceptionSelect1.Close()
         dsDefault.CloseConnection(connProductExceptionSelect1)
+        End Try
         Return m_RecordCount
     End Function
 
