@@ -38,6 +38,7 @@ Implements IDisposable
    ''' SQL Server from the configured connection string.
    ''' </summary>
    Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Initialize()
       dsDefault = New Datastore(New SqlServerHandler, Configuration.ConnectionString)
       m_Disposed = False
@@ -95,11 +96,11 @@ Implements IDisposable
       If m_Disposed = False Then
          m_Disposed = True
          Try
-            EmployeePositionSelect5.Close()
+            If EmployeePositionSelect5 IsNot Nothing Then EmployeePositionSelect5.Close()
 
          Finally
             Try
-               connDefault.Close()
+               If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                Cleanup()
             End Try
@@ -119,7 +120,7 @@ Implements IDisposable
    ''' it.
    ''' </summary>
    Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
    End Sub
 
