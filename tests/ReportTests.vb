@@ -328,11 +328,7 @@ Public Class ReportTests
         Assert.Equal({3}, Ids(na.OrdersDetails, "OrderID"))
         ' FillSchema returns just the set's tables, and IDataAdapter.Fill fills a plain DataSet through the merge.
         Assert.Equal({ds.OrdersDetails}, New OrderZeroProductsDataAdapter().FillSchema(ds, SchemaType.Mapped))
-        Dim noNA As New OrderZeroProductsNoNADataAdapter(), plain As New DataSet()
-        noNA.GetFillParameters()(0).Value = JanStart
-        noNA.GetFillParameters()(1).Value = JanEnd
-        noNA.Fill(plain)
-        Assert.Equal({3}, Ids(plain.Tables("OrdersDetails"), "OrderID"))
+        Assert.Equal({3}, PlainIds(New OrderZeroProductsNoNADataAdapter(), "OrdersDetails", JanStart, JanEnd))
     End Sub
 
     <Fact>
