@@ -208,8 +208,11 @@ Public Class ProductCompanyTypeViewDataGrid
             ' Near-bottom test. With Maximum 100, LargeChange 20 and Value 80, 80 + 20 >= 100
             ' holds, so with PageSize 60 and m_StartRow 0 the next request is rows 60 to 119.
             If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsProductCompanyTypeViewDataSet1.Product().Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductCompanyTypeViewDataSet1.Product().Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             scrollBar.Value = prevPosition
         End If
