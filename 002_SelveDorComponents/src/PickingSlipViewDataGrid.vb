@@ -77,8 +77,8 @@ Public Class PickingSlipViewDataGrid
 #Region "Properties"
 
     ''' <summary>
-    ''' Hidden from the property browser; the setter only swaps the field, and later loads fill
-    ''' whatever dataset it holds.
+    ''' Hidden from the property browser; the setter swaps the field and points the bound view at
+    ''' the new OrdersDetails table, and later loads fill whatever dataset it holds.
     ''' </summary>
     <System.ComponentModel.Category("Deklarit Work With ")> _
     <System.ComponentModel.Browsable(False)> _
