@@ -20,8 +20,7 @@ Public Class ProductViewDataGrid
     ''' </summary>
     Protected daProductViewDataAdapter1 As RALBETO.IProductViewDataAdapter
     ''' <summary>
-    ''' Set as the grid's DataSource; it wraps the Product table of the data set created in the
-    ''' constructor.
+    ''' Set as the grid's DataSource; it wraps the Product table of the data set currently held.
     ''' </summary>
     Protected dv1 As DataView
     ''' <summary>
