@@ -65,7 +65,7 @@ Public Class SuburbSearchDataGrid
             dsSuburbSearchDataSet1 = New RALBETO.SuburbSearchDataSet()
 
             ' The grid binds to this view rather than to the table directly, and the view always
-            ' wraps the Suburb table of the dataset created here.
+            ' wraps the Suburb table of the current dataset.
             dv1 = New DataView()
             dv1.Table = dsSuburbSearchDataSet1.Suburb
 			DataSource = dv1
