@@ -131,8 +131,8 @@ Public Class CompanyDataGrid
 
 #Region "DataSet and DataAdapter"
     ''' <summary>
-    ''' Hidden from the property grid. Setting it only swaps the field: the view and DataSource
-    ''' stay on the original dataset's table, while later fills write into the new one.
+    ''' Hidden from the property grid. Setting it swaps the field and points the view at the new
+    ''' dataset's table, which later fills write into.
     ''' </summary>
     <Category("Deklarit Work With "), Browsable(False)> _
     Overridable Property DataSet() As RALBETO.CompanyDataSet

@@ -70,8 +70,8 @@ Public Class DailyExtraCallDataGrid
 	#Region " Properties "
 	
 	''' <summary>
-	''' Setting this swaps only the field that Fill and ReFill load into; the DataView built in the
-	''' constructor keeps its own table reference.
+	''' Setting this swaps the field that Fill and ReFill load into and points the DataView at its
+	''' table.
 	''' </summary>
 	<System.ComponentModel.Browsable(False)> _
 	<System.ComponentModel.Category("Deklarit Work With ")> _
