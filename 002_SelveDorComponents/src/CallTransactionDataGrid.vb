@@ -210,8 +210,11 @@ Public Class CallTransactionDataGrid
 			Dim myValue As Integer = ctrl.Value
 			if ctrl.value + ctrl.LargeChange >= ctrl.Maximum Then
 				'Page Down detected 
-				m_StartRow = m_StartRow + m_PageSize
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsCallTransactionDataSet1.CallTransaction.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsCallTransactionDataSet1.CallTransaction.Rows.Count > loadedRows Then
+					m_StartRow = m_StartRow + m_PageSize
+				End If
 			End If
 			ctrl.value = myValue
 		End If

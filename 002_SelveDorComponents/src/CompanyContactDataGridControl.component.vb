@@ -109,8 +109,8 @@ Public Class CompanyContactDataGrid
 	Protected m_FillMethod As String = "Fill"
 
 	''' <summary>
-	''' When False, Fill loads every row in one call and ReFill does nothing, though scrolling still
-	''' advances m_StartRow.
+	''' When False, Fill loads every row in one call and ReFill does nothing, so scrolling leaves
+	''' m_StartRow where it is.
 	''' </summary>
 	Protected m_FillByPage As Boolean = True
 
@@ -312,14 +312,17 @@ Public Class CompanyContactDataGrid
 			' does not.
 			if ctrl.value + ctrl.LargeChange >= ctrl.Maximum Then
 
-				' Advances by the field m_PageSize, not the overridable PageSize property that
-				' ReFill passes as the row count. After Fill, the first bottom hit requests rows
-				' from 60 and the next from 120. m_StartRow never decreases, so scrolling back up
-				' fetches nothing.
-				m_StartRow = m_StartRow + m_PageSize
+				' Steps by the field m_PageSize, not the overridable PageSize property that
+				' ReFill passes as the row count, and only when the page brought rows. After Fill,
+				' the first bottom hit requests rows from 60 and, once those came, the next from 120.
+				' m_StartRow never decreases, so scrolling back up fetches nothing.
+				Dim loadedRows As Integer = dsCompanyContactDataSet1.CompanyContact.Rows.Count
 
 				'Page Down detected 
-				ReFill(m_StartRow)
+				ReFill(m_StartRow + m_PageSize)
+				If dsCompanyContactDataSet1.CompanyContact.Rows.Count > loadedRows Then
+					m_StartRow = m_StartRow + m_PageSize
+				End If
 
 			End If
 
@@ -564,8 +567,8 @@ Public Class CompanyContactDataGrid
 #End Region
 
 	''' <summary>
-	''' Row offset of the most recently requested page. Fill resets it to 0, and the scroll handler
-	''' adds a page to it before each ReFill.
+	''' Row offset of the most recently loaded page. Fill resets it to 0, and the scroll handler
+	''' adds a page to it after each ReFill that brings rows.
 	''' </summary>
 	Protected m_StartRow As Integer = 0
 

@@ -297,12 +297,15 @@ Public Class CompanyContactViewDataGrid
 			if ctrl.value + ctrl.LargeChange >= ctrl.Maximum Then
 
 				' Uses the field m_PageSize, not the overridable PageSize property. After Fill,
-				' the first trigger loads from row 60 and the next from 120, and the offset never
-				' goes back.
-				m_StartRow = m_StartRow + m_PageSize
+				' the first trigger loads from row 60 and, once those rows came, the next from 120;
+				' the offset moves only when a page brought rows and never goes back.
+				Dim loadedRows As Integer = dsCompanyContactViewDataSet1.CompanyContact.Rows.Count
 
 				'Page Down detected 
-				ReFill(m_StartRow)
+				ReFill(m_StartRow + m_PageSize)
+				If dsCompanyContactViewDataSet1.CompanyContact.Rows.Count > loadedRows Then
+					m_StartRow = m_StartRow + m_PageSize
+				End If
 
 			End If
 
@@ -446,8 +449,8 @@ Public Class CompanyContactViewDataGrid
 	End Function
 
 	''' <summary>
-	''' Offset of the last page requested. Fill sets it to 0, and the scroll handler advances it by
-	''' a page before each ReFill.
+	''' Offset of the last page loaded. Fill sets it to 0, and the scroll handler advances it by
+	''' a page after each ReFill that brings rows.
 	''' </summary>
 	Protected m_StartRow As Integer = 0
 

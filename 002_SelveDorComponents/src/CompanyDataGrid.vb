@@ -70,8 +70,8 @@ Public Class CompanyDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Row offset of the last page requested. Fill resets it to 0, and each scroll to the
-    ''' bottom adds m_PageSize. With PageSize 60, Fill loads rows from offset 0, then the
+    ''' Row offset of the last page loaded. Fill resets it to 0, and each scroll to the bottom
+    ''' that loads rows adds m_PageSize. With PageSize 60, Fill loads rows from offset 0, then the
     ''' handler calls ReFill(60), then ReFill(120), and so on.
     ''' </summary>
     Protected m_StartRow As Integer = 0
@@ -415,10 +415,14 @@ Public Class CompanyDataGrid
             ' Maximum 100 and LargeChange 10, a Value of 90 gives 100 >= 100 and fetches the
             ' next page, while 89 does nothing.
             If (currentValue + vScrBar.LargeChange) >= vScrBar.Maximum Then
-                ' The offset advances before ReFill runs, so each trigger asks for the next
-                ' block; with PageSize 60 the first bottom reached asks for offset 60.
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                ' Each trigger asks for the block after m_StartRow, and the offset advances only
+                ' when that block brought rows; with PageSize 60 the first bottom reached asks for
+                ' offset 60.
+                Dim loadedRows As Integer = dsCompanyDataSet1.Company.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsCompanyDataSet1.Company.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
 
             End If
             ' Writes back the position read before ReFill ran, after the new rows may have

@@ -38,8 +38,8 @@ Public Class CompanyExceptionsDataGrid
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Start row of the page requested most recently. Fill resets it to 0, and each scroll near the
-    ''' bottom adds m_PageSize, giving 60, 120, 180 with the default page size.
+    ''' Start row of the page loaded most recently. Fill resets it to 0, and each scroll near the
+    ''' bottom that loads rows adds m_PageSize, giving 60, 120, 180 with the default page size.
     ''' </summary>
     Protected m_StartRow As Integer = 0
     Public Sub New()
@@ -213,8 +213,11 @@ Public Class CompanyExceptionsDataGrid
             ' 100, LargeChange 20 and Value 80 give 100 >= 100, so the page starting at m_StartRow
             ' + m_PageSize is requested, which is row 60 right after a Fill.
             If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-                Me.m_StartRow += Me.m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsCompanyExceptionsDataSet1.ProductException.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsCompanyExceptionsDataSet1.ProductException.Rows.Count > loadedRows Then
+                    Me.m_StartRow += Me.m_PageSize
+                End If
             End If
             'Restore scrollbar value
             scrollBar.Value = current

@@ -23,8 +23,8 @@ Public Class CompanyTypeDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Start row of the page requested most recently; Fill resets it to 0, and each scroll near the
-    ''' bottom advances it by m_PageSize.
+    ''' Start row of the page loaded most recently; Fill resets it to 0, and each scroll near the
+    ''' bottom that loads rows advances it by m_PageSize.
     ''' </summary>
     Protected m_StartRow As Integer = 0
     Public Sub New()
@@ -208,8 +208,11 @@ Public Class CompanyTypeDataGrid
             ' LargeChange 25 and Value 75 give 100 >= 100, which loads the page starting at
             ' m_StartRow + m_PageSize.
             If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-                Me.m_StartRow += Me.m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsCompanyTypeDataSet1.CompanyType.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsCompanyTypeDataSet1.CompanyType.Rows.Count > loadedRows Then
+                    Me.m_StartRow += Me.m_PageSize
+                End If
             End If
             'Restore scrollbar value
             scrollBar.Value = current

@@ -41,8 +41,8 @@ Public Class CompanyViewDataGrid
 	Protected m_PageSize As Integer = 60
 		
 	''' <summary>
-	''' Row offset of the last page requested. Fill sets it to 0, and each time the scroll bar
-	''' reaches the bottom it grows by m_PageSize.
+	''' Row offset of the last page loaded. Fill sets it to 0, and each time the scroll bar
+	''' reaches the bottom and a page brings rows it grows by m_PageSize.
 	''' </summary>
 	Protected m_StartRow As Integer = 0		
 
@@ -261,11 +261,14 @@ Public Class CompanyViewDataGrid
 			Dim vscrollbar As ScrollBar = CType(sender,ScrollBar)
 			Dim value As Integer = vscrollbar.Value
 			' Worked example with Maximum 100, LargeChange 20 and PageSize 60: Value 80 triggers
-			' because 80 + 20 >= 100, so m_StartRow goes from 0 to 60 and ReFill(60) asks for the
-			' next 60 rows.
+			' because 80 + 20 >= 100, so ReFill(60) asks for the next 60 rows, and m_StartRow goes
+			' from 0 to 60 only if rows came.
 			If vscrollbar.Value + vscrollbar.LargeChange >= vscrollbar.Maximum Then
-				m_StartRow += m_PageSize
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsCompanyViewDataSet1.Company.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsCompanyViewDataSet1.Company.Rows.Count > loadedRows Then
+					m_StartRow += m_PageSize
+				End If
 			End If
 			' Sets the scroll position back to the value read before ReFill ran.
 			vscrollbar.Value = value

@@ -31,13 +31,13 @@ Public Class ConfigDataGrid
 	Protected m_FillByPage As Boolean = true
 	''' <summary>
 	''' Rows asked for per request, and also the step added to m_StartRow each time the scroll bar
-	''' reaches the bottom.
+	''' reaches the bottom and the page brings rows.
 	''' </summary>
 	Protected m_PageSize As Integer = 60
 		
 	''' <summary>
-	''' Row offset of the last page requested; Fill resets it to 0 and VertScrollBar_ValueChanged
-	''' advances it.
+	''' Row offset of the last page loaded; Fill resets it to 0 and VertScrollBar_ValueChanged
+	''' advances it when a page brings rows.
 	''' </summary>
 	Protected m_StartRow As Integer = 0		
 
@@ -210,8 +210,8 @@ Public Class ConfigDataGrid
 
 	Public Overridable Sub ReFill(startRow as Integer)
 		Try
-			' With FillByPage off, ReFill does nothing, so scrolling to the bottom only moves
-			' m_StartRow.
+			' With FillByPage off, ReFill does nothing, so scrolling to the bottom loads nothing
+			' and leaves m_StartRow as it is.
 			if FillByPage then 
 				if FillMethod = "Fill" Then
 					daConfigDataAdapter1.FillPage(dsConfigDataSet1,startRow, PageSize)
@@ -233,11 +233,14 @@ Public Class ConfigDataGrid
 			Dim vscrollbar As ScrollBar = CType(sender,ScrollBar)
 			Dim value As Integer = vscrollbar.Value
 			' Worked example with PageSize 60: after Fill has loaded from row 0, the first time
-			' Value + LargeChange reaches Maximum, m_StartRow becomes 60 and ReFill(60) runs; the
-			' next time it becomes 120.
+			' Value + LargeChange reaches Maximum, ReFill(60) runs and m_StartRow becomes 60 if
+			' that page brought rows; the next time it becomes 120 in the same way.
 			If vscrollbar.Value + vscrollbar.LargeChange >= vscrollbar.Maximum Then
-				m_StartRow += m_PageSize
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsConfigDataSet1.Config.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsConfigDataSet1.Config.Rows.Count > loadedRows Then
+					m_StartRow += m_PageSize
+				End If
 			End If
 			vscrollbar.Value = value
 		End If

@@ -237,11 +237,14 @@ Public Class CustomerSalesRptViewDataGrid
             value = vertBar.Value
             ' Fires when the thumb's visible span reaches the end of the range. For example, with
             ' Maximum 100 and LargeChange 20, a Value of 80 or more triggers the load. With
-            ' PageSize 60, the first trigger moves m_StartRow from 0 to 60 and requests rows 60 to
-            ' 119.
+            ' PageSize 60, the first trigger requests rows 60 to 119 and moves m_StartRow from 0 to
+            ' 60 only if rows came.
             If vertBar.Value + vertBar.LargeChange >= vertBar.Maximum Then
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsCustomerSalesRptViewDataSet1.Orders.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsCustomerSalesRptViewDataSet1.Orders.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Putting back the value read before the load keeps the thumb where the user left it
             ' after the grid gains rows.

@@ -206,8 +206,11 @@ Public Class CypherDataGrid
             ' Triggers once Value plus LargeChange reaches Maximum. With PageSize 60, the first
             ' trigger asks for rows 60 to 119.
             If vertBar.Value + vertBar.LargeChange >= vertBar.Maximum Then
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsCypherDataSet1.Cypher.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsCypherDataSet1.Cypher.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Restores the thumb position that was read before the new rows were added.
             vertBar.Value = value

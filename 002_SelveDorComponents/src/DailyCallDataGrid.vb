@@ -28,11 +28,11 @@ Public Class DailyCallDataGrid
 		Protected m_FillByPage As Boolean = True
 		''' <summary>
 		''' Number of rows asked for in each FillPage call. It is also the step by which
-		''' m_StartRow moves forward each time the scroll bar reaches the end.
+		''' m_StartRow moves forward each time the scroll bar reaches the end and rows come.
 		''' </summary>
 		Protected m_PageSize As Integer = 60
 		''' <summary>
-		''' Offset of the last page requested. Fill resets it to 0 and the scroll handler adds
+		''' Offset of the last page loaded. Fill resets it to 0 and each scroll that loads rows adds
 		''' m_PageSize to it, so with the default of 60 the pages start at 0, 60, 120 and so on.
 		''' </summary>
 		Protected m_StartRow As Integer = 0
@@ -247,8 +247,11 @@ Public Class DailyCallDataGrid
 			' Maximum 100, LargeChange 20 and Value 80 give 100 >= 100, so with m_StartRow at
 			' 0 the next page is requested at row 60.
 			If vBar.Value + vBar.LargeChange >= vBar.Maximum Then
-				m_StartRow = m_StartRow + m_PageSize
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsDailyCallDataSet1.CompanyContact.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsDailyCallDataSet1.CompanyContact.Rows.Count > loadedRows Then
+					m_StartRow = m_StartRow + m_PageSize
+				End If
 			End If
 			' Puts back the saved value, so the view stays where the user scrolled to.
 			vBar.Value = pos

@@ -28,13 +28,13 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 		Protected m_FillByPage As Boolean = True
 		''' <summary>
 		''' Rows per FillPage call. It is also the step by which m_StartRow moves when the user
-		''' scrolls to the end.
+		''' scrolls to the end and rows load.
 		''' </summary>
 		Protected m_PageSize As Integer = 60
 		''' <summary>
-		''' Offset of the last requested page. Fill sets it to 0 and each scroll to the end adds
-		''' m_PageSize, so with the default size the pages start at 60, 120 and so on after the
-		''' first.
+		''' Offset of the last loaded page. Fill sets it to 0 and each scroll to the end that
+		''' loads rows adds m_PageSize, so with the default size the pages start at 60, 120 and so
+		''' on after the first.
 		''' </summary>
 		Protected m_StartRow As Integer = 0
 
@@ -241,11 +241,14 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 			' Saved so the position can be restored after loading changes the bar's range.
 			Dim pos As Integer = vBar.Value
 			' Fires when the visible span touches the end. For example, Value 40, LargeChange
-			' 20 and Maximum 60 give 60 >= 60, so m_StartRow moves from 0 to 60 and the rows
-			' from offset 60 are requested.
+			' 20 and Maximum 60 give 60 >= 60, so the rows from offset 60 are requested, and
+			' m_StartRow moves from 0 to 60 only if they arrive.
 			If vBar.Value + vBar.LargeChange >= vBar.Maximum Then
-				m_StartRow = m_StartRow + m_PageSize
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsDailyCallsOrderDetailsViewDataSet1.OrdersDetails.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsDailyCallsOrderDetailsViewDataSet1.OrdersDetails.Rows.Count > loadedRows Then
+					m_StartRow = m_StartRow + m_PageSize
+				End If
 			End If
 			' Restores the saved position so loading a page does not move the user's view.
 			vBar.Value = pos

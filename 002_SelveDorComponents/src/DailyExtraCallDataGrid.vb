@@ -115,7 +115,7 @@ Public Class DailyExtraCallDataGrid
 	End Property
 	''' <summary>
 	''' Rows requested per call, and also the step by which the scroll handler advances the start
-	''' offset.
+	''' offset when a page brings rows.
 	''' </summary>
 	Protected m_PageSize As Integer = 60
 	<System.ComponentModel.DefaultValue(60)> _
@@ -128,8 +128,8 @@ Public Class DailyExtraCallDataGrid
 		End Set
 	End Property
 	''' <summary>
-	''' Offset of the last page requested: Fill resets it to 0 and the scroll handler adds PageSize
-	''' to it each time the bottom is reached.
+	''' Offset of the last page loaded: Fill resets it to 0 and the scroll handler adds PageSize
+	''' to it each time the bottom is reached and rows load.
 	''' </summary>
 	Protected m_StartRow As Integer = 0
 	
@@ -234,8 +234,11 @@ Public Class DailyExtraCallDataGrid
 			' True when the visible block reaches the end, for example Value 50 plus LargeChange
 			' 11 against Maximum 61.
 			If ((vScroll.Value + vScroll.LargeChange) >= vScroll.Maximum) Then
-				m_StartRow = (m_StartRow + m_PageSize)
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsDailyExtraCallDataSet1.CompanyContact.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If (dsDailyExtraCallDataSet1.CompanyContact.Rows.Count > loadedRows) Then
+					m_StartRow = (m_StartRow + m_PageSize)
+				End If
 			End If
 			' Puts the bar back at the position it had before the page was added, so the view does
 			' not jump.

@@ -48,7 +48,7 @@ Public Class DeliveryDataGrid
     Protected m_FillByPage As Boolean = True
     ''' <summary>
     ''' Number of rows per page. It is also the step by which m_StartRow moves forward on each
-    ''' load triggered by scrolling.
+    ''' load triggered by scrolling that brings rows.
     ''' </summary>
     Protected m_PageSize As Integer = 60
 
@@ -261,8 +261,8 @@ Public Class DeliveryDataGrid
 
     End Sub
     ''' <summary>
-    ''' Start row of the last page requested. Fill sets it to 0, and the scroll handler adds
-    ''' m_PageSize before each ReFill.
+    ''' Start row of the last page loaded. Fill sets it to 0, and the scroll handler adds
+    ''' m_PageSize after each ReFill that brings rows.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -305,11 +305,14 @@ Public Class DeliveryDataGrid
             scrollBar = CType(sender, ScrollBar)
             currentValue = scrollBar.Value
             ' Example: with Maximum 100 and LargeChange 20, the test is met at Value 80, since
-            ' 80 + 20 = 100. Then m_StartRow goes from 0 to 60 and the page starting at row 60
-            ' is requested.
+            ' 80 + 20 = 100. Then the page starting at row 60 is requested, and m_StartRow goes
+            ' from 0 to 60 only if that page brings rows.
             If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsDeliveryDataSet1.Delivery.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsDeliveryDataSet1.Delivery.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Writes back the value read before ReFill, so the view stays where the user
             ' scrolled even if the new rows change the bar's range.

@@ -39,12 +39,12 @@ Public Class DeliveryRptViewDataGrid
     Protected m_FillByPage As Boolean = True
     ''' <summary>
     ''' Rows per page, and the step by which m_StartRow moves forward on each scroll-triggered
-    ''' load.
+    ''' load that brings rows.
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Start row of the last page requested. Fill sets it to 0, and the scroll handler raises
-    ''' it before each ReFill.
+    ''' Start row of the last page loaded. Fill sets it to 0, and the scroll handler raises
+    ''' it after each ReFill that brings rows.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -276,8 +276,11 @@ Public Class DeliveryRptViewDataGrid
             ' Example: with Maximum 100 and LargeChange 20, reaching Value 80 meets the test,
             ' and the page at m_StartRow + 60 is requested.
             If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsDeliveryRptViewDataSet1.DeliveryDetails.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsDeliveryRptViewDataSet1.DeliveryDetails.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Puts back the value read before ReFill, so the position stays where the user
             ' scrolled.

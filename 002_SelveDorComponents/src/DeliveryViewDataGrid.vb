@@ -18,8 +18,8 @@ Partial Public Class DeliveryViewDataGrid
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the most recently requested page. It is reset to 0 by Fill and grows by
-    ''' m_PageSize each time the user scrolls to the bottom.
+    ''' Offset of the most recently loaded page. It is reset to 0 by Fill and grows by
+    ''' m_PageSize each time the user scrolls to the bottom and rows load.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -199,10 +199,13 @@ Partial Public Class DeliveryViewDataGrid
             ' True once the visible span reaches the end: with Maximum 300 and LargeChange 40,
             ' any Value of 260 or more loads the next page.
             If vsc.Value + vsc.LargeChange >= vsc.Maximum Then
-                ' Advanced before ReFill, so each bottom hit asks for the page after the last
-                ' one requested. It advances on every hit, whether or not rows came back.
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                ' Each bottom hit asks for the page after the last one loaded. The offset
+                ' advances only when rows came back, so an empty or failed page is asked again.
+                Dim loadedRows As Integer = dsDeliveryViewDataSet1.DeliveryDetails.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsDeliveryViewDataSet1.DeliveryDetails.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' The freshly added rows change the scrollbar's range. Restoring the saved value
             ' keeps the view at the rows the user was reading.

@@ -25,8 +25,8 @@ Partial Public Class EmployeeDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Row offset of the last page requested. Fill resets it to 0 and each bottom-of-scroll
-    ''' step adds PageSize, so with 60 it runs 0, 60, 120.
+    ''' Row offset of the last page loaded. Fill resets it to 0 and each bottom-of-scroll
+    ''' step that loads rows adds PageSize, so with 60 it runs 0, 60, 120.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -251,11 +251,14 @@ Public Overridable Property FillByEmployeePositionIDemployeePositionID() As Inte
             ' Bottom test: with Maximum 100 and LargeChange 20, Value 80 gives 100 >= 100 and
             ' loads the next page, while Value 79 gives 99 and does not.
             If vsc.Value + vsc.LargeChange >= vsc.Maximum Then
-                ' The offset advances before the call, so the first bottom hit asks for rows
-                ' from 60 on when PageSize is 60. It advances on every hit that passes the
-                ' test.
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                ' The call asks for the page after the offset, so the first bottom hit asks for
+                ' rows from 60 on when PageSize is 60. The offset advances only when that page
+                ' brought rows.
+                Dim loadedRows As Integer = dsEmployeeDataSet1.Employee.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsEmployeeDataSet1.Employee.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Loading rows changes the scroll range. Writing back the saved value puts the
             ' thumb back where the user left it.

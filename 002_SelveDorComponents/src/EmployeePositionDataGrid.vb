@@ -40,8 +40,8 @@ Public Class EmployeePositionDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Row offset of the most recent page requested. Fill resets it to 0, and each scroll to the
-    ''' bottom advances it by m_PageSize.
+    ''' Row offset of the most recent page loaded. Fill resets it to 0, and each scroll to the
+    ''' bottom that loads rows advances it by m_PageSize.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -259,11 +259,14 @@ Public Class EmployeePositionDataGrid
             Dim sc As VScrollBar = CType(sender, VScrollBar)
             Dim Val As Integer = sc.Value
             ' The bottom is reached when the thumb's far edge meets Maximum. For example, Value
-            ' 40, LargeChange 20 and Maximum 60 give 60 >= 60, so m_StartRow goes from 0 to 60 and
-            ' rows 60 onward are requested.
+            ' 40, LargeChange 20 and Maximum 60 give 60 >= 60, so rows 60 onward are requested, and
+            ' m_StartRow goes from 0 to 60 only if they arrive.
             If sc.Value + sc.LargeChange >= sc.Maximum Then
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsEmployeePositionDataSet1.EmployeePosition.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsEmployeePositionDataSet1.EmployeePosition.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' Puts the scroll position back to the value read before the new rows were added.
             sc.Value = Val

@@ -38,8 +38,8 @@ Public Class EmployeeViewDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the last page requested: 0 after Fill, plus PageSize for each scroll to the
-    ''' bottom.
+    ''' Offset of the last page loaded: 0 after Fill, plus PageSize for each scroll to the
+    ''' bottom that loads rows.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -278,11 +278,14 @@ Public Class EmployeeViewDataGrid
             Dim sc As VScrollBar = CType(sender, VScrollBar)
             Dim Val As Integer = sc.Value
             ' Triggers once the visible span reaches Maximum. With Value 90, LargeChange 30 and
-            ' Maximum 120, 120 >= 120 holds, so after a first page m_StartRow moves from 60 to 120
-            ' and the next page is appended.
+            ' Maximum 120, 120 >= 120 holds, so with m_StartRow at 60 the page at 120 is requested,
+            ' and m_StartRow moves from 60 to 120 only if that page brings rows.
             If sc.Value + sc.LargeChange >= sc.Maximum Then
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsEmployeeViewDataSet1.Employee.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsEmployeeViewDataSet1.Employee.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' Restores the position read before the page was appended.
             sc.Value = Val

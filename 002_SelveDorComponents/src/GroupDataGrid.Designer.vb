@@ -194,8 +194,11 @@ Public Class GroupDataGrid
             Dim sb As System.Windows.Forms.ScrollBar = CType(sender, System.Windows.Forms.ScrollBar)
             Dim lastPosition As Integer = sb.Value
             If (sb.Value + sb.LargeChange) >= sb.Maximum Then
-                m_StartRow += Me.m_PageSize
-                Me.ReFill(Me.m_StartRow)
+                Dim loadedRows As Integer = Me.dsGroupDataSet1.Group.Rows.Count
+                Me.ReFill(Me.m_StartRow + Me.m_PageSize)
+                If Me.dsGroupDataSet1.Group.Rows.Count > loadedRows Then
+                    m_StartRow += Me.m_PageSize
+                End If
             End If
             sb.Value = lastPosition
         End If

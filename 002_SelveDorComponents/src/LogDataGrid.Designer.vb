@@ -224,8 +224,11 @@ Public Class LogDataGrid
             Dim sb As System.Windows.Forms.ScrollBar = CType(sender, System.Windows.Forms.ScrollBar)
             Dim lastPosition As Integer = sb.Value
             If (sb.Value + sb.LargeChange) >= sb.Maximum Then
-                m_StartRow += Me.m_PageSize
-                Me.ReFill(Me.m_StartRow)
+                Dim loadedRows As Integer = Me.dsLogDataSet1.Log.Rows.Count
+                Me.ReFill(Me.m_StartRow + Me.m_PageSize)
+                If Me.dsLogDataSet1.Log.Rows.Count > loadedRows Then
+                    m_StartRow += Me.m_PageSize
+                End If
             End If
             sb.Value = lastPosition
         End If

@@ -28,8 +28,8 @@ Public Class LogTypeDataGrid
         Protected m_FillByPage As Boolean = True
         Protected m_PageSize As Integer = 60
         ''' <summary>
-        ''' Offset of the last page requested: reset to 0 by Fill and advanced by PageSize on each
-        ''' scroll-triggered load.
+        ''' Offset of the last page loaded: reset to 0 by Fill and advanced by PageSize on each
+        ''' scroll-triggered load that brings rows.
         ''' </summary>
         Protected m_StartRow As Integer = 0
 #End Region
@@ -85,8 +85,8 @@ Public Class LogTypeDataGrid
         End Property
 
         ''' <summary>
-        ''' When False, Fill loads all rows in one call and ReFill loads nothing, though scrolling
-        ''' still advances m_StartRow.
+        ''' When False, Fill loads all rows in one call and ReFill loads nothing, so scrolling
+        ''' leaves m_StartRow where it is.
         ''' </summary>
         <DefaultValue(True)> _
         Public Overridable Property FillByPage() As Boolean
@@ -212,10 +212,13 @@ Public Class LogTypeDataGrid
                 Dim scroll As ScrollBar = CType(sender, ScrollBar)
                 Dim currentvalue As Integer = scroll.Value
                 ' True when the visible window reaches the bottom; with PageSize 60, the first
-                ' such event loads rows from 60, the next from 120, and so on.
+                ' such event loads rows from 60, the next after those arrive from 120, and so on.
                 If scroll.Value + scroll.LargeChange >= scroll.Maximum Then
-                    m_StartRow += m_PageSize
-                    Me.ReFill(m_StartRow)
+                    Dim loadedRows As Integer = dsLogTypeDataSet1.LogType.Rows.Count
+                    Me.ReFill(m_StartRow + m_PageSize)
+                    If dsLogTypeDataSet1.LogType.Rows.Count > loadedRows Then
+                        m_StartRow += m_PageSize
+                    End If
                 End If
                 ' Puts the value back to what it was before the load, so the view stays where the
                 ' user scrolled.

@@ -34,8 +34,8 @@ Public Class LogViewDataGrid
         Protected m_FillByPage As Boolean = True
         Protected m_PageSize As Integer = 60
         ''' <summary>
-        ''' Offset of the last requested page: 0 after Fill, plus PageSize for each scroll-triggered
-        ''' load.
+        ''' Offset of the last loaded page: 0 after Fill, plus PageSize for each scroll-triggered
+        ''' load that brings rows.
         ''' </summary>
         Protected m_StartRow As Integer = 0
 #End Region
@@ -93,8 +93,8 @@ Public Class LogViewDataGrid
         End Property
 
         ''' <summary>
-        ''' When False, Fill loads all matching rows at once and ReFill does nothing, though
-        ''' scrolling still advances m_StartRow.
+        ''' When False, Fill loads all matching rows at once and ReFill does nothing, so
+        ''' scrolling leaves m_StartRow where it is.
         ''' </summary>
         <DefaultValue(True)> _
         Public Overridable Property FillByPage() As Boolean
@@ -238,8 +238,11 @@ Public Class LogViewDataGrid
                 ' example, Value 40, LargeChange 20 and Maximum 60 trigger a load starting at
                 ' m_StartRow + PageSize.
                 If scroll.Value + scroll.LargeChange >= scroll.Maximum Then
-                    m_StartRow += m_PageSize
-                    Me.ReFill(m_StartRow)
+                    Dim loadedRows As Integer = dsLogViewDataSet1.Log.Rows.Count
+                    Me.ReFill(m_StartRow + m_PageSize)
+                    If dsLogViewDataSet1.Log.Rows.Count > loadedRows Then
+                        m_StartRow += m_PageSize
+                    End If
                 End If
                 ' Puts the scroll value back to what it was before the load, so the view stays
                 ' where the user scrolled.

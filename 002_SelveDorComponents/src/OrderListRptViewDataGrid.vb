@@ -260,11 +260,14 @@ Public Class OrderListRptViewDataGrid
             ' Maximum 60 and LargeChange 20, a Value of 40 gives 60 and triggers a load.
             If SB.Value + SB.LargeChange >= SB.Maximum Then
                 ' fill more rows off of data source
-                Me.m_StartRow += Me.m_PageSize
+                Dim loadedRows As Integer = dsOrderListRptViewDataSet1.OrdersDetails.Rows.Count
 
-                ' With PageSize 60, successive bottoms give start rows 60, 120, 180 and so on,
-                ' each counted from the row 0 set by Fill.
-                ReFill(m_StartRow)
+                ' With PageSize 60, bottoms that bring rows give start rows 60, 120, 180 and so
+                ' on, each counted from the row 0 set by Fill.
+                ReFill(m_StartRow + m_PageSize)
+                If dsOrderListRptViewDataSet1.OrdersDetails.Rows.Count > loadedRows Then
+                    Me.m_StartRow += Me.m_PageSize
+                End If
             End If
 
             ' Restores the position saved before ReFill, and runs even when no page was

@@ -145,8 +145,11 @@ Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As EventA
     Dim vsb As ScrollBar = CType(sender, ScrollBar)
     Dim prevValue As Integer = vsb.Value
     If vsb.Value + vsb.LargeChange >= vsb.Maximum Then
-      m_StartRow = m_StartRow + m_PageSize
-      ReFill(m_StartRow)
+      Dim loadedRows As Integer = dsOrderRptViewDataSet1.OrdersDetails.Rows.Count
+      ReFill(m_StartRow + m_PageSize)
+      If dsOrderRptViewDataSet1.OrdersDetails.Rows.Count > loadedRows Then
+        m_StartRow = m_StartRow + m_PageSize
+      End If
     End If
     vsb.Value = prevValue
   End If

@@ -97,8 +97,8 @@ Public Partial Class OrderTemplateViewDataGrid
 
         Protected m_PageSize As Integer = 60
         ''' <summary>
-        ''' Start offset of the last requested page. Fill resets it to 0, and each fetch triggered
-        ''' by scrolling raises it by PageSize.
+        ''' Start offset of the last loaded page. Fill resets it to 0, and each fetch triggered
+        ''' by scrolling that brings rows raises it by PageSize.
         ''' </summary>
         Protected m_StartRow As Integer = 0
         <DefaultValue(60)> _
@@ -201,8 +201,8 @@ Public Partial Class OrderTemplateViewDataGrid
 
         ''' <summary>
         ''' Follows the same rule as the editing grid. When Value + LargeChange reaches Maximum (for
-        ''' example 40 + 20 &gt;= 60), the start row grows by PageSize, from 0 to 60 by default, and
-        ''' that page is added.
+        ''' example 40 + 20 &gt;= 60), the page after the start row is added, and the start row
+        ''' grows by PageSize, from 0 to 60 by default, only when that page brought rows.
         ''' </summary>
         Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
             If sender.GetType().Equals(GetType(VScrollBar)) Then
@@ -212,8 +212,11 @@ Public Partial Class OrderTemplateViewDataGrid
 
                 'Refetch
                 If vert.Value + vert.LargeChange >= vert.Maximum Then
-                    m_StartRow = m_StartRow + m_PageSize
-                    ReFill(m_StartRow)
+                    Dim loadedRows As Integer = Me.dsOrderTemplateViewDataSet1.OrderTemplates.Rows.Count
+                    ReFill(m_StartRow + m_PageSize)
+                    If Me.dsOrderTemplateViewDataSet1.OrderTemplates.Rows.Count > loadedRows Then
+                        m_StartRow = m_StartRow + m_PageSize
+                    End If
                 End If
 
                 ' Writes back the position read before the fetch, because the new rows change the

@@ -112,12 +112,12 @@ Public Partial Class OrderTemplatesDataGrid
 
         ''' <summary>
         ''' Number of rows in each fetch. It is also the step by which m_StartRow moves forward on
-        ''' each fetch that scrolling triggers.
+        ''' each fetch that scrolling triggers and that brings rows.
         ''' </summary>
         Protected m_PageSize As Integer = 60
         ''' <summary>
-        ''' Row offset of the most recently requested page. Fill resets it to 0 and the scroll
-        ''' handler raises it by PageSize, giving 0, 60, 120 with the default size.
+        ''' Row offset of the most recently loaded page. Fill resets it to 0 and the scroll handler
+        ''' raises it by PageSize when a page brings rows, giving 0, 60, 120 with the default size.
         ''' </summary>
         Protected m_StartRow As Integer = 0
         <DefaultValue(60)> _
@@ -256,8 +256,8 @@ Public Partial Class OrderTemplatesDataGrid
 
         ''' <summary>
         ''' Fetches the next page once the scroll thumb reaches the bottom. For example, with Value
-        ''' 40, LargeChange 20 and Maximum 60, 40 + 20 &gt;= 60, so m_StartRow moves from 0 to 60
-        ''' and rows from offset 60 are requested.
+        ''' 40, LargeChange 20 and Maximum 60, 40 + 20 &gt;= 60, so rows from offset 60 are
+        ''' requested, and m_StartRow moves from 0 to 60 only if some of them arrive.
         ''' </summary>
         Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
             ' The exact-type check means only the grid's vertical bar is handled here.
@@ -268,8 +268,11 @@ Public Partial Class OrderTemplatesDataGrid
 
                 'Refetch
                 If vert.Value + vert.LargeChange >= vert.Maximum Then
-                    m_StartRow = m_StartRow + m_PageSize
-                    ReFill(m_StartRow)
+                    Dim loadedRows As Integer = Me.dsOrderTemplatesDataSet1.OrderTemplates.Rows.Count
+                    ReFill(m_StartRow + m_PageSize)
+                    If Me.dsOrderTemplatesDataSet1.OrderTemplates.Rows.Count > loadedRows Then
+                        m_StartRow = m_StartRow + m_PageSize
+                    End If
                 End If
 
                 ' Loading rows changes the scroll range, so the position read before the fetch is

@@ -48,8 +48,8 @@ Public Class OrderViewDataGrid
 	Protected m_FillByPage As Boolean = true
 	Protected m_PageSize As Integer = 60
 	''' <summary>
-	''' First row of the most recently requested page. Fill resets it to 0, and each scroll to the
-	''' bottom advances it by m_PageSize.
+	''' First row of the most recently loaded page. Fill resets it to 0, and each scroll to the
+	''' bottom that loads rows advances it by m_PageSize.
 	''' </summary>
 	Protected m_StartRow As Integer = 0
 
@@ -135,7 +135,7 @@ Public Class OrderViewDataGrid
 
 	''' <summary>
 	''' Number of rows per request in paged mode, and also the step by which m_StartRow advances on
-	''' each scroll to the bottom.
+	''' each scroll to the bottom that loads rows.
 	''' </summary>
 	<System.ComponentModel.DefaultValue(60)> _
 	Public Overridable Property PageSize() As Integer
@@ -379,7 +379,7 @@ Public Class OrderViewDataGrid
 	''' <summary>
 	''' Loads the next page when the scrollbar reaches its end. With PageSize 60, the first Fill
 	''' loads from row 0, the first scroll to the bottom asks for rows from 60, and the next asks
-	''' for rows from 120.
+	''' for rows from 120 if that page brought rows, or from 60 again if it did not.
 	''' </summary>
 	Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 		' An exact type match: only a sender whose runtime type is VScrollBar itself is handled,
@@ -393,8 +393,11 @@ Public Class OrderViewDataGrid
 			' LargeChange 20, a value of 80 gives 80 + 20 = 100, so the next page is requested; a
 			' value of 79 gives 99, so nothing happens.
 			If ( sb.value + sb.LargeChange ) >= sb.Maximum Then
-				m_StartRow += m_PageSize
-				ReFill(m_StartRow)
+				Dim loadedRows As Integer = dsOrderViewDataSet1.Orders.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsOrderViewDataSet1.Orders.Rows.Count > loadedRows Then
+					m_StartRow += m_PageSize
+				End If
 			End If
 			sb.value = value
 		End If

@@ -60,9 +60,9 @@ Public Class OrdersDataGrid
 	Protected m_FillByPage As Boolean = True
 	Protected m_PageSize As Int32 = 60
 	''' <summary>
-	''' Row offset of the last page requested. Fill resets it to 0 and the scroll handler advances
-	''' it by m_PageSize, so with the default size the second page starts at 60 and the third at
-	''' 120.
+	''' Row offset of the last page loaded. Fill resets it to 0 and the scroll handler advances
+	''' it by m_PageSize when a page brings rows, so with the default size the second page starts
+	''' at 60 and the third at 120.
 	''' </summary>
 	Protected m_StartRow As Int32 = 0
 
@@ -164,7 +164,7 @@ Public Class OrdersDataGrid
 
 	''' <summary>
 	''' Serves both as the row count of each page and as the step by which the scroll handler
-	''' advances m_StartRow.
+	''' advances m_StartRow when a page brings rows.
 	''' </summary>
 	<DefaultValue(60)> _
 	Public Overridable Property PageSize() As Int32
@@ -362,10 +362,13 @@ Public Class OrdersDataGrid
 			' Value plus LargeChange reaching Maximum means the last screenful is visible. For
 			' example, Value 50, LargeChange 10 and Maximum 60 triggers a load; Value 40 does not.
 			If scrollbar.Value + scrollbar.LargeChange >= scrollbar.Maximum Then
-				' Advanced before the call so that successive triggers request consecutive pages
-				' (60, then 120, and so on). Only Fill sets it back to 0.
-				m_StartRow = m_StartRow + m_PageSize
-				ReFill(m_StartRow)
+				' Advanced only when the requested page brought rows, so successive triggers request
+				' consecutive pages (60, then 120, and so on). Only Fill sets it back to 0.
+				Dim loadedRows As Int32 = dsOrdersDataSet1.Orders.Rows.Count
+				ReFill(m_StartRow + m_PageSize)
+				If dsOrdersDataSet1.Orders.Rows.Count > loadedRows Then
+					m_StartRow = m_StartRow + m_PageSize
+				End If
 			End If
 			' Reset scroll position
 			scrollbar.Value = prevValue

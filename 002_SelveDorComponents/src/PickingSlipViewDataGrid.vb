@@ -296,8 +296,8 @@ Public Class PickingSlipViewDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the last page requested; Fill resets it to 0, and the scroll handler raises it
-    ''' by m_PageSize for each new page.
+    ''' Offset of the last page loaded; Fill resets it to 0, and the scroll handler raises it
+    ''' by m_PageSize for each new page that brings rows.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -315,10 +315,13 @@ Public Class PickingSlipViewDataGrid
             ' True when the visible page reaches the end of the range, for example Value 40 +
             ' LargeChange 20 >= Maximum 60, which triggers loading the page after m_StartRow.
             If ((vScrolBar.Value + vScrolBar.LargeChange) >= vScrolBar.Maximum) Then
-                ' Steps by m_PageSize, so with the default of 60 successive pages start at
-                ' rows 60, 120, 180 and so on.
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                ' Steps by m_PageSize only when the page brought rows, so with the default of 60
+                ' successive pages start at rows 60, 120, 180 and so on.
+                Dim loadedRows As Integer = Me.dsPickingSlipViewDataSet1.OrdersDetails.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If Me.dsPickingSlipViewDataSet1.OrdersDetails.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' Restores the saved position so the view stays where the user was after the row
             ' count grows.

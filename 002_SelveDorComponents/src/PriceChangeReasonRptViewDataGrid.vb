@@ -39,9 +39,9 @@ Public Class PriceChangeReasonRptViewDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Row index at which the most recently requested page starts. Fill resets it to 0 and each
-    ''' scroll to the bottom adds PageSize, so with the default 60 the pages start at 0, 60, 120 and
-    ''' so on.
+    ''' Row index at which the most recently loaded page starts. Fill resets it to 0 and each
+    ''' scroll to the bottom that loads rows adds PageSize, so with the default 60 the pages start
+    ''' at 0, 60, 120 and so on.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -113,7 +113,7 @@ Public Class PriceChangeReasonRptViewDataGrid
 
     ''' <summary>
     ''' Number of rows requested per page by Fill and ReFill, and the amount m_StartRow advances on
-    ''' each scroll to the bottom.
+    ''' each scroll to the bottom that loads rows.
     ''' </summary>
     <DefaultValue(60)> _
     Public Overridable Property PageSize() As Integer
@@ -249,10 +249,13 @@ Public Class PriceChangeReasonRptViewDataGrid
             ' The thumb has reached the bottom when its value plus one page of scroll reaches the
             ' maximum; for example, Maximum 60 and LargeChange 20 trigger at Value 40 or more.
             If (scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum) Then
-                ' m_StartRow advances even when FillByPage is False, in which case ReFill loads
-                ' nothing.
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                ' m_StartRow advances only when the page brought rows, so not when FillByPage is
+                ' False, in which case ReFill loads nothing.
+                Dim loadedRows As Integer = dsPriceChangeReasonRptViewDataSet1.OrdersDetails.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsPriceChangeReasonRptViewDataSet1.OrdersDetails.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Puts the scroll bar back at the value read on entry, after ReFill may have added
             ' rows and changed its range.

@@ -28,8 +28,8 @@ Public Class ProductAreaDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Start row of the latest requested page: 0 after Fill, then PageSize more after each scroll
-    ''' to the bottom, so 0, 60, 120 with the default size.
+    ''' Start row of the latest loaded page: 0 after Fill, then PageSize more after each scroll
+    ''' to the bottom that loads rows, so 0, 60, 120 with the default size.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -211,8 +211,11 @@ Public Class ProductAreaDataGrid
             ' Triggers once the thumb's value plus LargeChange reaches Maximum; for example, Value
             ' 45 with LargeChange 15 and Maximum 60.
             If (scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum) Then
-                m_StartRow = m_StartRow + m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsProductAreaDataSet1.ProductArea.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductAreaDataSet1.ProductArea.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
             ' Restores the value read on entry, after ReFill may have added rows and changed the
             ' scroll range.

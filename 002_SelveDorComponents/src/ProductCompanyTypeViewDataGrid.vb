@@ -29,12 +29,12 @@ Public Class ProductCompanyTypeViewDataGrid
     Protected m_FillByPage As Boolean = True
     ''' <summary>
     ''' Rows asked for per request; it is also the step by which m_StartRow moves on each scroll to
-    ''' the bottom.
+    ''' the bottom that loads rows.
     ''' </summary>
     Protected m_PageSize As Integer = 60 'predefined Pagesize
     ''' <summary>
-    ''' Offset of the last page requested. Fill resets it to 0 and the scroll handler advances it,
-    ''' so the first scroll-triggered page starts at PageSize.
+    ''' Offset of the last page loaded. Fill resets it to 0 and the scroll handler advances it
+    ''' when a page brings rows, so the first scroll-triggered page starts at PageSize.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 

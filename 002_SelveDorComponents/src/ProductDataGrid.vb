@@ -47,18 +47,18 @@ Public Class ProductDataGrid
     Protected m_FillByProductPackagingIDproductPackagingID As Integer
 
     ''' <summary>
-    ''' When True, rows are fetched one page at a time starting at m_StartRow. When False, Fill
-    ''' loads everything in one call and ReFill does nothing.
+    ''' When True, rows are fetched one page at a time, the next from m_StartRow + m_PageSize. When
+    ''' False, Fill loads everything in one call and ReFill does nothing.
     ''' </summary>
     Protected m_FillByPage As Boolean = True
     ''' <summary>
     ''' Number of rows per page. It is used both as the page length passed to the adapter and as the
-    ''' step by which m_StartRow advances on each scroll to the bottom.
+    ''' step by which m_StartRow advances on each scroll to the bottom that loads rows.
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the most recently requested page. Fill resets it to 0, and the scroll handler adds
-    ''' m_PageSize before each ReFill, so after two extra pages with the default size it is 120.
+    ''' Offset of the most recently loaded page. Fill resets it to 0, and the scroll handler adds
+    ''' m_PageSize when a page loads rows, so after two extra pages with the default size it is 120.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -405,12 +405,15 @@ Public Class ProductDataGrid
             ' and LargeChange 20, a Value of 80 gives 100 >= 100 and triggers a load, while 79
             ' does not.
             If ((CInt(vb.Value) + CInt(vb.LargeChange)) >= vb.Maximum) Then
-                ' Advances the offset before loading. With the default page size the first load is
-                ' 60, the next 120, and so on.
-                m_StartRow += m_PageSize
-                ' If the adapter returns no more rows, m_StartRow still advances on each later
-                ' scroll to the bottom.
-                Me.ReFill(m_StartRow)
+                ' Loads the page after the offset, and advances the offset only if that page brought
+                ' rows. With the default page size the first load is 60, the next 120, and so on.
+                Dim loadedRows As Integer = dsProductDataSet1.Product.Rows.Count
+                Me.ReFill(m_StartRow + m_PageSize)
+                ' If the adapter returns no more rows, m_StartRow stays where it was, so a later
+                ' scroll to the bottom asks for the same page again.
+                If dsProductDataSet1.Product.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' Puts the thumb back at the captured position, so the view stays on the same rows
             ' after the new page extends the range.

@@ -110,8 +110,8 @@ Public Class ProductGroupDataGrid
     Protected m_FillByPage As Boolean = True 'Indica se il datagrid deve riempirsi automaticamente, per pagine
     Protected m_PageSize As Integer = 60 'Indica le dimensioni della pagina
     ''' <summary>
-    ''' Row offset of the last page requested; Fill resets it to 0 and each scroll to the end adds
-    ''' PageSize.
+    ''' Row offset of the last page loaded; Fill resets it to 0 and each scroll to the end that
+    ''' loads rows adds PageSize.
     ''' </summary>
     Protected m_StartRow As Integer = 0 'Indica la prima riga da estrarre nel riempimento per pagine
 
@@ -272,11 +272,14 @@ Public Class ProductGroupDataGrid
             Dim s As ScrollBar = CType(sender, ScrollBar)
             Dim curValue As Integer = s.Value
             ' Near-bottom test: with Maximum 100 and LargeChange 20, values of 80 and above
-            ' trigger a load. m_StartRow goes from 0 to 60 and rows 60 to 119 are requested with
-            ' the default PageSize.
+            ' trigger a load. Rows 60 to 119 are requested with the default PageSize, and
+            ' m_StartRow goes from 0 to 60 only if some of them arrive.
             If ((s.Value + s.LargeChange) >= s.Maximum) Then
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsProductGroupDataSet1.ProductGroup.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductGroupDataSet1.ProductGroup.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' Puts back the position read before ReFill, in case the new rows moved the scroll
             ' bar.

@@ -108,8 +108,8 @@ Public Class ProductLocationDataGrid
     Protected m_FillByPage As Boolean = True 'Indica se il datagrid deve riempirsi automaticamente, per pagine
     Protected m_PageSize As Integer = 60 'Indica le dimensioni della pagina
     ''' <summary>
-    ''' Offset of the page most recently requested by scrolling; it advances by m_PageSize per
-    ''' request and returns to 0 on Fill.
+    ''' Offset of the page most recently loaded by scrolling; it advances by m_PageSize per
+    ''' request that loads rows and returns to 0 on Fill.
     ''' </summary>
     Protected m_StartRow As Integer = 0 'Indica la prima riga da estrarre nel riempimento per pagine
 
@@ -248,8 +248,8 @@ Public Class ProductLocationDataGrid
             ' valorizzo la Data Table con i dati ricavati dal metodo di accesso
             If FillByPage Then
                 If FillMethod = "Fill" Then
-                    ' The offset comes from the caller; the scroll handler passes m_StartRow after
-                    ' advancing it.
+                    ' The offset comes from the caller; the scroll handler passes the offset one
+                    ' page after m_StartRow.
                     daProductLocationDataAdapter1.FillPage(dsProductLocationDataSet1, startRow, PageSize)
                 Else
                     Dim m As System.Reflection.MethodInfo = daProductLocationDataAdapter1.GetType().GetMethod("FillPageBy" & FillMethod.Substring(6))
@@ -271,9 +271,12 @@ Public Class ProductLocationDataGrid
             ' True when the visible part reaches the end of the range. With Maximum 120,
             ' LargeChange 30 and Value 90, 90 + 30 = 120, so the next page is requested.
             If ((s.Value + s.LargeChange) >= s.Maximum) Then
-                ' Advanced even when FillByPage is False, in which case ReFill loads nothing.
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                ' Advanced only when ReFill added rows, so never when FillByPage is False.
+                Dim loadedRows As Integer = dsProductLocationDataSet1.ProductLocation.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductLocationDataSet1.ProductLocation.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' After the new rows are loaded, the scroll position is set back to the value seen on
             ' entry.

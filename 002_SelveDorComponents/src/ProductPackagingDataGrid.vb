@@ -108,8 +108,8 @@ Public Class ProductPackagingDataGrid
     Protected m_FillByPage As Boolean = True 'Indica se il datagrid deve riempirsi automaticamente, per pagine
     Protected m_PageSize As Integer = 60 'Indica le dimensioni della pagina
     ''' <summary>
-    ''' First row of the last requested page; it moves up by m_PageSize at each scroll to the end
-    ''' and goes back to 0 in Fill.
+    ''' First row of the last loaded page; it moves up by m_PageSize at each scroll to the end
+    ''' that loads rows and goes back to 0 in Fill.
     ''' </summary>
     Protected m_StartRow As Integer = 0 'Indica la prima riga da estrarre nel riempimento per pagine
 
@@ -244,7 +244,7 @@ Public Class ProductPackagingDataGrid
             ' valorizzo la Data Table con i dati ricavati dal metodo di accesso
             If FillByPage Then
                 If FillMethod = "Fill" Then
-                    ' Called from the scroll handler with the updated m_StartRow.
+                    ' Called from the scroll handler with the offset of the page after m_StartRow.
                     daProductPackagingDataAdapter1.FillPage(dsProductPackagingDataSet1, startRow, PageSize)
                 Else
                     Dim m As System.Reflection.MethodInfo = daProductPackagingDataAdapter1.GetType().GetMethod("FillPageBy" & FillMethod.Substring(6))
@@ -266,10 +266,13 @@ Public Class ProductPackagingDataGrid
             ' Example: Maximum 200, LargeChange 40 and Value 160 give 200 >= 200, so the next page
             ' is fetched; at Value 150 nothing is loaded.
             If ((s.Value + s.LargeChange) >= s.Maximum) Then
-                m_StartRow += m_PageSize
-                ' m_StartRow has just grown by one page, so this requests the rows after those
-                ' already asked for.
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsProductPackagingDataSet1.ProductPackaging.Rows.Count
+                ' This requests the page after m_StartRow, which grows by one page only when that
+                ' page brought rows.
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductPackagingDataSet1.ProductPackaging.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' The value read on entry is written back once loading is done.
             s.Value = curValue

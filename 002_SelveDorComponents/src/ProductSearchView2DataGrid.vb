@@ -11,8 +11,8 @@ Imports Deklarit.Resources
 ''' table of a dataset that a factory-supplied adapter fills using five filter values. At run
 ''' time, layout builds the column styles and, when FillAtStartup is set, calls Fill, which
 ''' clears the dataset and loads the first page. Each time the vertical scroll bar reaches its
-''' bottom, the scroll handler advances a shared start-row counter by one page and calls ReFill,
-''' which loads the next page into the same dataset without clearing it. Fill and ReFill read
+''' bottom, ReFill loads the next page into the same dataset without clearing it, and the scroll
+''' handler advances a shared start-row counter by one page if rows came. Fill and ReFill read
 ''' the filter fields directly, so the parameter properties must be set before either is called.
 ''' </summary>
 Public Class ProductSearchView2DataGrid
@@ -48,8 +48,8 @@ Public Class ProductSearchView2DataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the last page requested. Fill resets it to 0 and each scroll to the bottom
-    ''' adds m_PageSize, so with 60 rows per page the requests start at 0, 60, 120 and so on.
+    ''' Offset of the last page loaded. Fill resets it to 0 and each scroll to the bottom that loads
+    ''' rows adds m_PageSize, so with 60 rows per page the pages start at 0, 60, 120 and so on.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -264,8 +264,11 @@ Public Class ProductSearchView2DataGrid
             ' changed the scroll range.
             Dim position As Integer = scrollBar.Value
             If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsProductSearchView2DataSet1.Product.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductSearchView2DataSet1.Product.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             scrollBar.Value = position
         End If

@@ -20,9 +20,9 @@ Imports RALBETO
 ''' the PLU code, EAN barcode and accounting code parameters. When the control is laid out
 ''' outside design mode, it builds one fixed table style and, if FillAtStartup is set, calls
 ''' Fill. With FillByPage on, Fill clears the data set, resets m_StartRow and loads the first
-''' PageSize rows. The scroll handler then advances m_StartRow one page at a time, and ReFill
-''' loads each further page into the same, uncleared data set. Set the three parameters before
-''' Fill, since Fill and every later ReFill read them.
+''' PageSize rows. The scroll handler then has ReFill load each further page into the same,
+''' uncleared data set, and advances m_StartRow one page for each that brings rows. Set the
+''' three parameters before Fill, since Fill and every later ReFill read them.
 ''' </summary>
 Public Class ProductSearchViewDataGrid
     Inherits DeklaritDataGrid
@@ -59,9 +59,9 @@ Public Class ProductSearchViewDataGrid
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the last page requested. Fill resets it to 0 and each trigger in
-    ''' VertScrollBar_ValueChanged adds m_PageSize, so after two triggers at the default size it
-    ''' is 120 and ReFill asks for rows 120 to 179.
+    ''' Offset of the last page loaded. Fill resets it to 0 and each trigger in
+    ''' VertScrollBar_ValueChanged that loads rows adds m_PageSize, so after two such triggers
+    ''' at the default size it is 120 and the last ReFill asked for rows 120 to 179.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -159,8 +159,8 @@ Public Class ProductSearchViewDataGrid
     Public Overridable Property FillByPage() As Boolean
         Get
             ' Read at the moment of each Fill and ReFill: when False, Fill loads every
-            ' matching row in one call and ReFill does nothing, so scrolling only moves
-            ' m_StartRow.
+            ' matching row in one call and ReFill does nothing, so scrolling loads nothing and
+            ' leaves m_StartRow where it is.
             Return m_FillByPage
         End Get
         Set(ByVal Value As Boolean)
@@ -349,10 +349,13 @@ Public Class ProductSearchViewDataGrid
         ' rows can change the bar's range.
         Dim oldValue As Integer = scrollBar.Value
         If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-            ' The offset advances by a full page on every trigger, whatever number of rows the
-            ' previous page returned.
-            m_StartRow += m_PageSize
-            Me.ReFill(m_StartRow)
+            ' The page after m_StartRow is requested; if it brought any rows, the offset advances
+            ' by a full page, whatever number of rows it returned.
+            Dim loadedRows As Integer = dsProductSearchViewDataSet1.Product.Rows.Count
+            Me.ReFill(m_StartRow + m_PageSize)
+            If dsProductSearchViewDataSet1.Product.Rows.Count > loadedRows Then
+                m_StartRow += m_PageSize
+            End If
         End If
 
         ' Assigning a value different from the current one raises ValueChanged again,

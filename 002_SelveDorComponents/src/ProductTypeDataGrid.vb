@@ -40,8 +40,8 @@ Public Class ProductTypeDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the last requested page: reset to 0 by Fill and raised by m_PageSize on each
-    ''' scroll trigger, giving 60, 120, 180 at the default size.
+    ''' Offset of the last loaded page: reset to 0 by Fill and raised by m_PageSize on each
+    ''' scroll trigger that loads rows, giving 60, 120, 180 at the default size.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -304,8 +304,11 @@ Public Class ProductTypeDataGrid
         Dim scrollBar As ScrollBar = DirectCast(sender, ScrollBar)
         Dim oldValue As Integer = scrollBar.Value
         If scrollBar.Value + scrollBar.LargeChange >= scrollBar.Maximum Then
-            m_StartRow += m_PageSize
-            Me.ReFill(m_StartRow)
+            Dim loadedRows As Integer = dsProductTypeDataSet1.ProductType.Rows.Count
+            Me.ReFill(m_StartRow + m_PageSize)
+            If dsProductTypeDataSet1.ProductType.Rows.Count > loadedRows Then
+                m_StartRow += m_PageSize
+            End If
         End If
 
         scrollBar.Value = oldValue

@@ -46,8 +46,8 @@ Public Class ProductViewDataGrid
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Start row of the most recently requested page. Fill resets it to 0 and each scroll to
-    ''' the bottom adds m_PageSize, giving 0, 60, 120 with the default page size.
+    ''' Start row of the most recently loaded page. Fill resets it to 0 and each scroll to
+    ''' the bottom that loads rows adds m_PageSize, giving 0, 60, 120 with the default page size.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -326,12 +326,15 @@ Public Class ProductViewDataGrid
             ' Value plus LargeChange reaching Maximum means the last screenful is in view.
             ' With Maximum 60 and LargeChange 20, any value from 40 up triggers the next page.
             If (objScroll.Value + objScroll.LargeChange) >= objScroll.Maximum Then
-                ' Advanced before ReFill so each trigger asks for the following page.
-                ' m_StartRow still advances when FillByPage is False, though ReFill then loads
+                ' Each trigger asks for the page after m_StartRow, and m_StartRow advances only
+                ' when that page brought rows, so not when FillByPage is False and ReFill loads
                 ' nothing.
-                m_StartRow = m_StartRow + m_PageSize
+                Dim loadedRows As Integer = dsProductViewDataSet1.Product.Rows.Count
 
-                ReFill(m_StartRow)
+                ReFill(m_StartRow + m_PageSize)
+                If dsProductViewDataSet1.Product.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
 
             ' Puts the scroll position back to the value read before the refill, so anything

@@ -43,11 +43,11 @@ Public Class SearchOrderItemsDataGrid
     Protected m_FillByPage As Boolean = True
     ''' <summary>
     ''' Rows requested per FillPage call, and also the step by which m_StartRow advances on
-    ''' scroll.
+    ''' a scroll that loads rows.
     ''' </summary>
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Start row of the most recently requested page: 0 after Fill, then 60, 120 and so on with
+    ''' Start row of the most recently loaded page: 0 after Fill, then 60, 120 and so on with
     ''' the default page size.
     ''' </summary>
     Protected m_StartRow As Integer = 0
@@ -295,11 +295,14 @@ Public Class SearchOrderItemsDataGrid
             ' Value plus LargeChange reaching Maximum means the last screenful is in view.
             ' With Maximum 60 and LargeChange 20, any value from 40 up triggers a load.
             If (objScroll.Value + objScroll.LargeChange) >= objScroll.Maximum Then
-                ' Advanced before ReFill, so with PageSize 60 the first trigger loads from row
-                ' 60 and the next from row 120.
-                m_StartRow = m_StartRow + m_PageSize
+                ' With PageSize 60 the first trigger loads from row 60 and, once that page brought
+                ' rows and m_StartRow advanced, the next from row 120.
+                Dim loadedRows As Integer = dsSearchOrderItemsDataSet1.OrdersDetails.Rows.Count
 
-                ReFill(m_StartRow)
+                ReFill(m_StartRow + m_PageSize)
+                If dsSearchOrderItemsDataSet1.OrdersDetails.Rows.Count > loadedRows Then
+                    m_StartRow = m_StartRow + m_PageSize
+                End If
             End If
 
             ' Restores the scroll value read before the refill, so anything that moved it

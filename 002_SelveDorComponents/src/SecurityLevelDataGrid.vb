@@ -99,8 +99,8 @@ Public Class SecurityLevelDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Row offset of the last page requested; Fill resets it to 0 and each scroll to the bottom
-    ''' adds PageSize to it.
+    ''' Row offset of the last page loaded; Fill resets it to 0 and each scroll to the bottom
+    ''' that loads rows adds PageSize to it.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -217,8 +217,8 @@ Public Class SecurityLevelDataGrid
             Else
                 '* fill with all records
                 If Me.FillMethod = "Fill" Then
-                    ' Loads every row at once; scrolling then only moves m_StartRow, because
-                    ' ReFill loads nothing when FillByPage is False.
+                    ' Loads every row at once; scrolling then adds nothing and leaves m_StartRow
+                    ' alone, because ReFill loads nothing when FillByPage is False.
                     Me.daSecurityLevelDataAdapter1.Fill(Me.dsSecurityLevelDataSet1)
                 Else
                     ' Without paging, the method is looked up by the full FillMethod name; when
@@ -278,10 +278,13 @@ Public Class SecurityLevelDataGrid
             ' 60 and LargeChange 20, Value 40 gives 60 >= 60, so rows 60 to 119 are requested next
             ' with a PageSize of 60.
             If (sb.Value + sb.LargeChange) >= sb.Maximum Then
-                ' m_StartRow is advanced before the call even when FillByPage is False, although
-                ' ReFill then loads nothing.
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                ' m_StartRow is advanced only when the page brought rows, so not when FillByPage is
+                ' False and ReFill loads nothing.
+                Dim loadedRows As Integer = dsSecurityLevelDataSet1.SecurityLevel().Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsSecurityLevelDataSet1.SecurityLevel().Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
 
             ' Setting Value raises ValueChanged again, but with the thumb still at the bottom that

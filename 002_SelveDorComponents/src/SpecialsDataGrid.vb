@@ -96,8 +96,8 @@ Public Class SpecialsDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Offset of the last requested page; Fill sets it back to 0 and each scroll to the bottom adds
-    ''' PageSize.
+    ''' Offset of the last loaded page; Fill sets it back to 0 and each scroll to the bottom that
+    ''' loads rows adds PageSize.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -211,8 +211,8 @@ Public Class SpecialsDataGrid
             Else
                 '* fill with all records
                 If Me.FillMethod = "Fill" Then
-                    ' Every row is loaded in a single call; later scrolling only moves m_StartRow,
-                    ' since ReFill ignores requests when FillByPage is False.
+                    ' Every row is loaded in a single call; later scrolling adds nothing and leaves
+                    ' m_StartRow alone, since ReFill ignores requests when FillByPage is False.
                     Me.daSpecialsDataAdapter1.Fill(Me.dsSpecialsDataSet1)
                 Else
                     ' The full FillMethod name is looked up; when the adapter has no public method
@@ -268,10 +268,13 @@ Public Class SpecialsDataGrid
             ' For example, with Maximum 60, LargeChange 20 and Value 40, 40 + 20 = 60 >= 60, so
             ' the page at m_StartRow + PageSize is requested.
             If (sb.Value + sb.LargeChange) >= sb.Maximum Then
-                ' Advanced even when FillByPage is False, although no rows are loaded in that
-                ' case.
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                ' Advanced only when the page brought rows, so not when FillByPage is False and
+                ' no rows are loaded.
+                Dim loadedRows As Integer = dsSpecialsDataSet1.Specials().Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsSpecialsDataSet1.Specials().Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
 
             ' Assigning Value can raise ValueChanged again, and if the thumb is still at the

@@ -136,8 +136,8 @@ Public Class SpecieDataGrid
             Return m_PageSize
         End Get
         Set(ByVal value As Integer)
-            ' Rows asked for per FillPage call and also the step added to m_StartRow on each
-            ' scroll fetch; with the default 60, pages start at rows 0, 60, 120 and so on.
+            ' Rows asked for per FillPage call and also the step added to m_StartRow on each scroll
+            ' fetch that loads rows; with the default 60, pages start at rows 0, 60, 120 and so on.
             m_PageSize = value
         End Set
     End Property
@@ -281,8 +281,8 @@ Public Class SpecieDataGrid
 
     ''' <summary>
     ''' Turns scrolling into incremental loading: when the thumb's visible span reaches the end
-    ''' of the track it advances m_StartRow by one page, calls ReFill, then puts the thumb back
-    ''' where it was.
+    ''' of the track it calls ReFill for the page after m_StartRow, advances m_StartRow by one
+    ''' page if that brought rows, then puts the thumb back where it was.
     ''' </summary>
     Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -310,12 +310,14 @@ Public Class SpecieDataGrid
             ' track is about to reach the end of the bar
             If (sBar.Value + sBar.LargeChange) >= sBar.Maximum Then
                 ' Fetch another page of data
-                m_StartRow += m_PageSize
+                Dim loadedRows As Integer = dsSpecieDataSet1.Specie.Rows.Count
                 ' Example: Value 45, LargeChange 10 and Maximum 55 give 55 >= 55, so
-                ' m_StartRow goes from 0 to 60 and ReFill loads from row 60; only Fill resets
-                ' m_StartRow, and each qualifying event advances it again even when the last
-                ' fetch returned no rows.
-                Call ReFill(m_StartRow)
+                ' ReFill loads from row 60 and m_StartRow goes from 0 to 60 only if rows came;
+                ' only Fill resets m_StartRow.
+                Call ReFill(m_StartRow + m_PageSize)
+                If dsSpecieDataSet1.Specie.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
 
             ' Retain the original scroll bar value by resetting it

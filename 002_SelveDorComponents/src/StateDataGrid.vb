@@ -127,8 +127,8 @@ Public Class StateDataGrid
             Return m_PageSize
         End Get
         Set(ByVal value As Integer)
-            ' Rows per FillPage call and the step added to m_StartRow on each scroll fetch;
-            ' with the default 60 pages start at 0, 60, 120.
+            ' Rows per FillPage call and the step added to m_StartRow on each scroll fetch that
+            ' loads rows; with the default 60 pages start at 0, 60, 120.
             m_PageSize = value
         End Set
     End Property
@@ -262,8 +262,9 @@ Public Class StateDataGrid
 #End Region
 
     ''' <summary>
-    ''' When the thumb's visible span reaches the end of the track, advances m_StartRow by one
-    ''' page, calls ReFill, then restores the thumb position read before the fetch.
+    ''' When the thumb's visible span reaches the end of the track, calls ReFill for the page
+    ''' after m_StartRow, advances m_StartRow by one page if that brought rows, then restores the
+    ''' thumb position read before the fetch.
     ''' </summary>
     Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -290,11 +291,14 @@ Public Class StateDataGrid
             ' track is about to reach the end of the bar
             If (sBar.Value + sBar.LargeChange) >= sBar.Maximum Then
                 ' Fetch another page of data
-                m_StartRow += m_PageSize
+                Dim loadedRows As Integer = dsStateDataSet1.State.Rows.Count
                 ' Example: Value 30, LargeChange 20 and Maximum 50 give 50 >= 50, so
-                ' m_StartRow goes from 0 to 60 and ReFill loads from row 60; only Fill resets
-                ' m_StartRow.
-                Call ReFill(m_StartRow)
+                ' ReFill loads from row 60 and m_StartRow goes from 0 to 60 only if rows came;
+                ' only Fill resets m_StartRow.
+                Call ReFill(m_StartRow + m_PageSize)
+                If dsStateDataSet1.State.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
 
             ' Retain the original scroll bar value by resetting it

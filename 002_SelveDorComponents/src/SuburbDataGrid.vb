@@ -127,8 +127,8 @@ Public Class SuburbDataGrid
             Return m_PageSize
         End Get
         Set(ByVal value As Integer)
-            ' Rows per FillPage call and the step added to m_StartRow per scroll fetch; with
-            ' the default 60 pages start at 0, 60, 120.
+            ' Rows per FillPage call and the step added to m_StartRow per scroll fetch that
+            ' loads rows; with the default 60 pages start at 0, 60, 120.
             m_PageSize = value
         End Set
     End Property
@@ -263,8 +263,9 @@ Public Class SuburbDataGrid
 #End Region
 
     ''' <summary>
-    ''' When the thumb's visible span reaches the end of the track, advances m_StartRow by one
-    ''' page, calls ReFill, then restores the thumb position read before the fetch.
+    ''' When the thumb's visible span reaches the end of the track, calls ReFill for the page
+    ''' after m_StartRow, advances m_StartRow by one page if that brought rows, then restores the
+    ''' thumb position read before the fetch.
     ''' </summary>
     Private Sub VertScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -291,11 +292,14 @@ Public Class SuburbDataGrid
             ' track is about to reach the end of the bar
             If (sBar.Value + sBar.LargeChange) >= sBar.Maximum Then
                 ' Fetch another page of data
-                m_StartRow += m_PageSize
+                Dim loadedRows As Integer = dsSuburbDataSet1.Suburb.Rows.Count
                 ' Example: after one earlier fetch m_StartRow is 60; Value 100, LargeChange 20
-                ' and Maximum 120 give 120 >= 120, so m_StartRow becomes 120 and ReFill loads
-                ' from row 120; only Fill sets it back to 0.
-                Call ReFill(m_StartRow)
+                ' and Maximum 120 give 120 >= 120, so ReFill loads from row 120 and m_StartRow
+                ' becomes 120 only if rows came; only Fill sets it back to 0.
+                Call ReFill(m_StartRow + m_PageSize)
+                If dsSuburbDataSet1.Suburb.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
 
             ' Retain the original scroll bar value by resetting it

@@ -37,8 +37,8 @@ Public Class SuburbSearchDataGrid
         protected m_FillByPage as Boolean = true
         protected m_PageSize as Integer = 60
         ''' <summary>
-        ''' Row offset of the last page requested; Fill resets it to 0 and each scroll to the bottom
-        ''' advances it by m_PageSize.
+        ''' Row offset of the last page loaded; Fill resets it to 0 and each scroll to the bottom
+        ''' that loads rows advances it by m_PageSize.
         ''' </summary>
         protected m_StartRow as Integer = 0
 
@@ -239,12 +239,15 @@ m_ParametertxtSearchSuburb _
                 Dim sb As System.Windows.Forms.ScrollBar = CType(sender, System.Windows.Forms.ScrollBar)
                 Dim firstValue As Integer = sb.Value
                 ' True once the visible window reaches the end of the range; for example, Maximum
-                ' 60, LargeChange 20 and Value 40 give 40+20 >= 60, so the offset moves from 0 to
-                ' 60 and rows 60 to 119 are requested.
+                ' 60, LargeChange 20 and Value 40 give 40+20 >= 60, so rows 60 to 119 are requested
+                ' and the offset moves from 0 to 60 only if rows came.
                 If sb.Value + sb.LargeChange >= sb.Maximum Then
                     '... Add Another Page
-                    m_StartRow = m_StartRow + m_PageSize
-                    ReFill(m_StartRow)
+                    Dim loadedRows As Integer = dsSuburbSearchDataSet1.Suburb.Rows.Count
+                    ReFill(m_StartRow + m_PageSize)
+                    If dsSuburbSearchDataSet1.Suburb.Rows.Count > loadedRows Then
+                        m_StartRow = m_StartRow + m_PageSize
+                    End If
                 End If
                 ' Adding rows changes the scroll range, so the position the user scrolled to is
                 ' put back.

@@ -11,8 +11,8 @@ Imports Deklarit.Components
 ''' layout time, outside the designer, the grid builds its column style and, when FillAtStartup
 ''' is set, calls Fill. Fill clears the dataset and loads either the first page or every row. It
 ''' uses the adapter's default method or one named by FillMethod and found by reflection.
-''' Scrolling near the bottom moves m_StartRow forward by PageSize and calls ReFill, which loads
-''' that page into the same dataset without clearing it.
+''' Scrolling near the bottom calls ReFill, which loads the next page into the same dataset
+''' without clearing it, and moves m_StartRow forward by PageSize if rows came.
 ''' </summary>
 Public Class VehicleDataGrid
     Inherits Deklarit.Components.DeklaritDataGrid
@@ -28,8 +28,8 @@ Public Class VehicleDataGrid
     Protected m_FillByPage As Boolean = True
     Protected m_PageSize As Integer = 60
     ''' <summary>
-    ''' Row offset of the last page requested. Fill resets it to 0 and the scroll handler adds
-    ''' m_PageSize each time the bottom is reached.
+    ''' Row offset of the last page loaded. Fill resets it to 0 and the scroll handler adds
+    ''' m_PageSize each time the bottom is reached and a page brings rows.
     ''' </summary>
     Protected m_StartRow As Integer = 0
 
@@ -235,10 +235,14 @@ Public Class VehicleDataGrid
             Dim myvscroll As System.Windows.Forms.ScrollBar = CType(sender, System.Windows.Forms.ScrollBar)
             Dim row As Integer = myvscroll.Value
             ' Example: Value 40, LargeChange 20 and Maximum 60 give 40 + 20 >= 60. With
-            ' PageSize 60, m_StartRow then goes from 0 to 60 and the next page is requested.
+            ' PageSize 60, the page from row 60 is then requested, and m_StartRow goes from 0 to
+            ' 60 only if it brought rows.
             If myvscroll.Value + myvscroll.LargeChange >= myvscroll.Maximum Then
-                m_StartRow += m_PageSize
-                ReFill(m_StartRow)
+                Dim loadedRows As Integer = dsVehicleDataSet1.Vehicle.Rows.Count
+                ReFill(m_StartRow + m_PageSize)
+                If dsVehicleDataSet1.Vehicle.Rows.Count > loadedRows Then
+                    m_StartRow += m_PageSize
+                End If
             End If
             ' The position read before ReFill is set back, so the user stays at the row they
             ' scrolled to.
