@@ -218,6 +218,29 @@ Public Class GridTests
     End Sub
 
     ''' <summary>
+    ''' A work-with grid scrolled to the bottom again after its last page loads nothing, and a row
+    ''' added since then is loaded by the next scroll to the bottom.
+    ''' </summary>
+    <Fact>
+    Public Sub AWorkWithGridLoadsARowAddedAfterItsLastPageWasReached()
+        Dim db = TestDb.Fresh()
+        db.Exec("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 120) INSERT INTO ProductGroup SELECT i, 'G' || i, 1 FROM n")
+        Using form = Open("ProductGroupDataGrid")
+            Dim bar = CType(GetType(DataGrid).GetProperty("VertScrollBar", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form.Controls(0)), ScrollBar)
+            Dim toBottom = Sub()
+                               bar.Value = 0
+                               bar.Value = bar.Maximum - bar.LargeChange + 1
+                               Application.DoEvents()
+                           End Sub
+            toBottom()
+            toBottom()
+            db.Exec("INSERT INTO ProductGroup VALUES (121, 'G121', 1)")
+            toBottom()
+            Assert.Equal(121, Shown(form, "ProductGroupID").Length)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Ctrl+End on a work-with grid over 130 rows goes to the 60th, last loaded row, which loads the next page.
     ''' </summary>
     <Fact>
