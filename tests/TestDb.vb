@@ -3,7 +3,7 @@ Imports Mono.Data.Sqlite
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' A fresh SQLite database built from 001_RALBETO/schema.sql, installed as the data layer's
+''' A fresh SQLite database built from RALBETO/schema.sql, installed as the data layer's
 ''' configuration provider, so every adapter and reader the test makes runs against it.
 ''' </summary>
 Public NotInheritable Class TestDb
