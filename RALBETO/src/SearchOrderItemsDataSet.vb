@@ -1,5 +1,5 @@
 ''' <summary>
-''' Strongly typed DataSet that SearchOrderItemsDataAdapter (Find_Orders_And_OrdersDetails.da.vb)
+''' Strongly typed DataSet that SearchOrderItemsDataAdapter
 ''' fills and SearchOrderItemsDataGrid shows: one OrdersDetails table holding the order lines found
 ''' by a text, a product code and a checkout date range. Its columns follow the order in which the
 ''' adapter reads them.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Strongly typed DataSet that SuburbSearchDataAdapter (Suburb_Search.vb) fills and
+''' Strongly typed DataSet that SuburbSearchDataAdapter fills and
 ''' SuburbSearchDataGrid shows: one Suburb table holding the suburbs whose name contains a search
 ''' text. Its columns follow the order in which the adapter reads them.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The OrdersDetails that dvProductSaleSummaryDataAdapter (cvProductSaleSummary.view.vb) fills: the
+''' The OrdersDetails that dvProductSaleSummaryDataAdapter fills: the
 ''' sale lines of orders made within a date range, of one company or of all, with their product,
 ''' prices and line total.
 ''' </summary>
