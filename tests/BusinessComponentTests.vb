@@ -1,7 +1,7 @@
 Imports RALBETO
 
 ''' <summary>
-''' The Maintain job of the business components whose typed DataSets were missing: each adapter
+''' Maintaining the business components whose typed DataSets were missing: each adapter
 ''' inserts, reads back (Fill, and a second page through FillPage), changes and deletes rows through
 ''' its own Update, on a fresh database built from the schema.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports RALBETO
 
 ''' <summary>
-''' The view and report jobs whose typed DataSets came with the first commit: each is filled through
+''' The views and reports whose typed DataSets came with the first commit: each is filled through
 ''' its adapter with the parameters the adapter takes (rows that must not match included), a second
 ''' page comes through FillPage, and the view's reader, opened the same way, returns the same rows.
 ''' </summary>

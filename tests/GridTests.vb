@@ -3,7 +3,7 @@ Imports System.Globalization
 Imports System.Reflection
 
 ''' <summary>
-''' The grid jobs as the program runs them: each grid and wrapper of SelveDor.Components made by
+''' The grids as the program runs them: each grid and wrapper of SelveDor.Components made by
 ''' name as example/ makes it, shown in a Form over a fresh database, and the rows of its DataView
 ''' checked; then paging on scroll and filtering through a wrapper's properties.
 ''' </summary>
@@ -84,7 +84,7 @@ Public Class GridTests
     End Function
 
     ''' <summary>
-    ''' One case per grid job: the grid and each of its wrappers, given the pairs, open over the seed
+    ''' One case per grid: the grid and each of its wrappers, given the pairs, open over the seed
     ''' and show its one row, whose column has the expected value (expect = "Column=Value").
     ''' </summary>
     <Theory>

@@ -1,7 +1,7 @@
 Imports RALBETO
 
 ''' <summary>
-''' The Maintain job of the business components whose typed DataSets came with the first commit:
+''' Maintaining the business components whose typed DataSets came with the first commit:
 ''' each adapter inserts, reads back (Fill, by key, by each foreign key, a second page, the count and
 ''' the reader), changes and deletes rows through its own Update, on a fresh database built from the
 ''' schema; then the adapters' typed exceptions, one test per kind.

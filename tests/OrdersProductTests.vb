@@ -1,7 +1,7 @@
 Imports RALBETO
 
 ''' <summary>
-''' The Orders (with OrdersDetails) and Product (with ProductException) jobs through their adapters,
+''' The Orders (with OrdersDetails) and Product (with ProductException) business components through their adapters,
 ''' and the order report set as a caller fills it.
 ''' </summary>
 Public Class OrdersProductTests

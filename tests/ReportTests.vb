@@ -1,7 +1,7 @@
 Imports RALBETO
 
 ''' <summary>
-''' The report jobs (jobs.md, Report): each report is filled through its adapter, or its reader
+''' The reports: each report is filled through its adapter, or its reader
 ''' opened, for January on the orders Seed inserts, and the rows and totals it returns are checked.
 ''' </summary>
 Public Class ReportTests

@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports RALBETO
 
 ''' <summary>
-''' One test per view job: rows go into a fresh database, the view is filled through its adapter
+''' One test per view: rows go into a fresh database, the view is filled through its adapter
 ''' with the parameters the adapter takes (one row that must not match included), a second page
 ''' comes through FillPage, and the view's reader is opened with the same parameters.
 ''' </summary>
