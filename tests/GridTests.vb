@@ -139,10 +139,10 @@ Public Class GridTests
     <InlineData("PriceChangeReasonRptView", "PriceChangeReasonRptViewUserDataGrid dgPriceChangeReasonRptViewUserDataGrid", "PriceChangeReason=Sale", "ParameterdtStartOrderDate=2026-03-01", "ParameterdtEndOrderDate=2026-03-31")>
     Public Sub EachGridAndItsWrappersShowTheSeededRow(grid As String, wrappers As String, expect As String, ParamArray pairs() As String)
         Seed()
-        Dim column = expect.Split("="c)
+        Dim columnValue = expect.Split("="c)
         For Each name In (grid & "DataGrid " & wrappers).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             Using form = Open(name, pairs)
-                Assert.Equal(name & ": " & column(1), name & ": " & String.Join(", ", Shown(form, column(0))))
+                Assert.Equal(name & ": " & columnValue(1), name & ": " & String.Join(", ", Shown(form, columnValue(0))))
             End Using
         Next
     End Sub
@@ -164,12 +164,12 @@ Public Class GridTests
     <MemberData(NameOf(BareGrids))>
     Public Sub AGridGivenANewDataSetShowsWhatFillLoadsIntoIt(grid As String, expect As String, ParamArray pairs() As String)
         Seed()
-        Dim column = expect.Split("="c)
+        Dim columnValue = expect.Split("="c)
         Using form = Open(grid & "DataGrid", pairs.Concat({"FillAtStartup=False"}).ToArray())
             Dim control = form.Controls(0)
             CallByName(control, "DataSet", CallType.Let, Activator.CreateInstance(CallByName(control, "DataSet", CallType.Get).GetType()))
             CallByName(control, "Fill", CallType.Method)
-            Assert.Equal(grid & ": " & column(1), grid & ": " & String.Join(", ", Shown(form, column(0))))
+            Assert.Equal(grid & ": " & columnValue(1), grid & ": " & String.Join(", ", Shown(form, columnValue(0))))
         End Using
     End Sub
 

@@ -57,9 +57,9 @@ Public Class ReportTests
     ''' checkout, with its lines.
     ''' </summary>
     Private Shared Sub AddOrder(db As TestDb, id As Integer, company As Integer, checkout As String, ParamArray lines As Object()())
-        Dim out = Date.Parse(checkout)
+        Dim checkoutDate = Date.Parse(checkout)
         db.Exec("INSERT INTO [Orders] ([OrderID], [OrderNo], [OrderAccountID], [CompanyID], [EmployeeID], [OrderedDate], [OrderCheckoutDate], [OrderDiscount], [OrderPackaged], [OrderHalfPackaged], [OrderReady], [OrderInactive], [OrderExported], [OrderNote], [OrderDelivery], [OrderPickup], [OrderInstructions])
-            VALUES (@p0, @p1, @p2, @p3, 1, @p4, @p5, 0, 0, 0, 0, 0, 0, '', 0, 0, '')", id, "SO-" & id, "AC-" & id, company, out.AddDays(-1).ToString("yyyy-MM-dd 08:00:00"), out.ToString("yyyy-MM-dd 08:00:00"))
+            VALUES (@p0, @p1, @p2, @p3, 1, @p4, @p5, 0, 0, 0, 0, 0, 0, '', 0, 0, '')", id, "SO-" & id, "AC-" & id, company, checkoutDate.AddDays(-1).ToString("yyyy-MM-dd 08:00:00"), checkoutDate.ToString("yyyy-MM-dd 08:00:00"))
         For Each line In lines
             AddLine(db, id, line)
         Next
@@ -69,9 +69,9 @@ Public Class ReportTests
     ''' Inserts an order line: product, weight, quantity supplied, unit price, priced by weight,
     ''' quantity asked and an optional note.
     ''' </summary>
-    Private Shared Sub AddLine(db As TestDb, order As Integer, l As Object())
+    Private Shared Sub AddLine(db As TestDb, order As Integer, line As Object())
         db.Exec("INSERT INTO [OrdersDetails] ([OrderID], [ProductID], [OrderItemWeight], [OrderItemQuantity], [ItemUnitPrice], [OrderItemWeightBased], [ItemQuantity], [OrderItemNote], [OrderItemType], [ProductPick], [InPickingList], [PriceChangeReason])
-            VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 'Kg', 0, 0, '')", order, l(0), l(1), l(2), l(3), l(4), l(5), If(l.Length > 6, l(6), ""))
+            VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 'Kg', 0, 0, '')", order, line(0), line(1), line(2), line(3), line(4), line(5), If(line.Length > 6, line(6), ""))
     End Sub
 
     ''' <summary>The integer column of each row (of a filled table or, read to its end and closed, of a reader).</summary>

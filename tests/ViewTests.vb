@@ -26,8 +26,8 @@ Public Class ViewTests
         db.Exec("INSERT INTO Company (CompanyID, CompanyName, CompanyTruckRunNo, CompanyDeliveryPriority, CompanyTerminalNo, CompanyPricingLevel, CompanyInactive, CompanyAddress, CompanyWebsite, CompanyCode, SuburbID, StateID) VALUES (@p0, @p1, 0, 0, 0, 0, 0, '', '', '', 1, 1)", id, name)
     End Sub
 
-    Private Shared Sub Contact(db As TestDb, first As String, monday As Integer, tuesday As Integer, inactive As Integer, completed As Integer, Optional nextCall As String = Nothing)
-        db.Exec("INSERT INTO CompanyContact (CompanyContactFirstName, CompanyContactMonday, CompanyContactTuesday, CompanyContactInactive, CompanyContactCompleted, CompanyContactAnotherCallDateTime, CompanyContactSunday, CompanyContactWednesday, CompanyContactThursday, CompanyContactFriday, CompanyContactSaturday, CompanyContactLastName, CompanyContactNo, CompanyFaxNo, CompanyEmail, CompanyContactCallTime, CompanyID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 0, 0, 0, 0, 0, '', '', '', '', '', 1)", first, monday, tuesday, inactive, completed, nextCall)
+    Private Shared Sub Contact(db As TestDb, firstName As String, monday As Integer, tuesday As Integer, inactive As Integer, completed As Integer, Optional nextCall As String = Nothing)
+        db.Exec("INSERT INTO CompanyContact (CompanyContactFirstName, CompanyContactMonday, CompanyContactTuesday, CompanyContactInactive, CompanyContactCompleted, CompanyContactAnotherCallDateTime, CompanyContactSunday, CompanyContactWednesday, CompanyContactThursday, CompanyContactFriday, CompanyContactSaturday, CompanyContactLastName, CompanyContactNo, CompanyFaxNo, CompanyEmail, CompanyContactCallTime, CompanyID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 0, 0, 0, 0, 0, '', '', '', '', '', 1)", firstName, monday, tuesday, inactive, completed, nextCall)
     End Sub
 
     ''' <summary>A product of type 1 or 2 (Beef, Lamb) in packaging 1; the types and packaging are added on first use.</summary>
