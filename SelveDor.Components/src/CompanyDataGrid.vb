@@ -31,7 +31,7 @@ Public Class CompanyDataGrid
     ''' </summary>
     Protected dsCompanyDataSet1 As RALBETO.CompanyDataSet
     ''' <summary>
-    ''' Taken from SMS.DataAdapterFactory in the constructor and taken again at the start of
+    ''' Taken from RALBETO.DataAdapterFactory in the constructor and taken again at the start of
     ''' every Fill, so a provider installed after construction is used from the next Fill
     ''' onward.
     ''' </summary>
@@ -114,7 +114,7 @@ Public Class CompanyDataGrid
         ' will use.
         SetGridProperties(daCompanyDataAdapter1, dsCompanyDataSet1)
 
-        'Setting Fill Methods stores values in class activate FillMethodConverter
+        'Setting Fill Methods stores values in class activate FillMethodsConverter
         Dim sValues() As String = {"Fill", "FillByGroupID", "FillByCompanyTypeID", "FillByStateID", "FillBySuburbID"}
         ' These five names are the only values the Fill and ReFill branches are written for.
         ' Any entry other than "Fill" must start with "FillBy" and must have a matching

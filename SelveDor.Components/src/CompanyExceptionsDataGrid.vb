@@ -15,7 +15,7 @@ Public Class CompanyExceptionsDataGrid
     ''' </summary>
     Protected dsCompanyExceptionsDataSet1 As RALBETO.CompanyExceptionsDataSet
     ''' <summary>
-    ''' Taken from SMS.DataAdapterFactory in the constructor and fetched again at the start of every
+    ''' Taken from RALBETO.DataAdapterFactory in the constructor and fetched again at the start of every
     ''' Fill, so a provider installed after construction is used on the next Fill.
     ''' </summary>
     Protected daCompanyExceptionsDataAdapter1 As RALBETO.ICompanyExceptionsDataAdapter

@@ -21,7 +21,7 @@ Public Class EmployeeViewDataGrid
     ''' </summary>
     Protected dsEmployeeViewDataSet1 As RALBETO.EmployeeViewDataSet
     ''' <summary>
-    ''' Comes from SMS.DataAdapterFactory, which Fill asks again before every full load.
+    ''' Comes from RALBETO.DataAdapterFactory, which Fill asks again before every full load.
     ''' </summary>
     Protected daEmployeeViewDataAdapter1 As RALBETO.IEmployeeViewDataAdapter
     Protected dv1 As DataView

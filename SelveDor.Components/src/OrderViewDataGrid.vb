@@ -8,7 +8,7 @@ Public Class OrderViewDataGrid
 	''' </summary>
 	Protected dsOrderViewDataSet1 As RALBETO.OrderViewDataSet
 	''' <summary>
-	''' Fetched from SMS.DataAdapterFactory in the constructor and fetched again at the start of
+	''' Fetched from RALBETO.DataAdapterFactory in the constructor and fetched again at the start of
 	''' every Fill, so a provider set after construction is used from the next Fill on.
 	''' </summary>
 	Protected daOrderViewDataAdapter1 As RALBETO.IOrderViewDataAdapter

@@ -23,7 +23,7 @@ Public Class OrdersDataGrid
 	#Region " Strongly Typed DataAdapter Declaration "
 	
 	''' <summary>
-	''' Adapter taken from SMS.DataAdapterFactory. Fill fetches a fresh one from the factory on
+	''' Adapter taken from RALBETO.DataAdapterFactory. Fill fetches a fresh one from the factory on
 	''' every call, so this reference can change after each Fill.
 	''' </summary>
 	Protected daOrdersDataAdapter1 As RALBETO.IOrdersDataAdapter
