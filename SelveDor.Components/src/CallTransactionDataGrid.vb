@@ -226,8 +226,8 @@ Public Class CallTransactionDataGrid
 	''' Create the datagrid style
 	''' </Summary>
 	Private Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
-		If CType(Me, DataGrid).TableStyles.Count = 0 Then
-			CType(Me, DataGrid).TableStyles.Add(GetTableStyleCallTransaction(dataGrid1))
+		If Me.TableStyles.Count = 0 Then
+			Me.TableStyles.Add(GetTableStyleCallTransaction(dataGrid1))
 		End If
 	End Sub
 

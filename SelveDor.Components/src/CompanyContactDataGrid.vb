@@ -340,12 +340,12 @@ Public Class CompanyContactDataGrid
 	Private Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
 		' Styles are added only when the grid has none, so a style added in the designer or by an
 		' earlier call is kept and repeated calls do not stack styles.
-		If CType(Me, DataGrid).TableStyles.Count = 0 Then
-			CType(Me, DataGrid).TableStyles.Clear()
+		If Me.TableStyles.Count = 0 Then
+			Me.TableStyles.Clear()
 			' dataGrid1 is this grid, passed in by CreateGridTablesStyles, so the colours copied
 			' at the end come from the grid itself.
 			Dim CompanyContactStyle As DataGridTableStyle = GetTableStyleCompanyContact(dataGrid1)
-			CType(Me, DataGrid).TableStyles.Add(CompanyContactStyle)
+			Me.TableStyles.Add(CompanyContactStyle)
 		End If
 	End Sub
 

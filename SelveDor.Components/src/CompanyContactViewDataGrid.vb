@@ -323,10 +323,10 @@ Public Class CompanyContactViewDataGrid
 	Private Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
 		' A style is added only when none exists, so a designer style survives and repeated calls
 		' add nothing.
-		If CType(Me, DataGrid).TableStyles.Count = 0 Then
-			CType(Me, DataGrid).TableStyles.Clear()
+		If Me.TableStyles.Count = 0 Then
+			Me.TableStyles.Clear()
 			Dim CompanyContactStyle As DataGridTableStyle = GetTableStyleCompanyContact(dataGrid1)
-			CType(Me, DataGrid).TableStyles.Add(CompanyContactStyle)
+			Me.TableStyles.Add(CompanyContactStyle)
 		End If
 	End Sub
 
