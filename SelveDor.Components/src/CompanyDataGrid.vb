@@ -409,7 +409,7 @@ Public Class CompanyDataGrid
         If sender.GetType().Equals(GetType(VScrollBar)) Then
             Dim vScrBar As ScrollBar = CType(sender, ScrollBar)
             Dim currentValue As Integer
-            currentValue = CType(vScrBar.Value, Integer)
+            currentValue = vScrBar.Value
 
             ' The bottom is reached when the visible span touches Maximum. For example, with
             ' Maximum 100 and LargeChange 10, a Value of 90 gives 100 >= 100 and fetches the

@@ -107,7 +107,7 @@ Public Class DailyCallDataGrid
 	End Property
 
 	'PATCH for paging
-	<System.ComponentModel.DefaultValue(CType(True, Boolean))> Public Overridable Property FillByPage() As Boolean
+	<System.ComponentModel.DefaultValue(True)> Public Overridable Property FillByPage() As Boolean
 		Get
 			Return m_FillByPage
 		End Get
@@ -117,7 +117,7 @@ Public Class DailyCallDataGrid
 	End Property
 
 	'PATCH for paging
-	<System.ComponentModel.DefaultValue(CType(60, Integer))> Public Overridable Property PageSize() As Integer
+	<System.ComponentModel.DefaultValue(60)> Public Overridable Property PageSize() As Integer
 		Get
 			Return m_PageSize
 		End Get

@@ -108,7 +108,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 	End Property
 
 	'PATCH for paging
-	<System.ComponentModel.DefaultValue(CType(True, Boolean))> Public Overridable Property FillByPage() As Boolean
+	<System.ComponentModel.DefaultValue(True)> Public Overridable Property FillByPage() As Boolean
 		Get
 			Return m_FillByPage
 		End Get
@@ -118,7 +118,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 	End Property
 
 	'PATCH for paging
-	<System.ComponentModel.DefaultValue(CType(60, Integer))> Public Overridable Property PageSize() As Integer
+	<System.ComponentModel.DefaultValue(60)> Public Overridable Property PageSize() As Integer
 		Get
 			Return m_PageSize
 		End Get
@@ -356,7 +356,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 		textColumn.Alignment = System.Windows.Forms.HorizontalAlignment.Right
 		' F2 shows fixed-point notation with two decimals, so 3.5 appears as 3.50 and 7 as
 		' 7.00. The same format is used for quantity, total price and weight below.
-		CType(textColumn, DataGridTextBoxColumn).Format = "F2"
+		textColumn.Format = "F2"
 		textColumn.HeaderText = "Item Unit Price"
 		textColumn.MappingName = "ItemUnitPrice"
 		textColumn.ReadOnly = True
@@ -365,7 +365,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 
 		textColumn = New DataGridTextBoxColumn
 		textColumn.Alignment = System.Windows.Forms.HorizontalAlignment.Right
-		CType(textColumn, DataGridTextBoxColumn).Format = "F2"
+		textColumn.Format = "F2"
 		textColumn.HeaderText = "Item Quantity"
 		textColumn.MappingName = "ItemQuantity"
 		textColumn.ReadOnly = True
@@ -374,7 +374,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 
 		textColumn = New DataGridTextBoxColumn
 		textColumn.Alignment = System.Windows.Forms.HorizontalAlignment.Right
-		CType(textColumn, DataGridTextBoxColumn).Format = "F2"
+		textColumn.Format = "F2"
 		textColumn.HeaderText = "Item Total Price"
 		textColumn.MappingName = "ItemTotalPrice"
 		textColumn.ReadOnly = True
@@ -383,7 +383,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 
 		textColumn = New DataGridTextBoxColumn
 		textColumn.Alignment = System.Windows.Forms.HorizontalAlignment.Right
-		CType(textColumn, DataGridTextBoxColumn).Format = "F2"
+		textColumn.Format = "F2"
 		textColumn.HeaderText = "Order Item Weight"
 		textColumn.MappingName = "OrderItemWeight"
 		textColumn.ReadOnly = True

@@ -72,8 +72,7 @@ Partial Public Class LogTypeUserDataGrid
             PageSize = DataGrid.PageSize
         End Get
         Set(ByVal Value As Integer)
-            ' Integer and Int32 are the same type, so the CType changes nothing.
-            DataGrid.PageSize = CType(Value, Int32)
+            DataGrid.PageSize = Value
         End Set
     End Property
 

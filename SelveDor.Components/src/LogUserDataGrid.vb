@@ -72,8 +72,7 @@ Partial Public Class LogUserDataGrid
             PageSize = DataGrid.PageSize
         End Get
         Set(ByVal Value As Integer)
-            ' Integer and Int32 are the same type, so the CType changes nothing.
-            DataGrid.PageSize = CType(Value, Int32)
+            DataGrid.PageSize = Value
         End Set
     End Property
 
@@ -100,7 +99,7 @@ Partial Public Class LogUserDataGrid
             FillByfldLogTypeIDfldLogTypeID = DataGrid.FillByfldLogTypeIDfldLogTypeID
         End Get
         Set(ByVal Value As Int32)
-            DataGrid.FillByfldLogTypeIDfldLogTypeID = CType(Value, Int32)
+            DataGrid.FillByfldLogTypeIDfldLogTypeID = Value
         End Set
     End Property
 
@@ -112,7 +111,7 @@ Partial Public Class LogUserDataGrid
             FillByEmployeeIDemployeeID = DataGrid.FillByEmployeeIDemployeeID
         End Get
         Set(ByVal Value As Int32)
-            DataGrid.FillByEmployeeIDemployeeID = CType(Value, Int32)
+            DataGrid.FillByEmployeeIDemployeeID = Value
         End Set
     End Property
 
