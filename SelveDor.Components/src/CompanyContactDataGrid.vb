@@ -344,8 +344,7 @@ Public Class CompanyContactDataGrid
 			Me.TableStyles.Clear()
 			' dataGrid1 is this grid, passed in by CreateGridTablesStyles, so the colours copied
 			' at the end come from the grid itself.
-			Dim CompanyContactStyle As DataGridTableStyle = GetTableStyleCompanyContact(dataGrid1)
-			Me.TableStyles.Add(CompanyContactStyle)
+			Me.TableStyles.Add(GetTableStyleCompanyContact(dataGrid1))
 		End If
 	End Sub
 

@@ -325,8 +325,7 @@ Public Class CompanyContactViewDataGrid
 		' add nothing.
 		If Me.TableStyles.Count = 0 Then
 			Me.TableStyles.Clear()
-			Dim CompanyContactStyle As DataGridTableStyle = GetTableStyleCompanyContact(dataGrid1)
-			Me.TableStyles.Add(CompanyContactStyle)
+			Me.TableStyles.Add(GetTableStyleCompanyContact(dataGrid1))
 		End If
 	End Sub
 

@@ -442,11 +442,9 @@ Public Class CompanyDataGrid
             Me.TableStyles.Clear()
 
             ' Add a DataGridTableStyle instance.
-            Dim ts1 As DataGridTableStyle
             ' The style is built from dataGrid1's appearance, but it is added to this grid's
             ' own TableStyles.
-            ts1 = GetTableStyleCompany(dataGrid1)
-            Me.TableStyles.Add(ts1)
+            Me.TableStyles.Add(GetTableStyleCompany(dataGrid1))
 
         End If
     End Sub 'SetDataGridStyle

@@ -233,8 +233,7 @@ Public Class CompanyExceptionsDataGrid
         ' Setup the DataGridTableStyle for the ProductException table.
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim tblStyleProductException As DataGridTableStyle = GetTableStyleProductException(dataGrid1)
-            Me.TableStyles.Add(tblStyleProductException)
+            Me.TableStyles.Add(GetTableStyleProductException(dataGrid1))
         End If
 
     End Sub

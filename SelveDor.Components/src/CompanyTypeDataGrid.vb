@@ -228,8 +228,7 @@ Public Class CompanyTypeDataGrid
         ' Setup the DataGridTableStyle for the CompanyType table.
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim tblStyleCompanyType As DataGridTableStyle = GetTableStyleCompanyType(dataGrid1)
-            Me.TableStyles.Add(tblStyleCompanyType)
+            Me.TableStyles.Add(GetTableStyleCompanyType(dataGrid1))
         End If
 
     End Sub

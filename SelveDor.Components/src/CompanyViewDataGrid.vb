@@ -282,9 +282,7 @@ Public Class CompanyViewDataGrid
 
 			TableStyles.Clear() 
 
-			Dim gridCol As DataGridTableStyle = Me.GetTableStyleCompany(dataGrid1)
-
-			TableStyles.Add(gridCol)
+			TableStyles.Add(Me.GetTableStyleCompany(dataGrid1))
 		End If
 	End Sub
 

@@ -253,9 +253,7 @@ Public Class ConfigDataGrid
 
 			TableStyles.Clear() 
 
-			Dim gridCol As DataGridTableStyle = Me.GetTableStyleConfig(dataGrid1)
-
-			TableStyles.Add(gridCol)
+			TableStyles.Add(Me.GetTableStyleConfig(dataGrid1))
 		End If
 	End Sub
 

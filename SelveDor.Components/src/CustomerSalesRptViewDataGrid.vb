@@ -257,9 +257,7 @@ Public Class CustomerSalesRptViewDataGrid
         ' added earlier win.
         If (TableStyles.Count = 0) Then
             Me.TableStyles.Clear()
-            Dim tableStylegrid1Orders As DataGridTableStyle
-            tableStylegrid1Orders = GetTableStyleOrders(dataGrid1)
-            Me.TableStyles.Add(tableStylegrid1Orders)
+            Me.TableStyles.Add(GetTableStyleOrders(dataGrid1))
         End If
     End Sub
 

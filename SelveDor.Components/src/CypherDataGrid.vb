@@ -221,9 +221,7 @@ Public Class CypherDataGrid
         ' An existing style, such as one made in the designer, is kept.
         If (TableStyles.Count = 0) Then
             Me.TableStyles.Clear()
-            Dim tableStylegrid1Cypher As DataGridTableStyle
-            tableStylegrid1Cypher = GetTableStyleCypher(dataGrid1)
-            Me.TableStyles.Add(tableStylegrid1Cypher)
+            Me.TableStyles.Add(GetTableStyleCypher(dataGrid1))
         End If
     End Sub
 

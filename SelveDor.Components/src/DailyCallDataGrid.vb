@@ -270,9 +270,7 @@ Public Class DailyCallDataGrid
 		' and repeated calls add no duplicate.
 		If TableStyles.Count = 0 Then
 			TableStyles.Clear()
-			Dim tempTableStyle As DataGridTableStyle
-			tempTableStyle = GetTableStyleCompanyContact(dataGrid1)
-			TableStyles.Add(tempTableStyle)
+			TableStyles.Add(GetTableStyleCompanyContact(dataGrid1))
 		End If
 	End Sub
 

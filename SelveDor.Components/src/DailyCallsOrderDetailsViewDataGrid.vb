@@ -266,9 +266,7 @@ Public Class DailyCallsOrderDetailsViewDataGrid
 		' and a second call adds no duplicate.
 		If TableStyles.Count = 0 Then
 			TableStyles.Clear()
-			Dim tempTableStyle As DataGridTableStyle
-			tempTableStyle = GetTableStyleOrdersDetails(dataGrid1)
-			TableStyles.Add(tempTableStyle)
+			TableStyles.Add(GetTableStyleOrdersDetails(dataGrid1))
 		End If
 	End Sub
 

@@ -254,8 +254,7 @@ Public Class DailyExtraCallDataGrid
 		' call is kept.
 		If TableStyles.Count = 0 Then
 			TableStyles.Clear()
-			Dim ts1 As DataGridTableStyle = GetTableStyleCompanyContact(dataGrid1)
-			TableStyles.Add(ts1)
+			TableStyles.Add(GetTableStyleCompanyContact(dataGrid1))
 		End If
 	End Sub
 	

@@ -292,8 +292,7 @@ Public Class DeliveryRptViewDataGrid
         ' A style is built only when the grid has none, so existing styles are kept.
         If TableStyles.Count = 0 Then
             TableStyles.Clear()
-            Dim tableStyle As DataGridTableStyle = GetTableStyleDeliveryDetails(dataGrid1)
-            TableStyles.Add(tableStyle)
+            TableStyles.Add(GetTableStyleDeliveryDetails(dataGrid1))
         End If
     End Sub
 

@@ -222,9 +222,7 @@ Partial Public Class DeliveryViewDataGrid
         If Me.TableStyles.Count = 0 Then
 
             Me.TableStyles.Clear()
-            Dim dgts1 As DataGridTableStyle = GetTableStyleDeliveryDetails(dataGrid1)
-
-            Me.TableStyles.Add(dgts1)
+            Me.TableStyles.Add(GetTableStyleDeliveryDetails(dataGrid1))
         End If
 
     End Sub

@@ -275,9 +275,7 @@ Public Overridable Property FillByEmployeePositionIDemployeePositionID() As Inte
         If Me.TableStyles.Count = 0 Then
 
             Me.TableStyles.Clear()
-            Dim dgts1 As DataGridTableStyle = GetTableStyleEmployee(dataGrid1)
-
-            Me.TableStyles.Add(dgts1)
+            Me.TableStyles.Add(GetTableStyleEmployee(dataGrid1))
         End If
 
     End Sub

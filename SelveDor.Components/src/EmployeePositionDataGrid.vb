@@ -279,8 +279,7 @@ Public Class EmployeePositionDataGrid
         ' leave the collection as it is.
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim Tbl1 As DataGridTableStyle = GetTableStyleEmployeePosition(dataGrid1)
-            Me.TableStyles.Add(Tbl1)
+            Me.TableStyles.Add(GetTableStyleEmployeePosition(dataGrid1))
         End If
 
     End Sub

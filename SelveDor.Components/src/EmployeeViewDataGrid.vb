@@ -298,8 +298,7 @@ Public Class EmployeeViewDataGrid
         ' kept.
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim Tbl1 As DataGridTableStyle = GetTableStyleEmployee(dataGrid1)
-            Me.TableStyles.Add(Tbl1)
+            Me.TableStyles.Add(GetTableStyleEmployee(dataGrid1))
         End If
 
     End Sub

@@ -230,8 +230,7 @@ Public Class LogTypeDataGrid
             ' Runs only when no table style exists, so styles added in the designer are kept.
             If TableStyles.Count = 0 Then
                 Me.TableStyles.Clear()
-                Dim myTableStyle1 As DataGridTableStyle = GetTableStyleLogType(dataGrid1)
-                Me.TableStyles.Add(myTableStyle1)
+                Me.TableStyles.Add(GetTableStyleLogType(dataGrid1))
             End If
         End Sub
 

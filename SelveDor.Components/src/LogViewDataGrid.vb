@@ -254,8 +254,7 @@ Public Class LogViewDataGrid
             ' Builds a style only when none exists, keeping styles defined in the designer.
             If TableStyles.Count = 0 Then
                 Me.TableStyles.Clear()
-                Dim myTableStyle1 As DataGridTableStyle = GetTableStyleLog(dataGrid1)
-                Me.TableStyles.Add(myTableStyle1)
+                Me.TableStyles.Add(GetTableStyleLog(dataGrid1))
             End If
         End Sub
 

@@ -288,9 +288,7 @@ Public Class OrderListRptViewDataGrid
             Me.TableStyles.Clear()
 
             'Get the standard style for the OrdersDetails table
-            Dim OrdersDetailsTableStyle As DataGridTableStyle = Me.GetTableStyleOrdersDetails(dataGrid1)
-
-            Me.TableStyles.Add(OrdersDetailsTableStyle)
+            Me.TableStyles.Add(Me.GetTableStyleOrdersDetails(dataGrid1))
 
         End If
     End Sub

@@ -232,11 +232,9 @@ Public Partial Class OrderTemplateViewDataGrid
         ''' are kept.
         ''' </summary>
         Private Shadows Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
-            Dim ts1 As System.Windows.Forms.DataGridTableStyle
             If (Me.TableStyles.Count = 0) Then
                 Me.TableStyles.Clear()
-                ts1 = GetTableStyleOrderTemplates(dataGrid1)
-                Me.TableStyles.Add(ts1)
+                Me.TableStyles.Add(GetTableStyleOrderTemplates(dataGrid1))
 
             End If
         End Sub

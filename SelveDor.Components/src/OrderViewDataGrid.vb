@@ -414,8 +414,7 @@ Public Class OrderViewDataGrid
 			TableStyles.Clear()
 			
 			'Orders TableStyle
-			Dim dataGridTableStyleOrders As DataGridTableStyle = GetTableStyleOrders(dataGrid1)
-			TableStyles.Add(dataGridTableStyleOrders)
+			TableStyles.Add(GetTableStyleOrders(dataGrid1))
 		End IF
 	End Sub
 	
