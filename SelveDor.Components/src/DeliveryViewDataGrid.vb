@@ -195,7 +195,7 @@ Partial Public Class DeliveryViewDataGrid
         ' it.
         If sender.GetType.Equals(GetType(VScrollBar)) Then
             Dim vsc As ScrollBar = CType(sender, ScrollBar)
-            Dim tmpV As Integer = vsc.Value
+            Dim currentValue As Integer = vsc.Value
             ' True once the visible span reaches the end: with Maximum 300 and LargeChange 40,
             ' any Value of 260 or more loads the next page.
             If vsc.Value + vsc.LargeChange >= vsc.Maximum Then
@@ -209,7 +209,7 @@ Partial Public Class DeliveryViewDataGrid
             End If
             ' The freshly added rows change the scrollbar's range. Restoring the saved value
             ' keeps the view at the rows the user was reading.
-            vsc.Value = tmpV
+            vsc.Value = currentValue
 
         End If
 

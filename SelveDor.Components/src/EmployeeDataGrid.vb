@@ -247,7 +247,7 @@ Public Overridable Property FillByEmployeePositionIDemployeePositionID() As Inte
         ' Reacts only to a scrollbar whose exact type is VScrollBar.
         If sender.GetType.Equals(GetType(VScrollBar)) Then
             Dim vsc As ScrollBar = CType(sender, ScrollBar)
-            Dim tmpV As Integer = vsc.Value
+            Dim currentValue As Integer = vsc.Value
             ' Bottom test: with Maximum 100 and LargeChange 20, Value 80 gives 100 >= 100 and
             ' loads the next page, while Value 79 gives 99 and does not.
             If vsc.Value + vsc.LargeChange >= vsc.Maximum Then
@@ -262,7 +262,7 @@ Public Overridable Property FillByEmployeePositionIDemployeePositionID() As Inte
             End If
             ' Loading rows changes the scroll range. Writing back the saved value puts the
             ' thumb back where the user left it.
-            vsc.Value = tmpV
+            vsc.Value = currentValue
 
         End If
 

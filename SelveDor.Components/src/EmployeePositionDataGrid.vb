@@ -257,7 +257,7 @@ Public Class EmployeePositionDataGrid
         ' ValueChanged from any sender whose type is not exactly VScrollBar is ignored.
         If sender.GetType().Equals(GetType(VScrollBar)) Then
             Dim sc As VScrollBar = CType(sender, VScrollBar)
-            Dim Val As Integer = sc.Value
+            Dim currentValue As Integer = sc.Value
             ' The bottom is reached when the thumb's far edge meets Maximum. For example, Value
             ' 40, LargeChange 20 and Maximum 60 give 60 >= 60, so rows 60 onward are requested, and
             ' m_StartRow goes from 0 to 60 only if they arrive.
@@ -269,7 +269,7 @@ Public Class EmployeePositionDataGrid
                 End If
             End If
             ' Puts the scroll position back to the value read before the new rows were added.
-            sc.Value = Val
+            sc.Value = currentValue
         End If
 
     End Sub

@@ -276,7 +276,7 @@ Public Class EmployeeViewDataGrid
         ' Only senders whose exact type is VScrollBar are handled.
         If sender.GetType().Equals(GetType(VScrollBar)) Then
             Dim sc As VScrollBar = CType(sender, VScrollBar)
-            Dim Val As Integer = sc.Value
+            Dim currentValue As Integer = sc.Value
             ' Triggers once the visible span reaches Maximum. With Value 90, LargeChange 30 and
             ' Maximum 120, 120 >= 120 holds, so with m_StartRow at 60 the page at 120 is requested,
             ' and m_StartRow moves from 60 to 120 only if that page brings rows.
@@ -288,7 +288,7 @@ Public Class EmployeeViewDataGrid
                 End If
             End If
             ' Restores the position read before the page was appended.
-            sc.Value = Val
+            sc.Value = currentValue
         End If
 
     End Sub
