@@ -115,10 +115,10 @@ Public Class ConfigDataGrid
 
         'Initialize the DataAdapter .
         If DataAdapterFactory.Provider Is Nothing Then
-            Dim tmp As System.Runtime.Remoting.ObjectHandle
-            tmp = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
+            Dim factoryHandle As System.Runtime.Remoting.ObjectHandle
+            factoryHandle = Activator.CreateInstance("RALBETO", "RALBETO.SimpleDataAdapterFactory")
 
-            DataAdapterFactory.Provider = CType(tmp.Unwrap(), IDataAdapterFactory)
+            DataAdapterFactory.Provider = CType(factoryHandle.Unwrap(), IDataAdapterFactory)
         End If
 
 

@@ -309,10 +309,10 @@ Public Class CustomerSalesRptViewDataGrid
 
         cs = New DataGridTextBoxColumn()
         cs.Alignment = HorizontalAlignment.Right
-        Dim gridControl As DataGridTextBoxColumn
-        gridControl = CType(cs, DataGridTextBoxColumn)
+        Dim textColumn As DataGridTextBoxColumn
+        textColumn = CType(cs, DataGridTextBoxColumn)
         ' Fixed-point with two decimals, so 12.5 displays as 12.50.
-        gridControl.Format = "F2"
+        textColumn.Format = "F2"
         cs.HeaderText = "Order Total Weight"
         cs.MappingName = "OrderTotalWeight"
         cs.ReadOnly = True
@@ -321,8 +321,8 @@ Public Class CustomerSalesRptViewDataGrid
 
         cs = New DataGridTextBoxColumn()
         cs.Alignment = HorizontalAlignment.Right
-        gridControl = CType(cs, DataGridTextBoxColumn)
-        gridControl.Format = "F2"
+        textColumn = CType(cs, DataGridTextBoxColumn)
+        textColumn.Format = "F2"
         cs.HeaderText = "Order Total Cost"
         cs.MappingName = "OrderTotalCost"
         cs.ReadOnly = True

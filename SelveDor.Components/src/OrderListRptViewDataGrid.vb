@@ -255,7 +255,7 @@ Public Class OrderListRptViewDataGrid
             Dim SB As System.Windows.Forms.ScrollBar = CType(sender, System.Windows.Forms.ScrollBar)
             ' Saves the position before more rows load, because adding rows changes the scroll
             ' range; it is written back afterwards so the view stays where the user was.
-            Dim largevalue As Integer = SB.Value
+            Dim currentValue As Integer = SB.Value
             ' Treats the bar as at the bottom once the visible span reaches the maximum: with
             ' Maximum 60 and LargeChange 20, a Value of 40 gives 60 and triggers a load.
             If SB.Value + SB.LargeChange >= SB.Maximum Then
@@ -272,7 +272,7 @@ Public Class OrderListRptViewDataGrid
 
             ' Restores the position saved before ReFill, and runs even when no page was
             ' loaded.
-            SB.Value = largevalue
+            SB.Value = currentValue
         End If
     End Sub
 
@@ -355,14 +355,14 @@ Public Class OrderListRptViewDataGrid
 
         ' Shows OrderedDate through a date-time picker column with a check box, rather than as
         ' a plain text box.
-        Dim Ofmt1 As New Deklarit.WinHelper.DataGridDateTimePickerColumn
-        Ofmt1.ShowCheckBox = True
+        Dim orderedDateColumn As New Deklarit.WinHelper.DataGridDateTimePickerColumn
+        orderedDateColumn.ShowCheckBox = True
         ' Custom pattern with the day without a leading zero, a two-digit month, a four-digit
         ' year, and a 12-hour time with an AM or PM marker.
-        Ofmt1.Picker.CustomFormat = "d/MM/yyyy h:mm tt"
+        orderedDateColumn.Picker.CustomFormat = "d/MM/yyyy h:mm tt"
         ' The custom pattern set above takes effect only once Format is set to Custom.
-        Ofmt1.Picker.Format = DateTimePickerFormat.Custom
-        myColumn = Ofmt1
+        orderedDateColumn.Picker.Format = DateTimePickerFormat.Custom
+        myColumn = orderedDateColumn
         myColumn.HeaderText = "Ordered Date"
         myColumn.MappingName = "OrderedDate"
         myColumn.ReadOnly = True
@@ -414,11 +414,11 @@ Public Class OrderListRptViewDataGrid
 
         ' Same picker setup and date-time pattern as OrderedDate, applied here to the checkout
         ' date.
-        Dim Ofmt2 As New Deklarit.WinHelper.DataGridDateTimePickerColumn
-        Ofmt2.ShowCheckBox = True
-        Ofmt2.Picker.CustomFormat = "d/MM/yyyy h:mm tt"
-        Ofmt2.Picker.Format = DateTimePickerFormat.Custom
-        myColumn = Ofmt2
+        Dim checkoutDateColumn As New Deklarit.WinHelper.DataGridDateTimePickerColumn
+        checkoutDateColumn.ShowCheckBox = True
+        checkoutDateColumn.Picker.CustomFormat = "d/MM/yyyy h:mm tt"
+        checkoutDateColumn.Picker.Format = DateTimePickerFormat.Custom
+        myColumn = checkoutDateColumn
         myColumn.HeaderText = "Order Checkout Date"
         myColumn.MappingName = "OrderCheckoutDate"
         myColumn.ReadOnly = True
