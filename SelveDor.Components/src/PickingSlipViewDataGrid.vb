@@ -23,7 +23,7 @@ Public Class PickingSlipViewDataGrid
     ''' </summary>
     Protected dsPickingSlipViewDataSet1 As RALBETO.PickingSlipViewDataSet
     ''' <summary>
-    ''' Adapter taken from SMS.DataAdapterFactory; Fill fetches it again on every call, so a
+    ''' Adapter taken from RALBETO.DataAdapterFactory; Fill fetches it again on every call, so a
     ''' provider change takes effect on the next full load.
     ''' </summary>
     Protected daPickingSlipViewDataAdapter1 As RALBETO.IPickingSlipViewDataAdapter

@@ -35,7 +35,7 @@ Public Class ProductGroupDataGrid
 
         ' Per utilizzare il Designer nei DataGrid va richiamato il metodo descritto dalla prossima riga per creare l'oggetto DataAdapter
         If RALBETO.DataAdapterFactory.Provider Is Nothing Then
-            ' The provider is reached through the SMS.DataAdapterFactory type, so a provider set
+            ' The provider is reached through the RALBETO.DataAdapterFactory type, so a provider set
             ' here is seen by every other grid. A provider the application set earlier is kept.
             RALBETO.DataAdapterFactory.Provider = New RALBETO.SimpleDataAdapterFactory()
         End If

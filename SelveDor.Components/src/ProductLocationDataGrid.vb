@@ -37,7 +37,7 @@ Public Class ProductLocationDataGrid
         ' Per utilizzare il Designer nei DataGrid va richiamato il metodo descritto dalla prossima riga per creare l'oggetto DataAdapter
         If RALBETO.DataAdapterFactory.Provider Is Nothing Then
             ' Installed only when no provider exists yet. The provider lives on the
-            ' SMS.DataAdapterFactory type, so every grid in the process shares it.
+            ' RALBETO.DataAdapterFactory type, so every grid in the process shares it.
             RALBETO.DataAdapterFactory.Provider = New RALBETO.SimpleDataAdapterFactory()
         End If
         If Not RALBETO.DataAdapterFactory.Provider Is Nothing Then

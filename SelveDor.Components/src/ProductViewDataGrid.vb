@@ -14,7 +14,7 @@ Public Class ProductViewDataGrid
     ''' </summary>
     Protected dsProductViewDataSet1 As RALBETO.ProductViewDataSet
     ''' <summary>
-    ''' Taken from SMS.DataAdapterFactory in the constructor and again at the start of every
+    ''' Taken from RALBETO.DataAdapterFactory in the constructor and again at the start of every
     ''' Fill, so a provider swapped after construction is used from the next Fill on; ReFill
     ''' keeps whichever adapter the last Fill took.
     ''' </summary>

@@ -14,7 +14,7 @@ Public Class SearchOrderItemsDataGrid
     ''' </summary>
     Protected dsSearchOrderItemsDataSet1 As RALBETO.SearchOrderItemsDataSet
     ''' <summary>
-    ''' Taken from SMS.DataAdapterFactory in the constructor and again at the start of every
+    ''' Taken from RALBETO.DataAdapterFactory in the constructor and again at the start of every
     ''' Fill; ReFill keeps whichever adapter the last Fill took.
     ''' </summary>
     Protected daSearchOrderItemsDataAdapter1 As RALBETO.ISearchOrderItemsDataAdapter

@@ -5,8 +5,8 @@ Imports System.ComponentModel
 Imports Deklarit.Components
 
 ''' <summary>
-''' Shows the rows of an SMS Vehicle dataset in a DeklaritDataGrid, reading them through an
-''' adapter taken from SMS.DataAdapterFactory. The constructor binds a DataView over the
+''' Shows the rows of a RALBETO Vehicle dataset in a DeklaritDataGrid, reading them through an
+''' adapter taken from RALBETO.DataAdapterFactory. The constructor binds a DataView over the
 ''' dataset's Vehicle table as the grid's data source and hooks the vertical scrollbar. At
 ''' layout time, outside the designer, the grid builds its column style and, when FillAtStartup
 ''' is set, calls Fill. Fill clears the dataset and loads either the first page or every row. It
