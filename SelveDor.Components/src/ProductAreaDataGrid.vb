@@ -166,14 +166,14 @@ Public Class ProductAreaDataGrid
                 Else
                     ' A FillMethod shorter than six characters makes Substring throw
                     ' ArgumentOutOfRangeException, which the Catch below does not handle.
-                    Dim intPageFillMethod As System.Reflection.MethodInfo = CType(daProductAreaDataAdapter1, Object).GetType.GetMethod("FillPageBy" & FillMethod.Substring(6))
+                    Dim intPageFillMethod As System.Reflection.MethodInfo = daProductAreaDataAdapter1.GetType.GetMethod("FillPageBy" & FillMethod.Substring(6))
                     InvokeFillByMethod(FillMethod, daProductAreaDataAdapter1, dsProductAreaDataSet1, intPageFillMethod, 0, PageSize)
                 End If
             Else
                 If FillMethod = "Fill" Then
                     daProductAreaDataAdapter1.Fill(dsProductAreaDataSet1)
                 Else
-                    Dim intFillMethod As System.Reflection.MethodInfo = CType(daProductAreaDataAdapter1, Object).GetType.GetMethod(FillMethod)
+                    Dim intFillMethod As System.Reflection.MethodInfo = daProductAreaDataAdapter1.GetType.GetMethod(FillMethod)
                     ' Called without a start row or page size, matching the unpaged branch.
                     InvokeFillByMethod(FillMethod, daProductAreaDataAdapter1, dsProductAreaDataSet1, intFillMethod)
                 End If
@@ -193,7 +193,7 @@ Public Class ProductAreaDataGrid
                 If FillMethod = "Fill" Then
                     daProductAreaDataAdapter1.FillPage(dsProductAreaDataSet1, startRow, PageSize)
                 Else
-                    Dim intPageFillMethod As System.Reflection.MethodInfo = CType(daProductAreaDataAdapter1, Object).GetType.GetMethod("FillPageBy" & FillMethod.Substring(6))
+                    Dim intPageFillMethod As System.Reflection.MethodInfo = daProductAreaDataAdapter1.GetType.GetMethod("FillPageBy" & FillMethod.Substring(6))
                     InvokeFillByMethod(FillMethod, daProductAreaDataAdapter1, dsProductAreaDataSet1, intPageFillMethod, startRow, PageSize)
                 End If
             End If

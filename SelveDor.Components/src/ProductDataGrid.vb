@@ -327,9 +327,9 @@ Public Class ProductDataGrid
                     Dim mi As MethodInfo
 
                     Dim tinv As System.Type
-                    ' The adapter is cast to Object so that GetType returns the concrete runtime
-                    ' class, which is where the FillPageBy methods are looked up by name.
-                    tinv = CType(daProductDataAdapter1, Object).GetType()
+                    ' GetType returns the adapter's concrete runtime class, which is where the
+                    ' FillPageBy methods are looked up by name.
+                    tinv = daProductDataAdapter1.GetType()
                     ' Substring(6) drops the six-character "FillBy" prefix. For example,
                     ' "FillByProductGroupID" becomes "ProductGroupID", and the lookup is for
                     ' "FillPageByProductGroupID". GetMethod returns Nothing when no public method
@@ -346,7 +346,7 @@ Public Class ProductDataGrid
                 Else
                     ' Unpaged and filtered: FillMethod is used unchanged as the adapter method
                     ' name, with no "FillPageBy" rewriting.
-                    Dim mi As MethodInfo = CType(daProductDataAdapter1, Object).GetType().GetMethod(Me.FillMethod)
+                    Dim mi As MethodInfo = daProductDataAdapter1.GetType().GetMethod(Me.FillMethod)
                     ' This overload gets no row range, matching the unpaged path.
                     InvokeFillByMethod(Me.FillMethod, daProductDataAdapter1, dsProductDataSet1, mi)
                 End If
@@ -375,7 +375,7 @@ Public Class ProductDataGrid
                 Else
                     Dim mi As MethodInfo
                     Dim tinv As System.Type
-                    tinv = CType(daProductDataAdapter1, Object).GetType()
+                    tinv = daProductDataAdapter1.GetType()
                     ' The name is built exactly as in Fill, so a FillMethod that works there
                     ' resolves to the same FillPageBy method here.
                     mi = tinv.GetMethod("FillPageBy" + (Me.FillMethod).Substring(6))
