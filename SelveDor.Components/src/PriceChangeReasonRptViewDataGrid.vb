@@ -405,7 +405,7 @@ Public Class PriceChangeReasonRptViewDataGrid
         cItemUnitPrice = Nothing
         cItemUnitPrice = New DataGridTextBoxColumn
         cItemUnitPrice.Alignment = HorizontalAlignment.Right
-        With CType(cItemUnitPrice, System.Windows.Forms.DataGridTextBoxColumn)
+        With cItemUnitPrice
             ' F2 shows two decimal places; for example, 12.5 appears as 12.50.
             .Format = "F2"
         End With
@@ -418,7 +418,7 @@ Public Class PriceChangeReasonRptViewDataGrid
         cItemQuantity = Nothing
         cItemQuantity = New DataGridTextBoxColumn
         cItemQuantity.Alignment = HorizontalAlignment.Right
-        With CType(cItemQuantity, System.Windows.Forms.DataGridTextBoxColumn)
+        With cItemQuantity
             .Format = "F2"
         End With
         cItemQuantity.HeaderText = "Item Quantity"

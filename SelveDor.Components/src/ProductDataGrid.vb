@@ -404,7 +404,7 @@ Public Class ProductDataGrid
             ' The window's bottom edge is Value plus LargeChange. For example, with Maximum 100
             ' and LargeChange 20, a Value of 80 gives 100 >= 100 and triggers a load, while 79
             ' does not.
-            If ((CInt(vb.Value) + CInt(vb.LargeChange)) >= vb.Maximum) Then
+            If ((vb.Value + vb.LargeChange) >= vb.Maximum) Then
                 ' Loads the page after the offset, and advances the offset only if that page brought
                 ' rows. With the default page size the first load is 60, the next 120, and so on.
                 Dim loadedRows As Integer = dsProductDataSet1.Product.Rows.Count
