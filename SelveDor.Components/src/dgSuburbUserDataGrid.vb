@@ -58,7 +58,7 @@ Public Class dgSuburbUserDataGrid
 		End Set
 	End Property
 
-	<System.ComponentModel.DefaultValue(CType(60, Int32))> _
+	<System.ComponentModel.DefaultValue(60)> _
     Public Overridable Property PageSize() As Integer
 		Get
 			Return DataGrid.PageSize

@@ -62,7 +62,7 @@ Public Class dgVehicleUserDataGrid
 	''' PageSize likewise lives on the inner grid; the designer treats 60 as the default and writes
 	''' no assignment for it.
 	''' </summary>
-	<System.ComponentModel.DefaultValue(CType(60, Int32))> _
+	<System.ComponentModel.DefaultValue(60)> _
     Public Overridable Property PageSize() As Integer
 		Get
 			Return DataGrid.PageSize
