@@ -343,10 +343,9 @@ Public Class PickingSlipViewDataGrid
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
             'Create Table Style OrdersDetails
-            Dim tableStyle0 As DataGridTableStyle = GetTableStyleOrdersDetails(dataGrid1)
             ' Once this style is added, the grid draws OrdersDetails with these columns only;
             ' any table column not listed here is hidden.
-            Me.TableStyles.Add(tableStyle0)
+            Me.TableStyles.Add(GetTableStyleOrdersDetails(dataGrid1))
         End If
     End Sub
 

@@ -273,8 +273,7 @@ Public Class PriceChangeReasonRptViewDataGrid
             ' call are kept and never duplicated.
             TableStyles.Clear()
             ' add in a factory style for each table we want to support 
-            Dim fcsOrdersDetails As DataGridTableStyle = GetTableStyleOrdersDetails(dataGrid1)
-            TableStyles.Add(fcsOrdersDetails)
+            TableStyles.Add(GetTableStyleOrdersDetails(dataGrid1))
         End If
     End Sub
 

@@ -233,8 +233,7 @@ Public Class ProductAreaDataGrid
             ' kept and never duplicated.
             TableStyles.Clear()
             ' add in a factory style for each table we want to support 
-            Dim fcsProductArea As DataGridTableStyle = GetTableStyleProductArea(dataGrid1)
-            TableStyles.Add(fcsProductArea)
+            TableStyles.Add(GetTableStyleProductArea(dataGrid1))
         End If
     End Sub
 

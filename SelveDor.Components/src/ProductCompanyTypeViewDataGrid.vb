@@ -225,8 +225,7 @@ Public Class ProductCompanyTypeViewDataGrid
             TableStyles.Clear()
 
             'Add the new table styles.
-            Dim tableStyle2 As DataGridTableStyle = Me.GetTableStyleProduct(dataGrid1)
-            TableStyles.Add(tableStyle2)
+            TableStyles.Add(Me.GetTableStyleProduct(dataGrid1))
 
         End If
     End Sub

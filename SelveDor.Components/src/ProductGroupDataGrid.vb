@@ -299,9 +299,8 @@ Public Class ProductGroupDataGrid
             'ripulisce lo stile per evitare doppioni sulle colonne
             TableStyles.Clear()
             ' Definisco il grafico della griglia
-            Dim tsProductGroup As DataGridTableStyle = GetTableStyleProductGroup(dataGrid1)
             'Aggiunge nuovi stili
-            TableStyles.Add(tsProductGroup)
+            TableStyles.Add(GetTableStyleProductGroup(dataGrid1))
         End If
     End Sub
     Private Function GetTableStyleProductGroup(ByVal dataGrid As System.Windows.Forms.DataGrid) As System.Windows.Forms.DataGridTableStyle

@@ -296,9 +296,8 @@ Public Class ProductLocationDataGrid
             'ripulisce lo stile per evitare doppioni sulle colonne
             TableStyles.Clear()
             ' Definisco il grafico della griglia
-            Dim tsProductLocation As DataGridTableStyle = GetTableStyleProductLocation(dataGrid1)
             'Aggiunge nuovi stili
-            TableStyles.Add(tsProductLocation)
+            TableStyles.Add(GetTableStyleProductLocation(dataGrid1))
         End If
     End Sub
     Private Function GetTableStyleProductLocation(ByVal dataGrid As System.Windows.Forms.DataGrid) As System.Windows.Forms.DataGridTableStyle

@@ -290,9 +290,8 @@ Public Class ProductPackagingDataGrid
             'ripulisce lo stile per evitare doppioni sulle colonne
             TableStyles.Clear()
             ' Definisco il grafico della griglia
-            Dim tsProductPackaging As DataGridTableStyle = GetTableStyleProductPackaging(dataGrid1)
             'Aggiunge nuovi stili
-            TableStyles.Add(tsProductPackaging)
+            TableStyles.Add(GetTableStyleProductPackaging(dataGrid1))
         End If
     End Sub
     Private Function GetTableStyleProductPackaging(ByVal dataGrid As System.Windows.Forms.DataGrid) As System.Windows.Forms.DataGridTableStyle

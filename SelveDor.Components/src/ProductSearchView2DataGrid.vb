@@ -283,8 +283,7 @@ Public Class ProductSearchView2DataGrid
     Private Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim tsa0 As DataGridTableStyle = GetTableStyleProduct(dataGrid1)
-            TableStyles.Add(tsa0)
+            TableStyles.Add(GetTableStyleProduct(dataGrid1))
         End If
     End Sub
 

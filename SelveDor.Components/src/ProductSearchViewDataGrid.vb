@@ -371,8 +371,7 @@ Public Class ProductSearchViewDataGrid
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
 
-            Dim tsProduct As DataGridTableStyle = GetTableStyleProduct(dataGrid1)
-            Me.TableStyles.Add(tsProduct)
+            Me.TableStyles.Add(GetTableStyleProduct(dataGrid1))
 
         End If
 

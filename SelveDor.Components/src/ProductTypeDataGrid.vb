@@ -320,8 +320,7 @@ Public Class ProductTypeDataGrid
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
 
-            Dim tsProductType As DataGridTableStyle = GetTableStyleProductType(dataGrid1)
-            Me.TableStyles.Add(tsProductType)
+            Me.TableStyles.Add(GetTableStyleProductType(dataGrid1))
 
         End If
 

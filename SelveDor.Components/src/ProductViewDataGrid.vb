@@ -350,8 +350,7 @@ Public Class ProductViewDataGrid
     Private Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim MSTGDStyle As DataGridTableStyle = GetTableStyleProduct(dataGrid1)
-            Me.TableStyles.Add(MSTGDStyle)
+            Me.TableStyles.Add(GetTableStyleProduct(dataGrid1))
         End If
     End Sub
 

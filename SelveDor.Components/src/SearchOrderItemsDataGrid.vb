@@ -318,8 +318,7 @@ Public Class SearchOrderItemsDataGrid
     Private Sub SetDataGridStyle(ByVal dataGrid1 As DataGrid)
         If Me.TableStyles.Count = 0 Then
             Me.TableStyles.Clear()
-            Dim MSTGDStyle As DataGridTableStyle = GetTableStyleOrdersDetails(dataGrid1)
-            Me.TableStyles.Add(MSTGDStyle)
+            Me.TableStyles.Add(GetTableStyleOrdersDetails(dataGrid1))
         End If
     End Sub
 

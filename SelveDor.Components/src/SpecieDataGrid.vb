@@ -340,9 +340,7 @@ Public Class SpecieDataGrid
     Private Sub SetDataGridStyle(ByVal dataGrid1 As System.Windows.Forms.DataGrid)
         If TableStyles.Count = 0 Then
             TableStyles.Clear()
-            Dim myGridTableStyleSpecie As System.Windows.Forms.DataGridTableStyle
-            myGridTableStyleSpecie = GetTableStyleSpecie(dataGrid1)
-            TableStyles.Add(myGridTableStyleSpecie)
+            TableStyles.Add(GetTableStyleSpecie(dataGrid1))
         End If
     End Sub
 

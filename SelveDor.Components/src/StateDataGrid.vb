@@ -321,9 +321,7 @@ Public Class StateDataGrid
     Private Sub SetDataGridStyle(ByVal dataGrid1 As System.Windows.Forms.DataGrid)
         If TableStyles.Count = 0 Then
             TableStyles.Clear()
-            Dim myGridTableStyleState As System.Windows.Forms.DataGridTableStyle
-            myGridTableStyleState = GetTableStyleState(dataGrid1)
-            TableStyles.Add(myGridTableStyleState)
+            TableStyles.Add(GetTableStyleState(dataGrid1))
         End If
     End Sub
 

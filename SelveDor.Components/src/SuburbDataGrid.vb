@@ -322,9 +322,7 @@ Public Class SuburbDataGrid
     Private Sub SetDataGridStyle(ByVal dataGrid1 As System.Windows.Forms.DataGrid)
         If TableStyles.Count = 0 Then
             TableStyles.Clear()
-            Dim myGridTableStyleSuburb As System.Windows.Forms.DataGridTableStyle
-            myGridTableStyleSuburb = GetTableStyleSuburb(dataGrid1)
-            TableStyles.Add(myGridTableStyleSuburb)
+            TableStyles.Add(GetTableStyleSuburb(dataGrid1))
         End If
     End Sub
 

@@ -265,14 +265,11 @@ m_ParametertxtSearchSuburb _
 
 
                 '... Suburb
-                Dim ts_Suburb As DataGridTableStyle
-
-                ts_Suburb = GetTableStyleSuburb(dataGrid1)
 
                 'Add the DataGridTableStyle instances to 
                 'the GridTableStylesCollection.
 
-                Me.TableStyles.Add(ts_Suburb)
+                Me.TableStyles.Add(GetTableStyleSuburb(dataGrid1))
 
             End If
         End Sub

@@ -257,9 +257,8 @@ Public Class VehicleDataGrid
         ' place.
         If Me.TableStyles.Count = 0 Then
             TableStyles.Clear()
-            Dim table0 As System.Windows.Forms.DataGridTableStyle = GetTableStyleVehicle(dataGrid1)
 
-            TableStyles.Add(table0)
+            TableStyles.Add(GetTableStyleVehicle(dataGrid1))
         End If
 
     End Sub
