@@ -238,113 +238,113 @@ Public Class ProductCompanyTypeViewDataGrid
     Private Function GetTableStyleProduct(ByVal dataGrid As DataGrid) As DataGridTableStyle
 
 
-        Dim ts1 As New DataGridTableStyle()
+        Dim tableStyle As New DataGridTableStyle()
 
         ' The grid uses this style only when its name matches the TableName of the table behind
         ' dv1.
-        ts1.MappingName = "Product"
+        tableStyle.MappingName = "Product"
 
-        Dim temp As DataGridColumnStyle = Nothing
+        Dim column As DataGridColumnStyle = Nothing
 
-        temp = New DataGridTextBoxColumn()
-        temp.HeaderText = "Product PLU Code"
+        column = New DataGridTextBoxColumn()
+        column.HeaderText = "Product PLU Code"
         ' Each MappingName must match a column of the Product table. A column with no matching
         ' name is not shown.
-        temp.MappingName = "ProductPLUCode"
-        temp.ReadOnly = True
-        temp.Width = 144
-        ts1.GridColumnStyles.Add(temp)
+        column.MappingName = "ProductPLUCode"
+        column.ReadOnly = True
+        column.Width = 144
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        CType(temp, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
-        temp.HeaderText = "Product EAN Barcode"
-        temp.MappingName = "ProductEANBarcode"
-        temp.ReadOnly = True
-        temp.Width = 171
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridTextBoxColumn()
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column.HeaderText = "Product EAN Barcode"
+        column.MappingName = "ProductEANBarcode"
+        column.ReadOnly = True
+        column.Width = 171
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        temp.HeaderText = "Product Description"
-        temp.MappingName = "ProductDescription"
-        temp.ReadOnly = True
-        temp.Width = 450
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridTextBoxColumn()
+        column.HeaderText = "Product Description"
+        column.MappingName = "ProductDescription"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        temp.HeaderText = "Cyhper Type"
-        temp.MappingName = "CyhperType"
-        temp.ReadOnly = True
-        temp.Width = 180
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridTextBoxColumn()
+        column.HeaderText = "Cyhper Type"
+        column.MappingName = "CyhperType"
+        column.ReadOnly = True
+        column.Width = 180
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        temp.HeaderText = "Company Type"
-        temp.MappingName = "CompanyTypeDesc"
-        temp.ReadOnly = True
-        temp.Width = 450
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridTextBoxColumn()
+        column.HeaderText = "Company Type"
+        column.MappingName = "CompanyTypeDesc"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        temp.HeaderText = "Product Type"
-        temp.MappingName = "ProductType"
-        temp.ReadOnly = True
-        temp.Width = 450
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridTextBoxColumn()
+        column.HeaderText = "Product Type"
+        column.MappingName = "ProductType"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        temp.HeaderText = "Product Packaging"
-        temp.MappingName = "ProductPackaging"
-        temp.ReadOnly = True
-        temp.Width = 450
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridTextBoxColumn()
+        column.HeaderText = "Product Packaging"
+        column.MappingName = "ProductPackaging"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridTextBoxColumn()
-        CType(temp, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column = New DataGridTextBoxColumn()
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
 
         ' Fixed-point with two decimals, so a price of 3.5 shows as 3.50.
-        CType(temp, DataGridTextBoxColumn).Format = ("F2")
-        temp.HeaderText = "Product Price"
-        temp.MappingName = "ProductPrice"
-        temp.ReadOnly = True
-        temp.Width = 117
-        ts1.GridColumnStyles.Add(temp)
+        CType(column, DataGridTextBoxColumn).Format = ("F2")
+        column.HeaderText = "Product Price"
+        column.MappingName = "ProductPrice"
+        column.ReadOnly = True
+        column.Width = 117
+        tableStyle.GridColumnStyles.Add(column)
 
         ' Bool columns show the two flag fields as check boxes.
-        temp = New DataGridBoolColumn()
-        temp.HeaderText = "Product Weight Based"
-        temp.MappingName = "ProductWeightBased"
-        temp.ReadOnly = True
-        temp.Width = 180
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridBoolColumn()
+        column.HeaderText = "Product Weight Based"
+        column.MappingName = "ProductWeightBased"
+        column.ReadOnly = True
+        column.Width = 180
+        tableStyle.GridColumnStyles.Add(column)
 
-        temp = New DataGridBoolColumn()
-        temp.HeaderText = "Product Inactive"
-        temp.MappingName = "ProductInactive"
-        temp.ReadOnly = True
-        temp.Width = 144
-        ts1.GridColumnStyles.Add(temp)
+        column = New DataGridBoolColumn()
+        column.HeaderText = "Product Inactive"
+        column.MappingName = "ProductInactive"
+        column.ReadOnly = True
+        column.Width = 144
+        tableStyle.GridColumnStyles.Add(column)
 
-        ts1.AlternatingBackColor = dataGrid.AlternatingBackColor
-        ts1.BackColor = dataGrid.BackColor
-        ts1.ForeColor = dataGrid.ForeColor
-        ts1.GridLineColor = dataGrid.GridLineColor
-        ts1.HeaderBackColor = dataGrid.HeaderBackColor
-        ts1.HeaderFont = dataGrid.HeaderFont
-        ts1.HeaderForeColor = dataGrid.HeaderForeColor
-        ts1.LinkColor = dataGrid.LinkColor
-        ts1.SelectionBackColor = dataGrid.SelectionBackColor
-        ts1.SelectionForeColor = dataGrid.SelectionForeColor
+        tableStyle.AlternatingBackColor = dataGrid.AlternatingBackColor
+        tableStyle.BackColor = dataGrid.BackColor
+        tableStyle.ForeColor = dataGrid.ForeColor
+        tableStyle.GridLineColor = dataGrid.GridLineColor
+        tableStyle.HeaderBackColor = dataGrid.HeaderBackColor
+        tableStyle.HeaderFont = dataGrid.HeaderFont
+        tableStyle.HeaderForeColor = dataGrid.HeaderForeColor
+        tableStyle.LinkColor = dataGrid.LinkColor
+        tableStyle.SelectionBackColor = dataGrid.SelectionBackColor
+        tableStyle.SelectionForeColor = dataGrid.SelectionForeColor
 
 
-        ts1.AllowSorting = dataGrid.AllowSorting
-        ts1.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
-        ts1.GridLineStyle = dataGrid.GridLineStyle
+        tableStyle.AllowSorting = dataGrid.AllowSorting
+        tableStyle.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
+        tableStyle.GridLineStyle = dataGrid.GridLineStyle
         ' Copies the grid's ReadOnly setting onto the whole table style, on top of the ReadOnly
         ' set on each column.
-        ts1.ReadOnly = dataGrid.ReadOnly
-        ts1.RowHeadersVisible = dataGrid.RowHeadersVisible
+        tableStyle.ReadOnly = dataGrid.ReadOnly
+        tableStyle.RowHeadersVisible = dataGrid.RowHeadersVisible
 
-        Return ts1
+        Return tableStyle
     End Function
 
 End Class

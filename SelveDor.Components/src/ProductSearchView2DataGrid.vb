@@ -293,104 +293,104 @@ Public Class ProductSearchView2DataGrid
     ''' read-only.
     ''' </summary>
     Private Function GetTableStyleProduct(ByVal dataGrid As DataGrid) As DataGridTableStyle
-        Dim tsa0 As New DataGridTableStyle
+        Dim tableStyle As New DataGridTableStyle
 
-        tsa0.MappingName = "Product"
+        tableStyle.MappingName = "Product"
 
-        Dim cs0 As DataGridColumnStyle = Nothing
+        Dim column As DataGridColumnStyle = Nothing
 
-        cs0 = New DataGridTextBoxColumn
-        CType(cs0, DataGridTextBoxColumn).Alignment = System.Windows.Forms.HorizontalAlignment.Right
-        cs0.HeaderText = "Product ID"
-        cs0.MappingName = "ProductID"
-        cs0.ReadOnly = True
-        cs0.Width = 90
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        column.HeaderText = "Product ID"
+        column.MappingName = "ProductID"
+        column.ReadOnly = True
+        column.Width = 90
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        cs0.HeaderText = "Product PLU Code"
-        cs0.MappingName = "ProductPLUCode"
-        cs0.ReadOnly = True
-        cs0.Width = 144
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product PLU Code"
+        column.MappingName = "ProductPLUCode"
+        column.ReadOnly = True
+        column.Width = 144
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        CType(cs0, DataGridTextBoxColumn).Alignment = System.Windows.Forms.HorizontalAlignment.Right
-        cs0.HeaderText = "Product EAN Barcode"
-        cs0.MappingName = "ProductEANBarcode"
-        cs0.ReadOnly = True
-        cs0.Width = 171
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        column.HeaderText = "Product EAN Barcode"
+        column.MappingName = "ProductEANBarcode"
+        column.ReadOnly = True
+        column.Width = 171
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        cs0.HeaderText = "Product Accounting Code"
-        cs0.MappingName = "ProductAccountingCode"
-        cs0.ReadOnly = True
-        cs0.Width = 207
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Accounting Code"
+        column.MappingName = "ProductAccountingCode"
+        column.ReadOnly = True
+        column.Width = 207
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        cs0.HeaderText = "Product Description"
-        cs0.MappingName = "ProductDescription"
-        cs0.ReadOnly = True
-        cs0.Width = 450
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Description"
+        column.MappingName = "ProductDescription"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        cs0.HeaderText = "Product Type"
-        cs0.MappingName = "ProductType"
-        cs0.ReadOnly = True
-        cs0.Width = 450
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Type"
+        column.MappingName = "ProductType"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        cs0.HeaderText = "Product Packaging"
-        cs0.MappingName = "ProductPackaging"
-        cs0.ReadOnly = True
-        cs0.Width = 450
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Packaging"
+        column.MappingName = "ProductPackaging"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
         ' The weight-based flag is shown as a check box instead of text.
-        cs0 = New DataGridBoolColumn
-        cs0.HeaderText = "Product Weight Based"
-        cs0.MappingName = "ProductWeightBased"
-        cs0.ReadOnly = True
-        cs0.Width = 180
-        tsa0.GridColumnStyles.Add(cs0)
+        column = New DataGridBoolColumn
+        column.HeaderText = "Product Weight Based"
+        column.MappingName = "ProductWeightBased"
+        column.ReadOnly = True
+        column.Width = 180
+        tableStyle.GridColumnStyles.Add(column)
 
-        cs0 = New DataGridTextBoxColumn
-        CType(cs0, DataGridTextBoxColumn).Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = System.Windows.Forms.HorizontalAlignment.Right
         ' Shows the price with two decimals, so a value of 3.5 appears as 3.50.
-        CType(cs0, DataGridTextBoxColumn).Format = "F2"
-        cs0.HeaderText = "Product Price"
-        cs0.MappingName = "ProductPrice"
-        cs0.ReadOnly = True
-        cs0.Width = 117
-        tsa0.GridColumnStyles.Add(cs0)
+        CType(column, DataGridTextBoxColumn).Format = "F2"
+        column.HeaderText = "Product Price"
+        column.MappingName = "ProductPrice"
+        column.ReadOnly = True
+        column.Width = 117
+        tableStyle.GridColumnStyles.Add(column)
 
         ' Once a table style is applied, its colours are used instead of the grid's own, so
         ' they are copied from the grid to keep the grid's appearance.
-        tsa0.AlternatingBackColor = dataGrid.AlternatingBackColor
-        tsa0.BackColor = dataGrid.BackColor
-        tsa0.ForeColor = dataGrid.ForeColor
-        tsa0.GridLineColor = dataGrid.GridLineColor
-        tsa0.HeaderBackColor = dataGrid.HeaderBackColor
-        tsa0.HeaderFont = dataGrid.HeaderFont
-        tsa0.HeaderForeColor = dataGrid.HeaderForeColor
-        tsa0.LinkColor = dataGrid.LinkColor
-        tsa0.SelectionBackColor = dataGrid.SelectionBackColor
-        tsa0.SelectionForeColor = dataGrid.SelectionForeColor
+        tableStyle.AlternatingBackColor = dataGrid.AlternatingBackColor
+        tableStyle.BackColor = dataGrid.BackColor
+        tableStyle.ForeColor = dataGrid.ForeColor
+        tableStyle.GridLineColor = dataGrid.GridLineColor
+        tableStyle.HeaderBackColor = dataGrid.HeaderBackColor
+        tableStyle.HeaderFont = dataGrid.HeaderFont
+        tableStyle.HeaderForeColor = dataGrid.HeaderForeColor
+        tableStyle.LinkColor = dataGrid.LinkColor
+        tableStyle.SelectionBackColor = dataGrid.SelectionBackColor
+        tableStyle.SelectionForeColor = dataGrid.SelectionForeColor
 
         ' These behaviour settings are copied once, when the style is built, so changing them
         ' on the grid afterwards does not affect this style.
-        tsa0.AllowSorting = dataGrid.AllowSorting
-        tsa0.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
-        tsa0.GridLineStyle = dataGrid.GridLineStyle
-        tsa0.ReadOnly = dataGrid.ReadOnly
-        tsa0.RowHeadersVisible = dataGrid.RowHeadersVisible
+        tableStyle.AllowSorting = dataGrid.AllowSorting
+        tableStyle.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
+        tableStyle.GridLineStyle = dataGrid.GridLineStyle
+        tableStyle.ReadOnly = dataGrid.ReadOnly
+        tableStyle.RowHeadersVisible = dataGrid.RowHeadersVisible
 
 
-        Return tsa0
+        Return tableStyle
     End Function
 
 End Class

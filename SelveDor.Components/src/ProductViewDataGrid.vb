@@ -361,152 +361,152 @@ Public Class ProductViewDataGrid
     ''' </summary>
     Private Function GetTableStyleProduct(ByVal dataGrid As DataGrid) As DataGridTableStyle
 
-        Dim GDTB As New DataGridTableStyle
-        GDTB.MappingName = "Product"
-        Dim GDTBC As DataGridColumnStyle = Nothing
+        Dim tableStyle As New DataGridTableStyle
+        tableStyle.MappingName = "Product"
+        Dim column As DataGridColumnStyle = Nothing
 
-        GDTBC = New DataGridTextBoxColumn
+        column = New DataGridTextBoxColumn
         ' Numeric identifiers are right-aligned; text columns keep the default left alignment.
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
-        GDTBC.HeaderText = "Product ID"
-        GDTBC.MappingName = "ProductID"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 90
-        GDTB.GridColumnStyles.Add(GDTBC)
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column.HeaderText = "Product ID"
+        column.MappingName = "ProductID"
+        column.ReadOnly = True
+        column.Width = 90
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product PLU Code"
-        GDTBC.MappingName = "ProductPLUCode"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 144
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product PLU Code"
+        column.MappingName = "ProductPLUCode"
+        column.ReadOnly = True
+        column.Width = 144
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
-        GDTBC.HeaderText = "Product EAN Barcode"
-        GDTBC.MappingName = "ProductEANBarcode"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 171
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column.HeaderText = "Product EAN Barcode"
+        column.MappingName = "ProductEANBarcode"
+        column.ReadOnly = True
+        column.Width = 171
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Accounting Code"
-        GDTBC.MappingName = "ProductAccountingCode"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 207
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Accounting Code"
+        column.MappingName = "ProductAccountingCode"
+        column.ReadOnly = True
+        column.Width = 207
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Description"
-        GDTBC.MappingName = "ProductDescription"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Description"
+        column.MappingName = "ProductDescription"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Company Type"
-        GDTBC.MappingName = "CompanyTypeDesc"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Company Type"
+        column.MappingName = "CompanyTypeDesc"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Type"
-        GDTBC.MappingName = "ProductType"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Type"
+        column.MappingName = "ProductType"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Area Description"
-        GDTBC.MappingName = "ProductAreaDescription"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Area Description"
+        column.MappingName = "ProductAreaDescription"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Group Description"
-        GDTBC.MappingName = "ProductGroupDescription"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Group Description"
+        column.MappingName = "ProductGroupDescription"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Cyhper Type"
-        GDTBC.MappingName = "CyhperType"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 180
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Cyhper Type"
+        column.MappingName = "CyhperType"
+        column.ReadOnly = True
+        column.Width = 180
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
-        GDTBC.HeaderText = "Product Type ID"
-        GDTBC.MappingName = "ProductTypeID"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 135
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column.HeaderText = "Product Type ID"
+        column.MappingName = "ProductTypeID"
+        column.ReadOnly = True
+        column.Width = 135
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
-        GDTBC.HeaderText = "Product Packaging ID"
-        GDTBC.MappingName = "ProductPackagingID"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 180
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column.HeaderText = "Product Packaging ID"
+        column.MappingName = "ProductPackagingID"
+        column.ReadOnly = True
+        column.Width = 180
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Packaging"
-        GDTBC.MappingName = "ProductPackaging"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Packaging"
+        column.MappingName = "ProductPackaging"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
         ' "F2" shows two decimals, so a price of 4.5 is shown as 4.50.
-        CType(GDTBC, DataGridTextBoxColumn).Format = "F2"
-        GDTBC.HeaderText = "Product Price"
-        GDTBC.MappingName = "ProductPrice"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 117
-        GDTB.GridColumnStyles.Add(GDTBC)
+        CType(column, DataGridTextBoxColumn).Format = "F2"
+        column.HeaderText = "Product Price"
+        column.MappingName = "ProductPrice"
+        column.ReadOnly = True
+        column.Width = 117
+        tableStyle.GridColumnStyles.Add(column)
 
         ' A bool column shows the flag as a check box instead of text.
-        GDTBC = New DataGridBoolColumn
-        GDTBC.HeaderText = "Product Weight Based"
-        GDTBC.MappingName = "ProductWeightBased"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 180
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridBoolColumn
+        column.HeaderText = "Product Weight Based"
+        column.MappingName = "ProductWeightBased"
+        column.ReadOnly = True
+        column.Width = 180
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridBoolColumn
-        GDTBC.HeaderText = "Product Inactive"
-        GDTBC.MappingName = "ProductInactive"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 144
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridBoolColumn
+        column.HeaderText = "Product Inactive"
+        column.MappingName = "ProductInactive"
+        column.ReadOnly = True
+        column.Width = 144
+        tableStyle.GridColumnStyles.Add(column)
 
         ' A table style draws with its own colors and settings rather than the grid's, so the
         ' grid's look is copied onto it. Without this, the rows would not match the grid as it
         ' was configured.
-        GDTB.AlternatingBackColor = dataGrid.AlternatingBackColor
-        GDTB.BackColor = dataGrid.BackColor
-        GDTB.ForeColor = dataGrid.ForeColor
-        GDTB.GridLineColor = dataGrid.GridLineColor
-        GDTB.HeaderBackColor = dataGrid.HeaderBackColor
-        GDTB.HeaderFont = dataGrid.HeaderFont
-        GDTB.HeaderForeColor = dataGrid.HeaderForeColor
-        GDTB.LinkColor = dataGrid.LinkColor
-        GDTB.SelectionBackColor = dataGrid.SelectionBackColor
-        GDTB.SelectionForeColor = dataGrid.SelectionForeColor
-        GDTB.AllowSorting = dataGrid.AllowSorting
-        GDTB.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
-        GDTB.GridLineStyle = dataGrid.GridLineStyle
+        tableStyle.AlternatingBackColor = dataGrid.AlternatingBackColor
+        tableStyle.BackColor = dataGrid.BackColor
+        tableStyle.ForeColor = dataGrid.ForeColor
+        tableStyle.GridLineColor = dataGrid.GridLineColor
+        tableStyle.HeaderBackColor = dataGrid.HeaderBackColor
+        tableStyle.HeaderFont = dataGrid.HeaderFont
+        tableStyle.HeaderForeColor = dataGrid.HeaderForeColor
+        tableStyle.LinkColor = dataGrid.LinkColor
+        tableStyle.SelectionBackColor = dataGrid.SelectionBackColor
+        tableStyle.SelectionForeColor = dataGrid.SelectionForeColor
+        tableStyle.AllowSorting = dataGrid.AllowSorting
+        tableStyle.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
+        tableStyle.GridLineStyle = dataGrid.GridLineStyle
         ' Copies the grid's ReadOnly setting; every column style above is read-only
         ' regardless.
-        GDTB.ReadOnly = dataGrid.ReadOnly
-        GDTB.RowHeadersVisible = dataGrid.RowHeadersVisible
-        Return GDTB
+        tableStyle.ReadOnly = dataGrid.ReadOnly
+        tableStyle.RowHeadersVisible = dataGrid.RowHeadersVisible
+        Return tableStyle
     End Function
 
 End Class

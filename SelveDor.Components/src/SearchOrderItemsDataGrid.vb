@@ -328,146 +328,146 @@ Public Class SearchOrderItemsDataGrid
     ''' </summary>
     Private Function GetTableStyleOrdersDetails(ByVal dataGrid As DataGrid) As DataGridTableStyle
 
-        Dim GDTB As New DataGridTableStyle
-        GDTB.MappingName = "OrdersDetails"
-        Dim GDTBC As DataGridColumnStyle = Nothing
+        Dim tableStyle As New DataGridTableStyle
+        tableStyle.MappingName = "OrdersDetails"
+        Dim column As DataGridColumnStyle = Nothing
 
-        GDTBC = New DataGridTextBoxColumn
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
-        GDTBC.HeaderText = "Order ID"
-        GDTBC.MappingName = "OrderID"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 72
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column.HeaderText = "Order ID"
+        column.MappingName = "OrderID"
+        column.ReadOnly = True
+        column.Width = 72
+        tableStyle.GridColumnStyles.Add(column)
 
         ' Date columns use the Deklarit.WinHelper picker column. Its pattern shows the day
         ' without a leading zero, a two-digit month, a four-digit year, and 12-hour time with
         ' AM or PM.
-        GDTBC = New Deklarit.WinHelper.DataGridDateTimePickerColumn
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).ShowCheckBox = True
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.CustomFormat = "d/MM/yyyy h:mm tt"
+        column = New Deklarit.WinHelper.DataGridDateTimePickerColumn
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).ShowCheckBox = True
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.CustomFormat = "d/MM/yyyy h:mm tt"
         ' A DateTimePicker uses CustomFormat only when Format is Custom, so both settings are
         ' needed for the pattern to show.
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.Format = DateTimePickerFormat.Custom
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).HeaderText = "Ordered Date"
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).MappingName = "OrderedDate"
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).ReadOnly = True
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).Width = 153
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.Format = DateTimePickerFormat.Custom
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).HeaderText = "Ordered Date"
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).MappingName = "OrderedDate"
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).ReadOnly = True
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).Width = 153
 
         ' The column is added only after all its settings are made through the casts above.
-        GDTB.GridColumnStyles.Add(GDTBC)
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Order No"
-        GDTBC.MappingName = "OrderNo"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 90
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Order No"
+        column.MappingName = "OrderNo"
+        column.ReadOnly = True
+        column.Width = 90
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New Deklarit.WinHelper.DataGridDateTimePickerColumn
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).ShowCheckBox = True
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.CustomFormat = "d/MM/yyyy h:mm tt"
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.Format = DateTimePickerFormat.Custom
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).HeaderText = "Order Checkout Date"
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).MappingName = "OrderCheckoutDate"
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).ReadOnly = True
-        CType(GDTBC, Deklarit.WinHelper.DataGridDateTimePickerColumn).Width = 171
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New Deklarit.WinHelper.DataGridDateTimePickerColumn
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).ShowCheckBox = True
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.CustomFormat = "d/MM/yyyy h:mm tt"
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).Picker.Format = DateTimePickerFormat.Custom
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).HeaderText = "Order Checkout Date"
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).MappingName = "OrderCheckoutDate"
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).ReadOnly = True
+        CType(column, Deklarit.WinHelper.DataGridDateTimePickerColumn).Width = 171
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Company Name"
-        GDTBC.MappingName = "CompanyName"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Company Name"
+        column.MappingName = "CompanyName"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Employee First Name"
-        GDTBC.MappingName = "EmployeeFirstName"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Employee First Name"
+        column.MappingName = "EmployeeFirstName"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Employee Last Name"
-        GDTBC.MappingName = "EmployeeLastName"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Employee Last Name"
+        column.MappingName = "EmployeeLastName"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Order Note"
-        GDTBC.MappingName = "OrderNote"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Order Note"
+        column.MappingName = "OrderNote"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Order Instructions"
-        GDTBC.MappingName = "OrderInstructions"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Order Instructions"
+        column.MappingName = "OrderInstructions"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product PLU Code"
-        GDTBC.MappingName = "ProductPLUCode"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 144
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product PLU Code"
+        column.MappingName = "ProductPLUCode"
+        column.ReadOnly = True
+        column.Width = 144
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        CType(GDTBC, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
+        column = New DataGridTextBoxColumn
+        CType(column, DataGridTextBoxColumn).Alignment = HorizontalAlignment.Right
         ' "F2" shows two decimals, so a quantity of 3 appears as 3.00 and 1.25 as 1.25.
-        CType(GDTBC, DataGridTextBoxColumn).Format = "F2"
-        GDTBC.HeaderText = "Item Quantity"
-        GDTBC.MappingName = "ItemQuantity"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 117
-        GDTB.GridColumnStyles.Add(GDTBC)
+        CType(column, DataGridTextBoxColumn).Format = "F2"
+        column.HeaderText = "Item Quantity"
+        column.MappingName = "ItemQuantity"
+        column.ReadOnly = True
+        column.Width = 117
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Product Description"
-        GDTBC.MappingName = "ProductDescription"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Product Description"
+        column.MappingName = "ProductDescription"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Order Item Type"
-        GDTBC.MappingName = "OrderItemType"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Order Item Type"
+        column.MappingName = "OrderItemType"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
-        GDTBC = New DataGridTextBoxColumn
-        GDTBC.HeaderText = "Order Item Note"
-        GDTBC.MappingName = "OrderItemNote"
-        GDTBC.ReadOnly = True
-        GDTBC.Width = 450
-        GDTB.GridColumnStyles.Add(GDTBC)
+        column = New DataGridTextBoxColumn
+        column.HeaderText = "Order Item Note"
+        column.MappingName = "OrderItemNote"
+        column.ReadOnly = True
+        column.Width = 450
+        tableStyle.GridColumnStyles.Add(column)
 
         ' A table style draws with its own colors and settings rather than the grid's, so the
         ' grid's look is copied onto it to keep the rows matching the grid as it was
         ' configured.
-        GDTB.AlternatingBackColor = dataGrid.AlternatingBackColor
-        GDTB.BackColor = dataGrid.BackColor
-        GDTB.ForeColor = dataGrid.ForeColor
-        GDTB.GridLineColor = dataGrid.GridLineColor
-        GDTB.HeaderBackColor = dataGrid.HeaderBackColor
-        GDTB.HeaderFont = dataGrid.HeaderFont
-        GDTB.HeaderForeColor = dataGrid.HeaderForeColor
-        GDTB.LinkColor = dataGrid.LinkColor
-        GDTB.SelectionBackColor = dataGrid.SelectionBackColor
-        GDTB.SelectionForeColor = dataGrid.SelectionForeColor
-        GDTB.AllowSorting = dataGrid.AllowSorting
-        GDTB.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
-        GDTB.GridLineStyle = dataGrid.GridLineStyle
+        tableStyle.AlternatingBackColor = dataGrid.AlternatingBackColor
+        tableStyle.BackColor = dataGrid.BackColor
+        tableStyle.ForeColor = dataGrid.ForeColor
+        tableStyle.GridLineColor = dataGrid.GridLineColor
+        tableStyle.HeaderBackColor = dataGrid.HeaderBackColor
+        tableStyle.HeaderFont = dataGrid.HeaderFont
+        tableStyle.HeaderForeColor = dataGrid.HeaderForeColor
+        tableStyle.LinkColor = dataGrid.LinkColor
+        tableStyle.SelectionBackColor = dataGrid.SelectionBackColor
+        tableStyle.SelectionForeColor = dataGrid.SelectionForeColor
+        tableStyle.AllowSorting = dataGrid.AllowSorting
+        tableStyle.ColumnHeadersVisible = dataGrid.ColumnHeadersVisible
+        tableStyle.GridLineStyle = dataGrid.GridLineStyle
         ' Copies the grid's ReadOnly setting; every column style above is read-only
         ' regardless.
-        GDTB.ReadOnly = dataGrid.ReadOnly
-        GDTB.RowHeadersVisible = dataGrid.RowHeadersVisible
-        Return GDTB
+        tableStyle.ReadOnly = dataGrid.ReadOnly
+        tableStyle.RowHeadersVisible = dataGrid.RowHeadersVisible
+        Return tableStyle
     End Function
 
 End Class
