@@ -326,15 +326,15 @@ Public Class ProductDataGrid
                 Else
                     Dim mi As MethodInfo
 
-                    Dim tinv As System.Type
+                    Dim adapterType As System.Type
                     ' GetType returns the adapter's concrete runtime class, which is where the
                     ' FillPageBy methods are looked up by name.
-                    tinv = daProductDataAdapter1.GetType()
+                    adapterType = daProductDataAdapter1.GetType()
                     ' Substring(6) drops the six-character "FillBy" prefix. For example,
                     ' "FillByProductGroupID" becomes "ProductGroupID", and the lookup is for
                     ' "FillPageByProductGroupID". GetMethod returns Nothing when no public method
                     ' has that name.
-                    mi = tinv.GetMethod("FillPageBy" + (Me.FillMethod).Substring(6))
+                    mi = adapterType.GetMethod("FillPageBy" + (Me.FillMethod).Substring(6))
                     ' Passes the method name, the adapter, the dataset, the resolved MethodInfo,
                     ' the start row 0 and the page size to the base helper.
                     InvokeFillByMethod(Me.FillMethod, daProductDataAdapter1, dsProductDataSet1, mi, 0, Me.PageSize)
@@ -374,11 +374,11 @@ Public Class ProductDataGrid
                     Me.daProductDataAdapter1.FillPage(dsProductDataSet1, startRow, Me.PageSize)
                 Else
                     Dim mi As MethodInfo
-                    Dim tinv As System.Type
-                    tinv = daProductDataAdapter1.GetType()
+                    Dim adapterType As System.Type
+                    adapterType = daProductDataAdapter1.GetType()
                     ' The name is built exactly as in Fill, so a FillMethod that works there
                     ' resolves to the same FillPageBy method here.
-                    mi = tinv.GetMethod("FillPageBy" + (Me.FillMethod).Substring(6))
+                    mi = adapterType.GetMethod("FillPageBy" + (Me.FillMethod).Substring(6))
                     InvokeFillByMethod(Me.FillMethod, daProductDataAdapter1, dsProductDataSet1, mi, startRow, Me.PageSize)
                 End If
             End If
@@ -400,7 +400,7 @@ Public Class ProductDataGrid
             Dim vb As System.Windows.Forms.VScrollBar = CType(sender, VScrollBar)
             ' The position is captured before ReFill, because loading more rows changes the scroll
             ' bar's range while the handler is still running.
-            Dim v As Integer = vb.Value
+            Dim savedValue As Integer = vb.Value
             ' The window's bottom edge is Value plus LargeChange. For example, with Maximum 100
             ' and LargeChange 20, a Value of 80 gives 100 >= 100 and triggers a load, while 79
             ' does not.
@@ -417,7 +417,7 @@ Public Class ProductDataGrid
             End If
             ' Puts the thumb back at the captured position, so the view stays on the same rows
             ' after the new page extends the range.
-            vb.Value = v
+            vb.Value = savedValue
         End If
     End Sub
 

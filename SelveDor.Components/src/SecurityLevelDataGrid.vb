@@ -272,7 +272,7 @@ Public Class SecurityLevelDataGrid
             Dim sb As System.Windows.Forms.ScrollBar = CType(sender, ScrollBar)
             ' Position saved before loading; new rows can change the bar's range, and the position
             ' is put back afterwards so the view does not jump.
-            Dim i As Integer = sb.Value
+            Dim savedValue As Integer = sb.Value
 
             ' The thumb is at the bottom when Value plus LargeChange reaches Maximum: with Maximum
             ' 60 and LargeChange 20, Value 40 gives 60 >= 60, so rows 60 to 119 are requested next
@@ -289,7 +289,7 @@ Public Class SecurityLevelDataGrid
 
             ' Setting Value raises ValueChanged again, but with the thumb still at the bottom that
             ' second pass can request another page.
-            sb.Value = i
+            sb.Value = savedValue
         End If
 
     End Sub

@@ -263,7 +263,7 @@ Public Class SpecialsDataGrid
         If sender.GetType.Equals(GetType(System.Windows.Forms.VScrollBar)) Then
             Dim sb As System.Windows.Forms.ScrollBar = CType(sender, ScrollBar)
             ' Position saved so it can be restored after new rows change the bar's range.
-            Dim i As Integer = sb.Value
+            Dim savedValue As Integer = sb.Value
 
             ' For example, with Maximum 60, LargeChange 20 and Value 40, 40 + 20 = 60 >= 60, so
             ' the page at m_StartRow + PageSize is requested.
@@ -279,7 +279,7 @@ Public Class SpecialsDataGrid
 
             ' Assigning Value can raise ValueChanged again, and if the thumb is still at the
             ' bottom, another page is requested.
-            sb.Value = i
+            sb.Value = savedValue
         End If
 
     End Sub
