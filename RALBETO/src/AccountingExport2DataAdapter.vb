@@ -402,7 +402,7 @@ Public Class AccountingExport2DataAdapter
                 m_EmployeeFirstName = dsDefault.Db.GetString(OrdersSelect2, 8, m__EmployeeFirstNameIsNull)
                 m_EmployeeLastName = dsDefault.Db.GetString(OrdersSelect2, 9, m__EmployeeLastNameIsNull)
                 m_CompanyName = dsDefault.Db.GetString(OrdersSelect2, 5, m__CompanyNameIsNull)
-                m_CompanyCode = CType(dsDefault.Db.GetString(OrdersSelect2, 6, m__CompanyCodeIsNull), String).TrimEnd(" "c)
+                m_CompanyCode = dsDefault.Db.GetString(OrdersSelect2, 6, m__CompanyCodeIsNull).TrimEnd(" "c)
                 m_CompanyTruckRunNo = dsDefault.Db.GetInt32(OrdersSelect2, 7, m__CompanyTruckRunNoIsNull)
 
                 m_CompanyCustomText5 = dsDefault.Db.GetString(OrdersSelect2, 17, m__CompanyCustomText5IsNull)

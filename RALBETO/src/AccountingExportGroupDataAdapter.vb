@@ -366,7 +366,7 @@ Public Class AccountingExportGroupDataAdapter
            If OrdersSelect1.IsDBNull(0) Then
                m_RecordCount = 0
            Else
-               m_RecordCount = CType(OrdersSelect1.GetInt32(0), Integer)
+               m_RecordCount = OrdersSelect1.GetInt32(0)
            End If
            Finally
            If Not OrdersSelect1 Is Nothing Then OrdersSelect1.Close()

@@ -365,7 +365,7 @@ Public Class CallTransactionDataAdapter
 		If CallTransactionSelect1.IsDBNull(0) then
 			nRecordCount = CInt(0)
 		Else
-			nRecordCount = CType(CallTransactionSelect1.GetInt32 (0), Integer)
+			nRecordCount = CallTransactionSelect1.GetInt32 (0)
 		End If
 
 		CallTransactionSelect1.Close
@@ -453,7 +453,7 @@ Public Class CallTransactionDataAdapter
 		If CallTransactionSelect1.IsDBNull(0) then
 			nRecordCount = CInt(0)
 		Else
-			nRecordCount = CType(CallTransactionSelect1.GetInt32 (0), Integer)
+			nRecordCount = CallTransactionSelect1.GetInt32 (0)
 		End If
 
 		CallTransactionSelect1.Close
@@ -527,7 +527,7 @@ Public Class CallTransactionDataAdapter
 		If CallTransactionSelect2.IsDBNull(0) then
 			nRecordCount = CInt(0)
 		Else
-			nRecordCount = CType(CallTransactionSelect2.GetInt32 (0), Integer)
+			nRecordCount = CallTransactionSelect2.GetInt32 (0)
 		End If
 
 		CallTransactionSelect2.Close

@@ -275,7 +275,7 @@ Partial Public Class CompanyDataAdapter
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@StateID", SqlDbType.Int))
         End If
         cmCompanySelect1.SetParameter(0, stateID)
-        CompanySelect1 = CType(cmCompanySelect1.FetchData(), IDataReader)
+        CompanySelect1 = cmCompanySelect1.FetchData()
         If (CompanySelect1.IsDBNull(0)) Then
             GetInternalRecordCountByStateID = 0
         Else
@@ -347,7 +347,7 @@ Partial Public Class CompanyDataAdapter
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@GroupID", SqlDbType.Int))
         End If
         cmCompanySelect1.SetParameter(0, groupID)
-        CompanySelect1 = CType(cmCompanySelect1.FetchData(), IDataReader)
+        CompanySelect1 = cmCompanySelect1.FetchData()
         If (CompanySelect1.IsDBNull(0)) Then
             GetInternalRecordCountByGroupID = 0
         Else
@@ -417,7 +417,7 @@ Partial Public Class CompanyDataAdapter
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@CompanyTypeID", SqlDbType.SmallInt))
         End If
         cmCompanySelect1.SetParameter(0, companyTypeID)
-        CompanySelect1 = CType(cmCompanySelect1.FetchData(), IDataReader)
+        CompanySelect1 = cmCompanySelect1.FetchData()
         If (CompanySelect1.IsDBNull(0)) Then
             GetInternalRecordCountByCompanyTypeID = 0
         Else
@@ -486,7 +486,7 @@ Partial Public Class CompanyDataAdapter
             cmCompanySelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@SuburbID", SqlDbType.Int))
         End If
         cmCompanySelect1.SetParameter(0, suburbID)
-        CompanySelect1 = CType(cmCompanySelect1.FetchData(), IDataReader)
+        CompanySelect1 = cmCompanySelect1.FetchData()
         If (CompanySelect1.IsDBNull(0)) Then
             GetInternalRecordCountBySuburbID = 0
         Else
@@ -550,7 +550,7 @@ Partial Public Class CompanyDataAdapter
         connCompanySelect2 = dsDefault.GetReadOnlyConnection()
         Try
         cmCompanySelect2 = connCompanySelect2.GetCommand("SELECT COUNT(*) FROM [Company] (NOLOCK) ", False)
-        CompanySelect2 = CType(cmCompanySelect2.FetchData(), IDataReader)
+        CompanySelect2 = cmCompanySelect2.FetchData()
         If (CompanySelect2.IsDBNull(0)) Then
             GetInternalRecordCount = 0
         Else

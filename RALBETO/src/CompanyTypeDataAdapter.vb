@@ -361,7 +361,7 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
         If CompanyTypeSelect1.IsDBNull(0) Then
             aux0 = 0
         Else
-            aux0 = CType(CompanyTypeSelect1.GetInt32(0), System.Int32)
+            aux0 = CompanyTypeSelect1.GetInt32(0)
         End If
         CompanyTypeSelect1.Close()
         dsDefault.CloseConnection(connCompanyTypeSelect1)

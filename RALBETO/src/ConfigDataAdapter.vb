@@ -398,8 +398,8 @@ Public Class ConfigDataAdapter
 			RcdFound16 = 1
 			' Both columns are copied into rowConfig as strings, overwriting the key the
 			' caller supplied with the stored one.
-			rowConfig("fldConfigKey") = CType(dsDefault.Db.GetString(configselect3, 0),String)
-			rowConfig("fldConfigValue") = CType(dsDefault.Db.GetString(configselect3, 1),String)
+			rowConfig("fldConfigKey") = dsDefault.Db.GetString(configselect3, 0)
+			rowConfig("fldConfigValue") = dsDefault.Db.GetString(configselect3, 1)
 
                sMode16 = Gx_mode
 			Gx_mode = StatementType.Select
@@ -437,7 +437,7 @@ Public Class ConfigDataAdapter
 			End If
 			' A row that no longer exists counts as changed. The two values are compared by
 			' ObjectStringEquals.
-			If Not ((rw_cmConfig20.HasMoreRows) AndAlso ((Deklarit.Utils.StringUtil.ObjectStringEquals(Me.m__fldConfigValueOriginal, CType(dsDefault.Db.GetString(configselect19, 1),String))))) Then
+			If Not ((rw_cmConfig20.HasMoreRows) AndAlso ((Deklarit.Utils.StringUtil.ObjectStringEquals(Me.m__fldConfigValueOriginal, dsDefault.Db.GetString(configselect19, 1))))) Then
 				configselect19.Close()
 				Throw New ConfigDataChangedException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("waschg"), "Config"))
 			End If
@@ -581,8 +581,8 @@ Public Class ConfigDataAdapter
            Gx_mode = StatementType.Select
 		If (cmConfigSelect4.HasMoreRows) Then
 			RcdFound16 = 1
-			rowConfig("fldConfigKey") = CType(dsDefault.Db.GetString(ConfigSelect4, 0), String)
-			rowConfig("fldConfigValue") = CType(dsDefault.Db.GetString(ConfigSelect4, 1), String)
+			rowConfig("fldConfigKey") = dsDefault.Db.GetString(ConfigSelect4, 0)
+			rowConfig("fldConfigValue") = dsDefault.Db.GetString(ConfigSelect4, 1)
 		End If
 	End Sub
 	
