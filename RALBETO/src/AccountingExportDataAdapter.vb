@@ -297,8 +297,8 @@ Public Class AccountingExportDataAdapter
         Implements IAccountingExportDataAdapter.Fill
         AccountingExportSet = dataSet
         Initialize()
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(CType(dteStartCheckoutDate, Date))
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(CType(dteEndCheckoutDate, Date))
+        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Me.Order)
 
         ' Cleanup runs in Finally, so the data store is disposed even when the query or a detail
@@ -321,8 +321,8 @@ Public Class AccountingExportDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As AccountingExportDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccountingExportDataAdapter.FillPage
         AccountingExportSet = dataSet
         Initialize()
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(CType(dteStartCheckoutDate, Date))
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(CType(dteEndCheckoutDate, Date))
+        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Me.Order)
 
         Try
@@ -657,7 +657,7 @@ Public Class AccountingExportDataAdapter
     ''' Returns the SQL column expression for an attribute, so CompanyCode gives "T3.[CompanyCode]".
     ''' </summary>
     Public Shared Function GetAttributeName(ByVal attribute As Attribute) As String
-        Return CStr(attributeNames(attribute))
+        Return attributeNames(attribute)
     End Function
 #End Region
 

@@ -527,7 +527,7 @@ Public Class AccountingExportGroupProductDataAdapter
             ' Each parameter Value is turned into text with ToString and parsed back. It must
             ' therefore be set to something DateTime.Parse or Int32.Parse accepts; a Value
             ' left unset fails here.
-            Return Fill(dataSet, DateTime.Parse(CType(fillDataParameters(0), SqlParameter).Value.ToString()), DateTime.Parse(CType(fillDataParameters(1), SqlParameter).Value.ToString()), Int32.Parse(CType(fillDataParameters(2), SqlParameter).Value.ToString()))
+            Return Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), Int32.Parse(fillDataParameters(2).Value.ToString()))
         Else
             Throw New ArgumentException()
         End If
@@ -541,7 +541,7 @@ Public Class AccountingExportGroupProductDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As AccountingExportGroupProductDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccountingExportGroupProductDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
-            FillPage(dataSet, DateTime.Parse(CType(fillDataParameters(0), SqlParameter).Value.ToString()), DateTime.Parse(CType(fillDataParameters(1), SqlParameter).Value.ToString()), Int32.Parse(CType(fillDataParameters(2), SqlParameter).Value.ToString()), startRow, maxRows)
+            FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), Int32.Parse(fillDataParameters(2).Value.ToString()), startRow, maxRows)
         Else
             Throw New ArgumentException()
         End If

@@ -136,7 +136,7 @@ Public Class AccountingExportProductDataAdapter
         End If
 
         ' The loop variable is typed OrderAttribute, so each element is cast as it is read.
-        For Each attr In CType(ListOrder, IEnumerable)
+        For Each attr In ListOrder
             If attr.OrderAttributeAscending Then
                 result = result & separator & " " & attr.OrderAttributeString
             Else

@@ -363,7 +363,7 @@ Public Class CallTransactionDataAdapter
 		Dim nRecordCount As Integer
 		' A NULL result is read as 0.
 		If CallTransactionSelect1.IsDBNull(0) then
-			nRecordCount = CInt(0)
+			nRecordCount = 0
 		Else
 			nRecordCount = CallTransactionSelect1.GetInt32 (0)
 		End If
@@ -451,7 +451,7 @@ Public Class CallTransactionDataAdapter
 	
 		Dim nRecordCount As Integer
 		If CallTransactionSelect1.IsDBNull(0) then
-			nRecordCount = CInt(0)
+			nRecordCount = 0
 		Else
 			nRecordCount = CallTransactionSelect1.GetInt32 (0)
 		End If
@@ -525,7 +525,7 @@ Public Class CallTransactionDataAdapter
 
 		Dim nRecordCount As Integer
 		If CallTransactionSelect2.IsDBNull(0) then
-			nRecordCount = CInt(0)
+			nRecordCount = 0
 		Else
 			nRecordCount = CallTransactionSelect2.GetInt32 (0)
 		End If
@@ -662,7 +662,7 @@ Public Class CallTransactionDataAdapter
 		
 		End If
 
-		_Gxremove = CBool(rowCallTransaction.RowState = DataRowState.Deleted)
+		_Gxremove = (rowCallTransaction.RowState = DataRowState.Deleted)
 		
 		If _Gxremove then
 			' A deleted row's values are readable only through its Original version, so a copy
