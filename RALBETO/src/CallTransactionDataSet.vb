@@ -577,8 +577,7 @@ Public Class CallTransactionDataSet
         ''' columns hold DBNull. Set all of them before passing the row to AddCallTransactionRow.
         ''' </summary>
         Public Function NewCallTransactionRow() As CallTransactionRow
-            Dim rowCallTransactionRow As CallTransactionRow = CType(Me.NewRow,CallTransactionRow)
-            Return rowCallTransactionRow
+            Return CType(Me.NewRow,CallTransactionRow)
         End Function
         
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow

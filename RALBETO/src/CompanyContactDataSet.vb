@@ -1070,9 +1070,7 @@ Public Class CompanyContactDataSet
         ''' </summary>
         Public Function NewCompanyContactRow() As CompanyContactRow
 
-            Dim rowCompanyContactRow As CompanyContactRow = CType(Me.NewRow, CompanyContactRow)
-
-            Return rowCompanyContactRow
+            Return CType(Me.NewRow, CompanyContactRow)
 
         End Function
 

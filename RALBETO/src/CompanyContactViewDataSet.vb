@@ -661,8 +661,7 @@ Public Class CompanyContactDataTable
         ''' in Rows until it is passed to AddCompanyContactRow.
         ''' </summary>
         Public Function NewCompanyContactRow() As CompanyContactRow
-            Dim rowCompanyContactRow As CompanyContactRow = CType(Me.NewRow, CompanyContactRow)
-            Return rowCompanyContactRow
+            Return CType(Me.NewRow, CompanyContactRow)
         End Function
 
         ''' <summary>

@@ -1792,8 +1792,7 @@ Public Class CompanyDataSet
         ''' second row gives that row -2.
         ''' </summary>
         Public Function NewCompanyRow() As CompanyRow
-            Dim rowCompanyRow As CompanyRow = CType(Me.NewRow, CompanyRow)
-            Return rowCompanyRow
+            Return CType(Me.NewRow, CompanyRow)
         End Function 'NewCompanyRow
 
         ''' <summary>

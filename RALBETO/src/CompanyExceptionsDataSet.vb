@@ -642,9 +642,7 @@ Public Class CompanyExceptionsDataSet
     ''' detached, with every column DBNull, until it is added.
     ''' </summary>
     Public Function NewProductExceptionRow() As ProductExceptionRow
-      Dim rowProductExceptionRow As ProductExceptionRow = CType(Me.NewRow, ProductExceptionRow)
-
-      Return rowProductExceptionRow
+      Return CType(Me.NewRow, ProductExceptionRow)
     End Function
 
     ''' <summary>

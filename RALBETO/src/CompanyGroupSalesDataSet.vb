@@ -1345,8 +1345,7 @@ Partial Public Class CompanyGroupSalesDataSet
         ''' it is passed to AddOrdersDetailsRow, and discarding it leaves the table unchanged.
         ''' </summary>
         Public Function NewOrdersDetailsRow() As OrdersDetailsRow
-            Dim rowOrdersDetailsRow As OrdersDetailsRow = CType(Me.NewRow, OrdersDetailsRow)
-            Return rowOrdersDetailsRow
+            Return CType(Me.NewRow, OrdersDetailsRow)
         End Function
 
         ''' <summary>

@@ -428,8 +428,7 @@ Imports System.Xml
         End Sub
 
         Public Function NewCompanyTypeRow() As CompanyTypeRow
-            Dim rowCompanyTypeRow As CompanyTypeRow = CType(Me.NewRow(), CompanyTypeRow)
-            Return rowCompanyTypeRow
+            Return CType(Me.NewRow(), CompanyTypeRow)
         End Function
 
         ''' <summary>

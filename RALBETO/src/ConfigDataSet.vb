@@ -445,8 +445,7 @@ Public Class ConfigDataSet
 #Region "NewRow"
 
         Public Function NewConfigRow() As ConfigRow
-            Dim rowConfigRow As ConfigRow = CType(Me.NewRow, ConfigRow)
-            Return rowConfigRow
+            Return CType(Me.NewRow, ConfigRow)
 
         End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow

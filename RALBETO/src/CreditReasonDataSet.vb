@@ -363,8 +363,7 @@ Public Class CreditReasonDataSet
     End Sub
 
     Public Function NewCreditReasonRow() As CreditReasonRow
-      Dim rowCreditReasonRow As CreditReasonRow = CType(Me.NewRow(), CreditReasonRow)
-      Return rowCreditReasonRow
+      Return CType(Me.NewRow(), CreditReasonRow)
     End Function
 
     ''' <summary>

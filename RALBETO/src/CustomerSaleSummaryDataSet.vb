@@ -527,8 +527,7 @@ Public Class CustomerSaleSummaryDataSet
         ''' through AddOrdersRow.
         ''' </summary>
         Public Function NewOrdersRow() As OrdersRow
-            Dim rowOrdersRow As OrdersRow = CType(Me.NewRow, OrdersRow)
-            Return rowOrdersRow
+            Return CType(Me.NewRow, OrdersRow)
         End Function
 
         ''' <summary>
