@@ -88,9 +88,7 @@ Public Class AccountingExport2DataAdapter
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim mappings As Common.DataTableMappingCollection = New Common.DataTableMappingCollection()
-
-            Return mappings
+            Return New Common.DataTableMappingCollection()
         End Get
     End Property
 

@@ -246,9 +246,7 @@ Public Class AccountingExportDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim result As DataTableMappingCollection = New DataTableMappingCollection()
-
-            Return result
+            Return New DataTableMappingCollection()
         End Get
 
     End Property

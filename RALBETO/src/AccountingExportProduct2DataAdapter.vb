@@ -210,9 +210,7 @@ Public Class AccountingExportProduct2DataAdapter
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim mappings As ITableMappingCollection
-            mappings = New DataTableMappingCollection
-            Return mappings
+            Return New DataTableMappingCollection
         End Get
     End Property
 

@@ -197,8 +197,7 @@ Public Class AccountingExportProductCompanyDataAdapter
 
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim mappings As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

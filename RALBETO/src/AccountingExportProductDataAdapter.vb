@@ -187,13 +187,9 @@ Public Class AccountingExportProductDataAdapter
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim result As System.Data.Common.DataTableMappingCollection
-
             ' A new, empty collection is built on every call. Mappings added to it are not kept
             ' and play no part in any fill.
-            result = New System.Data.Common.DataTableMappingCollection()
-
-            Return result
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

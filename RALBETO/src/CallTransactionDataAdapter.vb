@@ -754,9 +754,7 @@ Public Class CallTransactionDataAdapter
 
 		rdDefault = cmDefault.FetchData
 
-		Dim _rc As Boolean = cmDefault.HasMoreRows
-
-		If _rc = True 
+		If cmDefault.HasMoreRows = True 
 			RcdFound13 = 1
 
 			rowCallTransaction("CallTransactionID") = dsDefault.Db.GetInt32 (rdDefault, 0)

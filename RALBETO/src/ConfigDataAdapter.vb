@@ -108,8 +108,7 @@ Public Class ConfigDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
-			Dim tables As ITableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-			Return tables
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 	

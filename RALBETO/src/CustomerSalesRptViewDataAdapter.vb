@@ -194,8 +194,7 @@ Public Class CustomerSalesRptViewDataAdapter
         Get
             ' A new, empty collection is returned on every call, so mappings added to it are not
             ' kept.
-            Dim DummyColl As New System.Data.Common.DataTableMappingCollection()
-            TableMappings = DummyColl
+            TableMappings = New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 
