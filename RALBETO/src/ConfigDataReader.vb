@@ -22,7 +22,7 @@ End Sub
     Private Sub init_reader()
         If dsDefault IsNot Nothing Then Dispose()
         Initialize()
-        ' Uses the shared SMS.Configuration.ConnectionString at the moment of opening, so a
+        ' Uses the shared RALBETO.Configuration.ConnectionString at the moment of opening, so a
         ' provider change made between opens is picked up.
         dsDefault = New DataStore(New SqlServerHandler(), RALBETO.Configuration.ConnectionString)
         m_Disposed = False
