@@ -532,10 +532,10 @@ Public Class AccountingExportCompanyProductDataAdapter
 		End While
 
 		' Read the rest rows to fill OrdersDetailsSelect2
-		Dim c1 As Integer = 0
-		' c1 counts the rows added. With maxRows -1 it never matches, so the loop ends only
+		Dim loadedCount As Integer = 0
+		' loadedCount counts the rows added. With maxRows -1 it never matches, so the loop ends only
 		' when the reader is exhausted; with maxRows 0 no row is added.
-		While cmOrdersDetailsSelect2.HasMoreRows AndAlso c1 <> maxRows
+		While cmOrdersDetailsSelect2.HasMoreRows AndAlso loadedCount <> maxRows
 			m_OrderID = dsDefault.Db.GetInt32(OrdersDetailsSelect2, 0, m__OrderIDIsNull)
 			m_OrderAccountID = dsDefault.Db.GetString(OrdersDetailsSelect2, 1, m__OrderAccountIDIsNull)
 			m_OrderedDate = dsDefault.Db.GetDateTime(OrdersDetailsSelect2, 2, m__OrderedDateIsNull)
@@ -608,7 +608,7 @@ Public Class AccountingExportCompanyProductDataAdapter
 			rowOrdersDetails("ProductWeightBased") = IIf(m__ProductWeightBasedIsNull, CType(Convert.DBNull, Object), m_ProductWeightBased)
 			AddRowOrdersdetails()
 
-			c1 = c1 + 1
+			loadedCount = loadedCount + 1
 			' Advances the reader, and the result of Read decides whether the loop continues.
 			cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()
 		End While

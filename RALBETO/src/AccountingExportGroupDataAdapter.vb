@@ -494,8 +494,8 @@ Public Class AccountingExportGroupDataAdapter
 
            ' Counts rows added. The loop stops when it reaches maxRows, or never for -1, and it
            ' also stops when Read reports no more rows.
-           Dim attempt As Integer = 0
-           Do While cmOrdersSelect2.HasMoreRows AndAlso attempt <> maxRows
+           Dim loadedCount As Integer = 0
+           Do While cmOrdersSelect2.HasMoreRows AndAlso loadedCount <> maxRows
 
                ' The IsNull flag passed with each read is what the IIf calls below use to store
                ' DBNull in the dataset column. EmployeeID and CompanyID are read but never copied
@@ -557,7 +557,7 @@ Public Class AccountingExportGroupDataAdapter
                ' AddRowOrders accepts the row right away, so the dataset holds no pending inserts
                ' after a fill.
                AddRowOrders()
-               attempt += 1
+               loadedCount += 1
                cmOrdersSelect2.HasMoreRows = OrdersSelect2.Read()
 
            Loop

@@ -394,7 +394,7 @@ Public Class AccountingExportProductCompanyDataAdapter
     Private cmOrdersDetailsSelect2 As Deklarit.Data.ReadOnlyCommand
     Private OrdersDetailsSelect2 As System.Data.IDataReader
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
-        Dim selectRow As Integer
+        Dim loadedCount As Integer
         If Not (Me.daCurrentTransaction Is Nothing) Then
             connOrdersDetailsSelect2 = Me.dsDefault.GetReadOnlyExternalConnection(Me.daCurrentTransaction.Connection, Me.daCurrentTransaction)
         Else
@@ -425,8 +425,8 @@ Public Class AccountingExportProductCompanyDataAdapter
             cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()
             startRow -= 1
         End While
-        selectRow = 0
-        Do While (cmOrdersDetailsSelect2.HasMoreRows) AndAlso selectRow <> maxRows
+        loadedCount = 0
+        Do While (cmOrdersDetailsSelect2.HasMoreRows) AndAlso loadedCount <> maxRows
             m_OrderID = Me.dsDefault.Db.GetInt32(Me.OrdersDetailsSelect2, 0, Me.m__OrderIDIsNull)
             m_OrderNo = Me.dsDefault.Db.GetString(Me.OrdersDetailsSelect2, 1, Me.m__OrderNoIsNull)
             m_OrderAccountID = Me.dsDefault.Db.GetString(Me.OrdersDetailsSelect2, 2, Me.m__OrderAccountIDIsNull)
@@ -482,7 +482,7 @@ Public Class AccountingExportProductCompanyDataAdapter
             rowOrdersDetails("OrderItemQuantity") = CObj(IIf(m__OrderItemQuantityIsNull, Convert.DBNull, m_OrderItemQuantity))
             rowOrdersDetails("ProductWeightBased") = CObj(IIf(m__ProductWeightBasedIsNull, Convert.DBNull, m_ProductWeightBased))
             AddRowOrdersdetails()
-            selectRow = selectRow + 1
+            loadedCount = loadedCount + 1
             cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()
         Loop
         OrdersDetailsSelect2.Close()

@@ -471,7 +471,7 @@ Public Class AccountingExportProductDataAdapter
     ''' bypasses the setup done by the Fill overloads, including setting the target dataset.
     ''' </summary>
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
-        Dim editRow As Integer
+        Dim loadedCount As Integer
         ' Reuses the transaction's connection so the read sees that transaction's uncommitted
         ' work; otherwise it opens a separate read-only connection.
         If Not (daCurrentTransaction Is Nothing) Then
@@ -570,11 +570,11 @@ Public Class AccountingExportProductDataAdapter
             startRow = startRow - 1
         End While
 
-        editRow = 0
+        loadedCount = 0
 
-        ' editRow <> maxRows stops the loop once maxRows rows have been added. With maxRows -1 the
+        ' loadedCount <> maxRows stops the loop once maxRows rows have been added. With maxRows -1 the
         ' condition never fails, so every remaining row is copied.
-        While cmOrdersDetailsSelect2.HasMoreRows AndAlso editRow <> maxRows
+        While cmOrdersDetailsSelect2.HasMoreRows AndAlso loadedCount <> maxRows
             ' Each getter reads the column at the given ordinal and receives the matching IsNull
             ' flag. The flags later decide whether DBNull is written into the dataset row.
             m_OrderID = dsDefault.Db.GetInt32(OrdersDetailsSelect2, 0, m__OrderIDIsNull)
@@ -650,9 +650,9 @@ Public Class AccountingExportProductDataAdapter
             ' right after.
             AddRowOrdersdetails()
 
-            ' editRow counts only added rows, not skipped ones, so the limit applies to the page
+            ' loadedCount counts only added rows, not skipped ones, so the limit applies to the page
             ' alone.
-            editRow = editRow + 1
+            loadedCount = loadedCount + 1
             cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()
         End While
         ' Closes the reader and connection once both loops end. The calling Fill or FillPage then

@@ -361,7 +361,7 @@ Public Class AccountingExportProductGroupDataAdapter
 
         Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         Try
-            ' A maxRows of -1 selects the SELECT without TOP, and the read loop's step1 <> maxRows
+            ' A maxRows of -1 selects the SELECT without TOP, and the read loop's loadedCount <> maxRows
             ' test then never stops it early.
             Me.executePrivate(0, -1)
         Finally
@@ -601,9 +601,9 @@ Public Class AccountingExportProductGroupDataAdapter
         End While
         ' Counts the rows copied into the dataset. The loop ends when this reaches maxRows or the
         ' reader runs out of rows.
-        Dim step1 As Integer = 0
+        Dim loadedCount As Integer = 0
         ' DataReader loop
-        While cmOrdersDetailsSelect2.HasMoreRows And step1 <> maxRows
+        While cmOrdersDetailsSelect2.HasMoreRows And loadedCount <> maxRows
             ' Assign column values to ouput variables
             m_OrderID = dsDefault.DB.GetInt32(OrdersDetailsSelect2, 0, m__OrderIDIsNull)
             m_OrderNo = dsDefault.DB.GetString(OrdersDetailsSelect2, 1, m__OrderNoIsNull)
@@ -687,10 +687,10 @@ Public Class AccountingExportProductGroupDataAdapter
             rowOrdersDetails.Item("ProductWeightBased") = IIf(Me.m__ProductWeightBasedIsNull, DBNull.Value, Me.m_ProductWeightBased)
 
 
-            ' The row is added and accepted, then step1 and the next Read move the loop on.
+            ' The row is added and accepted, then loadedCount and the next Read move the loop on.
             AddRowOrdersdetails()
             'Increment counter
-            step1 = step1 + 1
+            loadedCount = loadedCount + 1
             ' Get next row
             cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()
         End While

@@ -815,7 +815,7 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
     ''' <summary>
     ''' Adds records until the scan runs out or maxRows rows have been added. A negative maxRows
     ''' never equals the counter, so it reads to the end. For example, with 5 records and
-    ''' maxRows 2, ocg reaches 1 and then 2, two rows are added and the loop stops. A fresh row
+    ''' maxRows 2, loadedCount reaches 1 and then 2, two rows are added and the loop stops. A fresh row
     ''' is created after each add, so a row is never added twice, and the last one created is
     ''' left detached.
     ''' </summary>
@@ -823,11 +823,11 @@ Public Class CompanyTypeDataAdapter : Inherits MarshalByRefObject
 
         ' Suspends notifications, index upkeep and constraint checks while the rows are added.
         CompanyTypeSet.CompanyType.BeginLoadData()
-        Dim ocg As Int32 = 0
+        Dim loadedCount As Int32 = 0
         If RcdFound25 <> 0 Then
             ScanLoadCompanytype()
-            While (RcdFound25 <> 0 AndAlso (ocg <> maxRows))
-                ocg = ocg + 1
+            While (RcdFound25 <> 0 AndAlso (loadedCount <> maxRows))
+                loadedCount = loadedCount + 1
                 LoadRowCompanytype()
                 CreateNewRowCompanytype()
                 ScanNextCompanytype()

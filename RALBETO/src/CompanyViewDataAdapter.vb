@@ -393,11 +393,11 @@ Public Class CompanyViewDataAdapter
         cmCompanySelect2 = connCompanySelect2.GetCommand(scmdbuf, False)
         cmCompanySelect2.ErrorMask = 1
         CompanySelect2 = cmCompanySelect2.FetchData
-        Dim _maxRowCount As Integer = 0
+        Dim loadedCount As Integer = 0
 
         ' Stops when the reader is exhausted or maxRows rows have been added. With maxRows -1 the
         ' counter never equals it, so all rows are read.
-        Do While (cmCompanySelect2.HasMoreRows AndAlso (_maxRowCount <> maxRows))
+        Do While (cmCompanySelect2.HasMoreRows AndAlso (loadedCount <> maxRows))
             ' Each getter returns the column value and sets the matching IsNull flag for that
             ' column.
             m_CompanyID = dsDefault.Db.GetInt32(CompanySelect2, 0, m__CompanyIDIsNull)
@@ -446,7 +446,7 @@ Public Class CompanyViewDataAdapter
             rowCompany("CompanyTerminalNo") = IIf(m__CompanyTerminalNoIsNull, Convert.DBNull, m_CompanyTerminalNo)
             rowCompany("CompanyInactive") = IIf(m__CompanyInactiveIsNull, Convert.DBNull, m_CompanyInactive)
             AddRowCompany()
-            _maxRowCount = (_maxRowCount + 1)
+            loadedCount = (loadedCount + 1)
             ' Advances the reader; the loop ends when Read returns False.
             cmCompanySelect2.HasMoreRows = CompanySelect2.Read
         Loop
