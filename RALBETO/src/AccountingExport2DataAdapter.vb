@@ -42,7 +42,7 @@ Public Class AccountingExport2DataAdapter
 
     Public Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
 
-        Dim counter As OrderAttribute
+        Dim currentOrder As OrderAttribute
         Dim OrderString As String = ""
         Dim Separator As String = ""
 
@@ -50,14 +50,14 @@ Public Class AccountingExport2DataAdapter
             Separator = " ORDER BY "
         End If
 
-        For Each counter In ListOrder
+        For Each currentOrder In ListOrder
 
-            If counter.OrderAttributeAscending Then
+            If currentOrder.OrderAttributeAscending Then
 
-                OrderString = OrderString & Separator & " " & counter.OrderAttributeString
+                OrderString = OrderString & Separator & " " & currentOrder.OrderAttributeString
 
             Else
-                OrderString = OrderString & Separator & " " & counter.OrderAttributeString & " DESC"
+                OrderString = OrderString & Separator & " " & currentOrder.OrderAttributeString & " DESC"
 
             End If
 

@@ -153,23 +153,23 @@ Public Class AccountingExportGroupDataReader
     ''' </summary>
     Public Shared Function GetOrderString(ListOrder As ArrayList) As String
 
-        Dim strSoFar As String
+        Dim separator As String
         Dim strResult As String
         Dim blnFirst As Boolean
 
         strResult = ""
         blnFirst = ListOrder.Count > 0
-        strSoFar = ""
-        If blnFirst Then strSoFar = " ORDER BY "
+        separator = ""
+        If blnFirst Then separator = " ORDER BY "
 
         For Each objOrder As OrderAttribute In ListOrder
             If objOrder.OrderAttributeAscending Then
-                strResult = strResult & strSoFar & " " & objOrder.OrderAttributeString
+                strResult = strResult & separator & " " & objOrder.OrderAttributeString
             Else
-                strResult = strResult & strSoFar & " " & objOrder.OrderAttributeString & " DESC"
+                strResult = strResult & separator & " " & objOrder.OrderAttributeString & " DESC"
             End If
 
-            strSoFar = ", "
+            separator = ", "
         Next
 
         Return strResult

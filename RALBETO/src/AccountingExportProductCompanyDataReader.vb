@@ -126,19 +126,19 @@ Public Class AccountingExportProductCompanyDataReader
        ''' </summary>
        Public Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
            Dim Str As String = ""
-           Dim lstOrderStr As String = ""
+           Dim separator As String = ""
            If ListOrder.Count > 0 Then
-               lstOrderStr = " ORDER BY "
+               separator = " ORDER BY "
            End If
-           Dim orde As OrderAttribute
-           For Each orde In ListOrder
-               If orde.OrderAttributeAscending Then
-                   Str = Str & lstOrderStr & " " & orde.OrderAttributeString
+           Dim currentOrder As OrderAttribute
+           For Each currentOrder In ListOrder
+               If currentOrder.OrderAttributeAscending Then
+                   Str = Str & separator & " " & currentOrder.OrderAttributeString
                Else
-                   Str = Str & lstOrderStr & " " & orde.OrderAttributeString & " DESC"
+                   Str = Str & separator & " " & currentOrder.OrderAttributeString & " DESC"
                End If
-               lstOrderStr = ", "
-           Next orde
+               separator = ", "
+           Next currentOrder
            Return Str
        End Function
        ''' <summary>

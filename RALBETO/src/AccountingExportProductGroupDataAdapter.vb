@@ -256,7 +256,7 @@ Public Class AccountingExportProductGroupDataAdapter
     ''' because the result is appended directly after the closing parenthesis of the WHERE clause.
     ''' </summary>
     Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
-        Dim step1 As OrderAttribute
+        Dim currentOrder As OrderAttribute
         GetOrderString = ""
         Dim separator As String = ""
 
@@ -264,16 +264,16 @@ Public Class AccountingExportProductGroupDataAdapter
             separator = " ORDER BY "
         End If
 
-        For Each step1 In ListOrder
-            If step1.OrderAttributeAscending Then
-                GetOrderString &= separator & " " & step1.OrderAttributeString
+        For Each currentOrder In ListOrder
+            If currentOrder.OrderAttributeAscending Then
+                GetOrderString &= separator & " " & currentOrder.OrderAttributeString
             Else
-                GetOrderString &= separator & " " & step1.OrderAttributeString & " DESC"
+                GetOrderString &= separator & " " & currentOrder.OrderAttributeString & " DESC"
             End If
             ' After the first key the prefix switches from " ORDER BY " to ", ", so later keys
             ' come out comma-separated.
             separator = ", "
-        Next step1
+        Next currentOrder
     End Function
 
     ' Copied over from System.Data.Common.DbDataAdapter

@@ -169,16 +169,16 @@ Public Class AccountingExportProductGroupDataReader
     ''' </summary>
     Public Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
         Dim Result As String = ""
-        Dim strTemp As String = ""
+        Dim separator As String = ""
 
-        If ListOrder.Count > 0 Then strTemp = " ORDER BY "
+        If ListOrder.Count > 0 Then separator = " ORDER BY "
         For Each ord As OrderAttribute In ListOrder
             If ord.OrderAttributeAscending Then
-                Result = Result & strTemp & " " & ord.OrderAttributeString
+                Result = Result & separator & " " & ord.OrderAttributeString
             Else
-                Result = Result & strTemp & " " & ord.OrderAttributeString & " DESC"
+                Result = Result & separator & " " & ord.OrderAttributeString & " DESC"
             End If
-            strTemp = ", "
+            separator = ", "
         Next
         Return Result
     End Function

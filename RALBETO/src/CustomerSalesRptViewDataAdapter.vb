@@ -143,20 +143,20 @@ Public Class CustomerSalesRptViewDataAdapter
     ' ----------------------------------------------
     Public Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
         Dim str As String = ""
-        Dim start As String = ""
+        Dim separator As String = ""
         Dim oa As OrderAttribute
 
         If (ListOrder.Count > 0) Then
-            start = " ORDER BY "
+            separator = " ORDER BY "
         End If
         For Each oa In ListOrder
             If oa.OrderAttributeAscending Then
-                str = str & start & " " & oa.OrderAttributeString
+                str = str & separator & " " & oa.OrderAttributeString
             Else
-                str = str & start & " " & oa.OrderAttributeString & " DESC"
+                str = str & separator & " " & oa.OrderAttributeString & " DESC"
             End If
             ' After the first item, the separator changes from the ORDER BY keyword to a comma.
-            start = ", "
+            separator = ", "
         Next
         GetOrderString = str
     End Function
