@@ -52,7 +52,7 @@ Partial Public Class CompanyGroupSalesDataSet
         Private columnOrdersLocationDescription As DataColumn
         Private columnOrderInactive As DataColumn
         Private columnOrderReady As DataColumn
-        Private columdorleRaported As DataColumn
+        Private columnOrderExported As DataColumn
         Private columnProductID As DataColumn
         Private columnProductPLUCode As DataColumn
         Private columnProductDescription As DataColumn
@@ -336,7 +336,7 @@ Partial Public Class CompanyGroupSalesDataSet
         ''' </summary>
         Public ReadOnly Property OrderExportedColumn() As DataColumn
             Get
-                Return Me.columdorleRaported
+                Return Me.columnOrderExported
             End Get
         End Property
 
@@ -545,7 +545,7 @@ Partial Public Class CompanyGroupSalesDataSet
             Me.columnOrdersLocationDescription = Me.Columns("OrdersLocationDescription")
             Me.columnOrderInactive = Me.Columns("OrderInactive")
             Me.columnOrderReady = Me.Columns("OrderReady")
-            Me.columdorleRaported = Me.Columns("OrderExported")
+            Me.columnOrderExported = Me.Columns("OrderExported")
             Me.columnProductID = Me.Columns("ProductID")
             Me.columnProductPLUCode = Me.Columns("ProductPLUCode")
             Me.columnProductDescription = Me.Columns("ProductDescription")
@@ -1074,27 +1074,27 @@ Partial Public Class CompanyGroupSalesDataSet
             Me.Columns.Add(Me.columnOrderReady)
 
             ' OrderExported is a Boolean flag, DBNull until set.
-            Me.columdorleRaported = New DataColumn("OrderExported", GetType(System.Boolean), "", System.Data.MappingType.Element)
-            Me.columdorleRaported.Caption = "Order Exported"
-            Me.columdorleRaported.DefaultValue = System.Convert.DBNull
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.IsDescription", "false")
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.IsVisibleOnProvider", "True")
-            Me.columdorleRaported.ExtendedProperties.Add("IsKey", "false")
-            Me.columdorleRaported.ExtendedProperties.Add("ReadOnly", "true")
-            Me.columdorleRaported.ExtendedProperties.Add("DeklaritType", "boolean")
-            Me.columdorleRaported.ExtendedProperties.Add("Description", "Order Exported")
-            Me.columdorleRaported.ExtendedProperties.Add("Length", "1")
-            Me.columdorleRaported.ExtendedProperties.Add("Decimals", "0")
-            Me.columdorleRaported.ExtendedProperties.Add("IsDomainAttribute", "true")
-            Me.columdorleRaported.ExtendedProperties.Add("DomainType", "BooleanType")
-            Me.columdorleRaported.ExtendedProperties.Add("AllowDBNulls", "true")
-            Me.columdorleRaported.ExtendedProperties.Add("IsInReader", "true")
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.Casing", "default")
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.IsPassword", "false")
-            Me.columdorleRaported.ExtendedProperties.Add("Deklarit.InternalName", "OrderExported")
-            Me.Columns.Add(Me.columdorleRaported)
+            Me.columnOrderExported = New DataColumn("OrderExported", GetType(System.Boolean), "", System.Data.MappingType.Element)
+            Me.columnOrderExported.Caption = "Order Exported"
+            Me.columnOrderExported.DefaultValue = System.Convert.DBNull
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.IsVisibleOnProvider", "True")
+            Me.columnOrderExported.ExtendedProperties.Add("IsKey", "false")
+            Me.columnOrderExported.ExtendedProperties.Add("ReadOnly", "true")
+            Me.columnOrderExported.ExtendedProperties.Add("DeklaritType", "boolean")
+            Me.columnOrderExported.ExtendedProperties.Add("Description", "Order Exported")
+            Me.columnOrderExported.ExtendedProperties.Add("Length", "1")
+            Me.columnOrderExported.ExtendedProperties.Add("Decimals", "0")
+            Me.columnOrderExported.ExtendedProperties.Add("IsDomainAttribute", "true")
+            Me.columnOrderExported.ExtendedProperties.Add("DomainType", "BooleanType")
+            Me.columnOrderExported.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnOrderExported.ExtendedProperties.Add("IsInReader", "true")
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnOrderExported.ExtendedProperties.Add("Deklarit.InternalName", "OrderExported")
+            Me.Columns.Add(Me.columnOrderExported)
 
             ' ProductID is Int32 and DBNull by default.
             Me.columnProductID = New DataColumn("ProductID", GetType(System.Int32), "", System.Data.MappingType.Element)
