@@ -339,9 +339,9 @@ Public Class CypherDataAdapter
       If fillDataParameters Is Nothing Then
          ' The parameter is created with no value. Until the caller sets it, Fill loads every row;
          ' once set, Fill reads the value with ToString.
-         Dim personParam As New SqlParameter("CyhperType", VarChar)
+         Dim cyhperTypeParameter As New SqlParameter("CyhperType", VarChar)
 
-         fillDataParameters = New SqlParameter() {personParam}
+         fillDataParameters = New SqlParameter() {cyhperTypeParameter}
       End If
 
       Return fillDataParameters
