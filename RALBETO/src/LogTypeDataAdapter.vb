@@ -457,14 +457,14 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 
 		' The parameter is added only when the command has none, so a command that already carries
 		' it is used as it is.
-		If DirectCast(cmdReadOnly, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0 Then
-			DirectCast(cmdReadOnly, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
+		If cmdReadOnly.IDbCommand.Parameters.Count = 0 Then
+			cmdReadOnly.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
 		End If
-		DirectCast(cmdReadOnly, Deklarit.Data.Command).SetParameter(0, rowLogType("fldLogTypeID")) 
+		cmdReadOnly.SetParameter(0, rowLogType("fldLogTypeID")) 
 		readerReadOnly = cmdReadOnly.FetchData() 
 		' When a row exists, its values overwrite the key, description and active flag of
 		' rowLogType.
-		If DirectCast(cmdReadOnly, Deklarit.Data.Command).HasMoreRows Then
+		If cmdReadOnly.HasMoreRows Then
 			RcdFound38 = 1
 
 			rowLogType("fldLogTypeID") = dsDefault.Db.GetInt32(readerReadOnly, 0)
@@ -501,20 +501,20 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 
 			cmdOptimistic = connDefault.GetCommand("SELECT [fldLogTypeID], [fldLogTypeDescription], [fldLogTypeActive] FROM [LogType] (UPDLOCK) WHERE [fldLogTypeID] = @fldLogTypeID ", False) 
 
-			If DirectCast(cmdOptimistic, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0 Then
-				DirectCast(cmdOptimistic, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
+			If cmdOptimistic.IDbCommand.Parameters.Count = 0 Then
+				cmdOptimistic.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
 			End If
 			cmdOptimistic.SetParameter(0, rowLogType("fldLogTypeID")) 
 			readerOptimistic = cmdOptimistic.FetchData() 
 
-			If DirectCast(cmdOptimistic, Deklarit.Data.Command).Locked Then
+			If cmdOptimistic.Locked Then
 				readerOptimistic.Close() 
 				Throw New LogTypeDataLockedException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("lock"), "LogType"))
 			End If
 
 			' The empty Then branch is the success path: all three conditions must hold, and any
 			' failure falls through to the exception in the Else branch.
-			If DirectCast(cmdOptimistic, Deklarit.Data.Command).HasMoreRows AndAlso _
+			If cmdOptimistic.HasMoreRows AndAlso _
 				Deklarit.Utils.StringUtil.ObjectStringEquals(m__fldLogTypeDescriptionOriginal, dsDefault.Db.GetString(readerOptimistic, 1)) AndAlso _
 				m__fldLogTypeActiveOriginal.Equals(dsDefault.Db.GetBoolean(readerOptimistic, 2)) Then
 
@@ -540,12 +540,12 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		' same statement batch.
 		cmd = connDefault.GetCommand("INSERT INTO [LogType] ([fldLogTypeDescription], [fldLogTypeActive]) VALUES (@fldLogTypeDescription, @fldLogTypeActive); SELECT SCOPE_IDENTITY()", False) 
 
-		If DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0 Then
-			DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeDescription", SqlDbType.VarChar, 50))
-			DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeActive", SqlDbType.Bit))
+		If cmd.IDbCommand.Parameters.Count = 0 Then
+			cmd.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeDescription", SqlDbType.VarChar, 50))
+			cmd.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeActive", SqlDbType.Bit))
 		End If
-		DirectCast(cmd, Deklarit.Data.Command).SetParameter(0, rowLogType("fldLogTypeDescription")) 
-		DirectCast(cmd, Deklarit.Data.Command).SetParameter(1, rowLogType("fldLogTypeActive")) 
+		cmd.SetParameter(0, rowLogType("fldLogTypeDescription")) 
+		cmd.SetParameter(1, rowLogType("fldLogTypeActive")) 
 		reader = cmd.FetchData() 
 		' SCOPE_IDENTITY comes back as a decimal, so it is read with GetDecimal and narrowed. For
 		' example, an identity of 42 is read as 42D and stored as 42. The new key is written back
@@ -553,7 +553,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		rowLogType.fldLogTypeID = Convert.ToInt32(reader.GetDecimal(0))
 		reader.Close() 
 
-		If DirectCast(cmd, Deklarit.Data.Command).DupKey Then
+		If cmd.DupKey Then
 		End If
 		OnLogTypeUpdated(New LogTypeEventArgs(rowLogType, StatementType.Insert)) 
 		EndLevelLogtype() 
@@ -569,14 +569,14 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		Dim cmd As Deklarit.Data.ReadWriteCommand
 		cmd = connDefault.GetCommand("UPDATE [LogType] SET [fldLogTypeDescription]=@fldLogTypeDescription, [fldLogTypeActive]=@fldLogTypeActive  WHERE [fldLogTypeID] = @fldLogTypeID", False) 
 
-		If DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0 Then
-			DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeDescription", SqlDbType.VarChar, 50))
-			DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeActive", SqlDbType.Bit))
-			DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
+		If cmd.IDbCommand.Parameters.Count = 0 Then
+			cmd.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeDescription", SqlDbType.VarChar, 50))
+			cmd.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeActive", SqlDbType.Bit))
+			cmd.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
 		End If
-		DirectCast(cmd, Deklarit.Data.Command).SetParameter(0, rowLogType("fldLogTypeDescription")) 
-		DirectCast(cmd, Deklarit.Data.Command).SetParameter(1, rowLogType("fldLogTypeActive")) 
-		DirectCast(cmd, Deklarit.Data.Command).SetParameter(2, rowLogType("fldLogTypeID")) 
+		cmd.SetParameter(0, rowLogType("fldLogTypeDescription")) 
+		cmd.SetParameter(1, rowLogType("fldLogTypeActive")) 
+		cmd.SetParameter(2, rowLogType("fldLogTypeID")) 
 		cmd.ExecuteStmt() 
 		OnLogTypeUpdated(New LogTypeEventArgs(rowLogType, StatementType.Update)) 
 		EndLevelLogtype() 
@@ -593,17 +593,17 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		Dim cmd As Deklarit.Data.ReadWriteCommand
 		cmd = connDefault.GetCommand("DELETE FROM [LogType]  WHERE [fldLogTypeID] = @fldLogTypeID", False) 
 
-		If DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0 Then
-			DirectCast(cmd, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
+		If cmd.IDbCommand.Parameters.Count = 0 Then
+			cmd.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
 		End If
 		' The foreign-key error mask makes a blocked delete show up through ForeignKeyError, which
 		' is checked just below.
-		DirectCast(cmd, Deklarit.Data.Command).ErrorMask = CType((Deklarit.Data.ErrorMask.ForeignKeyMask),Deklarit.Data.ErrorMask) 
-		DirectCast(cmd, Deklarit.Data.Command).SetParameter(0, rowLogType("fldLogTypeID")) 
+		cmd.ErrorMask = CType((Deklarit.Data.ErrorMask.ForeignKeyMask),Deklarit.Data.ErrorMask) 
+		cmd.SetParameter(0, rowLogType("fldLogTypeID")) 
 		cmd.ExecuteStmt() 
 		' When the delete hits a foreign key, the reason is looked up so that the blocked delete
 		' can be reported as LogInvalidDeleteException.
-		If DirectCast(cmd, Deklarit.Data.Command).ForeignKeyError Then
+		If cmd.ForeignKeyError Then
 			CheckDeleteErrorsLogtype() 
 		End If
 		OnLogTypeUpdated(New LogTypeEventArgs(rowLogType, StatementType.Delete)) 
@@ -634,12 +634,12 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		connCheck = dsDefault.GetReadOnlyConnection() 
 		cmdCheck = connCheck.GetCommand("SELECT [fldLogID] FROM [Log] (NOLOCK) WHERE [fldLogTypeID] = @fldLogTypeID ", False) 
 
-		If DirectCast(cmdCheck, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0 Then
-			DirectCast(cmdCheck, Deklarit.Data.Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
+		If cmdCheck.IDbCommand.Parameters.Count = 0 Then
+			cmdCheck.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@fldLogTypeID", SqlDbType.Int))
 		End If
 		cmdCheck.SetParameter(0, rowLogType("fldLogTypeID")) 
 		readerCheck = cmdCheck.FetchData() 
-		If DirectCast(cmdCheck, Deklarit.Data.Command).HasMoreRows Then
+		If cmdCheck.HasMoreRows Then
 			readerCheck.Close() 
 			dsDefault.CloseConnection(connCheck) 
 			Throw New LogInvalidDeleteException(String.Format(resourceManager.GetString("del"), "Log"))
@@ -689,7 +689,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	Private Sub ScanNextLogtype()
 		' Advances the reader and records whether a row was read. When the reader is exhausted,
 		' ScanLoadLogtype leaves RcdFound38 at 0, and the scan ends.
-		DirectCast(cmLogTypeSelect4, Deklarit.Data.Command).HasMoreRows = LogTypeSelect4.Read()
+		cmLogTypeSelect4.HasMoreRows = LogTypeSelect4.Read()
 		RcdFound38 = 0
 		ScanLoadLogtype()
 	End Sub
@@ -701,7 +701,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	Private Sub ScanLoadLogtype()
 		Gx_mode = StatementType.Select
 
-		If DirectCast(cmLogTypeSelect4, Deklarit.Data.Command).HasMoreRows Then
+		If cmLogTypeSelect4.HasMoreRows Then
 			RcdFound38 = 1
 			rowLogType("fldLogTypeID") = dsDefault.Db.GetInt32(LogTypeSelect4, 0)
 

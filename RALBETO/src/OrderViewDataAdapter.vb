@@ -455,7 +455,7 @@ Public Class OrderViewDataAdapter
       OrdersSelect1 = Nothing
       Try
          cmOrdersSelect1 = connOrdersSelect1.GetCommand(scmdbuf, False)
-         CType(cmOrdersSelect1, Command).ErrorMask = ErrorMask.NotFound
+         cmOrdersSelect1.ErrorMask = ErrorMask.NotFound
          OrdersSelect1 = cmOrdersSelect1.FetchData()
          ' A DBNull count is treated as 0.
          If OrdersSelect1.IsDBNull(0) Then
@@ -761,14 +761,14 @@ Public Class OrderViewDataAdapter
       End If
 
       cmOrdersSelect2 = connOrdersSelect2.GetCommand(scmdbuf, False)
-      CType(cmOrdersSelect2, Command).ErrorMask = ErrorMask.NotFound
+      cmOrdersSelect2.ErrorMask = ErrorMask.NotFound
       ' The loop reads columns before its first Read call. It therefore treats the reader as
       ' already on a row, with HasMoreRows already reflecting that.
       OrdersSelect2 = cmOrdersSelect2.FetchData()
       Dim count As Integer = 0
       ' count stops the loop at maxRows rows. With maxRows -1 the count never matches, so the loop
       ' runs until the rows run out.
-      While CType(cmOrdersSelect2, Command).HasMoreRows AndAlso Not count = maxRows
+      While cmOrdersSelect2.HasMoreRows AndAlso Not count = maxRows
          ' Columns are read by position, matching the order of the SELECT list above.
          m_OrderID = dsDefault.Db.GetInt32(OrdersSelect2, 0, m__OrderIDIsNull)
          m_EmployeeFirstName = dsDefault.Db.GetString(OrdersSelect2, 1, m__EmployeeFirstNameIsNull)
@@ -849,7 +849,7 @@ Public Class OrderViewDataAdapter
          AddRowOrders()
          count = count + 1
          ' Advances the reader and updates the loop condition in the same step.
-         CType(cmOrdersSelect2, Command).HasMoreRows = OrdersSelect2.Read()
+         cmOrdersSelect2.HasMoreRows = OrdersSelect2.Read()
       End While
       ' The reader and connection are released on the normal path. Cleanup here disposes the
       ' store, and Fill and FillPage call Cleanup again in their Finally blocks, which also covers
@@ -873,22 +873,22 @@ Public Class OrderViewDataAdapter
                                                                    + "ails] WHERE [OrderID] = @OrderID ORDER BY [OrderID] ", False)
       ' The parameter is added only when the command has none, so a command that already carries
       ' @OrderID does not get a second one.
-      If CType(cmOrdersDetailsSelect1, Command).IDbCommand.Parameters.Count = 0 Then
-         CType(cmOrdersDetailsSelect1, Command).IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@OrderID", SqlDbType.Int))
+      If cmOrdersDetailsSelect1.IDbCommand.Parameters.Count = 0 Then
+         cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@OrderID", SqlDbType.Int))
       End If
-      CType(cmOrdersDetailsSelect1, Command).SetParameter(0, OrderID)
-      CType(cmOrdersDetailsSelect1, Command).ErrorMask = ErrorMask.NotFound
+      cmOrdersDetailsSelect1.SetParameter(0, OrderID)
+      cmOrdersDetailsSelect1.ErrorMask = ErrorMask.NotFound
       OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData()
       ' The OrderID check also ends the loop. Since the WHERE clause already restricts the rows to
       ' OrderID, it holds for every row returned.
-      Do While CType(cmOrdersDetailsSelect1, Command).HasMoreRows AndAlso (OrdersDetailsSelect1.GetInt32(0) = OrderID)
+      Do While cmOrdersDetailsSelect1.HasMoreRows AndAlso (OrdersDetailsSelect1.GetInt32(0) = OrderID)
          If OrdersDetailsSelect1.GetBoolean(3) = False Then
             m_ItemTotalPrice = OrdersDetailsSelect1.GetDecimal(5) * OrdersDetailsSelect1.GetDecimal(4)
          Else
             m_ItemTotalPrice = OrdersDetailsSelect1.GetDecimal(2) * OrdersDetailsSelect1.GetDecimal(4)
          End If
          m_OrderTotalCost = m_OrderTotalCost + m_ItemTotalPrice
-         CType(cmOrdersDetailsSelect1, Command).HasMoreRows = OrdersDetailsSelect1.Read()
+         cmOrdersDetailsSelect1.HasMoreRows = OrdersDetailsSelect1.Read()
       Loop
       OrdersDetailsSelect1.Close()
       dsDefault.CloseConnection(connOrdersDetailsSelect1)
@@ -907,17 +907,17 @@ Public Class OrderViewDataAdapter
       cmOrdersDetailsSelect2 = connOrdersDetailsSelect2.GetCommand("SELECT [OrderID], [ProductID], [OrderItemWei" _
                                                                    + "ght], [ItemQuantity] FROM [OrdersDetails] WHERE [OrderID] = @OrderID ORDER BY [Ord" _
                                                                    + "erID] ", False)
-      If CType(cmOrdersDetailsSelect2, Command).IDbCommand.Parameters.Count = 0 Then
-         CType(cmOrdersDetailsSelect2, Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@OrderID", SqlDbType.Int))
+      If cmOrdersDetailsSelect2.IDbCommand.Parameters.Count = 0 Then
+         cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@OrderID", SqlDbType.Int))
       End If
-      CType(cmOrdersDetailsSelect2, Command).SetParameter(0, OrderID)
-      CType(cmOrdersDetailsSelect2, Command).ErrorMask = ErrorMask.NotFound
+      cmOrdersDetailsSelect2.SetParameter(0, OrderID)
+      cmOrdersDetailsSelect2.ErrorMask = ErrorMask.NotFound
       OrdersDetailsSelect2 = cmOrdersDetailsSelect2.FetchData()
-      Do While CType(cmOrdersDetailsSelect2, Command).HasMoreRows AndAlso (OrdersDetailsSelect2.GetInt32(0) = OrderID)
+      Do While cmOrdersDetailsSelect2.HasMoreRows AndAlso (OrdersDetailsSelect2.GetInt32(0) = OrderID)
          ' For example, line quantities of 2 and 5 give 0 + 2 = 2, then 2 + 5 = 7.
          m_OrderTotalItemOrdered = CInt(m_OrderTotalItemOrdered + OrdersDetailsSelect2.GetDecimal(3))
          m_OrderTotalWeight = m_OrderTotalWeight + OrdersDetailsSelect2.GetDecimal(2)
-         CType(cmOrdersDetailsSelect2, Command).HasMoreRows = OrdersDetailsSelect2.Read()
+         cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()
       Loop
       OrdersDetailsSelect2.Close()
       dsDefault.CloseConnection(connOrdersDetailsSelect2)
@@ -936,17 +936,17 @@ Public Class OrderViewDataAdapter
       cmOrdersDetailsSelect3 = connOrdersDetailsSelect3.GetCommand("SELECT [OrderID], [ProductID], [OrderItemQua" _
                                                                    + "ntity], [OrderItemWeight] FROM [OrdersDetails] WHERE [OrderID] = @OrderID ORDER B" _
                                                                    + "Y [OrderID] ", False)
-      If CType(cmOrdersDetailsSelect3, Command).IDbCommand.Parameters.Count = 0 Then
-         CType(cmOrdersDetailsSelect3, Command).IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@OrderID", SqlDbType.Int))
+      If cmOrdersDetailsSelect3.IDbCommand.Parameters.Count = 0 Then
+         cmOrdersDetailsSelect3.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@OrderID", SqlDbType.Int))
       End If
-      CType(cmOrdersDetailsSelect3, Command).SetParameter(0, OrderID)
-      CType(cmOrdersDetailsSelect3, Command).ErrorMask = ErrorMask.NotFound
+      cmOrdersDetailsSelect3.SetParameter(0, OrderID)
+      cmOrdersDetailsSelect3.ErrorMask = ErrorMask.NotFound
       OrdersDetailsSelect3 = cmOrdersDetailsSelect3.FetchData()
       Dim pickedWeight As Decimal = 0D
-      Do While CType(cmOrdersDetailsSelect3, Command).HasMoreRows AndAlso (OrdersDetailsSelect3.GetInt32(0) = OrderID)
+      Do While cmOrdersDetailsSelect3.HasMoreRows AndAlso (OrdersDetailsSelect3.GetInt32(0) = OrderID)
          pickedWeight += OrdersDetailsSelect3.GetDecimal(3)
          m_OrderTotalItemPicked = CInt(m_OrderTotalItemPicked + OrdersDetailsSelect3.GetDecimal(2))
-         CType(cmOrdersDetailsSelect3, Command).HasMoreRows = OrdersDetailsSelect3.Read()
+         cmOrdersDetailsSelect3.HasMoreRows = OrdersDetailsSelect3.Read()
       Loop
       m_OrderTotalItemPickedWeight = CInt(pickedWeight)
       OrdersDetailsSelect3.Close()
