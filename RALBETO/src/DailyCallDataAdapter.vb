@@ -307,7 +307,7 @@ Public Class DailyCallDataAdapter
             If CompanyContactSelect1.IsDBNull(0) Then
                 m_RecordCount = 0
             Else
-                m_RecordCount = CType(CompanyContactSelect1.GetInt32(0), Int32)
+                m_RecordCount = CompanyContactSelect1.GetInt32(0)
             End If
         Finally
             If CompanyContactSelect1 IsNot Nothing Then CompanyContactSelect1.Close()
@@ -540,10 +540,10 @@ Public Class DailyCallDataAdapter
 
         ' Resets every query and row field to its default so nothing carries over from an earlier
         ' fill. Callers assign AV8DailyCa only after this.
-        Me.AV8DailyCa = CType(0, Int32)
+        Me.AV8DailyCa = 0
         Me.scmdbuf = ""
         Me.sWhereString = ""
-        Me.m_RecordCount = CType(0, Int32)
+        Me.m_RecordCount = 0
         Me.sDynWhereString = ""
         Me.sDynOrderString = ""
         Me.sDynRevOrderString = ""
@@ -551,7 +551,7 @@ Public Class DailyCallDataAdapter
         Me.m__CompanyNameIsNull = False
         Me.m_CompanyName = ""
         Me.m__CompanyContactIDIsNull = False
-        Me.m_CompanyContactID = CType(0, Int32)
+        Me.m_CompanyContactID = 0
         Me.m__CompanyContactFirstNameIsNull = False
         Me.m_CompanyContactFirstName = ""
         Me.m__CompanyContactLastNameIsNull = False
@@ -559,23 +559,23 @@ Public Class DailyCallDataAdapter
         Me.m__CompanyContactNoIsNull = False
         Me.m_CompanyContactNo = ""
         Me.m__CompanyContactMondayIsNull = False
-        Me.m_CompanyContactMonday = CType(False, Boolean)
+        Me.m_CompanyContactMonday = False
         Me.m__CompanyContactTuesdayIsNull = False
-        Me.m_CompanyContactTuesday = CType(False, Boolean)
+        Me.m_CompanyContactTuesday = False
         Me.m__CompanyContactWednesdayIsNull = False
-        Me.m_CompanyContactWednesday = CType(False, Boolean)
+        Me.m_CompanyContactWednesday = False
         Me.m__CompanyContactThursdayIsNull = False
-        Me.m_CompanyContactThursday = CType(False, Boolean)
+        Me.m_CompanyContactThursday = False
         Me.m__CompanyContactFridayIsNull = False
-        Me.m_CompanyContactFriday = CType(False, Boolean)
+        Me.m_CompanyContactFriday = False
         Me.m__CompanyContactCallTimeIsNull = False
         Me.m_CompanyContactCallTime = ""
         Me.m__CompanyContactInactiveIsNull = False
-        Me.m_CompanyContactInactive = CType(False, Boolean)
+        Me.m_CompanyContactInactive = False
         Me.m__CompanyContactCompletedIsNull = False
-        Me.m_CompanyContactCompleted = CType(False, Boolean)
+        Me.m_CompanyContactCompleted = False
         Me.m__CompanyIDIsNull = False
-        Me.m_CompanyID = CType(0, Int32)
+        Me.m_CompanyID = 0
         ' An explicitly set transaction takes priority. Otherwise the thread-local
         ' "_Deklarit_Transaction" slot supplies one, which may also be Nothing.
         If Me.Transaction Is Nothing Then

@@ -417,21 +417,21 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
             rowOrdersDetails = DailyCallsOrderDetailsViewSet.OrdersDetails.NewOrdersDetailsRow()
             ' IIf evaluates both arguments, and the IsNull flag chooses between DBNull and the
             ' boxed value.
-            rowOrdersDetails("OrderID") = CType(IIf(m__OrderIDIsNull, CType(DBNull.Value, Object), m_OrderID), Object)
-            rowOrdersDetails("ProductID") = CType(IIf(m__ProductIDIsNull, CType(DBNull.Value, Object), m_ProductID), Object)
-            rowOrdersDetails("ProductPLUCode") = CType(IIf(m__ProductPLUCodeIsNull, CType(DBNull.Value, Object), m_ProductPLUCode), Object)
-            rowOrdersDetails("ProductEANBarcode") = CType(IIf(m__ProductEANBarcodeIsNull, CType(DBNull.Value, Object), m_ProductEANBarcode), Object)
-            rowOrdersDetails("ProductDescription") = CType(IIf(m__ProductDescriptionIsNull, CType(DBNull.Value, Object), m_ProductDescription), Object)
-            rowOrdersDetails("CyhperType") = CType(IIf(m__CyhperTypeIsNull, CType(DBNull.Value, Object), m_CyhperType), Object)
-            rowOrdersDetails("ProductType") = CType(IIf(m__ProductTypeIsNull, CType(DBNull.Value, Object), m_ProductType), Object)
-            rowOrdersDetails("ProductPackaging") = CType(IIf(m__ProductPackagingIsNull, CType(DBNull.Value, Object), m_ProductPackaging), Object)
-            rowOrdersDetails("OrderItemType") = CType(IIf(m__OrderItemTypeIsNull, CType(DBNull.Value, Object), m_OrderItemType), Object)
-            rowOrdersDetails("ItemUnitPrice") = CType(IIf(m__ItemUnitPriceIsNull, CType(DBNull.Value, Object), m_ItemUnitPrice), Object)
-            rowOrdersDetails("ItemQuantity") = CType(IIf(m__ItemQuantityIsNull, CType(DBNull.Value, Object), m_ItemQuantity), Object)
+            rowOrdersDetails("OrderID") = IIf(m__OrderIDIsNull, CType(DBNull.Value, Object), m_OrderID)
+            rowOrdersDetails("ProductID") = IIf(m__ProductIDIsNull, CType(DBNull.Value, Object), m_ProductID)
+            rowOrdersDetails("ProductPLUCode") = IIf(m__ProductPLUCodeIsNull, CType(DBNull.Value, Object), m_ProductPLUCode)
+            rowOrdersDetails("ProductEANBarcode") = IIf(m__ProductEANBarcodeIsNull, CType(DBNull.Value, Object), m_ProductEANBarcode)
+            rowOrdersDetails("ProductDescription") = IIf(m__ProductDescriptionIsNull, CType(DBNull.Value, Object), m_ProductDescription)
+            rowOrdersDetails("CyhperType") = IIf(m__CyhperTypeIsNull, CType(DBNull.Value, Object), m_CyhperType)
+            rowOrdersDetails("ProductType") = IIf(m__ProductTypeIsNull, CType(DBNull.Value, Object), m_ProductType)
+            rowOrdersDetails("ProductPackaging") = IIf(m__ProductPackagingIsNull, CType(DBNull.Value, Object), m_ProductPackaging)
+            rowOrdersDetails("OrderItemType") = IIf(m__OrderItemTypeIsNull, CType(DBNull.Value, Object), m_OrderItemType)
+            rowOrdersDetails("ItemUnitPrice") = IIf(m__ItemUnitPriceIsNull, CType(DBNull.Value, Object), m_ItemUnitPrice)
+            rowOrdersDetails("ItemQuantity") = IIf(m__ItemQuantityIsNull, CType(DBNull.Value, Object), m_ItemQuantity)
             ' Set through the typed property with no null check, so this column always gets a
             ' value.
             rowOrdersDetails.ItemTotalPrice = m_ItemTotalPrice
-            rowOrdersDetails("OrderItemWeight") = CType(IIf(m__OrderItemWeightIsNull, CType(DBNull.Value, Object), m_OrderItemWeight), Object)
+            rowOrdersDetails("OrderItemWeight") = IIf(m__OrderItemWeightIsNull, CType(DBNull.Value, Object), m_OrderItemWeight)
             AddRowOrdersdetails()
             reccount += 1
             cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()

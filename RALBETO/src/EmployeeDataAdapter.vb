@@ -157,7 +157,7 @@ Public Class EmployeeDataAdapter
         InitializeMembers()
         EmployeeSet = dataSet
         rowEmployee = EmployeeSet.Employee.NewEmployeeRow()
-        rowEmployee.SecurityLevelID = CInt(securityLevelID)
+        rowEmployee.SecurityLevelID = securityLevelID
         Try
             LoadBySecurityLevelID(0, -1)
             dataSet.AcceptChanges()
@@ -174,7 +174,7 @@ Public Class EmployeeDataAdapter
         InitializeMembers()
         EmployeeSet = dataSet
         rowEmployee = EmployeeSet.Employee.NewEmployeeRow()
-        rowEmployee.SecurityLevelID = CInt(securityLevelID)
+        rowEmployee.SecurityLevelID = securityLevelID
         Try
             LoadBySecurityLevelID(startRow, maxRows)
             dataSet.AcceptChanges()
@@ -231,7 +231,7 @@ Public Class EmployeeDataAdapter
         InitializeMembers()
         EmployeeSet = dataSet
         rowEmployee = EmployeeSet.Employee.NewEmployeeRow()
-        rowEmployee.EmployeePositionID = CInt(employeePositionID)
+        rowEmployee.EmployeePositionID = employeePositionID
         Try
             LoadByEmployeePositionID(0, -1)
             dataSet.AcceptChanges()
@@ -248,7 +248,7 @@ Public Class EmployeeDataAdapter
         InitializeMembers()
         EmployeeSet = dataSet
         rowEmployee = EmployeeSet.Employee.NewEmployeeRow()
-        rowEmployee.EmployeePositionID = CInt(employeePositionID)
+        rowEmployee.EmployeePositionID = employeePositionID
         Try
             LoadByEmployeePositionID(startRow, maxRows)
             dataSet.AcceptChanges()
@@ -545,7 +545,7 @@ Public Class EmployeeDataAdapter
             cmSecurityLevel.SetParameter(0, rowEmployee("SecurityLevelID"))
             SecurityLevel = cmSecurityLevel.FetchData()
             If Not cmSecurityLevel.HasMoreRows Then
-                If Not ((rowEmployee.SecurityLevelID = CInt(0))) Then
+                If Not ((rowEmployee.SecurityLevelID = 0)) Then
                     SecurityLevel.Close()
                     dsDefault.CloseConnection(connSecurityLevel)
 

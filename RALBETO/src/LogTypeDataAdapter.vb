@@ -598,7 +598,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 		End If
 		' The foreign-key error mask makes a blocked delete show up through ForeignKeyError, which
 		' is checked just below.
-		cmd.ErrorMask = CType((Deklarit.Data.ErrorMask.ForeignKeyMask),Deklarit.Data.ErrorMask) 
+		cmd.ErrorMask = Deklarit.Data.ErrorMask.ForeignKeyMask 
 		cmd.SetParameter(0, rowLogType("fldLogTypeID")) 
 		cmd.ExecuteStmt() 
 		' When the delete hits a foreign key, the reason is looked up so that the blocked delete

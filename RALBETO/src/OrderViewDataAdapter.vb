@@ -517,10 +517,10 @@ Public Class OrderViewDataAdapter
                                                                                     IOrderViewDataAdapter.Fill
       OrderViewSet = TryCast(dataSet, OrderViewDataSet)
       If OrderViewSet IsNot Nothing Then
-         Return Fill(CType(OrderViewSet, OrderViewDataSet))
+         Return Fill(OrderViewSet)
       Else
          OrderViewSet = New OrderViewDataSet()
-         Dim rowsLoaded As Integer = Fill(CType(OrderViewSet, OrderViewDataSet))
+         Dim rowsLoaded As Integer = Fill(OrderViewSet)
          dataSet.Merge(OrderViewSet)
          Return rowsLoaded
       End If
@@ -532,10 +532,10 @@ Public Class OrderViewDataAdapter
    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
       OrderViewSet = TryCast(dataSet, OrderViewDataSet)
       If OrderViewSet IsNot Nothing Then
-         Return FillPage(CType(OrderViewSet, OrderViewDataSet), startRow, maxRows)
+         Return FillPage(OrderViewSet, startRow, maxRows)
       Else
          OrderViewSet = New OrderViewDataSet()
-         FillPage(CType(OrderViewSet, OrderViewDataSet), startRow, maxRows)
+         FillPage(OrderViewSet, startRow, maxRows)
          dataSet.Merge(OrderViewSet)
          Return 0
       End If

@@ -253,7 +253,7 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
       dsDefault.CloseConnection(connOrdersLocationSelect1)
       Return count
     Else
-      Dim count As Int32 = CType( OrdersLocationSelect1.GetInt32(0), Int32 )
+      Dim count As Int32 = OrdersLocationSelect1.GetInt32(0)
       OrdersLocationSelect1.Close()
       dsDefault.CloseConnection(connOrdersLocationSelect1)
       Return count
