@@ -88,13 +88,13 @@ Partial Public Class OrdersDataAdapter
                 End If
             End If
             ' Ordinal 0 is CompanyName, the only column the query selects.
-            rowOrders("CompanyName") = CType(dsDefault.Db.GetString(dbReadCompany, 0), String)
+            rowOrders("CompanyName") = dsDefault.Db.GetString(dbReadCompany, 0)
             dbReadCompany.Close()
             Me.dsDefault.CloseConnection(dbConnCompany)
         Else
             ' A null CompanyID still writes an empty string, so CompanyName never keeps a
             ' stale value from an earlier row.
-            rowOrders("CompanyName") = CType("", String)
+            rowOrders("CompanyName") = ""
         End If
 
 
@@ -116,11 +116,11 @@ Partial Public Class OrdersDataAdapter
                     Throw New FreightCompanyForeignKeyNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "FreightCompany"))
                 End If
             End If
-            rowOrders("FreightCompanyDescription") = CType(dsDefault.Db.GetString(dbReadFreightCompany, 0), String)
+            rowOrders("FreightCompanyDescription") = dsDefault.Db.GetString(dbReadFreightCompany, 0)
             dbReadFreightCompany.Close()
             Me.dsDefault.CloseConnection(dbConnFreightCompany)
         Else
-            rowOrders("FreightCompanyDescription") = CType("", String)
+            rowOrders("FreightCompanyDescription") = ""
         End If
 
 
@@ -142,11 +142,11 @@ Partial Public Class OrdersDataAdapter
                     Throw New OrdersLocationForeignKeyNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "OrdersLocation"))
                 End If
             End If
-            rowOrders("OrdersLocationDescription") = CType(dsDefault.Db.GetString(dbReadOrdersLocation, 0), String)
+            rowOrders("OrdersLocationDescription") = dsDefault.Db.GetString(dbReadOrdersLocation, 0)
             dbReadOrdersLocation.Close()
             Me.dsDefault.CloseConnection(dbConnOrdersLocation)
         Else
-            rowOrders("OrdersLocationDescription") = CType("", String)
+            rowOrders("OrdersLocationDescription") = ""
         End If
 
 
@@ -168,11 +168,11 @@ Partial Public Class OrdersDataAdapter
                     Throw New CreditReasonForeignKeyNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "CreditReason"))
                 End If
             End If
-            rowOrders("CreditReasonDescription") = CType(dsDefault.Db.GetString(dbReadCreditReason, 0), String)
+            rowOrders("CreditReasonDescription") = dsDefault.Db.GetString(dbReadCreditReason, 0)
             dbReadCreditReason.Close()
             Me.dsDefault.CloseConnection(dbConnCreditReason)
         Else
-            rowOrders("CreditReasonDescription") = CType("", String)
+            rowOrders("CreditReasonDescription") = ""
         End If
 
 
@@ -269,35 +269,35 @@ Partial Public Class OrdersDataAdapter
             RcdFound14 = 1
 
             ' Get values from first table
-            rowOrders("OrderID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 0), Integer)
-            rowOrders("OrderDiscount") = CType(dsDefault.Db.GetDecimal(dbReadOrders, 1), Decimal)
-            rowOrders("OrderNote") = CType(dsDefault.Db.GetString(dbReadOrders, 2), String)
-            rowOrders("OrderDelivery") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 3), Boolean)
-            rowOrders("OrderExported") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 4), Boolean)
-            rowOrders("OrderReady") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 5), Boolean)
-            rowOrders("OrderPrinted") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 6), Boolean)
-            rowOrders("OrderSlip") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 7), Boolean)
-            rowOrders("OrderLocked") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 8), Boolean)
-            rowOrders("OrderHalfPackaged") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 9), Boolean)
-            rowOrders("OrderPackaged") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 10), Boolean)
-            rowOrders("OrderPickup") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 11), Boolean)
-            rowOrders("CreditInvoiceNum") = CType(dsDefault.Db.GetString(dbReadOrders, 12), String)
-            rowOrders("CreditNote") = CType(dsDefault.Db.GetString(dbReadOrders, 13), String)
-            rowOrders("OrderNo") = CType(dsDefault.Db.GetString(dbReadOrders, 14), String)
-            rowOrders("OrderedDate") = CType(dsDefault.Db.GetDateTime(dbReadOrders, 15), DateTime)
-            rowOrders("OrderInstructions") = CType(dsDefault.Db.GetString(dbReadOrders, 16), String)
-            rowOrders("OrderCartonCount") = CType(dsDefault.Db.GetInt32(dbReadOrders, 17), Integer)
-            rowOrders("OrderHookCount") = CType(dsDefault.Db.GetInt32(dbReadOrders, 18), Integer)
-            rowOrders("OrderCheckoutDate") = CType(dsDefault.Db.GetDateTime(dbReadOrders, 19), DateTime)
-            rowOrders("OrderAccountID") = CType(dsDefault.Db.GetString(dbReadOrders, 20), String)
-            rowOrders("OrderInactive") = CType(dsDefault.Db.GetBoolean(dbReadOrders, 21), Boolean)
-            rowOrders("OrderLockDateTime") = CType(dsDefault.Db.GetDateTime(dbReadOrders, 22), DateTime)
-            rowOrders("EmployeeID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 23), Integer)
-            rowOrders("SalesRepID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 24), Integer)
-            rowOrders("CompanyID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 25), Integer)
-            rowOrders("OrdersLocationID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 26), Integer)
-            rowOrders("CreditReasonID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 27), Integer)
-            rowOrders("FreightCompanyID") = CType(dsDefault.Db.GetInt32(dbReadOrders, 28), Integer)
+            rowOrders("OrderID") = dsDefault.Db.GetInt32(dbReadOrders, 0)
+            rowOrders("OrderDiscount") = dsDefault.Db.GetDecimal(dbReadOrders, 1)
+            rowOrders("OrderNote") = dsDefault.Db.GetString(dbReadOrders, 2)
+            rowOrders("OrderDelivery") = dsDefault.Db.GetBoolean(dbReadOrders, 3)
+            rowOrders("OrderExported") = dsDefault.Db.GetBoolean(dbReadOrders, 4)
+            rowOrders("OrderReady") = dsDefault.Db.GetBoolean(dbReadOrders, 5)
+            rowOrders("OrderPrinted") = dsDefault.Db.GetBoolean(dbReadOrders, 6)
+            rowOrders("OrderSlip") = dsDefault.Db.GetBoolean(dbReadOrders, 7)
+            rowOrders("OrderLocked") = dsDefault.Db.GetBoolean(dbReadOrders, 8)
+            rowOrders("OrderHalfPackaged") = dsDefault.Db.GetBoolean(dbReadOrders, 9)
+            rowOrders("OrderPackaged") = dsDefault.Db.GetBoolean(dbReadOrders, 10)
+            rowOrders("OrderPickup") = dsDefault.Db.GetBoolean(dbReadOrders, 11)
+            rowOrders("CreditInvoiceNum") = dsDefault.Db.GetString(dbReadOrders, 12)
+            rowOrders("CreditNote") = dsDefault.Db.GetString(dbReadOrders, 13)
+            rowOrders("OrderNo") = dsDefault.Db.GetString(dbReadOrders, 14)
+            rowOrders("OrderedDate") = dsDefault.Db.GetDateTime(dbReadOrders, 15)
+            rowOrders("OrderInstructions") = dsDefault.Db.GetString(dbReadOrders, 16)
+            rowOrders("OrderCartonCount") = dsDefault.Db.GetInt32(dbReadOrders, 17)
+            rowOrders("OrderHookCount") = dsDefault.Db.GetInt32(dbReadOrders, 18)
+            rowOrders("OrderCheckoutDate") = dsDefault.Db.GetDateTime(dbReadOrders, 19)
+            rowOrders("OrderAccountID") = dsDefault.Db.GetString(dbReadOrders, 20)
+            rowOrders("OrderInactive") = dsDefault.Db.GetBoolean(dbReadOrders, 21)
+            rowOrders("OrderLockDateTime") = dsDefault.Db.GetDateTime(dbReadOrders, 22)
+            rowOrders("EmployeeID") = dsDefault.Db.GetInt32(dbReadOrders, 23)
+            rowOrders("SalesRepID") = dsDefault.Db.GetInt32(dbReadOrders, 24)
+            rowOrders("CompanyID") = dsDefault.Db.GetInt32(dbReadOrders, 25)
+            rowOrders("OrdersLocationID") = dsDefault.Db.GetInt32(dbReadOrders, 26)
+            rowOrders("CreditReasonID") = dsDefault.Db.GetInt32(dbReadOrders, 27)
+            rowOrders("FreightCompanyID") = dsDefault.Db.GetInt32(dbReadOrders, 28)
             ' The current mode is saved, Select is forced for LoadOrders, and the saved mode
             ' is restored afterwards, so the caller's Insert or Update mode survives the load.
             sMode14 = Gx_mode
@@ -351,54 +351,54 @@ Partial Public Class OrdersDataAdapter
 
             ' Conditions for DataFields [OrderDiscount] to [OrderReady]
             If ((Not (cmdOrders.HasMoreRows)) OrElse
-                (Not (m__OrderDiscountOriginal.Equals((CType(dsDefault.Db.GetDecimal(dbReadOrders, 1), Decimal))))) OrElse
-                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderNoteOriginal, (CType(dsDefault.Db.GetString(dbReadOrders, 2), String))))) OrElse
-                (Not (m__OrderDeliveryOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 3), Boolean))))) OrElse
-                (Not (m__OrderExportedOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 4), Boolean))))) OrElse
-                (Not (m__OrderReadyOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 5), Boolean)))))) Then
+                (Not (m__OrderDiscountOriginal.Equals((dsDefault.Db.GetDecimal(dbReadOrders, 1))))) OrElse
+                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderNoteOriginal, (dsDefault.Db.GetString(dbReadOrders, 2))))) OrElse
+                (Not (m__OrderDeliveryOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 3))))) OrElse
+                (Not (m__OrderExportedOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 4))))) OrElse
+                (Not (m__OrderReadyOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 5)))))) Then
                 _Condition = True
             End If
             ' Conditions for DataFields [OrderPrinted] to [OrderPackaged]
             If (_Condition OrElse
-                (Not (m__OrderPrintedOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 6), Boolean))))) OrElse
-                (Not (m__OrderSlipOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 7), Boolean))))) OrElse
-                (Not (m__OrderLockedOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 8), Boolean))))) OrElse
-                (Not (m__OrderHalfPackagedOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 9), Boolean))))) OrElse
-                (Not (m__OrderPackagedOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 10), Boolean)))))) Then
+                (Not (m__OrderPrintedOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 6))))) OrElse
+                (Not (m__OrderSlipOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 7))))) OrElse
+                (Not (m__OrderLockedOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 8))))) OrElse
+                (Not (m__OrderHalfPackagedOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 9))))) OrElse
+                (Not (m__OrderPackagedOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 10)))))) Then
                 _Condition = True
             End If
             ' Conditions for DataFields [OrderPickup] to [OrderedDate]
             If (_Condition OrElse
-                (Not (m__OrderPickupOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 11), Boolean))))) OrElse
-                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__CreditInvoiceNumOriginal, (CType(dsDefault.Db.GetString(dbReadOrders, 12), String))))) OrElse
-                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__CreditNoteOriginal, (CType(dsDefault.Db.GetString(dbReadOrders, 13), String))))) OrElse
-                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderNoOriginal, (CType(dsDefault.Db.GetString(dbReadOrders, 14), String))))) OrElse
-                (Not (Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__OrderedDateOriginal, (CType(dsDefault.Db.GetDateTime(dbReadOrders, 15), DateTime)))))) Then
+                (Not (m__OrderPickupOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 11))))) OrElse
+                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__CreditInvoiceNumOriginal, (dsDefault.Db.GetString(dbReadOrders, 12))))) OrElse
+                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__CreditNoteOriginal, (dsDefault.Db.GetString(dbReadOrders, 13))))) OrElse
+                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderNoOriginal, (dsDefault.Db.GetString(dbReadOrders, 14))))) OrElse
+                (Not (Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__OrderedDateOriginal, (dsDefault.Db.GetDateTime(dbReadOrders, 15)))))) Then
                 _Condition = True
             End If
             ' Conditions for DataFields [OrderInstructions] to [OrderAccountID]
             If (_Condition OrElse
-                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderInstructionsOriginal, (CType(dsDefault.Db.GetString(dbReadOrders, 16), String))))) OrElse
-                (Not (m__OrderCartonCountOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 17), Integer))))) OrElse
-                (Not (m__OrderHookCountOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 18), Integer))))) OrElse
-                (Not (Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__OrderCheckoutDateOriginal, (CType(dsDefault.Db.GetDateTime(dbReadOrders, 19), DateTime))))) OrElse
-                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderAccountIDOriginal, (CType(dsDefault.Db.GetString(dbReadOrders, 20), String)))))) Then
+                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderInstructionsOriginal, (dsDefault.Db.GetString(dbReadOrders, 16))))) OrElse
+                (Not (m__OrderCartonCountOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 17))))) OrElse
+                (Not (m__OrderHookCountOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 18))))) OrElse
+                (Not (Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__OrderCheckoutDateOriginal, (dsDefault.Db.GetDateTime(dbReadOrders, 19))))) OrElse
+                (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__OrderAccountIDOriginal, (dsDefault.Db.GetString(dbReadOrders, 20)))))) Then
                 _Condition = True
             End If
             ' Conditions for DataFields [OrderInactive] to [CompanyID]
             If (_Condition OrElse
-                (Not (m__OrderInactiveOriginal.Equals((CType(dsDefault.Db.GetBoolean(dbReadOrders, 21), Boolean))))) OrElse
-                (Not (Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__OrderLockDateTimeOriginal, (CType(dsDefault.Db.GetDateTime(dbReadOrders, 22), DateTime))))) OrElse
-                (Not (m__EmployeeIDOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 23), Integer))))) OrElse
-                (Not (m__SalesRepIDOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 24), Integer))))) OrElse
-                (Not (m__CompanyIDOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 25), Integer)))))) Then
+                (Not (m__OrderInactiveOriginal.Equals((dsDefault.Db.GetBoolean(dbReadOrders, 21))))) OrElse
+                (Not (Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__OrderLockDateTimeOriginal, (dsDefault.Db.GetDateTime(dbReadOrders, 22))))) OrElse
+                (Not (m__EmployeeIDOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 23))))) OrElse
+                (Not (m__SalesRepIDOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 24))))) OrElse
+                (Not (m__CompanyIDOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 25)))))) Then
                 _Condition = True
             End If
             ' Conditions for DataFields [OrdersLocationID] to [FreightCompanyID]
             If (_Condition OrElse
-                (Not (m__OrdersLocationIDOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 26), Integer))))) OrElse
-                (Not (m__CreditReasonIDOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 27), Integer))))) OrElse
-                (Not (m__FreightCompanyIDOriginal.Equals((CType(dsDefault.Db.GetInt32(dbReadOrders, 28), Integer)))))) Then
+                (Not (m__OrdersLocationIDOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 26))))) OrElse
+                (Not (m__CreditReasonIDOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 27))))) OrElse
+                (Not (m__FreightCompanyIDOriginal.Equals((dsDefault.Db.GetInt32(dbReadOrders, 28)))))) Then
                 ' Only the reader is closed; connDefault belongs to the adapter and stays open
                 ' for the write that follows.
                 dbReadOrders.Close()
