@@ -417,21 +417,21 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
             rowOrdersDetails = DailyCallsOrderDetailsViewSet.OrdersDetails.NewOrdersDetailsRow()
             ' IIf evaluates both arguments, and the IsNull flag chooses between DBNull and the
             ' boxed value.
-            rowOrdersDetails("OrderID") = IIf(m__OrderIDIsNull, CType(DBNull.Value, Object), m_OrderID)
-            rowOrdersDetails("ProductID") = IIf(m__ProductIDIsNull, CType(DBNull.Value, Object), m_ProductID)
-            rowOrdersDetails("ProductPLUCode") = IIf(m__ProductPLUCodeIsNull, CType(DBNull.Value, Object), m_ProductPLUCode)
-            rowOrdersDetails("ProductEANBarcode") = IIf(m__ProductEANBarcodeIsNull, CType(DBNull.Value, Object), m_ProductEANBarcode)
-            rowOrdersDetails("ProductDescription") = IIf(m__ProductDescriptionIsNull, CType(DBNull.Value, Object), m_ProductDescription)
-            rowOrdersDetails("CyhperType") = IIf(m__CyhperTypeIsNull, CType(DBNull.Value, Object), m_CyhperType)
-            rowOrdersDetails("ProductType") = IIf(m__ProductTypeIsNull, CType(DBNull.Value, Object), m_ProductType)
-            rowOrdersDetails("ProductPackaging") = IIf(m__ProductPackagingIsNull, CType(DBNull.Value, Object), m_ProductPackaging)
-            rowOrdersDetails("OrderItemType") = IIf(m__OrderItemTypeIsNull, CType(DBNull.Value, Object), m_OrderItemType)
-            rowOrdersDetails("ItemUnitPrice") = IIf(m__ItemUnitPriceIsNull, CType(DBNull.Value, Object), m_ItemUnitPrice)
-            rowOrdersDetails("ItemQuantity") = IIf(m__ItemQuantityIsNull, CType(DBNull.Value, Object), m_ItemQuantity)
+            rowOrdersDetails("OrderID") = IIf(m__OrderIDIsNull, DBNull.Value, m_OrderID)
+            rowOrdersDetails("ProductID") = IIf(m__ProductIDIsNull, DBNull.Value, m_ProductID)
+            rowOrdersDetails("ProductPLUCode") = IIf(m__ProductPLUCodeIsNull, DBNull.Value, m_ProductPLUCode)
+            rowOrdersDetails("ProductEANBarcode") = IIf(m__ProductEANBarcodeIsNull, DBNull.Value, m_ProductEANBarcode)
+            rowOrdersDetails("ProductDescription") = IIf(m__ProductDescriptionIsNull, DBNull.Value, m_ProductDescription)
+            rowOrdersDetails("CyhperType") = IIf(m__CyhperTypeIsNull, DBNull.Value, m_CyhperType)
+            rowOrdersDetails("ProductType") = IIf(m__ProductTypeIsNull, DBNull.Value, m_ProductType)
+            rowOrdersDetails("ProductPackaging") = IIf(m__ProductPackagingIsNull, DBNull.Value, m_ProductPackaging)
+            rowOrdersDetails("OrderItemType") = IIf(m__OrderItemTypeIsNull, DBNull.Value, m_OrderItemType)
+            rowOrdersDetails("ItemUnitPrice") = IIf(m__ItemUnitPriceIsNull, DBNull.Value, m_ItemUnitPrice)
+            rowOrdersDetails("ItemQuantity") = IIf(m__ItemQuantityIsNull, DBNull.Value, m_ItemQuantity)
             ' Set through the typed property with no null check, so this column always gets a
             ' value.
             rowOrdersDetails.ItemTotalPrice = m_ItemTotalPrice
-            rowOrdersDetails("OrderItemWeight") = IIf(m__OrderItemWeightIsNull, CType(DBNull.Value, Object), m_OrderItemWeight)
+            rowOrdersDetails("OrderItemWeight") = IIf(m__OrderItemWeightIsNull, DBNull.Value, m_OrderItemWeight)
             AddRowOrdersdetails()
             reccount += 1
             cmOrdersDetailsSelect2.HasMoreRows = OrdersDetailsSelect2.Read()

@@ -437,7 +437,7 @@ Partial Public Class OrdersDataSet
             ' The zero default means a new row starts with a weight of 0 instead of DBNull. Code
             ' that reads the weight right after NewRow therefore gets a number, and a line added
             ' without touching this column is stored with 0.
-            Me.columnOrderItemWeight.DefaultValue = CType(0R,Object)
+            Me.columnOrderItemWeight.DefaultValue = 0R
             Me.columnOrderItemWeight.ExtendedProperties.Add("Deklarit.IsDescription", "false")
             Me.columnOrderItemWeight.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
             Me.columnOrderItemWeight.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
@@ -551,7 +551,7 @@ Partial Public Class OrdersDataSet
             ' The False default means a new row passes this column's null check without any
             ' assignment. Every other required column starts as DBNull and must be set by the
             ' caller.
-            Me.columnInPickingList.DefaultValue = CType(false,Object)
+            Me.columnInPickingList.DefaultValue = false
             Me.columnInPickingList.ExtendedProperties.Add("Deklarit.IsDescription", "false")
             Me.columnInPickingList.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
             Me.columnInPickingList.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
