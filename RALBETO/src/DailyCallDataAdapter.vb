@@ -171,9 +171,8 @@ Public Class DailyCallDataAdapter
         Get
             ' Returns a new empty collection on every call, so mappings added to it are neither
             ' kept nor used.
-            Dim mappings As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection
             'Does not support table mapping.
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

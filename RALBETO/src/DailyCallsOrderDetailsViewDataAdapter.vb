@@ -147,10 +147,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim queryoutput As ITableMappingCollection
-
-            queryoutput = New System.Data.Common.DataTableMappingCollection
-			Return queryoutput
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 

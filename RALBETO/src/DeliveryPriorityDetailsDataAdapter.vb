@@ -161,10 +161,7 @@ Public Class DeliveryPriorityDetailsDataAdapter
    
    Public ReadOnly Property TableMappings() As Global.System.Data.ITableMappingCollection Implements Global.System.Data.IDataAdapter.TableMappings
        Get
-           Dim MappingList As Global.System.Data.Common.DataTableMappingCollection
-           
-           MappingList = New Global.System.Data.Common.DataTableMappingCollection
-           Return MappingList
+           Return New Global.System.Data.Common.DataTableMappingCollection
        End Get
    End Property
    

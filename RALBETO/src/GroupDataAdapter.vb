@@ -93,11 +93,9 @@ Public Class GroupDataAdapter
 		Implements System.Data.IDataAdapter.TableMappings, IGroupDataAdapter.TableMappings
 		Get
 			' we aren't exposing TableMappings since this would allow reconfiguration of db-to-dataset mapping
-			Dim retVal As System.Data.Common.DataTableMappingCollection
 			' A new empty collection is built on every read, so anything added to it is lost by
 			' the next read.
-			retVal = New System.Data.Common.DataTableMappingCollection
-			Return retVal
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 

@@ -153,9 +153,7 @@ Public Class LogTypeDataAdapter : Inherits MarshalByRefObject : Implements IData
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim mc As System.Data.Common.DataTableMappingCollection
-			mc = New System.Data.Common.DataTableMappingCollection
-			Return mc
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 

@@ -115,9 +115,7 @@ Implements IDataAdapter, IOrdersLocationDataAdapter
   ''' </summary>
   Public ReadOnly Property TableMappings() As ITableMappingCollection  Implements IDataAdapter.TableMappings
             Get
-    Dim ReturnValue As System.Data.Common.DataTableMappingCollection
-                ReturnValue = New System.Data.Common.DataTableMappingCollection
-                Return ReturnValue
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

@@ -240,8 +240,7 @@ Public Class OrdersZeroValueDataAdapter
 	''' </summary>
 	Public ReadOnly	Property TableMappings() As	ITableMappingCollection	Implements IDataAdapter.TableMappings
 		Get
-			Dim IDataAdapter_result	As System.Data.Common.DataTableMappingCollection		 =		New	System.Data.Common.DataTableMappingCollection()
-			Return IDataAdapter_result
+			Return New	System.Data.Common.DataTableMappingCollection()
 		End	Get
 	End	Property
 
