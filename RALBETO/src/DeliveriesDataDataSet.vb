@@ -499,9 +499,7 @@ Public Class DeliveriesDataDataSet
 		''' through AddDeliveryRow or Rows.Add.
 		''' </summary>
 		Public Function NewDeliveryRow() As DeliveryRow
-			Dim rowDeliveryRow As DeliveryRow
-			rowDeliveryRow = CType(Me.NewRow, DeliveryRow)
-			Return rowDeliveryRow
+			Return CType(Me.NewRow, DeliveryRow)
 		End Function
 
 		''' <summary>
@@ -804,9 +802,7 @@ Public Class DeliveriesDataDataSet
 		''' Returns a detached row with every column DBNull; add it with AddOrdersDetailsRow.
 		''' </summary>
 		Public Function NewOrdersDetailsRow() As OrdersDetailsRow
-			Dim rowOrdersDetailsRow As OrdersDetailsRow
-			rowOrdersDetailsRow = CType(Me.NewRow, OrdersDetailsRow)
-			Return rowOrdersDetailsRow
+			Return CType(Me.NewRow, OrdersDetailsRow)
 		End Function
 
 		''' <summary>

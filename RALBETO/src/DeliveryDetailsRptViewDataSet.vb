@@ -938,8 +938,7 @@ Public Class DeliveryDetailsRptViewDataSet
         ''' is passed to AddDeliveryDetailsRow.
         ''' </summary>
         Public Function NewDeliveryDetailsRow() As DeliveryDetailsRow
-            Dim rowDeliveryDetailsRow As DeliveryDetailsRow = CType(Me.NewRow, DeliveryDetailsRow)
-            Return rowDeliveryDetailsRow
+            Return CType(Me.NewRow, DeliveryDetailsRow)
         End Function
 
         ''' <summary>

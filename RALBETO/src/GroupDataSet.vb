@@ -422,8 +422,7 @@ Public Class GroupDataSet
         ''' active flag before passing it to AddGroupRow.
         ''' </summary>
         Public Function NewGroupRow() As GroupRow
-            Dim rowGroupRow As GroupRow = CType(Me.NewRow, GroupRow)
-            Return rowGroupRow
+            Return CType(Me.NewRow, GroupRow)
         End Function
 
         ''' <summary>

@@ -691,8 +691,7 @@ Public Class LogDataSet
         ''' </summary>
         Public Function NewLogRow() As LogRow
 
-            Dim rowLogRow As LogRow = CType(Me.NewRow, LogRow)
-            Return rowLogRow
+            Return CType(Me.NewRow, LogRow)
 
         End Function
 

@@ -387,8 +387,7 @@ Public Class LogTypeDataSet
         ''' through AddLogTypeRow or Rows.Add.
         ''' </summary>
         Public Function NewLogTypeRow() As LogTypeRow
-            Dim rowLogTypeRow As LogTypeRow = CType(Me.NewRow(), LogTypeRow)
-            Return rowLogTypeRow
+            Return CType(Me.NewRow(), LogTypeRow)
         End Function
 
         ''' <summary>

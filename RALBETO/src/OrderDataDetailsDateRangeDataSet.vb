@@ -1063,8 +1063,7 @@ Public Class OrderDataDetailsDateRangeDataSet
         ''' Count until it is passed to AddOrdersDetailsRow.
         ''' </summary>
         Public Function NewOrdersDetailsRow() As OrdersDetailsRow
-            Dim rowOrdersDetailsRow As OrdersDetailsRow = CType(Me.NewRow(), OrdersDetailsRow)
-            Return rowOrdersDetailsRow
+            Return CType(Me.NewRow(), OrdersDetailsRow)
         End Function
 
         ''' <summary>

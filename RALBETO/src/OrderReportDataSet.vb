@@ -39,8 +39,7 @@ Partial Public Class OrderReportDataSet
         Public Overloads Function NewOrdersDetailsRow() As OrdersDetailsRow
             ' NewRow builds its row through NewRowFromBuilder below, which is what makes this
             ' narrowing cast succeed.
-            Dim rowOrdersDetailsRow As OrdersDetailsRow = CType(Me.NewRow,OrdersDetailsRow)
-            Return rowOrdersDetailsRow
+            Return CType(Me.NewRow,OrdersDetailsRow)
         End Function
         
         ''' <summary>

@@ -498,8 +498,7 @@ Public Class OrderTemplateViewDataSet
         ''' AddOrderTemplatesRow or Rows.Add.
         ''' </summary>
         Public Function NewOrderTemplatesRow() As OrderTemplatesRow
-            Dim rowOrderTemplatesRow As OrderTemplatesRow = CType(Me.NewRow, OrderTemplatesRow)
-            Return rowOrderTemplatesRow
+            Return CType(Me.NewRow, OrderTemplatesRow)
         End Function
 
         ''' <summary>
