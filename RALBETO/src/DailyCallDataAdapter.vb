@@ -204,8 +204,8 @@ Public Class DailyCallDataAdapter
     ''' </summary>
     Public Overridable Function GetFillParameters() As IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
-            Dim stored1 As New SqlParameter("DailyCall", SqlDbType.Int)
-            fillDataParameters = New SqlParameter() {stored1}
+            Dim dailyCallParameter As New SqlParameter("DailyCall", SqlDbType.Int)
+            fillDataParameters = New SqlParameter() {dailyCallParameter}
         End If
         Return fillDataParameters
     End Function

@@ -680,17 +680,17 @@ Public Class EmployeePositionDataAdapter
         End If
 
         cmEmployee.SetParameter(0, Me.rowEmployeePosition("EmployeePositionID"))
-        Dim EmployeePosition As IDataReader
-        EmployeePosition = cmEmployee.FetchData()
+        Dim Employee As IDataReader
+        Employee = cmEmployee.FetchData()
         If cmEmployee.HasMoreRows Then
             ' There is no Finally here, so the reader and the connection are closed by hand before
             ' the throw.
-            EmployeePosition.Close()
+            Employee.Close()
             dsDefault.CloseConnection(connEmployee)
             Throw New EmployeeInvalidDeleteException(String.Format(resourceManager.GetString("del"), "Employee"))
         End If
 
-        EmployeePosition.Close()
+        Employee.Close()
 
         dsDefault.CloseConnection(connEmployee)
     End Sub

@@ -1227,14 +1227,14 @@ Return false
         cmLogInsert.SetParameter(2, rowLog("fldLogTypeID"))
         cmLogInsert.SetParameter(3, rowLog("EmployeeID"))
 
-        Dim daLogLogInsert As IDataReader
+        Dim identityReader As IDataReader
         ' The reader's first column holds the new identity value.
-        daLogLogInsert = cmLogInsert.FetchData()
+        identityReader = cmLogInsert.FetchData()
         ' SCOPE_IDENTITY() returns numeric, hence GetDecimal before the Int64 conversion.
         ' Example: the decimal 42 becomes fldLogID 42 in the row.
-        rowLog.fldLogID = Convert.ToInt64(daLogLogInsert.GetDecimal(0))
+        rowLog.fldLogID = Convert.ToInt64(identityReader.GetDecimal(0))
         ' The reader is closed before any other command on this connection.
-        daLogLogInsert.Close()
+        identityReader.Close()
 
         If cmLogInsert.DupKey Then
         End If

@@ -179,17 +179,17 @@ Partial Public Class OrdersDataAdapter
             ' Rows that Helpers.IsRowChanged reports as unchanged are skipped, so they are
             ' never read or written.
             If Helpers.IsRowChanged(rowOrdersDetails) Then
-                Dim st1 As Boolean
+                Dim belongsToOrder As Boolean
                 ' A deleted DataRow throws when its current values are read, so for deleted
                 ' rows the OrderID is taken from the Original version.
                 If Not (rowOrdersDetails.RowState = DataRowState.Deleted) Then
-                    st1 = rowOrdersDetails.OrderID = rowOrders.OrderID
+                    belongsToOrder = rowOrdersDetails.OrderID = rowOrders.OrderID
                 Else
                     ' Equals is used on the boxed Original value against the order's OrderID,
                     ' so a row deleted from this order still matches.
-                    st1 = rowOrdersDetails("OrderID", DataRowVersion.Original).Equals(rowOrders.OrderID)
+                    belongsToOrder = rowOrdersDetails("OrderID", DataRowVersion.Original).Equals(rowOrders.OrderID)
                 End If
-                If st1 Then
+                If belongsToOrder Then
                     ' ReadRowOrdersdetails runs before the choice below, so the delete flag is
                     ' tested with whatever value the row read leaves in it.
                     ReadRowOrdersdetails()
