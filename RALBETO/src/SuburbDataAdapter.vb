@@ -163,12 +163,12 @@ Dim SuburbSelect2 As IDataReader
      cmSuburbSelect2 = conn.GetCommand("SELECT [SuburbID], [SuburbName], [SuburbPostcode], [SuburbState] FROM [Suburb] (NOLOCK) WHERE [SuburbID] = @SuburbID " , False)
     ' The parameter is added only when the command has none, so a command that already carries it
     ' does not get a duplicate.
-    If (CType(cmSuburbSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
-                CType(cmSuburbSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
+    If (cmSuburbSelect2.IDbCommand.Parameters.Count = 0) Then
+                cmSuburbSelect2.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
     End If
-    CType(cmSuburbSelect2, Deklarit.Data.Command).SetParameter(0, rowSuburb("SuburbID"))
+    cmSuburbSelect2.SetParameter(0, rowSuburb("SuburbID"))
      SuburbSelect2 = cmSuburbSelect2.FetchData()
-    If (CType(cmSuburbSelect2, Deklarit.Data.Command).HasMoreRows) Then
+    If (cmSuburbSelect2.HasMoreRows) Then
         RcdFound5 = 1
         rowSuburb("SuburbID") = dsDefault.Db.GetInt32(SuburbSelect2, 0)
         rowSuburb("SuburbName") = dsDefault.Db.GetString(SuburbSelect2, 1)
@@ -194,14 +194,14 @@ Dim cmSuburbSelect3 As ReadWriteCommand
 Dim SuburbSelect3 As IDataReader
     If (Gx_mode <> StatementType.[Insert]) Then
                 cmSuburbSelect3 = connDefault.GetCommand("SELECT [SuburbID], [SuburbName], [SuburbPostcode], [SuburbState] FROM [Suburb] (UPDLOCK) WHERE [SuburbID] = @SuburbID " , False)
-        If (CType(cmSuburbSelect3, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
-                        CType(cmSuburbSelect3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
+        If (cmSuburbSelect3.IDbCommand.Parameters.Count = 0) Then
+                        cmSuburbSelect3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
         End If
-        CType(cmSuburbSelect3, Deklarit.Data.Command).SetParameter(0, rowSuburb("SuburbID"))
+        cmSuburbSelect3.SetParameter(0, rowSuburb("SuburbID"))
         SuburbSelect3 = cmSuburbSelect3.FetchData()
                 ' A row already locked elsewhere aborts the save with SuburbDataLockedException,
                 ' and Update's catch then rolls back the whole batch.
-                If (CType(cmSuburbSelect3, Deklarit.Data.Command).Locked) Then
+                If (cmSuburbSelect3.Locked) Then
             SuburbSelect3.Close()
             Throw New SuburbDataLockedException(String.Format(Globalization.CultureInfo.InvariantCulture, resManager.GetString("lock"), "Suburb"))
         End If
@@ -209,7 +209,7 @@ Dim SuburbSelect3 As IDataReader
         ' ReadRowSuburb. For example, loaded "Ryde" now stored as "West Ryde" raises
         ' SuburbDataChangedException. Because AndAlso stops early, a missing row fails before any
         ' column is read.
-        If (Not (CType(cmSuburbSelect3, Deklarit.Data.Command).HasMoreRows AndAlso StringUtil.ObjectStringEquals(m__SuburbNameOriginal,dsDefault.Db.GetString(SuburbSelect3, 1)) AndAlso  _
+        If (Not (cmSuburbSelect3.HasMoreRows AndAlso StringUtil.ObjectStringEquals(m__SuburbNameOriginal,dsDefault.Db.GetString(SuburbSelect3, 1)) AndAlso  _
             StringUtil.ObjectStringEquals(m__SuburbPostcodeOriginal,dsDefault.Db.GetString(SuburbSelect3, 2)) AndAlso  _
             StringUtil.ObjectStringEquals(m__SuburbStateOriginal,dsDefault.Db.GetString(SuburbSelect3, 3)))) Then
             SuburbSelect3.Close()
@@ -229,22 +229,22 @@ Dim SuburbInsert3 As IDataReader
     Call CheckOptimisticConcurrencySuburb
      Call AfterConfirmSuburb()
      cmSuburbInsert3 = connDefault.GetCommand("INSERT INTO [Suburb] ([SuburbName], [SuburbPostcode], [SuburbState]) VALUES (@SuburbName, @SuburbPostcode, @SuburbState); SELECT SCOPE_IDENTITY()" , False)
-    If (CType(cmSuburbInsert3, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
+    If (cmSuburbInsert3.IDbCommand.Parameters.Count = 0) Then
                 ' The column sizes are fixed here: 50 characters for name, 10 for postcode and 50
                 ' for state.
-                CType(cmSuburbInsert3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbName", System.Data.SqlDbType.VarChar ,50))
-        CType(cmSuburbInsert3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbPostcode", System.Data.SqlDbType.VarChar ,10))
-        CType(cmSuburbInsert3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbState", System.Data.SqlDbType.VarChar ,50))
+                cmSuburbInsert3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbName", System.Data.SqlDbType.VarChar ,50))
+        cmSuburbInsert3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbPostcode", System.Data.SqlDbType.VarChar ,10))
+        cmSuburbInsert3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbState", System.Data.SqlDbType.VarChar ,50))
     End If
-    CType(cmSuburbInsert3, Deklarit.Data.Command).SetParameter(0, rowSuburb("SuburbName"))
-    CType(cmSuburbInsert3, Deklarit.Data.Command).SetParameter(1, rowSuburb("SuburbPostcode"))
-    CType(cmSuburbInsert3, Deklarit.Data.Command).SetParameter(2, rowSuburb("SuburbState"))
+    cmSuburbInsert3.SetParameter(0, rowSuburb("SuburbName"))
+    cmSuburbInsert3.SetParameter(1, rowSuburb("SuburbPostcode"))
+    cmSuburbInsert3.SetParameter(2, rowSuburb("SuburbState"))
      SuburbInsert3 = cmSuburbInsert3.FetchData()
     ' SCOPE_IDENTITY comes back as a decimal. It is converted and written into the row, so the
     ' caller and SuburbUpdated handlers see the new key.
     rowSuburb.SuburbID = Convert.ToInt32(SuburbInsert3.GetDecimal (0))
     SuburbInsert3.Close()
-    If (CType(cmSuburbInsert3, Deklarit.Data.Command).DupKey) Then
+    If (cmSuburbInsert3.DupKey) Then
     End If
     OnSuburbUpdated(New SuburbEventArgs(rowSuburb ,StatementType.[Insert]))
     Call EndLevelSuburb()
@@ -259,16 +259,16 @@ Dim cmSuburbUpdate3 As ReadWriteCommand
     Call CheckOptimisticConcurrencySuburb
      Call AfterConfirmSuburb()
      cmSuburbUpdate3 = connDefault.GetCommand("UPDATE [Suburb] SET [SuburbName]=@SuburbName, [SuburbPostcode]=@SuburbPostcode, [SuburbState]=@SuburbState  WHERE [SuburbID] = @SuburbID" , False)
-        If (CType(cmSuburbUpdate3, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
-                CType(cmSuburbUpdate3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbName", System.Data.SqlDbType.VarChar ,50))
-        CType(cmSuburbUpdate3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbPostcode", System.Data.SqlDbType.VarChar ,10))
-        CType(cmSuburbUpdate3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbState", System.Data.SqlDbType.VarChar ,50))
-                CType(cmSuburbUpdate3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
+        If (cmSuburbUpdate3.IDbCommand.Parameters.Count = 0) Then
+                cmSuburbUpdate3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbName", System.Data.SqlDbType.VarChar ,50))
+        cmSuburbUpdate3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbPostcode", System.Data.SqlDbType.VarChar ,10))
+        cmSuburbUpdate3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbState", System.Data.SqlDbType.VarChar ,50))
+                cmSuburbUpdate3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
         End If
-        CType(cmSuburbUpdate3, Deklarit.Data.Command).SetParameter(0, rowSuburb("SuburbName"))
-    CType(cmSuburbUpdate3, Deklarit.Data.Command).SetParameter(1, rowSuburb("SuburbPostcode"))
-    CType(cmSuburbUpdate3, Deklarit.Data.Command).SetParameter(2, rowSuburb("SuburbState"))
-    CType(cmSuburbUpdate3, Deklarit.Data.Command).SetParameter(3, rowSuburb("SuburbID"))
+        cmSuburbUpdate3.SetParameter(0, rowSuburb("SuburbName"))
+    cmSuburbUpdate3.SetParameter(1, rowSuburb("SuburbPostcode"))
+    cmSuburbUpdate3.SetParameter(2, rowSuburb("SuburbState"))
+    cmSuburbUpdate3.SetParameter(3, rowSuburb("SuburbID"))
     cmSuburbUpdate3.ExecuteStmt()
     OnSuburbUpdated(New SuburbEventArgs(rowSuburb ,StatementType.Update))
     Call EndLevelSuburb()
@@ -286,17 +286,17 @@ Dim cmSuburbDelete3 As ReadWriteCommand
          Call CheckOptimisticConcurrencySuburb
          Call AfterConfirmSuburb()
          cmSuburbDelete3 = connDefault.GetCommand("DELETE FROM [Suburb]  WHERE [SuburbID] = @SuburbID" , False)
-        If (CType(cmSuburbDelete3, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
-             CType(cmSuburbDelete3, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
+        If (cmSuburbDelete3.IDbCommand.Parameters.Count = 0) Then
+             cmSuburbDelete3.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
              End If
     ' Marks a foreign key violation as an expected error, which is then read back through
     ' ForeignKeyError after the statement runs.
-    CType(cmSuburbDelete3, Deklarit.Data.Command).ErrorMask = Deklarit.Data.ErrorMask.ForeignKeyError
-    CType(cmSuburbDelete3, Deklarit.Data.Command).SetParameter(0, rowSuburb("SuburbID"))
+    cmSuburbDelete3.ErrorMask = Deklarit.Data.ErrorMask.ForeignKeyError
+    cmSuburbDelete3.SetParameter(0, rowSuburb("SuburbID"))
     cmSuburbDelete3.ExecuteStmt()
     ' A referencing Company row makes CheckDeleteErrorsSuburb throw CompanyInvalidDeleteException,
     ' which rolls back the batch in Update.
-    If CType(cmSuburbDelete3, Deklarit.Data.Command).ForeignKeyError Then
+    If cmSuburbDelete3.ForeignKeyError Then
         Call CheckDeleteErrorsSuburb
     End If
     OnSuburbUpdated(New SuburbEventArgs(rowSuburb ,StatementType.Delete))
@@ -317,12 +317,12 @@ Dim cmSuburbSelect5 As ReadOnlyCommand
 Dim SuburbSelect5 As IDataReader
         conn = dsDefault.GetReadOnlyConnection()
      cmSuburbSelect5 = conn.GetCommand("SELECT [CompanyID] FROM [Company] (NOLOCK) WHERE [SuburbID] = @SuburbID " , False)
-    If (CType(cmSuburbSelect5, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
-        CType(cmSuburbSelect5, Deklarit.Data.Command).IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
+    If (cmSuburbSelect5.IDbCommand.Parameters.Count = 0) Then
+        cmSuburbSelect5.IDbCommand.Parameters.Add(New SqlParameter ("@SuburbID", System.Data.SqlDbType.Int))
     End If
-    CType(cmSuburbSelect5, Deklarit.Data.Command).SetParameter(0, rowSuburb("SuburbID"))
+    cmSuburbSelect5.SetParameter(0, rowSuburb("SuburbID"))
      SuburbSelect5 = cmSuburbSelect5.FetchData()
-    If (CType(cmSuburbSelect5, Deklarit.Data.Command).HasMoreRows) Then
+    If (cmSuburbSelect5.HasMoreRows) Then
         SuburbSelect5.Close()
         dsDefault.CloseConnection(conn)
         Throw New CompanyInvalidDeleteException(String.Format(resManager.GetString("del"), "Company"))
@@ -369,7 +369,7 @@ End Sub
 ''' exhausted and leaves RcdFound5 at 0.
 ''' </summary>
 Private Sub ScanNextSuburb()
-  CType(cmSuburbSelect4, Deklarit.Data.Command).HasMoreRows = SuburbSelect4.Read()
+  cmSuburbSelect4.HasMoreRows = SuburbSelect4.Read()
   RcdFound5 = 0
   Call ScanLoadSuburb()
 End Sub
@@ -380,7 +380,7 @@ End Sub
 ''' </summary>
 Private Sub ScanLoadSuburb()
     Gx_mode = System.Data.StatementType.Select
-  If (CType(cmSuburbSelect4, Deklarit.Data.Command).HasMoreRows) Then
+  If (cmSuburbSelect4.HasMoreRows) Then
     RcdFound5 = 1
     Me.rowSuburb("SuburbID") = dsDefault.Db.GetInt32(SuburbSelect4, 0)
     Me.rowSuburb("SuburbName") = dsDefault.Db.GetString(SuburbSelect4, 1)
