@@ -311,7 +311,7 @@ Public Class UnitOfMeasureDataAdapter
         If Me.UnitOfMeasureSelect1.IsDBNull(0) Then
             iCount = 0
         Else
-            iCount = CInt(Me.UnitOfMeasureSelect1.GetInt32(0))
+            iCount = Me.UnitOfMeasureSelect1.GetInt32(0)
         End If
         Me.UnitOfMeasureSelect1.Close()
         Me.dsDefault.CloseConnection(Me.connUnitOfMeasureSelect1)
