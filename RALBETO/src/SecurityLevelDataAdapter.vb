@@ -172,8 +172,7 @@ Public Class SecurityLevelDataAdapter
         Get
             ' A new, empty collection is built on every get, so mappings added to it are lost
             ' and never affect Fill or Update.
-            Dim mappings As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

@@ -257,9 +257,7 @@ Public Class SpecieDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim mappingCollection As DataTableMappingCollection
-            mappingCollection = New DataTableMappingCollection()
-            Return mappingCollection
+            Return New DataTableMappingCollection()
         End Get
     End Property
 

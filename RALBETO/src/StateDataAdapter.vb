@@ -84,9 +84,7 @@ Public Class StateDataAdapter
   ''' </summary>
   Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
     Get
-      Dim dta As System.Data.Common.DataTableMappingCollection
-      dta = New System.Data.Common.DataTableMappingCollection
-      Return dta
+      Return New System.Data.Common.DataTableMappingCollection
     End Get
   End Property
   ''' <summary>

@@ -127,8 +127,7 @@ Public Class SuburbSearchDataAdapter
   Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings
     Get
       ' Not implemented in our environment
-      Dim tableMappingCollection As New System.Data.Common.DataTableMappingCollection
-      Return tableMappingCollection
+      Return New System.Data.Common.DataTableMappingCollection
     End Get
   End Property
   Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema

@@ -147,8 +147,7 @@ Public Class UnitOfMeasureDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim mappings As New System.Data.Common.DataTableMappingCollection
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

@@ -166,8 +166,7 @@ Public Class dvProductSaleSummaryDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim result As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection
-			Return result
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 
