@@ -512,8 +512,7 @@ Public Class EmployeePositionDataSet
        ''' its name is null, so set the name before adding the row.
        ''' </summary>
        Public Function NewEmployeePositionRow() As EmployeePositionRow
-         Dim rowEmployeePositionRow As EmployeePositionRow = CType(Me.NewRow, EmployeePositionRow)
-         Return rowEmployeePositionRow
+         Return CType(Me.NewRow, EmployeePositionRow)
       End Function
 
        ''' <summary>

@@ -599,8 +599,7 @@ Public Class SpecialsDataSet
   ''' AddSpecialsProductsRow or Rows.Add.
   ''' </summary>
   Public Function NewSpecialsProductsRow() As SpecialsProductsRow
-   Dim rowSpecialsProductsRow As SpecialsProductsRow = CType(Me.NewRow, SpecialsProductsRow)
-   Return rowSpecialsProductsRow
+   Return CType(Me.NewRow, SpecialsProductsRow)
   End Function
 
   ''' <summary>
@@ -906,8 +905,7 @@ Public Class SpecialsDataSet
   ''' Returns a detached typed row with defaults, not yet part of the table.
   ''' </summary>
   Public Function NewSpecialsCompanyRow() As SpecialsCompanyRow
-   Dim rowSpecialsCompanyRow As SpecialsCompanyRow = CType(Me.NewRow, SpecialsCompanyRow)
-   Return rowSpecialsCompanyRow
+   Return CType(Me.NewRow, SpecialsCompanyRow)
   End Function
 
   ''' <summary>
@@ -1302,8 +1300,7 @@ Public Class SpecialsDataSet
   ''' the other columns are DBNull until set.
   ''' </summary>
   Public Function NewSpecialsRow() As SpecialsRow
-   Dim rowSpecialsRow As SpecialsRow = CType(Me.NewRow, SpecialsRow)
-   Return rowSpecialsRow
+   Return CType(Me.NewRow, SpecialsRow)
   End Function
 
   ''' <summary>
