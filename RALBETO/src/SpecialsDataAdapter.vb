@@ -537,14 +537,11 @@ Public Class SpecialsDataAdapter
 
     ''' <summary>
     ''' Does not query the database and ignores schemaType. It returns the tables the dataset
-    ''' already has, in order. For a dataset with no tables, tc is 0, the array is declared with
+    ''' already has, in order. For a dataset with no tables, the array is declared with
     ''' upper bound -1, and an empty array comes back.
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements ISpecialsDataAdapter.FillSchema, IDataAdapter.FillSchema
-        Dim tc As Integer
-        tc = dataSet.Tables.Count
-
-        Dim dataTables(tc - 1) As DataTable
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
 
         dataSet.Tables.CopyTo(dataTables, 0)
 
@@ -714,8 +711,7 @@ Public Class SpecialsDataAdapter
     Public Overridable Function GetFillParameters() As IDataParameter() Implements ISpecialsDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
 
         If Me.fillDataParameters Is Nothing Then
-            Dim spp1 As New SqlClient.SqlParameter("SpecialID", SqlDbType.Int)
-            Me.fillDataParameters = New SqlClient.SqlParameter() {spp1}
+            Me.fillDataParameters = New SqlClient.SqlParameter() {New SqlClient.SqlParameter("SpecialID", SqlDbType.Int)}
         End If
 
         GetFillParameters = Me.fillDataParameters

@@ -794,8 +794,7 @@ End Function
 ''' </summary>
 Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, ISuburbDataAdapter.GetFillParameters
     If fillDataParameters Is Nothing Then
-        Dim p As New SqlParameter("SuburbID", SqlDbType.Int)
-        fillDataParameters = New SqlParameter() {p}
+        fillDataParameters = New SqlParameter() {New SqlParameter("SuburbID", SqlDbType.Int)}
     End If
     Return fillDataParameters
 End Function
