@@ -1059,17 +1059,17 @@ Public Class SecurityLevelDataAdapter
         ' The loop variable is the shared field rowSecurityLevelDetails, which the insert,
         ' update and delete helpers read.
         For Each rowSecurityLevelDetails In SecurityLevelSet.SecurityLevelDetails
-            Dim bErr As Boolean
+            Dim belongsToLevel As Boolean
             If Deklarit.Data.Helpers.IsRowChanged(rowSecurityLevelDetails) Then
 
                 ' A deleted row's current version cannot be read, so its Original version
                 ' gives the level ID it belonged to.
                 If Not (rowSecurityLevelDetails.RowState = DataRowState.Deleted) Then
-                    bErr = (rowSecurityLevelDetails.SecurityLevelID = rowSecurityLevel.SecurityLevelID)
+                    belongsToLevel = (rowSecurityLevelDetails.SecurityLevelID = rowSecurityLevel.SecurityLevelID)
                 Else
-                    bErr = (rowSecurityLevelDetails("SecurityLevelID", DataRowVersion.Original).Equals(rowSecurityLevel.SecurityLevelID))
+                    belongsToLevel = (rowSecurityLevelDetails("SecurityLevelID", DataRowVersion.Original).Equals(rowSecurityLevel.SecurityLevelID))
                 End If
-                If bErr Then
+                If belongsToLevel Then
                     ' Sets _Gxremove17 and, for a deleted row, swaps in the copy of its
                     ' original values.
                     ReadRowSecurityleveldetails()

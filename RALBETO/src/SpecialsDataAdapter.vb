@@ -1729,7 +1729,7 @@ Public Class SpecialsDataAdapter
         Dim daRows As IEnumerator
         Dim daRow As DataRow
         daRows = Me.SpecialsSet.SpecialsCompany.GetEnumerator()
-        Dim condition As Boolean
+        Dim belongsToSpecial As Boolean
         While (daRows.MoveNext())
             daRow = CType(daRows.Current, DataRow)
             Me.rowSpecialsCompany = CType(daRow, SpecialsDataSet.SpecialsCompanyRow)
@@ -1737,13 +1737,13 @@ Public Class SpecialsDataAdapter
             If IsRowChanged(Me.rowSpecialsCompany) Then
                 If rowSpecialsCompany.RowState <> DataRowState.Deleted Then
                     ' A live row's SpecialID can be read directly.
-                    condition = (rowSpecialsCompany.SpecialID = rowSpecials.SpecialID)
+                    belongsToSpecial = (rowSpecialsCompany.SpecialID = rowSpecials.SpecialID)
                 Else
                     ' The current version of a deleted row cannot be read, so the Original
                     ' SpecialID is compared instead.
-                    condition = rowSpecialsCompany("SpecialID", DataRowVersion.Original).Equals(rowSpecials.SpecialID)
+                    belongsToSpecial = rowSpecialsCompany("SpecialID", DataRowVersion.Original).Equals(rowSpecials.SpecialID)
                 End If
-                If (condition) Then
+                If (belongsToSpecial) Then
                     Me.ReadRowSpecialscompany()
                     If (Me.rowSpecialsCompany.RowState = DataRowState.Added) Then
 
@@ -1779,18 +1779,18 @@ Public Class SpecialsDataAdapter
         Dim daRows As IEnumerator
         Dim daRow As DataRow
         daRows = Me.SpecialsSet.SpecialsProducts.GetEnumerator()
-        Dim condition As Boolean
+        Dim belongsToSpecial As Boolean
         While (daRows.MoveNext())
             daRow = CType(daRows.Current, DataRow)
             Me.rowSpecialsProducts = CType(daRow, SpecialsDataSet.SpecialsProductsRow)
             
             If IsRowChanged(Me.rowSpecialsProducts) Then
                 If rowSpecialsProducts.RowState <> DataRowState.Deleted Then
-                    condition = (rowSpecialsProducts.SpecialID = rowSpecials.SpecialID)
+                    belongsToSpecial = (rowSpecialsProducts.SpecialID = rowSpecials.SpecialID)
                 Else
-                    condition = rowSpecialsProducts("SpecialID", DataRowVersion.Original).Equals(rowSpecials.SpecialID)
+                    belongsToSpecial = rowSpecialsProducts("SpecialID", DataRowVersion.Original).Equals(rowSpecials.SpecialID)
                 End If
-                If (condition) Then
+                If (belongsToSpecial) Then
                     Me.ReadRowSpecialsproducts()
                     If (Me.rowSpecialsProducts.RowState = DataRowState.Added) Then
 

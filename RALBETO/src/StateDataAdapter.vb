@@ -614,18 +614,18 @@ Public Class StateDataAdapter
 #End Region
 #Region "Load DataRows into DataSet"
   ''' <summary>
-  ''' c counts the rows added. When maxRows is -1, c never equals it, so the loop ends only when the
+  ''' rowsAdded counts the rows added. When maxRows is -1, rowsAdded never equals it, so the loop ends only when the
   ''' reader runs out. When maxRows is 2, the loop stops after the second row is added.
   ''' </summary>
   Private Sub LoadDataState(ByVal maxRows As Integer)
     ' BeginLoadData suspends notifications, index upkeep and constraint checks until EndLoadData,
     ' which speeds up a bulk load.
     StateSet.State.BeginLoadData()
-    Dim c As Integer = 0
+    Dim rowsAdded As Integer = 0
     If RcdFound20 <> 0 Then
       ScanLoadState()
-      Do While (RcdFound20 <> 0 AndAlso c <> maxRows)
-        c = c + 1
+      Do While (RcdFound20 <> 0 AndAlso rowsAdded <> maxRows)
+        rowsAdded = rowsAdded + 1
         LoadRowState()
         ' The row just added now belongs to the table, so the next read needs a new row; writing
         ' into the old one would change the stored row.

@@ -421,19 +421,19 @@ Private Sub LoadChildSuburb(ByVal startRow As Integer, ByVal maxRows As Integer)
 End Sub
 
 ''' <summary>
-''' The loop stops at the end of the data or after maxRows rows. With maxRows -1, maxrowLoad never
+''' The loop stops at the end of the data or after maxRows rows. With maxRows -1, rowsAdded never
 ''' equals it, so every row is loaded. BeginLoadData and EndLoadData suspend notifications, index
 ''' upkeep and constraints while rows are added.
 ''' </summary>
 Private Sub LoadDataSuburb(ByVal maxRows As Integer)
-Dim maxrowLoad As Integer
+Dim rowsAdded As Integer
 
 Me.SuburbSet.Suburb.BeginLoadData()
-maxrowLoad = 0
+rowsAdded = 0
 If (RcdFound5 <> 0) Then
     Call ScanLoadSuburb()
-  Do While (RcdFound5 <> 0 AndAlso maxrowLoad <> maxRows)
-    maxrowLoad = maxrowLoad + 1
+  Do While (RcdFound5 <> 0 AndAlso rowsAdded <> maxRows)
+    rowsAdded = rowsAdded + 1
     Call LoadRowSuburb()
    ' A new row is created before advancing, because the previous one now belongs to the table.
    Call CreateNewRowSuburb()
