@@ -46,7 +46,7 @@ Public Class StateDataAdapter
   End Sub
 #End Region
 #Region "Overrides & Overloads"
-  '  This Table Adapter class derived from BaseDataAdapter can be used 
+  '  This Table Adapter class can be used 
   '  as a transactional DataAdapter
   Public Property Transaction() As IDbTransaction Implements IStateDataAdapter.Transaction
     Get
