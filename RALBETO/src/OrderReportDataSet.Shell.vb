@@ -81,7 +81,7 @@ Partial Public Class OrderReportDataSet
         Private columnOrderPackaged As Global.System.Data.DataColumn
         Private columnOrderDelivery As Global.System.Data.DataColumn
         Private columnOrderReady As Global.System.Data.DataColumn
-        Private columdorleRaported As Global.System.Data.DataColumn
+        Private columnOrderExported As Global.System.Data.DataColumn
         Private columnOrderInactive As Global.System.Data.DataColumn
         Private columnProductID As Global.System.Data.DataColumn
         Private columnProductPLUCode As Global.System.Data.DataColumn
@@ -388,7 +388,7 @@ Partial Public Class OrderReportDataSet
 
         Public ReadOnly Property OrderExportedColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.columdorleRaported
+                Return Me.columnOrderExported
             End Get
         End Property
 

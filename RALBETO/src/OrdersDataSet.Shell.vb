@@ -86,7 +86,7 @@ Partial Public Class OrdersDataSet
         Private columnOrderCheckoutDate As Global.System.Data.DataColumn
         Private columnOrderDelivery As Global.System.Data.DataColumn
         Private columnOrderReady As Global.System.Data.DataColumn
-        Private columdorleRaported As Global.System.Data.DataColumn
+        Private columnOrderExported As Global.System.Data.DataColumn
         Private columnOrderPrinted As Global.System.Data.DataColumn
         Private columnOrderSlip As Global.System.Data.DataColumn
         Private columnOrderAccountID As Global.System.Data.DataColumn
@@ -297,7 +297,7 @@ Partial Public Class OrdersDataSet
 
         Public ReadOnly Property OrderExportedColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.columdorleRaported
+                Return Me.columnOrderExported
             End Get
         End Property
 
