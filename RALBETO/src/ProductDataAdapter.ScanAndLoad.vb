@@ -134,7 +134,7 @@ Partial Public Class ProductDataAdapter
 
 		' The result of Read is stored on the command because ScanLoadProduct tests HasMoreRows,
 		' not the reader itself.
-		DirectCast(cmProductSelect5, Deklarit.Data.Command).HasMoreRows = ProductSelect5.Read()
+		cmProductSelect5.HasMoreRows = ProductSelect5.Read()
 
 		Me.RcdFound1 = 0
 		Call ScanLoadProduct()
@@ -152,7 +152,7 @@ Partial Public Class ProductDataAdapter
 
 		' Nothing is copied when there is no current row: rowProduct keeps what it held and
 		' RcdFound1 stays 0.
-		If (DirectCast(cmProductSelect5, Deklarit.Data.Command).HasMoreRows) Then
+		If (cmProductSelect5.HasMoreRows) Then
 			Me.RcdFound1 = 1
 			' Ordinal 0 is ProductID, the key that every query orders and pages by.
 			rowProduct("ProductID") = dsDefault.Db.GetInt32(ProductSelect5, 0)

@@ -336,14 +336,14 @@ Public Class ProductExceptionsDataAdapter
             Me.rowProductException = ProductExceptionsSet.ProductException.NewProductExceptionRow
             ' IIf evaluates both branches and returns Object; the null flag picks either DBNull or
             ' the value.
-            rowProductException("CompanyName") = IIf(m__CompanyNameIsNull, DBNull.Value, CType(m_CompanyName, System.String))
-            rowProductException("ProductPLUCode") = IIf(m__ProductPLUCodeIsNull, DBNull.Value, CType(m_ProductPLUCode, System.String))
-            rowProductException("ProductDescription") = IIf(m__ProductDescriptionIsNull, DBNull.Value, CType(m_ProductDescription, System.String))
-            rowProductException("ExceptionPrice") = IIf(m__ExceptionPriceIsNull, DBNull.Value, CType(m_ExceptionPrice, System.Decimal))
-            rowProductException("ExceptionStartDate") = IIf(m__ExceptionStartDateIsNull, DBNull.Value, CType(m_ExceptionStartDate, System.DateTime))
-            rowProductException("ExceptionEndDate") = IIf(m__ExceptionEndDateIsNull, DBNull.Value, CType(m_ExceptionEndDate, System.DateTime))
-            rowProductException("ExceptionDateRequired") = IIf(m__ExceptionDateRequiredIsNull, DBNull.Value, CType(m_ExceptionDateRequired, System.Boolean))
-            rowProductException("ExceptionActive") = IIf(m__ExceptionActiveIsNull, DBNull.Value, CType(m_ExceptionActive, System.Boolean))
+            rowProductException("CompanyName") = IIf(m__CompanyNameIsNull, DBNull.Value, m_CompanyName)
+            rowProductException("ProductPLUCode") = IIf(m__ProductPLUCodeIsNull, DBNull.Value, m_ProductPLUCode)
+            rowProductException("ProductDescription") = IIf(m__ProductDescriptionIsNull, DBNull.Value, m_ProductDescription)
+            rowProductException("ExceptionPrice") = IIf(m__ExceptionPriceIsNull, DBNull.Value, m_ExceptionPrice)
+            rowProductException("ExceptionStartDate") = IIf(m__ExceptionStartDateIsNull, DBNull.Value, m_ExceptionStartDate)
+            rowProductException("ExceptionEndDate") = IIf(m__ExceptionEndDateIsNull, DBNull.Value, m_ExceptionEndDate)
+            rowProductException("ExceptionDateRequired") = IIf(m__ExceptionDateRequiredIsNull, DBNull.Value, m_ExceptionDateRequired)
+            rowProductException("ExceptionActive") = IIf(m__ExceptionActiveIsNull, DBNull.Value, m_ExceptionActive)
             AddRowProductexception()
             counter = counter + 1
             ' Read moves to the next record, and its result ends the loop once the reader is

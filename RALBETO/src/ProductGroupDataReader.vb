@@ -73,10 +73,10 @@ Public Class ProductGroupDataReader
         cmProductGroupSelect5 = connDefault.GetCommand("SELECT [ProductGroupID], [ProductGroupDescription], [ProductGroupActive] FROM [ProductGroup] WHERE [ProductGroupID] = @ProductGroupID ORDER BY [ProductGroupID] ", False)
         ' Adds the single Int parameter only when the command has none, so it is never added
         ' twice; SetParameter then fills index 0 with productGroupID.
-        If CType(cmProductGroupSelect5, Command).IDbCommand.Parameters.Count = 0 Then
-            CType(cmProductGroupSelect5, Command).IDbCommand.Parameters.Add(New SqlParameter("@ProductGroupID", SqlDbType.Int))
+        If cmProductGroupSelect5.IDbCommand.Parameters.Count = 0 Then
+            cmProductGroupSelect5.IDbCommand.Parameters.Add(New SqlParameter("@ProductGroupID", SqlDbType.Int))
         End If
-        CType(cmProductGroupSelect5, Command).SetParameter(0, productGroupID)
+        cmProductGroupSelect5.SetParameter(0, productGroupID)
 
         ProductGroupSelect5 = cmProductGroupSelect5.ExecuteReader(CommandBehavior.CloseConnection)
 
@@ -105,7 +105,7 @@ Public Class ProductGroupDataReader
                 If ProductGroupSelect5 IsNot Nothing Then ProductGroupSelect5.Close()
             Finally
                 Try
-                    If connDefault IsNot Nothing Then CType(connDefault, Connection).Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try

@@ -358,10 +358,10 @@ Public Class ProductViewDataAdapter
 		If (Not fillDataParameters Is Nothing) Then
 			Return Fill( _
 				dataSet, _
-				CType(fillDataParameters(0).Value.ToString(), String), _
+				fillDataParameters(0).Value.ToString(), _
 				Long.Parse(fillDataParameters(1).Value.ToString()), _
-				CType(fillDataParameters(2).Value.ToString(), String), _
-				CType(fillDataParameters(3).Value.ToString(), String), _
+				fillDataParameters(2).Value.ToString(), _
+				fillDataParameters(3).Value.ToString(), _
 				Boolean.Parse(fillDataParameters(4).Value.ToString()), _
 				Integer.Parse(fillDataParameters(5).Value.ToString()) _
 			)
@@ -379,10 +379,10 @@ Public Class ProductViewDataAdapter
 		If (Not fillDataParameters Is Nothing) Then
 			FillPage( _
 				dataSet, _
-				CType(fillDataParameters(0).Value.ToString(), String), _
+				fillDataParameters(0).Value.ToString(), _
 				Long.Parse(fillDataParameters(1).Value.ToString()), _
-				CType(fillDataParameters(2).Value.ToString(), String), _
-				CType(fillDataParameters(3).Value.ToString(), String), _
+				fillDataParameters(2).Value.ToString(), _
+				fillDataParameters(3).Value.ToString(), _
 				Boolean.Parse(fillDataParameters(4).Value.ToString()), _
 				Integer.Parse(fillDataParameters(5).Value.ToString()), _
 				startRow, _
