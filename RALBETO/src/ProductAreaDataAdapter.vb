@@ -122,8 +122,7 @@ Public Class ProductAreaDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get 
-			Dim dataTableMapping As New DataTableMappingCollection()
-			Return dataTableMapping
+			Return New DataTableMappingCollection()
 		End Get 
 	End Property 
 

@@ -287,9 +287,8 @@ Public Class ProductCompanySaleDataAdapter
     ''' </summary>
     ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim tableMaps As DataTableMappingCollection = New DataTableMappingCollection()
             'currently not supported
-            Return tableMaps
+            Return New DataTableMappingCollection()
         End Get
     End Property
 #End Region

@@ -691,9 +691,7 @@ Public Class ProductCompanySaleDataSet
         ''' AddOrdersDetailsRow(row), and if never added it leaves the table unchanged.
         ''' </summary>
         Public Function NewOrdersDetailsRow() As OrdersDetailsRow
-            Dim rowOrdersDetailsRow As OrdersDetailsRow
-            rowOrdersDetailsRow = CType(Me.NewRow(), OrdersDetailsRow)
-            Return rowOrdersDetailsRow
+            Return CType(Me.NewRow(), OrdersDetailsRow)
         End Function
 
         ''' <summary>

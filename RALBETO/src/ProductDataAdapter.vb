@@ -183,8 +183,7 @@ Partial Public Class ProductDataAdapter
     Get
       ' A new empty collection is built on every read, so mappings a caller adds to the returned
       ' object are lost on the next read.
-      Dim myDataTableMappingCollection As New DataTableMappingCollection()
-      Return myDataTableMappingCollection
+      Return New DataTableMappingCollection()
     End Get
   End Property
   ''' <summary>

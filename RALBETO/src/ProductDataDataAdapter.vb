@@ -157,9 +157,7 @@ Public Class ProductDataDataAdapter
 
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim mappings As New Data.Common.DataTableMappingCollection()
-
-            Return mappings
+            Return New Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

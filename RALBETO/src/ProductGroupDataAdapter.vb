@@ -91,8 +91,7 @@ Public Class ProductGroupDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements Data.IDataAdapter.TableMappings
 		Get
-			Dim collection As New System.Data.Common.DataTableMappingCollection
-			Return collection
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 

@@ -416,8 +416,7 @@ Public Class ProductGroupDataSet
         ''' ProductGroupRow.
         ''' </summary>
         Public Function NewProductGroupRow() As ProductGroupRow
-            Dim rowProductGroupRow As ProductGroupRow = CType(Me.NewRow, ProductGroupRow)
-            Return rowProductGroupRow
+            Return CType(Me.NewRow, ProductGroupRow)
         End Function
 
         ''' <summary>

@@ -136,8 +136,7 @@ Public Class ProductLocationDataAdapter
 		''' </summary>
 		Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 			Get
-				Dim mappings As New Common.DataTableMappingCollection()
-				Return mappings
+				Return New Common.DataTableMappingCollection()
 			End Get
 		End Property
 

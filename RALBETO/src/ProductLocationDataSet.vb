@@ -468,8 +468,7 @@ Public Class ProductLocationDataSet
 		Public Function NewProductLocationRow() As ProductLocationRow
 			' Creates a typed row with its auto-numbered ID but does not add it; the caller fills
 			' the other columns and passes it to AddProductLocationRow.
-			Dim rowProductLocationRow As ProductLocationRow = CType(Me.NewRow, ProductLocationRow)
-			Return rowProductLocationRow
+			Return CType(Me.NewRow, ProductLocationRow)
 		End Function
 
 		Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow

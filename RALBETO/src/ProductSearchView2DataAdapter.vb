@@ -79,8 +79,7 @@ Public Class ProductSearchView2DataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim mappings As New System.Data.Common.DataTableMappingCollection()
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

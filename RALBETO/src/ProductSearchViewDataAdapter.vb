@@ -207,9 +207,7 @@ Public Class ProductSearchViewDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim signatureTableMap As Common.DataTableMappingCollection
-            signatureTableMap = New System.Data.Common.DataTableMappingCollection
-            Return signatureTableMap
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

@@ -130,8 +130,7 @@ Public Class ProductTypeDataAdapter
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
             ' A new empty collection on each call, so mappings added to it are not kept.
-            Dim mappings As New Common.DataTableMappingCollection()
-            Return mappings
+            Return New Common.DataTableMappingCollection()
         End Get
     End Property
 #End Region 'TableMappings

@@ -85,8 +85,7 @@ Public Class ProductViewDataAdapter
 	''' </summary>
 	ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
-			Dim a As New System.Data.Common.DataTableMappingCollection()
-			Return a
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 

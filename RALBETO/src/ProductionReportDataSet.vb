@@ -1160,8 +1160,7 @@ Public Class ProductionReportDataSet
         ''' no row events fire until then.
         ''' </summary>
         Public Function NewOrdersDetailsRow() As OrdersDetailsRow
-            Dim rowOrdersDetailsRow As OrdersDetailsRow = CType(Me.NewRow, OrdersDetailsRow)
-            Return rowOrdersDetailsRow
+            Return CType(Me.NewRow, OrdersDetailsRow)
         End Function
 
         ''' <summary>
