@@ -119,33 +119,33 @@ Partial Public Class ProductDataAdapter
 	End Sub
 
 	Private Sub CheckExtendedTableProductexception()
-		Dim connextension As ReadOnlyConnection
-		connextension = dsDefault.GetReadOnlyConnection()
-		Dim ReadOnlyCommand As ReadOnlyCommand
+		Dim connCompany As ReadOnlyConnection
+		connCompany = dsDefault.GetReadOnlyConnection()
+		Dim cmCompany As ReadOnlyCommand
 		' Confirms that CompanyID exists in Company, reading with NOLOCK on a separate
 		' read-only connection rather than inside the write transaction.
-		ReadOnlyCommand = connextension.getcommand("SELECT [CompanyName] FROM [Company] (NOLOCK) WHERE [CompanyID] = @CompanyID ", False)
+		cmCompany = connCompany.getcommand("SELECT [CompanyName] FROM [Company] (NOLOCK) WHERE [CompanyID] = @CompanyID ", False)
 		' The parameter is added only when the command has none, so a command that already
 		' carries it is reused and SetParameter fills index 0.
-		If ReadOnlyCommand.idbcommand.Parameters.Count = 0 Then
-			ReadOnlyCommand.idbcommand.Parameters.Add(New SqlClient.SqlParameter("@CompanyID", SqlDbType.Int))
+		If cmCompany.idbcommand.Parameters.Count = 0 Then
+			cmCompany.idbcommand.Parameters.Add(New SqlClient.SqlParameter("@CompanyID", SqlDbType.Int))
 		End If
-		ReadOnlyCommand.SetParameter(0, rowProductException("CompanyID"))
-		Dim Reader As IDataReader
-		Reader = ReadOnlyCommand.FetchData()
+		cmCompany.SetParameter(0, rowProductException("CompanyID"))
+		Dim readerCompany As IDataReader
+		readerCompany = cmCompany.FetchData()
 		' No row means the company is missing; the reader and connection are closed before
 		' throwing so neither stays open.
-		If Not (ReadOnlyCommand.HasMoreRows) Then
-			Reader.Close()
-			dsDefault.CloseConnection(connextension)
+		If Not (cmCompany.HasMoreRows) Then
+			readerCompany.Close()
+			dsDefault.CloseConnection(connCompany)
 			Throw New CompanyForeignKeyNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), "Company"))
 		End If
 
 		' Copies the company name into the row, so the dataset shows the name that matches the
 		' ID.
-		rowProductException("CompanyName") = dsDefault.db.GetString(Reader, 0)
-		Reader.Close()
-		dsDefault.CloseConnection(connextension)
+		rowProductException("CompanyName") = dsDefault.db.GetString(readerCompany, 0)
+		readerCompany.Close()
+		dsDefault.CloseConnection(connCompany)
 	End Sub
 
 	Private Sub CheckOptimisticConcurrencyProductexception()
@@ -292,23 +292,23 @@ Partial Public Class ProductDataAdapter
 	End Sub
 
 	Private Sub OnDeleteControlsProductexception()
-		Dim onconnection As ReadOnlyConnection
-		onconnection = dsDefault.GetReadOnlyConnection()
-		Dim ReadOnlyCommand As ReadOnlyCommand
-		ReadOnlyCommand = onconnection.getcommand("SELECT [CompanyName] FROM [Company] (NOLOCK) WHERE [CompanyID] = @CompanyID ", False)
-		If ReadOnlyCommand.idbcommand.Parameters.Count = 0 Then
-			ReadOnlyCommand.idbcommand.Parameters.Add(New SqlClient.SqlParameter("@CompanyID", SqlDbType.Int))
+		Dim connCompany As ReadOnlyConnection
+		connCompany = dsDefault.GetReadOnlyConnection()
+		Dim cmCompany As ReadOnlyCommand
+		cmCompany = connCompany.getcommand("SELECT [CompanyName] FROM [Company] (NOLOCK) WHERE [CompanyID] = @CompanyID ", False)
+		If cmCompany.idbcommand.Parameters.Count = 0 Then
+			cmCompany.idbcommand.Parameters.Add(New SqlClient.SqlParameter("@CompanyID", SqlDbType.Int))
 		End If
-		ReadOnlyCommand.SetParameter(0, rowProductException("CompanyID"))
-		Dim onreader As IDataReader
-		onreader = ReadOnlyCommand.FetchData()
+		cmCompany.SetParameter(0, rowProductException("CompanyID"))
+		Dim readerCompany As IDataReader
+		readerCompany = cmCompany.FetchData()
 		' The name is filled only when the company row exists; otherwise the row keeps its
 		' current CompanyName.
-		If ReadOnlyCommand.hasmorerows Then
-			rowProductException("CompanyName") = dsDefault.db.GetString(onreader, 0)
+		If cmCompany.hasmorerows Then
+			rowProductException("CompanyName") = dsDefault.db.GetString(readerCompany, 0)
 		End If
-		onreader.Close()
-		dsDefault.CloseConnection(onconnection)
+		readerCompany.Close()
+		dsDefault.CloseConnection(connCompany)
 	End Sub
 
 	Private Sub EndLevelProductexception()
