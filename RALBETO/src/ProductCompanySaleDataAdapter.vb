@@ -212,7 +212,7 @@ Public Class ProductCompanySaleDataAdapter
     ''' </summary>
     Public Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
 
-        Dim s As OrderAttribute
+        Dim orderItem As OrderAttribute
         Dim sOrderString As String = ""
         Dim separator As String = ""
 
@@ -223,12 +223,12 @@ Public Class ProductCompanySaleDataAdapter
 
         ' Each item is cast to OrderAttribute, so an entry of another type throws
         ' InvalidCastException.
-        For Each s In ListOrder
+        For Each orderItem In ListOrder
 
-            If s.OrderAttributeAscending Then
-                sOrderString = sOrderString & separator & " " & s.OrderAttributeString
+            If orderItem.OrderAttributeAscending Then
+                sOrderString = sOrderString & separator & " " & orderItem.OrderAttributeString
             Else
-                sOrderString = sOrderString & separator & " " & s.OrderAttributeString & " DESC"
+                sOrderString = sOrderString & separator & " " & orderItem.OrderAttributeString & " DESC"
             End If
 
             separator = ", "

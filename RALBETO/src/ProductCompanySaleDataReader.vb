@@ -164,17 +164,17 @@ End Class 'end class OrderAttribute
 
     Public Shared Function GetOrderString(ByVal ListOrder As ArrayList) As String
         Dim result As String = ""
-        Dim temp As String = ""
+        Dim separator As String = ""
         If ListOrder.Count > 0 Then
-            temp = " ORDER BY "
+            separator = " ORDER BY "
         End If
         For Each attr As OrderAttribute In ListOrder
             If attr.OrderAttributeAscending Then
-                result += temp & " " & attr.OrderAttributeString
+                result += separator & " " & attr.OrderAttributeString
             Else
-                result += temp & " " & attr.OrderAttributeString & " DESC"
+                result += separator & " " & attr.OrderAttributeString & " DESC"
             End If
-            temp = ", "
+            separator = ", "
         Next attr
         Return result
     End Function

@@ -235,9 +235,9 @@ Public Class ProductCompanyTypeViewDataAdapter
     ''' schemaType is not consulted.
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim arr(dataSet.Tables.Count - 1) As DataTable
-        dataSet.Tables.CopyTo(arr, 0)
-        Return arr
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
+        Return tables
     End Function
 
     ''' <summary>
@@ -441,7 +441,7 @@ Public Class ProductCompanyTypeViewDataAdapter
     ''' Fills from scmdbuf
     ''' </Summary>
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
-        Dim i5 As Integer
+        Dim rowsAdded As Integer
 
         ' With a transaction present, the query runs through an external connection bound to that
         ' transaction's connection. Otherwise a fresh read-only connection is opened.
@@ -523,11 +523,11 @@ Public Class ProductCompanyTypeViewDataAdapter
         ' The loop reads the current row before advancing. It relies on FetchData having
         ' positioned the reader on the first row and set HasMoreRows.
         ProductSelect2 = cmProductSelect2.FetchData()
-        i5 = 0
-        ' i5 counts the rows copied. With maxRows -1 the comparison never becomes false, so all
+        rowsAdded = 0
+        ' rowsAdded counts the rows copied. With maxRows -1 the comparison never becomes false, so all
         ' rows are read. With a non-negative maxRows at most that many rows are added, even if the
         ' query returns more.
-        While cmProductSelect2.HasMoreRows AndAlso i5 <> maxRows
+        While cmProductSelect2.HasMoreRows AndAlso rowsAdded <> maxRows
             ' Column indexes follow the SELECT list. Index 0 is ProductID, which is selected for
             ' the paging subqueries but not copied into the dataset. Reordering the SELECT columns
             ' requires renumbering these reads.
@@ -563,7 +563,7 @@ Public Class ProductCompanyTypeViewDataAdapter
             rowProduct("ProductWeightBased") = IIf(m__ProductWeightBasedIsNull, DBNull.Value, m_ProductWeightBased)
             rowProduct("ProductInactive") = IIf(m__ProductInactiveIsNull, DBNull.Value, m_ProductInactive)
             AddRowProduct()
-            i5 += 1
+            rowsAdded += 1
             ' Advances the reader and records whether another row exists, which ends the loop
             ' after the last row.
             cmProductSelect2.HasMoreRows = ProductSelect2.Read()

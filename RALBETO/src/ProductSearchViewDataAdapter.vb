@@ -213,9 +213,9 @@ Public Class ProductSearchViewDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, _
                     ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim sdt(dataSet.Tables.Count - 1) As DataTable
-        dataSet.Tables.CopyTo(sdt, 0)
-        Return sdt
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
+        Return tables
     End Function
 
     ''' <summary>
@@ -570,11 +570,11 @@ Public Class ProductSearchViewDataAdapter
         cmProductSelect2 = connProductSelect2.GetCommand(scmdbuf, False)
         cmProductSelect2.ErrorMask = Deklarit.Data.ErrorMask.IgnoreNoRecord
         ProductSelect2 = cmProductSelect2.FetchData()
-        ' iCurrRec2 counts the rows added. With maxRows -1 it never equals maxRows, so only
+        ' rowsAdded counts the rows added. With maxRows -1 it never equals maxRows, so only
         ' HasMoreRows ends the loop, while a paged call stops after maxRows rows even if the
         ' reader has more.
-        Dim iCurrRec2 As Integer = 0
-        While cmProductSelect2.HasMoreRows AndAlso iCurrRec2 <> maxRows
+        Dim rowsAdded As Integer = 0
+        While cmProductSelect2.HasMoreRows AndAlso rowsAdded <> maxRows
             ' Column indexes 0 to 31 follow the order of the SELECT list; adding or moving a
             ' selected column means renumbering these reads.
             m_ProductID = dsDefault.Db.GetInt32(ProductSelect2, 0, m__ProductIDIsNull)
@@ -647,7 +647,7 @@ Public Class ProductSearchViewDataAdapter
             rowProduct("PriceLvl20") = IIf(m__PriceLvl20IsNull, Convert.DBNull, m_PriceLvl20)
             rowProduct("ProductWeightBased") = IIf(m__ProductWeightBasedIsNull, Convert.DBNull, m_ProductWeightBased)
             AddRowProduct()
-            iCurrRec2 = iCurrRec2 + 1
+            rowsAdded = rowsAdded + 1
             ' Advancing the reader updates HasMoreRows, which the loop condition tests next.
             cmProductSelect2.HasMoreRows = ProductSelect2.Read()
         End While

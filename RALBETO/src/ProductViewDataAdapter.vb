@@ -90,11 +90,11 @@ Public Class ProductViewDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim a As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		Dim tables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
 
-		dataSet.Tables.CopyTo(a, 0)
+		dataSet.Tables.CopyTo(tables, 0)
 
-		Return a
+		Return tables
 	End Function
 
 	''' <summary>

@@ -199,15 +199,15 @@ Public Class ProductionHistoryReportDataReader
     ''' </summary>
     Public Shared Function GetOrderString(ListOrder as ArrayList) as String
         Dim s as String = ""
-        Dim sTemp as String = ""
-        If ListOrder.Count > 0 Then sTemp = " ORDER BY "
+        Dim separator as String = ""
+        If ListOrder.Count > 0 Then separator = " ORDER BY "
         for each orderItem as OrderAttribute in ListOrder
             If orderItem.OrderAttributeAscending Then
-                s = s & sTemp & " " & orderItem.OrderAttributeString
+                s = s & separator & " " & orderItem.OrderAttributeString
             Else
-                s = s & sTemp & " " & orderItem.OrderAttributeString & " DESC"
+                s = s & separator & " " & orderItem.OrderAttributeString & " DESC"
             End If
-            sTemp = ", "
+            separator = ", "
         next
         Return s
     End Function

@@ -129,19 +129,19 @@ Public Class ProductionRetailReportDataReader
 	''' </summary>
 	Public Shared Function GetOrderString (ListOrder As ArrayList) As String
 		Dim s As String = ""
-		Dim comma As String = ""
+		Dim separator As String = ""
 		If ListOrder.Count > 0 Then
-			comma = " ORDER BY "
+			separator = " ORDER BY "
 		End If
 
-		For Each o As OrderAttribute In ListOrder
+		For Each orderItem As OrderAttribute In ListOrder
 	
-			If o.OrderAttributeAscending Then
-				s = s & comma & " " & o.OrderAttributeString
+			If orderItem.OrderAttributeAscending Then
+				s = s & separator & " " & orderItem.OrderAttributeString
 			Else			
-				s = s & comma & " " & o.OrderAttributeString & " DESC"
+				s = s & separator & " " & orderItem.OrderAttributeString & " DESC"
 			End If
-			comma = ", "
+			separator = ", "
 		Next
 
 		GetOrderString = s
