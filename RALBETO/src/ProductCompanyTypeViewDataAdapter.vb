@@ -5,7 +5,7 @@ Imports Deklarit.Utils
 #Region "Adapter: ProductCompanyTypeViewDataAdapter"
 
 '''<Summary>
-'''SMS.ProductCompanyTypeViewDataAdapter is used to fill the SMS.ProductCompanyTypeViewDataSet.ProductRow
+'''RALBETO.ProductCompanyTypeViewDataAdapter is used to fill the RALBETO.ProductCompanyTypeViewDataSet.ProductRow
 '''</Summary>
 Public Class ProductCompanyTypeViewDataAdapter
     Inherits MarshalByRefObject
