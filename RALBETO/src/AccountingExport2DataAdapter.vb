@@ -121,8 +121,8 @@ Public Class AccountingExport2DataAdapter
         AccountingExport2Set = dataSet
         Initialize()
 
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Order)
 
         Dim rowsBefore As Int32 = dataSet.Orders.Rows.Count
@@ -140,8 +140,8 @@ Public Class AccountingExport2DataAdapter
         AccountingExport2Set = dataSet
         Initialize()
 
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Order)
 
         Try
@@ -157,8 +157,8 @@ Public Class AccountingExport2DataAdapter
         Return GetInternalRecordCount(dteStartCheckoutDate, dteEndCheckoutDate)
     End Function
 
-    Private AV8dteStar As DateTime
-    Private AV9dteEndC As DateTime
+    Private m_dteStartCheckoutDate As DateTime
+    Private m_dteEndCheckoutDate As DateTime
 
     Private scmdbuf As String
 
@@ -360,9 +360,9 @@ Public Class AccountingExport2DataAdapter
 
             End If
 
-            cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dteStar)
+            cmOrdersSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
 
-            cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
+            cmOrdersSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
             cmOrdersSelect2.ErrorMask = (ErrorMask.Default)
             OrdersSelect2 = cmOrdersSelect2.FetchData()
 
@@ -559,8 +559,8 @@ Public Class AccountingExport2DataAdapter
 
         resourceManager = Utils.ResourceManager.Instance
 
-        AV8dteStar = DateTime.MinValue
-        AV9dteEndC = DateTime.MinValue
+        m_dteStartCheckoutDate = DateTime.MinValue
+        m_dteEndCheckoutDate = DateTime.MinValue
 
         m_RecordCount = 0
 

@@ -55,7 +55,7 @@ Public Class AccountingExportCompanyProductDataAdapter
 
 	'COLUMN VARIABLES
 	Private m_SpecieCode As Int16
-	Private AV10lngPro As Integer
+	Private m_lngProductID As Integer
 	''' <summary>
 	''' Result of the last count query, set by GetInternalRecordCount.
 	''' </summary>
@@ -74,12 +74,12 @@ Public Class AccountingExportCompanyProductDataAdapter
 	Private m_ItemTotalPrice As Decimal
 	Private scmdbuf As String
 	''' <summary>
-	''' AV8dteStar and AV9dteEndC are the checkout date bounds bound to the data query. Both
+	''' m_dteStartCheckoutDate and m_dteEndCheckoutDate are the checkout date bounds bound to the data query. Both
 	''' bounds are inclusive (&gt;= and &lt;=), and Initialize resets them to Date.MinValue
 	''' before Fill assigns them.
 	''' </summary>
-	Private AV8dteStar As DateTime
-	Private AV9dteEndC As DateTime
+	Private m_dteStartCheckoutDate As DateTime
+	Private m_dteEndCheckoutDate As DateTime
 	Private m_OrderedDate As DateTime
 	Private m_OrderCheckoutDate As DateTime
 	''' <summary>
@@ -325,9 +325,9 @@ Public Class AccountingExportCompanyProductDataAdapter
 		Initialize()
 		' Both bounds pass through DateTimeUtil.ResetMilliseconds before binding;
 		' GetRecordCount passes its dates without that step.
-		AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-		AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-		AV10lngPro = lngProductID
+		m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+		m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+		m_lngProductID = lngProductID
 		orderString = GetOrderString(Order)
 		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 		Try
@@ -350,9 +350,9 @@ Public Class AccountingExportCompanyProductDataAdapter
 	Public Overridable Function FillPage(ByVal dataSet As AccountingExportCompanyProductDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal lngProductID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 		AccountingExportCompanyProductSet = dataSet
 		Initialize()
-		AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-		AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-		AV10lngPro = lngProductID
+		m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+		m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+		m_lngProductID = lngProductID
 		orderString = GetOrderString(Order)
 		Try
 			executePrivate(startRow, maxRows)
@@ -517,9 +517,9 @@ Public Class AccountingExportCompanyProductDataAdapter
 			cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@lngProductID", SqlDbType.Int))
 		End If
 		' Binds the values stored by Fill or FillPage, not method arguments.
-		cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-		cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
-		cmOrdersDetailsSelect2.SetParameter(2, AV10lngPro)
+		cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+		cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
+		cmOrdersDetailsSelect2.SetParameter(2, m_lngProductID)
 		cmOrdersDetailsSelect2.ErrorMask = ErrorMask.AllowDbNull
 		OrdersDetailsSelect2 = cmOrdersDetailsSelect2.FetchData()
 
@@ -677,9 +677,9 @@ Public Class AccountingExportCompanyProductDataAdapter
 
 		resourceManager = Deklarit.Utils.ResourceManager.Instance
 
-		AV8dteStar = date.MinValue
-		AV9dteEndC = date.MinValue
-		AV10lngPro = 0
+		m_dteStartCheckoutDate = date.MinValue
+		m_dteEndCheckoutDate = date.MinValue
+		m_lngProductID = 0
 		m_RecordCount = 0
 		scmdbuf = ""
 		m__OrderIDIsNull = False

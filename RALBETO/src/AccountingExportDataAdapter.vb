@@ -78,8 +78,8 @@ Public Class AccountingExportDataAdapter
     ''' Checkout bounds for the current fill, with milliseconds reset, bound as the two query
     ''' parameters in executePrivate.
     ''' </summary>
-    Dim AV8dteStar As Date
-    Dim AV9dteEndC As Date
+    Dim m_dteStartCheckoutDate As Date
+    Dim m_dteEndCheckoutDate As Date
     Private m_OrderedDate As Date
     Private m_OrderCheckoutDate As Date
     ''' <summary>
@@ -295,8 +295,8 @@ Public Class AccountingExportDataAdapter
         Implements IAccountingExportDataAdapter.Fill
         AccountingExportSet = dataSet
         Initialize()
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Me.Order)
 
         ' Cleanup runs in Finally, so the data store is disposed even when the query or a detail
@@ -319,8 +319,8 @@ Public Class AccountingExportDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As AccountingExportDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccountingExportDataAdapter.FillPage
         AccountingExportSet = dataSet
         Initialize()
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
         orderString = GetOrderString(Me.Order)
 
         Try
@@ -511,8 +511,8 @@ Public Class AccountingExportDataAdapter
             cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
         End If
         ' Both bounds are inclusive, as the WHERE clause uses >= and <=.
-        cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-        cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
+        cmOrdersSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+        cmOrdersSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
         cmOrdersSelect2.ErrorMask = ErrorMask.ThrowOnNoRow
 
         OrdersSelect2 = cmOrdersSelect2.FetchData()
@@ -767,8 +767,8 @@ Public Class AccountingExportDataAdapter
     ''' </summary>
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8dteStar = Nothing
-        AV9dteEndC = Nothing
+        m_dteStartCheckoutDate = Nothing
+        m_dteEndCheckoutDate = Nothing
         m_RecordCount = 0
         scmdbuf = ""
         m__OrderIDIsNull = False

@@ -18,7 +18,7 @@ Imports System.Data.Common
 ''' <summary>
 ''' Read-only adapter that fills the Orders table of an AccountingExportGroupDataSet from a
 ''' joined query over orders, employees, companies and groups. Callers set Order, Filter and, if
-''' needed, Transaction, then call Fill or FillPage. Each call copies its arguments into the AV
+''' needed, Transaction, then call Fill or FillPage. Each call copies its arguments into
 ''' fields, builds the SQL in executePrivate and streams rows into the dataset. Per-row state
 ''' lives in instance fields, so one instance must not run two fills at once. Because it
 ''' inherits MarshalByRefObject, it can be used by reference across AppDomain boundaries.
@@ -292,9 +292,9 @@ Public Class AccountingExportGroupDataAdapter
 		Initialize()
 
            ' The stored copies are what executePrivate binds; Initialize has just cleared them.
-           AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-           AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-           AV10lngGro = lngGroupID
+           m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+           m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+           m_lngGroupID = lngGroupID
 
 		Me.orderString = AccountingExportGroupDataAdapter.GetOrderString(Order)
 
@@ -320,9 +320,9 @@ Public Class AccountingExportGroupDataAdapter
 
 		Initialize()
 
-           AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-           AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-           AV10lngGro = lngGroupID
+           m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+           m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+           m_lngGroupID = lngGroupID
 
 		Me.orderString = AccountingExportGroupDataAdapter.GetOrderString(Order)
 
@@ -486,9 +486,9 @@ Public Class AccountingExportGroupDataAdapter
                cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
                cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlParameter("@lngGroupID", SqlDbType.Int))
            End If
-           cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-           cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
-           cmOrdersSelect2.SetParameter(2, AV10lngGro)
+           cmOrdersSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+           cmOrdersSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
+           cmOrdersSelect2.SetParameter(2, m_lngGroupID)
            cmOrdersSelect2.ErrorMask = ErrorMask.EndOfData
            OrdersSelect2 = cmOrdersSelect2.FetchData()
 
@@ -679,9 +679,9 @@ Public Class AccountingExportGroupDataAdapter
        ''' Range and group values of the fill in progress, set by Fill and FillPage after
        ''' Initialize and bound by executePrivate.
        ''' </summary>
-       Private AV8dteStar As DateTime
-       Private AV9dteEndC As DateTime
-       Private AV10lngGro As Integer
+       Private m_dteStartCheckoutDate As DateTime
+       Private m_dteEndCheckoutDate As DateTime
+       Private m_lngGroupID As Integer
 
        Private m_RecordCount As Integer
        ''' <summary>
@@ -750,9 +750,9 @@ Public Class AccountingExportGroupDataAdapter
        Private Sub Initialize()
            resourceManager = Deklarit.Utils.ResourceManager.Instance
 
-           AV8dteStar = Nothing
-           AV9dteEndC = Nothing
-           AV10lngGro = 0
+           m_dteStartCheckoutDate = Nothing
+           m_dteEndCheckoutDate = Nothing
+           m_lngGroupID = 0
 
            m_RecordCount = 0
            scmdbuf = ""

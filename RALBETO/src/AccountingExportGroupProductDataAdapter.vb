@@ -55,10 +55,10 @@ Public Class AccountingExportGroupProductDataAdapter
     Private rowOrdersDetails As AccountingExportGroupProductDataSet.OrdersDetailsRow
     Dim m_SpecieCode As Int16
     ''' <summary>
-    ''' AV8dteStar, AV9dteEndC and AV10lngGro carry the query arguments from Fill or FillPage
+    ''' m_dteStartCheckoutDate, m_dteEndCheckoutDate and m_lngGroupID carry the query arguments from Fill or FillPage
     ''' into executePrivate. They are set only after Initialize has reset them.
     ''' </summary>
-    Dim AV10lngGro As Int32
+    Dim m_lngGroupID As Int32
     ''' <summary>
     ''' Holds the result of the last GetInternalRecordCount. Initialize sets it back to 0.
     ''' </summary>
@@ -84,8 +84,8 @@ Public Class AccountingExportGroupProductDataAdapter
     ''' SQL text built by executePrivate for the current page request.
     ''' </summary>
     Dim scmdbuf As String
-    Dim AV8dteStar As DateTime
-    Dim AV9dteEndC As DateTime
+    Dim m_dteStartCheckoutDate As DateTime
+    Dim m_dteEndCheckoutDate As DateTime
     Private m_OrderedDate As DateTime
 
     Private m_OrderCheckoutDate As DateTime
@@ -381,9 +381,9 @@ Public Class AccountingExportGroupProductDataAdapter
         Initialize()
         ' Both range ends pass through ResetMilliseconds before they are used. The query
         ' compares them inclusively at both ends against OrderCheckoutDate.
-        AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        AV10lngGro = lngGroupID
+        m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_lngGroupID = lngGroupID
         orderString = GetOrderString(Order)
 
         ' Finally disposes the DataStore even when the query or row building throws.
@@ -405,9 +405,9 @@ Public Class AccountingExportGroupProductDataAdapter
         AccountingExportGroupProductSet = dataSet
 
         Initialize()
-        AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        AV10lngGro = lngGroupID
+        m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_lngGroupID = lngGroupID
         orderString = GetOrderString(Order)
 
         Try
@@ -629,7 +629,7 @@ Public Class AccountingExportGroupProductDataAdapter
 
             End If
 
-            ' The same parameter set as the count query, filled from the stored AV fields
+            ' The same parameter set as the count query, filled from the stored copies
             ' rather than the raw arguments.
             .cmOrdersDetailsSelect2 = connOrdersDetailsSelect2.GetCommand(.scmdbuf, False)
 
@@ -639,9 +639,9 @@ Public Class AccountingExportGroupProductDataAdapter
                 cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@lngGroupID", SqlDbType.Int))
             End If
 
-            cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, .AV8dteStar)
-            cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, .AV9dteEndC)
-            cmOrdersDetailsSelect2.SetParameter(2, .AV10lngGro)
+            cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, .m_dteStartCheckoutDate)
+            cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, .m_dteEndCheckoutDate)
+            cmOrdersDetailsSelect2.SetParameter(2, .m_lngGroupID)
             cmOrdersDetailsSelect2.ErrorMask = Deklarit.Data.ErrorMask.RecordNotFound
 
             ' Both loops below treat the reader as already on the first row once FetchData
@@ -853,11 +853,11 @@ Public Class AccountingExportGroupProductDataAdapter
         resourceManager = Deklarit.Utils.ResourceManager.Instance
 
 
-        AV8dteStar = DateTime.MinValue
+        m_dteStartCheckoutDate = DateTime.MinValue
 
-        AV9dteEndC = DateTime.MinValue
+        m_dteEndCheckoutDate = DateTime.MinValue
 
-        AV10lngGro = 0
+        m_lngGroupID = 0
 
 
         m_RecordCount = 0

@@ -79,8 +79,8 @@ Public Class AccountingExportProduct2DataAdapter
     Private m_OrderItemQuantity As Decimal
     Private m_ItemTotalPrice As Decimal
     Private scmdbuf As String =""
-    Private AV8dteStar As DateTime = DateTime.MinValue
-    Private AV9dteEndC As DateTime = DateTime.MinValue
+    Private m_dteStartCheckoutDate As DateTime = DateTime.MinValue
+    Private m_dteEndCheckoutDate As DateTime = DateTime.MinValue
     Private m_OrderedDate As DateTime
     Private m_OrderCheckoutDate As DateTime
     Private m__OrderIDIsNull As Boolean = False
@@ -245,8 +245,8 @@ Public Class AccountingExportProduct2DataAdapter
         AccountingExportProduct2Set = dataSet
         Initialize()
 
-            AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-            AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+            m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+            m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
             orderString = GetOrderString(Me.Order)
             Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
             Try
@@ -263,8 +263,8 @@ Public Class AccountingExportProduct2DataAdapter
         AccountingExportProduct2Set = dataSet
         Initialize()
 
-            AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-            AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+            m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+            m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
             orderString = GetOrderString(Me.Order)
             Try
             Me.executePrivate(startRow, maxRows)
@@ -420,8 +420,8 @@ Public Class AccountingExportProduct2DataAdapter
                 cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
                 cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
             End If
-            cmOrdersDetailsSelect2.SetParameterDateTimeObject(0,AV8dteStar)
-            cmOrdersDetailsSelect2.SetParameterDateTimeObject(1,AV9dteEndC)
+            cmOrdersDetailsSelect2.SetParameterDateTimeObject(0,m_dteStartCheckoutDate)
+            cmOrdersDetailsSelect2.SetParameterDateTimeObject(1,m_dteEndCheckoutDate)
             cmOrdersDetailsSelect2.ErrorMask = Deklarit.Data.ErrorMask.IgnoreNoRows
             OrdersDetailsSelect2 = cmOrdersDetailsSelect2.FetchData()
 
@@ -537,8 +537,8 @@ Public Class AccountingExportProduct2DataAdapter
 
     Private Sub Initialize() 
         resourceManager = ResourceManager.Instance
-        AV8dteStar = DateTime.MinValue
-        AV9dteEndC = DateTime.MinValue
+        m_dteStartCheckoutDate = DateTime.MinValue
+        m_dteEndCheckoutDate = DateTime.MinValue
         m_RecordCount = 0
         scmdbuf = ""
         m__OrderIDIsNull = False

@@ -99,11 +99,11 @@ Public Class AccountingExportProductCompanyDataAdapter
             "T1.[OrderItemQuantity]",
             "T2.[ProductWeightBased]"}
 
-    Private AV8dteStar As Date
+    Private m_dteStartCheckoutDate As Date
 
-    Private AV9dteEndC As Date
+    Private m_dteEndCheckoutDate As Date
 
-    Private AV10lngCom As Integer
+    Private m_lngCompanyID As Integer
 
     Private m_RecordCount As Int32
 
@@ -310,9 +310,9 @@ Public Class AccountingExportProductCompanyDataAdapter
     Public Overridable Function Fill(ByVal dataSet As AccountingExportProductCompanyDataSet, ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngCompanyID As System.Int32) As Integer
         Me.AccountingExportProductCompanySet = dataSet
         Initialize()
-        AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        AV10lngCom = lngCompanyID
+        m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_lngCompanyID = lngCompanyID
         orderString = GetOrderString(Order)
         Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         Try
@@ -326,9 +326,9 @@ Public Class AccountingExportProductCompanyDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As AccountingExportProductCompanyDataSet, ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngCompanyID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
         Me.AccountingExportProductCompanySet = dataSet
         Initialize()
-        AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        AV10lngCom = lngCompanyID
+        m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_lngCompanyID = lngCompanyID
         orderString = GetOrderString(Order)
         Try
             Me.executePrivate(startRow, maxRows)
@@ -340,9 +340,9 @@ Public Class AccountingExportProductCompanyDataAdapter
 
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8dteStar = System.DateTime.MinValue
-        AV9dteEndC = System.DateTime.MinValue
-        AV10lngCom = 0
+        m_dteStartCheckoutDate = System.DateTime.MinValue
+        m_dteEndCheckoutDate = System.DateTime.MinValue
+        m_lngCompanyID = 0
         m_RecordCount = 0
         scmdbuf = ""
         Me.m__OrderIDIsNull = False
@@ -415,9 +415,9 @@ Public Class AccountingExportProductCompanyDataAdapter
             cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", System.Data.SqlDbType.DateTime))
             cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@lngCompanyID", System.Data.SqlDbType.Int))
         End If
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
-        cmOrdersDetailsSelect2.SetParameter(2, AV10lngCom)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
+        cmOrdersDetailsSelect2.SetParameter(2, m_lngCompanyID)
         cmOrdersDetailsSelect2.ErrorMask = Deklarit.Data.ErrorMask.BadConnection
         OrdersDetailsSelect2 = cmOrdersDetailsSelect2.FetchData()
 

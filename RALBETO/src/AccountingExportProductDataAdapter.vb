@@ -255,10 +255,10 @@ Public Class AccountingExportProductDataAdapter
         ' Populate unchanged fields from DBMS
         Initialize()
 
-        ' Must come after Initialize, which clears AV8dteStar and AV9dteEndC. executePrivate takes
+        ' Must come after Initialize, which clears m_dteStartCheckoutDate and m_dteEndCheckoutDate. executePrivate takes
         ' its bounds from these fields, not from the arguments.
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 
         ' Rebuilt here so that Order changes made after construction are used.
         orderString = GetOrderString(Order)
@@ -287,8 +287,8 @@ Public Class AccountingExportProductDataAdapter
         ' Populate unchanged fields from DBMS
         Initialize()
 
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 
         orderString = GetOrderString(Order)
 
@@ -466,7 +466,7 @@ Public Class AccountingExportProductDataAdapter
 
     ''' <summary>
     ''' Builds the SELECT from filterString, orderString and the paging values, and runs it with
-    ''' AV8dteStar and AV9dteEndC as bounds. It skips startRow rows, then copies rows until maxRows
+    ''' m_dteStartCheckoutDate and m_dteEndCheckoutDate as bounds. It skips startRow rows, then copies rows until maxRows
     ''' rows have been added or the reader is exhausted. Because it is Public, calling it directly
     ''' bypasses the setup done by the Fill overloads, including setting the target dataset.
     ''' </summary>
@@ -556,8 +556,8 @@ Public Class AccountingExportProductDataAdapter
         End If
         ' These bounds are whatever the dated Fill or FillPage stored. After Initialize alone,
         ' both are Nothing, which for DateTime is DateTime.MinValue.
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
 
         cmOrdersDetailsSelect2.ErrorMask = ErrorMask.NoRowsAllowed
 
@@ -712,8 +712,8 @@ Public Class AccountingExportProductDataAdapter
     ''' Date bounds for executePrivate. The dated Fill and FillPage set them after Initialize has
     ''' cleared them.
     ''' </summary>
-    Private AV8dteStar As DateTime
-    Private AV9dteEndC As DateTime
+    Private m_dteStartCheckoutDate As DateTime
+    Private m_dteEndCheckoutDate As DateTime
 
     Private m_OrderedDate As DateTime
     Private m_OrderCheckoutDate As DateTime
@@ -846,8 +846,8 @@ Public Class AccountingExportProductDataAdapter
 
         ' Resets every per-row value and flag before a fill, so nothing carries over from the
         ' previous fill. DateTime fields go back to Nothing, that is DateTime.MinValue.
-        AV8dteStar = Nothing
-        AV9dteEndC = Nothing
+        m_dteStartCheckoutDate = Nothing
+        m_dteEndCheckoutDate = Nothing
         m_RecordCount = 0
         scmdbuf = ""
         m__OrderIDIsNull = False

@@ -58,13 +58,13 @@ Public Class AccountingExportProductGroupDataAdapter
     Dim rowOrdersDetails As AccountingExportProductGroupDataSet.OrdersDetailsRow
 
     ' Input Parameter Declarations 
-    Private AV8dteStar As Date
+    Private m_dteStartCheckoutDate As Date
     ''' <summary>
     ''' Together with the start date and group ID, these are the query parameters Fill stores after
     ''' Initialize. executePrivate binds these fields rather than any method argument.
     ''' </summary>
-    Private AV9dteEndC As Date
-    Private AV10lngGro As Integer
+    Private m_dteEndCheckoutDate As Date
+    Private m_lngGroupID As Integer
 
     ' Output Parameter Declaration 
     Private m_RecordCount As Integer
@@ -353,9 +353,9 @@ Public Class AccountingExportProductGroupDataAdapter
 
         ' Both bounds are inclusive (>= and <=) in the SQL. An end value whose time is 00:00:00
         ' therefore leaves out checkouts later on that same day.
-        Me.AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        Me.AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        Me.AV10lngGro = lngGroupID
+        Me.m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        Me.m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        Me.m_lngGroupID = lngGroupID
 
         orderString = GetOrderString(Me.Order)
 
@@ -382,9 +382,9 @@ Public Class AccountingExportProductGroupDataAdapter
 
         Initialize()
 
-        Me.AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        Me.AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        Me.AV10lngGro = lngGroupID
+        Me.m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        Me.m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        Me.m_lngGroupID = lngGroupID
 
         orderString = GetOrderString(Me.Order)
 
@@ -530,7 +530,7 @@ Public Class AccountingExportProductGroupDataAdapter
 
 
     ''' <summary>
-    ''' Relies on state that Fill or FillPage prepares: the target dataset, the AV parameter fields,
+    ''' Relies on state that Fill or FillPage prepares: the target dataset, the parameter fields,
     ''' orderString and any transaction Initialize picked up. Calling it directly skips that
     ''' preparation.
     ''' </summary>
@@ -579,11 +579,11 @@ Public Class AccountingExportProductGroupDataAdapter
         End If
         
         ' Set parameter values
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, AV8dteStar)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
         ' The values are bound from the fields Fill set, which have already had milliseconds
         ' reset.
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
-        cmOrdersDetailsSelect2.SetParameter(2, AV10lngGro)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
+        cmOrdersDetailsSelect2.SetParameter(2, m_lngGroupID)
 
         ' Execute SQL Statement
         cmOrdersDetailsSelect2.ErrorMask = ErrorMask.AcceptInvalidCursorOp
@@ -758,9 +758,9 @@ Public Class AccountingExportProductGroupDataAdapter
         resourceManager = Deklarit.Utils.ResourceManager.Instance
 
         ' declaration of input variables
-        AV8dteStar = Nothing
-        AV9dteEndC = Nothing
-        AV10lngGro = Nothing
+        m_dteStartCheckoutDate = Nothing
+        m_dteEndCheckoutDate = Nothing
+        m_lngGroupID = Nothing
 
         m_RecordCount = 0
         scmdbuf = ""
