@@ -23,7 +23,7 @@ Public Class CompanyContactViewDataAdapter
  Private sDynOrderString As String
  Private sDynRevOrderString As String
  Private sWhereSep As String
- Private AV11blnIna As Boolean
+ Private m_blnInactive As Boolean
  Private m__CompanyIDIsNull As Boolean
  Private m__CompanyNameIsNull As Boolean
  Private m__CompanyContactIDIsNull As Boolean
@@ -34,9 +34,9 @@ Public Class CompanyContactViewDataAdapter
  Private m__CompanyEmailIsNull As Boolean
  Private m__CompanyContactInactiveIsNull As Boolean
  Private m_CompanyContactInactive As Boolean
- Private AV8strComp As String
- Private AV9strFirs As String
- Private AV10strLas As String
+ Private m_strCompanyName As String
+ Private m_strFirstName As String
+ Private m_strLastName As String
  Private m_CompanyName As String
  Private m_CompanyContactFirstName As String
  Private m_CompanyContactLastName As String
@@ -115,10 +115,10 @@ Public Class CompanyContactViewDataAdapter
             ) As Integer Implements ICompanyContactViewDataAdapter.Fill
         CompanyContactViewSet = dataSet
         Initialize()
-        AV8strComp = strCompanyName
-        AV9strFirs = strFirstName
-        AV10strLas = strLastName
-        AV11blnIna = blnInactive
+        m_strCompanyName = strCompanyName
+        m_strFirstName = strFirstName
+        m_strLastName = strLastName
+        m_blnInactive = blnInactive
         Dim rowsBefore As Integer = dataSet.CompanyContact.Rows.Count
         Try
              executePrivate(0, -1)
@@ -139,10 +139,10 @@ Public Class CompanyContactViewDataAdapter
 
         CompanyContactViewSet = dataSet
         Initialize()
-        AV8strComp = strCompanyName
-        AV9strFirs = strFirstName
-        AV10strLas = strLastName
-        AV11blnIna = blnInactive
+        m_strCompanyName = strCompanyName
+        m_strFirstName = strFirstName
+        m_strLastName = strLastName
+        m_blnInactive = blnInactive
 
         Try
             executePrivate(startRow, maxRows)
@@ -260,20 +260,20 @@ sWhereString = ""
         sDynWhereString = sDynWhereString & " WHERE (T2.[CompanyName] like '%' + '" & _
               StringUtil.PadRight(StringUtil.RTrim( _
                   StringUtil.StringReplace( _
-                      AV8strComp, "'", "''")), 50, "%") & _
+                      m_strCompanyName, "'", "''")), 50, "%") & _
                       "' + '%')"
        sDynWhereString = sDynWhereString & " and (T1.[CompanyContactFirstName] like '%' + '" & _
               StringUtil.PadRight(StringUtil.RTrim( _
                   StringUtil.StringReplace( _
-                      AV9strFirs, "'", "''")), 50, "%") & _
+                      m_strFirstName, "'", "''")), 50, "%") & _
                       "' + '%')"
        sDynWhereString = sDynWhereString & " and (T1.[CompanyContactLastName] like '%' + '" & _
               StringUtil.PadRight(StringUtil.RTrim( _
                   StringUtil.StringReplace( _
-                      AV10strLas, "'", "''")), 50, "%") & _
+                      m_strLastName, "'", "''")), 50, "%") & _
                       "' + '%')"
 sWhereString = ""
-        If AV11blnIna Then sWhereString = sWhereString & " and (T1.[CompanyContactInactive] = 1)"
+        If m_blnInactive Then sWhereString = sWhereString & " and (T1.[CompanyContactInactive] = 1)"
         sDynWhereString = sDynWhereString & sWhereString
         sDynOrderString = ""
         sDynRevOrderString = ""
@@ -352,10 +352,10 @@ Else
 
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8strComp = ""
-        AV9strFirs = ""
-        AV10strLas = ""
-        AV11blnIna = False
+        m_strCompanyName = ""
+        m_strFirstName = ""
+        m_strLastName = ""
+        m_blnInactive = False
         scmdbuf = ""
         sWhereString = ""
         m_RecordCount = 0

@@ -25,12 +25,12 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 	Private rowProductException As CompanyExceptionsDataSet.ProductExceptionRow
 
 	''' <summary>
-	''' The company filter (AV8lngComp) and the product filter (AV9lngProd) are copied in by Fill or
+	''' The company filter (m_lngCompanyID) and the product filter (m_lngProductID) are copied in by Fill or
 	''' FillPage after Initialize zeroes them, and read by executePrivate when it builds the WHERE
 	''' clause.
 	''' </summary>
-	Private AV8lngComp As Int32
-	Private AV9lngProd As Int32
+	Private m_lngCompanyID As Int32
+	Private m_lngProductID As Int32
 	Private m_RecordCount As Int32
 	Private m_CompanyID As Int32
 	Private m_ProductID As Int32
@@ -157,8 +157,8 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 		' Initialize zeroes the filter fields, so the ids must be assigned after it, never before.
 		Me.Initialize
 
-		AV8lngComp = lngCompanyID
-		AV9lngProd = lngProductID
+		m_lngCompanyID = lngCompanyID
+		m_lngProductID = lngProductID
 
 		Dim rowsBefore As Integer = dataSet.ProductException.Rows.Count
 		try
@@ -178,8 +178,8 @@ Public Class CompanyExceptionsDataAdapter : inherits MarshalByRefObject : implem
 		Me.CompanyExceptionsSet = dataSet
 		Me.Initialize
 
-		AV8lngComp = lngCompanyID
-		AV9lngProd = lngProductID
+		m_lngCompanyID = lngCompanyID
+		m_lngProductID = lngProductID
 
 		try
 			executePrivate(startRow, maxRows)
@@ -291,11 +291,11 @@ Public Overridable Overloads function FillPage(ByVal dataSet as DataSet, ByVal s
 	public sub executePrivate(startRow as Integer, maxRows as Integer)
   
 		sDynWhereString = ""
-            sDynWhereString = sDynWhereString + " WHERE (T1.[CompanyID] = " + StringUtil.Str(AV8lngComp,5,0) + ")"
+            sDynWhereString = sDynWhereString + " WHERE (T1.[CompanyID] = " + StringUtil.Str(m_lngCompanyID,5,0) + ")"
 		sWhereString = ""
 		' A product id of 0 means all products of the company.
-		if not (AV9lngProd=0) then		
-			sWhereString = sWhereString + " and (T1.[ProductID] = " + StringUtil.Str(AV9lngProd,5,0) + ")"
+		if not (m_lngProductID=0) then		
+			sWhereString = sWhereString + " and (T1.[ProductID] = " + StringUtil.Str(m_lngProductID,5,0) + ")"
 		end if
             sDynWhereString = sDynWhereString + sWhereString
             
@@ -396,8 +396,8 @@ Public Overridable Overloads function FillPage(ByVal dataSet as DataSet, ByVal s
 	''' </summary>
 	Private Sub Initialize()
 		resourceManager = Deklarit.Utils.ResourceManager.Instance
-		AV8lngComp = 0
-		AV9lngProd = 0
+		m_lngCompanyID = 0
+		m_lngProductID = 0
 		scmdbuf = ""
 		sWhereString = ""
 		m_RecordCount = 0

@@ -48,14 +48,14 @@ Public Class CompanyViewDataAdapter
     Dim rowCompany As CompanyViewDataSet.CompanyRow
 
     ''' <summary>
-    ''' The AV fields hold the current filter: name fragment, truck run, delivery priority and
+    ''' The filter fields hold the current filter: name fragment, truck run, delivery priority and
     ''' inactive flag. Initialize resets them before each fill sets them again.
     ''' </summary>
-    Dim AV9intTruc, AV10intDel As Short
+    Dim m_intTruckRunNo, m_intDeliveryPriority As Short
     Dim m_CompanyPricingLevel, m_CompanyTerminalNo, m_CompanyTypeID As Short
     Dim m_RecordCount, m_CompanyID, m_CompanyTruckRunNo, m_CompanyDeliveryPriority, m_SuburbID, m_StateID As Integer
     Dim scmdbuf, sWhereString, sDynWhereString, sDynOrderString, sDynRevOrderString, sWhereSep As String
-    Dim AV11blnIna As Boolean
+    Dim m_blnInactive As Boolean
     ''' <summary>
     ''' Per-column null flags, filled by the dsDefault.Db getters for each row read and used to
     ''' write DBNull instead of the buffered value.
@@ -65,7 +65,7 @@ Public Class CompanyViewDataAdapter
     Dim m__SuburbPostcodeIsNull, m__CompanyWebsiteIsNull, m__CompanyPricingLevelIsNull As Boolean
     Dim m__CompanyTruckRunNoIsNull, m__CompanyDeliveryPriorityIsNull, m__CompanyTerminalNoIsNull, m__CompanyInactiveIsNull, m_CompanyInactive As Boolean
     Dim m__SuburbIDIsNull, m__CompanyTypeIDIsNull, m__StateIDIsNull As Boolean
-    Dim AV8strComp As String
+    Dim m_strCompanyName As String
     Dim m_CompanyCode, m_CompanyName, m_CompanyTel, m_CompanyTypeDesc As String
     Dim m_CompanyAddress, m_SuburbName, m_StateName, m_SuburbPostcode As String
     Dim m_CompanyWebsite As String
@@ -166,10 +166,10 @@ Public Class CompanyViewDataAdapter
         ' their defaults.
         Me.Initialize()
 
-        AV8strComp = strCompanyName
-        AV9intTruc = intTruckRunNo
-        AV10intDel = intDeliveryPriority
-        AV11blnIna = blnInactive
+        m_strCompanyName = strCompanyName
+        m_intTruckRunNo = intTruckRunNo
+        m_intDeliveryPriority = intDeliveryPriority
+        m_blnInactive = blnInactive
 
         ' Cleanup runs in the Finally block so dsDefault is disposed even when the query throws.
         Dim rowsBefore As Integer = dataSet.Company.Rows.Count
@@ -191,10 +191,10 @@ Public Class CompanyViewDataAdapter
 
         Me.Initialize()
 
-        AV8strComp = strCompanyName
-        AV9intTruc = intTruckRunNo
-        AV10intDel = intDeliveryPriority
-        AV11blnIna = blnInactive
+        m_strCompanyName = strCompanyName
+        m_intTruckRunNo = intTruckRunNo
+        m_intDeliveryPriority = intDeliveryPriority
+        m_blnInactive = blnInactive
 
         Try
             executePrivate(startRow, maxRows)
@@ -326,7 +326,7 @@ Public Class CompanyViewDataAdapter
     End Function
 
     ''' <summary>
-    ''' Builds the select from the AV filter fields, runs it and copies each row into
+    ''' Builds the select from the filter fields, runs it and copies each row into
     ''' CompanyViewSet.Company. maxRows below 0 means all rows. startRow 0 uses a plain TOP; a
     ''' larger startRow uses the nested NOT IN form.
     ''' </summary>
@@ -334,19 +334,19 @@ Public Class CompanyViewDataAdapter
         sDynWhereString = ""
         ' The WHERE clause always starts with the inactive condition, so sDynWhereString is never
         ' empty here.
-        sDynWhereString += (" WHERE (T1.[CompanyInactive] = " + CStr(IIf(AV11blnIna, "1", "0")) + ")")
+        sDynWhereString += (" WHERE (T1.[CompanyInactive] = " + CStr(IIf(m_blnInactive, "1", "0")) + ")")
         sWhereString = ""
 
-        If (Not (AV8strComp.Length() = 0)) Then
-            sWhereString = (sWhereString + (" and (T1.[CompanyName] like '%' + '" + Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(AV8strComp, "'", "''")), 50, "%") + "' + '%')"))
+        If (Not (m_strCompanyName.Length() = 0)) Then
+            sWhereString = (sWhereString + (" and (T1.[CompanyName] like '%' + '" + Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(m_strCompanyName, "'", "''")), 50, "%") + "' + '%')"))
         End If
 
-        If (Not (AV9intTruc = 0)) Then
-            sWhereString = (sWhereString + (" and (T1.[CompanyTruckRunNo] = " + Deklarit.Utils.StringUtil.Str(AV9intTruc, 2, 0) + ")"))
+        If (Not (m_intTruckRunNo = 0)) Then
+            sWhereString = (sWhereString + (" and (T1.[CompanyTruckRunNo] = " + Deklarit.Utils.StringUtil.Str(m_intTruckRunNo, 2, 0) + ")"))
         End If
 
-        If (Not (AV10intDel = 0)) Then
-            sWhereString = (sWhereString + (" and (T1.[CompanyDeliveryPriority] = " + Deklarit.Utils.StringUtil.Str(AV10intDel, 4, 0) + ")"))
+        If (Not (m_intDeliveryPriority = 0)) Then
+            sWhereString = (sWhereString + (" and (T1.[CompanyDeliveryPriority] = " + Deklarit.Utils.StringUtil.Str(m_intDeliveryPriority, 4, 0) + ")"))
         End If
 
         sDynWhereString += sWhereString
@@ -481,10 +481,10 @@ Public Class CompanyViewDataAdapter
     ''' </summary>
     Private Sub Initialize()
         Me.resManager = ResourceManager.Instance
-        AV8strComp = ""
-        AV9intTruc = 0
-        AV10intDel = 0
-        AV11blnIna = False
+        m_strCompanyName = ""
+        m_intTruckRunNo = 0
+        m_intDeliveryPriority = 0
+        m_blnInactive = False
         scmdbuf = ""
         sWhereString = ""
         m_RecordCount = 0

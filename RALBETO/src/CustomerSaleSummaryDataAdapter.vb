@@ -28,8 +28,8 @@ Public Class CustomerSaleSummaryDataAdapter
   Private m_OrderTotalWeight As Decimal
   Private m_ItemTotalPrice As Decimal
   Private scmdbuf As String
-  Private AV8dtStart As DateTime
-  Private AV9dtEndOr As DateTime
+  Private m_dtStartOrderDate As DateTime
+  Private m_dtEndOrderDate As DateTime
   Private m_OrderedDate As DateTime
   Private m__OrderIDIsNull As Boolean
   Private m__OrderNoIsNull As Boolean
@@ -175,8 +175,8 @@ Public Class CustomerSaleSummaryDataAdapter
                                    As Int32
     CustomerSaleSummarySet = dataSet
     Initialize()
-    AV8dtStart = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
-    AV9dtEndOr = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
+    m_dtStartOrderDate = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
+    m_dtEndOrderDate = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
 
     OrderString = CustomerSaleSummaryDataAdapter.GetOrderString(Me.Order)
 
@@ -199,8 +199,8 @@ Public Class CustomerSaleSummaryDataAdapter
                                        As Int32
     CustomerSaleSummarySet = dataSet
     Initialize()
-    AV8dtStart = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
-    AV9dtEndOr = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
+    m_dtStartOrderDate = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
+    m_dtEndOrderDate = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
 
     OrderString = CustomerSaleSummaryDataAdapter.GetOrderString(Me.Order)
 
@@ -362,8 +362,8 @@ Public Class CustomerSaleSummaryDataAdapter
       cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dtStartOrderDate", SqlDbType.DateTime))
       cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dtEndOrderDate", SqlDbType.DateTime))
     End If
-    cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dtStart)
-    cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dtEndOr)
+    cmOrdersSelect2.SetParameterDateTimeObject(0, m_dtStartOrderDate)
+    cmOrdersSelect2.SetParameterDateTimeObject(1, m_dtEndOrderDate)
     cmOrdersSelect2.ErrorMask = ErrorMask.SuppressMessageBoxAndThrow
 
     OrdersSelect2 = cmOrdersSelect2.FetchData()
@@ -479,8 +479,8 @@ Public Class CustomerSaleSummaryDataAdapter
 
   Private Sub Initialize()
     m_ResourceManager = Deklarit.Utils.ResourceManager.Instance
-    Me.AV8dtStart = System.DateTime.MinValue
-    Me.AV9dtEndOr = System.DateTime.MinValue
+    Me.m_dtStartOrderDate = System.DateTime.MinValue
+    Me.m_dtEndOrderDate = System.DateTime.MinValue
     Me.m_RecordCount = 0
     Me.scmdbuf = ""
     Me.m__OrderIDIsNull = False

@@ -84,8 +84,8 @@ Public Class CustomerSalesRptViewDataAdapter
     ''' Start and end dates of the current fill, with milliseconds cleared by Fill or FillPage
     ''' before they are bound to the query.
     ''' </summary>
-    Private AV9dtStart As Date
-    Private AV10dtEndO As Date
+    Private m_dtStartOrderDate As Date
+    Private m_dtEndOrderDate As Date
     Private m_OrderedDate As Date
     ''' <summary>
     ''' Null flags set by the dsDefault.Db getters; executePrivate writes DBNull to a row column
@@ -99,11 +99,11 @@ Public Class CustomerSalesRptViewDataAdapter
     Private m_OrderInactive As Boolean
     Private m__CompanyIDIsNull As Boolean
     ''' <summary>
-    ''' Company search text as passed to Fill; lV8strComp holds the padded form that is actually
+    ''' Company search text as passed to Fill; m_strCompanyNamePattern holds the padded form that is actually
     ''' bound to the query.
     ''' </summary>
-    Private AV8strComp As String
-    Private lV8strComp As String
+    Private m_strCompanyName As String
+    Private m_strCompanyNamePattern As String
     Private m_OrderNo As String
     Private m_CompanyName As String
 
@@ -235,9 +235,9 @@ Public Class CustomerSalesRptViewDataAdapter
         ' TOP.
         CustomerSalesRptViewSet = dataSet
         Call Initialize()
-        AV8strComp = strCompanyName
-        AV9dtStart = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
-        AV10dtEndO = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
+        m_strCompanyName = strCompanyName
+        m_dtStartOrderDate = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
+        m_dtEndOrderDate = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
 
         orderString = GetOrderString(Order)
         Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
@@ -256,9 +256,9 @@ Public Class CustomerSalesRptViewDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As CustomerSalesRptViewDataSet, ByVal strCompanyName As String, ByVal dtStartOrderDate As Date, ByVal dtEndOrderDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICustomerSalesRptViewDataAdapter.FillPage
         CustomerSalesRptViewSet = dataSet
         Call Initialize()
-        AV8strComp = strCompanyName
-        AV9dtStart = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
-        AV10dtEndO = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
+        m_strCompanyName = strCompanyName
+        m_dtStartOrderDate = DateTimeUtil.ResetMilliseconds(dtStartOrderDate)
+        m_dtEndOrderDate = DateTimeUtil.ResetMilliseconds(dtEndOrderDate)
 
         ' FillPage uses the same steps as Fill, but startRow and maxRows choose one of the paged
         ' SELECT forms in executePrivate.
@@ -296,8 +296,8 @@ Public Class CustomerSalesRptViewDataAdapter
         ' "Acme" followed by 46 '%' signs, which, inside like '%' + @strCompanyName + '%', matches
         ' any name containing "Acme". An empty search becomes all wildcards and matches every
         ' non-null company name.
-        lV8strComp = StringUtil.PadRight(StringUtil.RTrim(strCompanyName), 50, "%")
-        cmOrdersSelect1.SetParameter(0, lV8strComp)
+        m_strCompanyNamePattern = StringUtil.PadRight(StringUtil.RTrim(strCompanyName), 50, "%")
+        cmOrdersSelect1.SetParameter(0, m_strCompanyNamePattern)
         cmOrdersSelect1.SetParameterDateTimeObject(1, dtStartOrderDate)
         cmOrdersSelect1.SetParameterDateTimeObject(2, dtEndOrderDate)
         cmOrdersSelect1.ErrorMask = ErrorMask.DoNotEmitError
@@ -419,10 +419,10 @@ Public Class CustomerSalesRptViewDataAdapter
 
         ' Applies the same wildcard padding as GetInternalRecordCount, so the count and the rows
         ' match on company name.
-        lV8strComp = StringUtil.PadRight(StringUtil.RTrim(AV8strComp), 50, "%")
-        cmOrdersSelect2.SetParameter(0, lV8strComp)
-        cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dtStart)
-        cmOrdersSelect2.SetParameterDateTimeObject(2, AV10dtEndO)
+        m_strCompanyNamePattern = StringUtil.PadRight(StringUtil.RTrim(m_strCompanyName), 50, "%")
+        cmOrdersSelect2.SetParameter(0, m_strCompanyNamePattern)
+        cmOrdersSelect2.SetParameterDateTimeObject(1, m_dtStartOrderDate)
+        cmOrdersSelect2.SetParameterDateTimeObject(2, m_dtEndOrderDate)
         cmOrdersSelect2.ErrorMask = ErrorMask.DoNotEmitError
         OrdersSelect2 = cmOrdersSelect2.FetchData()
         Dim I As Integer = 0
@@ -591,10 +591,10 @@ Public Class CustomerSalesRptViewDataAdapter
         ' Resets every per-fill field so values from an earlier fill cannot leak into this one.
         ' Fill and FillPage call it before they store the new arguments.
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8strComp = ""
-        AV9dtStart = System.DateTime.MinValue
-        AV10dtEndO = System.DateTime.MinValue
-        lV8strComp = ""
+        m_strCompanyName = ""
+        m_dtStartOrderDate = System.DateTime.MinValue
+        m_dtEndOrderDate = System.DateTime.MinValue
+        m_strCompanyNamePattern = ""
 
         m_RecordCount = 0
         scmdbuf = ""
