@@ -37,7 +37,7 @@ Public Class DailyCallDataAdapter
     Dim rowCompanyContact As DailyCallDataSet.CompanyContactRow
 
     'member variables for each parameter
-    Private AV8DailyCa As Int32
+    Private m_dailyCall As Int32
 
     'declaration of sql command and sql string
     Private m_RecordCount As Int32
@@ -211,13 +211,13 @@ Public Class DailyCallDataAdapter
     End Function
 
     ''' <summary>
-    ''' Loads all matching rows. Initialize must run before AV8DailyCa is assigned, because
+    ''' Loads all matching rows. Initialize must run before m_dailyCall is assigned, because
     ''' Initialize resets the filter to 0.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32) As Int32 Implements IDailyCallDataAdapter.Fill
         DailyCallSet = dataSet
         Initialize()
-        AV8DailyCa = dailyCall
+        m_dailyCall = dailyCall
 
         Dim rowsBefore As Integer = dataSet.CompanyContact.Rows.Count
         Try
@@ -239,7 +239,7 @@ Public Class DailyCallDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As DailyCallDataSet, ByVal dailyCall As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IDailyCallDataAdapter.FillPage
         DailyCallSet = dataSet
         Initialize()
-        AV8DailyCa = dailyCall
+        m_dailyCall = dailyCall
 
         Try
             executePrivate(startRow, maxRows)
@@ -398,30 +398,30 @@ Public Class DailyCallDataAdapter
     '**************************************************************************************************
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
         ' Builds the filter in the same order as GetInternalRecordCount: the fixed active and
-        ' not-completed tests, then at most one weekday test chosen by AV8DailyCa.
+        ' not-completed tests, then at most one weekday test chosen by m_dailyCall.
         sDynWhereString = ""
 
         sDynWhereString += " WHERE (T1.[CompanyContactInactive] = 0)"
         sDynWhereString += " and (T1.[CompanyContactCompleted] = 0)"
         sWhereString = ""
 
-        If AV8DailyCa = 2 Then
+        If m_dailyCall = 2 Then
             sWhereString += " and (T1.[CompanyContactMonday] = 1)"
         End If
 
-        If AV8DailyCa = 3 Then
+        If m_dailyCall = 3 Then
             sWhereString += " and (T1.[CompanyContactTuesday] = 1)"
         End If
 
-        If AV8DailyCa = 4 Then
+        If m_dailyCall = 4 Then
             sWhereString += " and (T1.[CompanyContactWednesday] = 1)"
         End If
 
-        If AV8DailyCa = 5 Then
+        If m_dailyCall = 5 Then
             sWhereString += " and (T1.[CompanyContactThursday] = 1)"
         End If
 
-        If AV8DailyCa = 6 Then
+        If m_dailyCall = 6 Then
             sWhereString += " and (T1.[CompanyContactFriday] = 1)"
         End If
 
@@ -538,8 +538,8 @@ Public Class DailyCallDataAdapter
         resourceManager = Deklarit.Utils.ResourceManager.Instance
 
         ' Resets every query and row field to its default so nothing carries over from an earlier
-        ' fill. Callers assign AV8DailyCa only after this.
-        Me.AV8DailyCa = 0
+        ' fill. Callers assign m_dailyCall only after this.
+        Me.m_dailyCall = 0
         Me.scmdbuf = ""
         Me.sWhereString = ""
         Me.m_RecordCount = 0

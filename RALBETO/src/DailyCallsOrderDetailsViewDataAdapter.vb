@@ -43,7 +43,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
     ''' Order filter for executePrivate. A value of 0 adds no WHERE clause, so the lines of every
     ''' order are loaded.
     ''' </summary>
-    Private AV8intOrde As Integer
+    Private m_intOrderID As Integer
     Private m_RecordCount As Integer
     Private m_OrderID As Integer
     Private m_ProductID As Integer
@@ -185,8 +185,8 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	Public Overridable Function Fill(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.Fill
 		Me.DailyCallsOrderDetailsViewSet = dataSet
 		Initialize()
-		' Assigned after Initialize, because Initialize resets AV8intOrde to 0.
-		Me.AV8intOrde = intOrderID
+		' Assigned after Initialize, because Initialize resets m_intOrderID to 0.
+		Me.m_intOrderID = intOrderID
 		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 		Try
 			executePrivate(0, - 1)
@@ -203,7 +203,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
 	Public Overridable Function FillPage(ByVal dataSet As DailyCallsOrderDetailsViewDataSet, ByVal intOrderID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDailyCallsOrderDetailsViewDataAdapter.FillPage
 		Me.DailyCallsOrderDetailsViewSet = dataSet
 		Initialize()
-		Me.AV8intOrde = intOrderID
+		Me.m_intOrderID = intOrderID
 		Try
 			executePrivate(startRow, maxRows)
 		Finally
@@ -325,11 +325,11 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
         sDynWhereString = ""
         sWhereString = ""
         ' Same filter rule as the count: an ID of 0 leaves the query unfiltered.
-        If AV8intOrde <> 0 Then
+        If m_intOrderID <> 0 Then
             If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
-                sWhereString = sWhereString + " and (T1.[OrderID] = " + AV8intOrde.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
+                sWhereString = sWhereString + " and (T1.[OrderID] = " + m_intOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
             Else
-                sWhereString = sWhereString + "T1.[OrderID] = " + AV8intOrde.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                sWhereString = sWhereString + "T1.[OrderID] = " + m_intOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         End If
         If "".TrimEnd(CType(" ", Char())) <> sWhereString.TrimEnd(CType(" ", Char())) Then
@@ -459,7 +459,7 @@ Public Class DailyCallsOrderDetailsViewDataAdapter : Inherits MarshalByRefObject
     ''' </summary>
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance()
-        AV8intOrde = 0
+        m_intOrderID = 0
         scmdbuf = ""
         sWhereString = ""
         m_RecordCount = 0

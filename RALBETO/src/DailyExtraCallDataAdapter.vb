@@ -223,8 +223,8 @@ Public Class DailyExtraCallDataAdapter
 
      ' executePrivate binds these fields, not the arguments. They must therefore be assigned
      ' after Initialize, which sets them back to MinValue.
-     AV8dtCallD = DateTimeUtil.ResetMilliseconds(dtCallDateTimeStart)
-     AV9dtCallD = DateTimeUtil.ResetMilliseconds(dtCallDateTimeEnd)
+     m_dtCallDateTimeStart = DateTimeUtil.ResetMilliseconds(dtCallDateTimeStart)
+     m_dtCallDateTimeEnd = DateTimeUtil.ResetMilliseconds(dtCallDateTimeEnd)
 
      ' orderString is rebuilt on every fill, so changes made to Order after construction take
      ' effect.
@@ -252,8 +252,8 @@ Public Class DailyExtraCallDataAdapter
 
      'initialize data object
      Initialize()
-     AV8dtCallD = DateTimeUtil.ResetMilliseconds(dtCallDateTimeStart)
-     AV9dtCallD = DateTimeUtil.ResetMilliseconds(dtCallDateTimeEnd)
+     m_dtCallDateTimeStart = DateTimeUtil.ResetMilliseconds(dtCallDateTimeStart)
+     m_dtCallDateTimeEnd = DateTimeUtil.ResetMilliseconds(dtCallDateTimeEnd)
 
      orderString = GetOrderString(Order)
 
@@ -420,8 +420,8 @@ Public Class DailyExtraCallDataAdapter
        cmCompanyContactSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dtCallDateTimeEnd", SqlDbType.DateTime))
      End If
      ' Binds the range stored by Fill or FillPage, not a new argument.
-     cmCompanyContactSelect2.SetParameterDateTimeObject(0, AV8dtCallD)
-     cmCompanyContactSelect2.SetParameterDateTimeObject(1, AV9dtCallD)
+     cmCompanyContactSelect2.SetParameterDateTimeObject(0, m_dtCallDateTimeStart)
+     cmCompanyContactSelect2.SetParameterDateTimeObject(1, m_dtCallDateTimeEnd)
      cmCompanyContactSelect2.ErrorMask = ErrorMask.DefaultNoError
      ' EXECUTE DATA READER
      CompanyContactSelect2 = cmCompanyContactSelect2.FetchData
@@ -522,8 +522,8 @@ Public Class DailyExtraCallDataAdapter
    Private Sub Initialize()
      ' BUFFER & TYPE INIT
      resourceManager = Deklarit.Utils.ResourceManager.Instance
-     AV8dtCallD = System.DateTime.MinValue
-     AV9dtCallD = System.DateTime.MinValue
+     m_dtCallDateTimeStart = System.DateTime.MinValue
+     m_dtCallDateTimeEnd = System.DateTime.MinValue
 
      m_RecordCount = 0
      scmdbuf = ""
@@ -595,8 +595,8 @@ Public Class DailyExtraCallDataAdapter
    ''' The start and end of the range, stored by Fill or FillPage after ResetMilliseconds and bound
    ''' by executePrivate.
    ''' </summary>
-   Dim AV8dtCallD As DateTime
-   Dim AV9dtCallD As DateTime
+   Dim m_dtCallDateTimeStart As DateTime
+   Dim m_dtCallDateTimeEnd As DateTime
    Private m_CompanyContactAnotherCallDateTime As DateTime
    Private m__CompanyNameIsNull As Boolean
    Private m__CompanyContactIDIsNull As Boolean

@@ -123,8 +123,8 @@ Public Class DeliveriesDataDataAdapter
         Initialize()
         ' Both dates pass through Deklarit's ResetTime and are stored in the fields that
         ' executePrivate binds to @dteStartDate and @dteEndDate.
-        Me.AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetTime(dteStartDate)
-        Me.AV9dteEndD = Deklarit.Utils.DateTimeUtil.ResetTime(dteEndDate)
+        Me.m_dteStartDate = Deklarit.Utils.DateTimeUtil.ResetTime(dteStartDate)
+        Me.m_dteEndDate = Deklarit.Utils.DateTimeUtil.ResetTime(dteEndDate)
         ' The ORDER BY text is rebuilt from Order on every call. Changes made to the Order
         ' list after construction therefore take effect on the next fill.
         Me.orderString = GetOrderString(Me.Order)
@@ -149,8 +149,8 @@ Public Class DeliveriesDataDataAdapter
     Overridable Overloads Function FillPage(ByVal dataSet As DeliveriesDataDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDeliveriesDataDataAdapter.FillPage
         Me.DeliveriesDataSet = dataSet
         Initialize()
-        Me.AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetTime(dteStartDate)
-        Me.AV9dteEndD = Deklarit.Utils.DateTimeUtil.ResetTime(dteEndDate)
+        Me.m_dteStartDate = Deklarit.Utils.DateTimeUtil.ResetTime(dteStartDate)
+        Me.m_dteEndDate = Deklarit.Utils.DateTimeUtil.ResetTime(dteEndDate)
         Me.orderString = GetOrderString(Me.Order)
         Try
             executePrivate(startRow, maxRows)
@@ -312,8 +312,8 @@ Public Class DeliveriesDataDataAdapter
             cmDeliverySelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteEndDate", SqlDbType.DateTime))
         End If
 
-        cmDeliverySelect2.SetParameterDateObject(0, AV8dteStar)
-        cmDeliverySelect2.SetParameterDateObject(1, AV9dteEndD)
+        cmDeliverySelect2.SetParameterDateObject(0, m_dteStartDate)
+        cmDeliverySelect2.SetParameterDateObject(1, m_dteEndDate)
         cmDeliverySelect2.ErrorMask = ErrorMask.IgnoreNotFound
         DeliverySelect2 = cmDeliverySelect2.FetchData
         ' rows counts the deliveries added so far. Stopping at maxRows caps a page even if the
@@ -541,8 +541,8 @@ Public Class DeliveriesDataDataAdapter
     ''' The date range bound to the main query's parameters. Fill and FillPage set it after
     ''' Initialize has reset it.
     ''' </summary>
-    Private AV8dteStar As Date
-    Private AV9dteEndD As Date
+    Private m_dteStartDate As Date
+    Private m_dteEndDate As Date
 
 
     Private m_DeliveryDate As Date
@@ -646,8 +646,8 @@ Public Class DeliveriesDataDataAdapter
         resourceManager = Deklarit.Utils.ResourceManager.Instance
 
         ' input variables initialization
-        Me.AV8dteStar = Nothing
-        Me.AV9dteEndD = Nothing
+        Me.m_dteStartDate = Nothing
+        Me.m_dteEndDate = Nothing
 
         ' variables initialization
         Me.m_RecordCount = 0

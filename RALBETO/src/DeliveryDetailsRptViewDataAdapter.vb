@@ -254,9 +254,9 @@ Public Class DeliveryDetailsRptViewDataAdapter
     Return fillDataParameters
   End Function
 
-  Dim AV8strCarP As String
+  Dim m_strCarPlate As String
 
-  Dim AV9dtDeliv As DateTime
+  Dim m_dtDeliveryDate As DateTime
 
   ''' <summary>
   ''' Fills every matching row: executePrivate gets start row 0 and maxRows -1, which it treats as
@@ -266,10 +266,10 @@ Public Class DeliveryDetailsRptViewDataAdapter
   Public Overridable Function Fill(ByVal dataSet As DeliveryDetailsRptViewDataSet, ByVal strCarPlate As String, ByVal dtDeliveryDate As DateTime) As Integer
     DeliveryDetailsRptViewSet = dataSet
     Initialize()
-    AV8strCarP = strCarPlate
+    m_strCarPlate = strCarPlate
     ' Initialize has just reset this field to Date.MinValue, so it must be set after Initialize,
     ' never before.
-    AV9dtDeliv = Deklarit.Utils.DateTimeUtil.ResetTime(dtDeliveryDate)
+    m_dtDeliveryDate = Deklarit.Utils.DateTimeUtil.ResetTime(dtDeliveryDate)
     orderString = GetOrderString(Me.Order)
     Dim rowsBefore As Integer = dataSet.DeliveryDetails.Rows.Count
     Try
@@ -288,8 +288,8 @@ Public Class DeliveryDetailsRptViewDataAdapter
   Public Overridable Function FillPage(ByVal dataSet As DeliveryDetailsRptViewDataSet, ByVal strCarPlate As String, ByVal dtDeliveryDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
     DeliveryDetailsRptViewSet = dataSet
     Initialize()
-    AV8strCarP = strCarPlate
-    AV9dtDeliv = Deklarit.Utils.DateTimeUtil.ResetTime(dtDeliveryDate)
+    m_strCarPlate = strCarPlate
+    m_dtDeliveryDate = Deklarit.Utils.DateTimeUtil.ResetTime(dtDeliveryDate)
     orderString = GetOrderString(Me.Order)
     Try
       executePrivate(startRow, maxRows)
@@ -529,8 +529,8 @@ Public Class DeliveryDetailsRptViewDataAdapter
       cmDeliveryDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@strCarPlate", SqlDbType.VarChar, 50))
       cmDeliveryDetailsSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dtDeliveryDate", SqlDbType.DateTime))
     End If
-    cmDeliveryDetailsSelect2.SetParameter(0, AV8strCarP)
-    cmDeliveryDetailsSelect2.SetParameterDateObject(1, AV9dtDeliv)
+    cmDeliveryDetailsSelect2.SetParameter(0, m_strCarPlate)
+    cmDeliveryDetailsSelect2.SetParameterDateObject(1, m_dtDeliveryDate)
     cmDeliveryDetailsSelect2.ErrorMask = ErrorMask.ThrowOnError
     DeliveryDetailsSelect2 = cmDeliveryDetailsSelect2.FetchData()
 
@@ -677,8 +677,8 @@ Public Class DeliveryDetailsRptViewDataAdapter
   ''' </summary>
   Private Sub Initialize()
     resourceManager = Deklarit.Utils.ResourceManager.Instance
-    AV8strCarP = ""
-    AV9dtDeliv = Date.MinValue
+    m_strCarPlate = ""
+    m_dtDeliveryDate = Date.MinValue
     m_RecordCount = 0
     scmdbuf = ""
     m__DeliveryIDIsNull = False

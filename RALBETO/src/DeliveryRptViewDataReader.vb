@@ -24,8 +24,8 @@ Public Class DeliveryRptViewDataReader
     ''' Name patterns from Open's driver name arguments, each right-trimmed and then right-padded
     ''' with '%' to 50 characters before it is bound.
     ''' </summary>
-    Private lV8strDriv As String
-    Private lV9strDriv As String
+    Private m_strDriverFirstNamePattern As String
+    Private m_strDriverLastNamePattern As String
 
     Private dsDefault As Deklarit.Data.DataStore
     Private connDefault As Deklarit.Data.ReadWriteConnection
@@ -184,11 +184,11 @@ Public Class DeliveryRptViewDataReader
         ' For example, "Jo " becomes "Jo" followed by 48 '%' characters. Inside LIKE '%' + value +
         ' '%', the extra '%' act as wildcards. An empty name becomes all '%' and matches any
         ' driver.
-        lV8strDriv = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strDriverFirstName), 50, "%")
-        lV9strDriv = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strDriverLastName), 50, "%")
+        m_strDriverFirstNamePattern = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strDriverFirstName), 50, "%")
+        m_strDriverLastNamePattern = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strDriverLastName), 50, "%")
 
-        cmDeliveryDetailsSelect3.SetParameter(0, lV8strDriv)
-        cmDeliveryDetailsSelect3.SetParameter(1, lV9strDriv)
+        cmDeliveryDetailsSelect3.SetParameter(0, m_strDriverFirstNamePattern)
+        cmDeliveryDetailsSelect3.SetParameter(1, m_strDriverLastNamePattern)
         cmDeliveryDetailsSelect3.SetParameter(2, strCarPlate)
         cmDeliveryDetailsSelect3.SetParameterDateObject(3, dtDeliveryDate)
 
@@ -292,8 +292,8 @@ Public Class DeliveryRptViewDataReader
     Private Sub Initialize()
         m_Disposed = False
 
-        lV8strDriv = ""
-        lV9strDriv = ""
+        m_strDriverFirstNamePattern = ""
+        m_strDriverLastNamePattern = ""
     End Sub
 
 End Class
