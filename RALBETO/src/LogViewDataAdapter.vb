@@ -8,7 +8,7 @@ Imports Deklarit.Utils
 
 
 ''' <summary>
-''' Each fill stores its filter in the AV fields, builds its SQL text in shared string fields
+''' Each fill stores its filter in the filter fields, builds its SQL text in shared string fields
 ''' and copies rows through the m_ buffers, so one instance serves one fill at a time. Every
 ''' query runs through the datastore opened in the constructor.
 ''' </summary>
@@ -33,10 +33,10 @@ Public Class LogViewDataAdapter
 	Private fillDataParameters() As System.Data.SqlClient.SqlParameter
 	Private rowLog As LogViewDataSet.LogRow
 	''' <summary>
-	''' Current type filter, where 0 means any type. Together with AV8dteStar, AV9dteEndD and
-	''' AV11strNot it is set by Fill or FillPage and read by executePrivate.
+	''' Current type filter, where 0 means any type. Together with m_dteStartDate, m_dteEndDate and
+	''' m_strNote it is set by Fill or FillPage and read by executePrivate.
 	''' </summary>
-	Private AV10intTyp As Integer
+	Private m_intType As Integer
 	Private m_RecordCount As Integer
 	Private m_fldLogTypeID As Integer
 	Private m_EmployeeID As Integer
@@ -57,8 +57,8 @@ Public Class LogViewDataAdapter
 	''' the WHERE text it follows is never empty.
 	''' </summary>
 	Private sWhereSep As String
-	Private AV8dteStar As Date
-	Private AV9dteEndD As Date
+	Private m_dteStartDate As Date
+	Private m_dteEndDate As Date
 	Private m_fldLogDateTime As Date
 	Private m__fldLogIDIsNull As Boolean
 	Private m__fldLogDateTimeIsNull As Boolean
@@ -68,7 +68,7 @@ Public Class LogViewDataAdapter
 	Private m__EmployeeIDIsNull As Boolean
 	Private m__EmployeeFirstNameIsNull As Boolean
 	Private m__EmployeeLastNameIsNull As Boolean
-	Private AV11strNot As String
+	Private m_strNote As String
 	Private m_fldLogTypeDescription As String
 	Private m_fldLogDescription As String
 	Private m_EmployeeFirstName As String
@@ -171,10 +171,10 @@ Public Class LogViewDataAdapter
            ' Initialize resets the filter fields, so the arguments must be stored after it, not
            ' before.
            Initialize()
-           AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
-           AV9dteEndD = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
-           AV10intTyp = intType
-           AV11strNot = strNote
+           m_dteStartDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
+           m_dteEndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
+           m_intType = intType
+           m_strNote = strNote
            Try
                executePrivate(0, -1)
            Finally
@@ -190,10 +190,10 @@ Public Class LogViewDataAdapter
        Public Overridable Function FillPage(ByVal dataSet As LogViewDataSet, ByVal dteStartDate As Date, ByVal dteEndDate As Date, ByVal intType As Integer, ByVal strNote As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILogViewDataAdapter.FillPage
            LogViewSet = dataSet
            Initialize()
-           AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
-           AV9dteEndD = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
-           AV10intTyp = intType
-           AV11strNot = strNote
+           m_dteStartDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
+           m_dteEndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
+           m_intType = intType
+           m_strNote = strNote
            Try
                executePrivate(startRow, maxRows)
            Finally
@@ -295,20 +295,20 @@ Public Class LogViewDataAdapter
 		Return 0
 	End Function
 	''' <summary>
-	''' Builds the select from the AV filter fields, runs it and appends each result row to
+	''' Builds the select from the filter fields, runs it and appends each result row to
 	''' LogViewSet.Log. A maxRows below 0 means no limit.
 	''' </summary>
 	Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 		sDynWhereString = ""
 		' Same date and filter rules as GetInternalRecordCount. The text begins with WHERE, so
 		' it is never empty.
-		sDynWhereString = sDynWhereString & " WHERE (T1.[fldLogDateTime] >= " & IIf(AV8dteStar > Deklarit.Utils.DateTimeUtil.YMDToD(1753, 1, 1), "convert( DATETIME,'" & Deklarit.Utils.DateTimeUtil.TToC(AV8dteStar, 10, 8, 0, 0) & "',120)", "convert( DATETIME, '17530101', 112 )") & " and T1.[fldLogDateTime] <= " & IIf(AV9dteEndD > Deklarit.Utils.DateTimeUtil.YMDToD(1753, 1, 1), "convert( DATETIME,'" & Deklarit.Utils.DateTimeUtil.TToC(AV9dteEndD, 10, 8, 0, 0) & "',120)", "convert( DATETIME, '17530101', 112 )") & ")"
+		sDynWhereString = sDynWhereString & " WHERE (T1.[fldLogDateTime] >= " & IIf(m_dteStartDate > Deklarit.Utils.DateTimeUtil.YMDToD(1753, 1, 1), "convert( DATETIME,'" & Deklarit.Utils.DateTimeUtil.TToC(m_dteStartDate, 10, 8, 0, 0) & "',120)", "convert( DATETIME, '17530101', 112 )") & " and T1.[fldLogDateTime] <= " & IIf(m_dteEndDate > Deklarit.Utils.DateTimeUtil.YMDToD(1753, 1, 1), "convert( DATETIME,'" & Deklarit.Utils.DateTimeUtil.TToC(m_dteEndDate, 10, 8, 0, 0) & "',120)", "convert( DATETIME, '17530101', 112 )") & ")"
 		sWhereString = ""
-		If (Not (AV10intTyp = 0)) Then
-			sWhereString = sWhereString & " and (T1.[fldLogTypeID] = " & Deklarit.Utils.StringUtil.Str(AV10intTyp, 5, 0) & ")"
+		If (Not (m_intType = 0)) Then
+			sWhereString = sWhereString & " and (T1.[fldLogTypeID] = " & Deklarit.Utils.StringUtil.Str(m_intType, 5, 0) & ")"
 		End If
-		If (Not (AV11strNot.Length = 0)) Then
-			sWhereString = sWhereString & " and (T1.[fldLogDescription] like '%' + '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(AV11strNot, "'", "''")), 200, "%") & "' + '%')"
+		If (Not (m_strNote.Length = 0)) Then
+			sWhereString = sWhereString & " and (T1.[fldLogDescription] like '%' + '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(m_strNote, "'", "''")), 200, "%") & "' + '%')"
 		End If
 		sDynWhereString = sDynWhereString & sWhereString
 		sDynOrderString = ""
@@ -398,10 +398,10 @@ Public Class LogViewDataAdapter
 	''' </summary>
 	Private Sub Initialize()
 		resManager = Deklarit.Utils.ResourceManager.Instance
-		AV8dteStar = Nothing
-		AV9dteEndD = Nothing
-		AV10intTyp = 0
-		AV11strNot = ""
+		m_dteStartDate = Nothing
+		m_dteEndDate = Nothing
+		m_intType = 0
+		m_strNote = ""
 		scmdbuf = ""
 		sWhereString = ""
 		m_RecordCount = 0

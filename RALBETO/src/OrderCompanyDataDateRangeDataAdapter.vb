@@ -54,10 +54,10 @@ Public Class OrderCompanyDataDateRangeDataAdapter
 
     Private rowOrders As OrderCompanyDataDateRangeDataSet.OrdersRow
     ''' <summary>
-    ''' AV8dteStar, AV9dteEndC and AV10lngCom hold the arguments of the last Fill or FillPage, and
+    ''' m_dteStartCheckoutDate, m_dteEndCheckoutDate and m_lngCompanyID hold the arguments of the last Fill or FillPage, and
     ''' executePrivate binds them to the three query parameters.
     ''' </summary>
-    Private AV10lngCom As Integer
+    Private m_lngCompanyID As Integer
     ''' <summary>
     ''' Holds only the result of the last GetRecordCount call; the fill methods reset it and never
     ''' set it otherwise.
@@ -77,8 +77,8 @@ Public Class OrderCompanyDataDateRangeDataAdapter
     ''' maxRows.
     ''' </summary>
     Private scmdbuf As String
-    Private AV8dteStar As Date
-    Private AV9dteEndC As Date
+    Private m_dteStartCheckoutDate As Date
+    Private m_dteEndCheckoutDate As Date
     Private m_OrderedDate As Date
     Private m_OrderCheckoutDate As Date
     ''' <summary>
@@ -318,16 +318,16 @@ Public Class OrderCompanyDataDateRangeDataAdapter
     Public Overridable Function Fill(ByVal dataSet As OrderCompanyDataDateRangeDataSet, _
         ByVal dteStartCheckoutDate As Date, ByVal dteEndCheckoutDate As Date, ByVal lngCompanyID As Integer) As Integer
 
-        ' Initialize clears AV8dteStar, AV9dteEndC and AV10lngCom, so it must run before they are
+        ' Initialize clears m_dteStartCheckoutDate, m_dteEndCheckoutDate and m_lngCompanyID, so it must run before they are
         ' assigned here.
         OrderCompanyDataDateRangeSet = dataSet
         Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
 
         Initialize()
 
-        AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        AV10lngCom = lngCompanyID
+        m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_lngCompanyID = lngCompanyID
 
         ' orderString is rebuilt on every fill, so changes made to Order after construction take
         ' effect here.
@@ -353,9 +353,9 @@ Public Class OrderCompanyDataDateRangeDataAdapter
 
         Initialize()
 
-        AV8dteStar = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
-        AV10lngCom = lngCompanyID
+        m_dteStartCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_lngCompanyID = lngCompanyID
 
         orderString = GetOrderString(Order)
         Try
@@ -531,9 +531,9 @@ Public Class OrderCompanyDataDateRangeDataAdapter
             cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@lngCompanyID", SqlDbType.Int))
         End If
 
-        cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-        cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
-        cmOrdersSelect2.SetParameter(2, AV10lngCom)
+        cmOrdersSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+        cmOrdersSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
+        cmOrdersSelect2.SetParameter(2, m_lngCompanyID)
         cmOrdersSelect2.ErrorMask = CType(1, ErrorMask)
 
         OrdersSelect2 = cmOrdersSelect2.FetchData
@@ -691,9 +691,9 @@ Public Class OrderCompanyDataDateRangeDataAdapter
 
         ' Resets all per-row state, so values from an earlier fill on this instance cannot leak
         ' into the next one.
-        AV8dteStar = DateTime.MinValue
-        AV9dteEndC = DateTime.MinValue
-        AV10lngCom = 0
+        m_dteStartCheckoutDate = DateTime.MinValue
+        m_dteEndCheckoutDate = DateTime.MinValue
+        m_lngCompanyID = 0
         m_RecordCount = 0
         scmdbuf = ""
         m__OrderIDIsNull = False

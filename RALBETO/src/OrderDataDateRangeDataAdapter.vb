@@ -199,8 +199,8 @@ Inherits MarshalByRefObject
 
 		Initialize()
         ' Milliseconds are dropped from both bounds before they are used as query parameters.
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 
 
 		orderString = GetOrderString(Me.Order)
@@ -229,8 +229,8 @@ Inherits MarshalByRefObject
 		OrderDataDateRangeSet = dataSet
 
 		Initialize()
-        AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-        AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+        m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+        m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 
 		orderString = GetOrderString(Me.Order)
 
@@ -362,7 +362,7 @@ Inherits MarshalByRefObject
 
     ''' <summary>
     ''' Builds the select for the requested page, runs it, and turns each fetched row into an Orders
-    ''' row with computed totals. It expects Initialize to have run and AV8dteStar, AV9dteEndC,
+    ''' row with computed totals. It expects Initialize to have run and m_dteStartCheckoutDate, m_dteEndCheckoutDate,
     ''' filterString and orderString to be set, as Fill and FillPage do.
     ''' </summary>
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
@@ -425,8 +425,8 @@ orderString + " "
             cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
         End If
 
-        cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-        cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
+        cmOrdersSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+        cmOrdersSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
 
 
         cmOrdersSelect2.ErrorMask = DB_ERROR.DB_NOT_FOUND
@@ -677,8 +677,8 @@ orderString + " "
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
 
-        AV8dteStar = Nothing
-        AV9dteEndC = Nothing
+        m_dteStartCheckoutDate = Nothing
+        m_dteEndCheckoutDate = Nothing
         m_RecordCount = 0
         scmdbuf = ""
         m__OrderIDIsNull = False
@@ -737,11 +737,11 @@ orderString + " "
 
 
     'Class Variables for Filter arguments
-    Dim AV8dteStar As DateTime
+    Dim m_dteStartCheckoutDate As DateTime
     ''' <summary>
     ''' Date bounds for the select, set by Fill and FillPage after Initialize clears them.
     ''' </summary>
-    Dim AV9dteEndC As DateTime
+    Dim m_dteEndCheckoutDate As DateTime
 
     Private m_RecordCount As Integer
     ''' <summary>

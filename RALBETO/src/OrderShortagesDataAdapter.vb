@@ -131,10 +131,10 @@ Public Class OrderShortagesDataAdapter
         Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         ' Initialize clears the filter fields, so it must run before they are assigned below.
         Initialize()        
-        AV8dteStar =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
-        AV9dteEndD =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
-        AV10lngCom =  lngCompanyID
-        AV11strOrd =  strOrderNo
+        m_dteStartDate =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
+        m_dteEndDate =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
+        m_lngCompanyID =  lngCompanyID
+        m_strOrderNo =  strOrderNo
         
         Try
 			' A start row of 0 and max rows of -1 mean no TOP clause and no limit. The read loop
@@ -159,10 +159,10 @@ Public Class OrderShortagesDataAdapter
 				            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
         OrderShortagesSet = dataSet
         Initialize()        
-        AV8dteStar =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
-        AV9dteEndD =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
-        AV10lngCom =  lngCompanyID
-        AV11strOrd =  strOrderNo
+        m_dteStartDate =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteStartDate)
+        m_dteEndDate =  Deklarit.Utils.DateTimeUtil.ResetMilliseconds(dteEndDate)
+        m_lngCompanyID =  lngCompanyID
+        m_strOrderNo =  strOrderNo
         
         Try
 			executePrivate ( startRow , maxRows ) 
@@ -292,22 +292,22 @@ Public Class OrderShortagesDataAdapter
     End Function
        
     ''' <summary>
-    ''' Runs the query built from the AV fields and appends rows to OrderShortagesSet. A maxRows
+    ''' Runs the query built from the filter fields and appends rows to OrderShortagesSet. A maxRows
     ''' below 0 means no limit, and startRow counts rows skipped on the client.
     ''' </summary>
     Public Sub executePrivate( ByVal startRow As Integer, ByVal maxRows As Integer ) 
 		
         sDynWhereString = ""
         ' Same date rule as GetInternalRecordCount, applied to the millisecond-trimmed fields.
-        sDynWhereString = sDynWhereString + " WHERE (T3.[OrderCheckoutDate] >= " + CStr(IIf(AV8dteStar > Deklarit.Utils.DateTimeUtil.YMDToD (1753, 1, 1) , "convert( DATETIME,'" + Deklarit.Utils.DateTimeUtil.TToC ( AV8dteStar, 10 , 8 , 0 , 0 ) + "',120)", "convert( DATETIME, '17530101', 112 )")) + " and T3.[OrderCheckoutDate] <= " + CStr(IIf(AV9dteEndD > Deklarit.Utils.DateTimeUtil.YMDToD (1753, 1, 1) , "convert( DATETIME,'" + Deklarit.Utils.DateTimeUtil.TToC ( AV9dteEndD, 10 , 8 , 0 , 0 ) + "',120)", "convert( DATETIME, '17530101', 112 )")) + ")"
+        sDynWhereString = sDynWhereString + " WHERE (T3.[OrderCheckoutDate] >= " + CStr(IIf(m_dteStartDate > Deklarit.Utils.DateTimeUtil.YMDToD (1753, 1, 1) , "convert( DATETIME,'" + Deklarit.Utils.DateTimeUtil.TToC ( m_dteStartDate, 10 , 8 , 0 , 0 ) + "',120)", "convert( DATETIME, '17530101', 112 )")) + " and T3.[OrderCheckoutDate] <= " + CStr(IIf(m_dteEndDate > Deklarit.Utils.DateTimeUtil.YMDToD (1753, 1, 1) , "convert( DATETIME,'" + Deklarit.Utils.DateTimeUtil.TToC ( m_dteEndDate, 10 , 8 , 0 , 0 ) + "',120)", "convert( DATETIME, '17530101', 112 )")) + ")"
         sDynWhereString = sDynWhereString + " and (T1.[ItemQuantity] > T1.[OrderItemQuantity])"
         
         sWhereString = ""
-        If AV10lngCom <> 0 Then
-            sWhereString = sWhereString + " and (T3.[CompanyID] = " + Deklarit.Utils.StringUtil.Str ( AV10lngCom , 5 , 0 ) + ")"
+        If m_lngCompanyID <> 0 Then
+            sWhereString = sWhereString + " and (T3.[CompanyID] = " + Deklarit.Utils.StringUtil.Str ( m_lngCompanyID , 5 , 0 ) + ")"
         End If
-        If AV11strOrd.Length() <> 0 Then
-            sWhereString = sWhereString + " and (T3.[OrderNo] = '" + Deklarit.Utils.StringUtil.RTrim ( Deklarit.Utils.StringUtil.StringReplace (AV11strOrd, "'", "''")) + "')"
+        If m_strOrderNo.Length() <> 0 Then
+            sWhereString = sWhereString + " and (T3.[OrderNo] = '" + Deklarit.Utils.StringUtil.RTrim ( Deklarit.Utils.StringUtil.StringReplace (m_strOrderNo, "'", "''")) + "')"
         End If
         sDynWhereString += sWhereString
         
@@ -431,13 +431,13 @@ Public Class OrderShortagesDataAdapter
     
     ' Parameters use passed in the FillParameters array used to populate
     ' data input parameters
-    Private AV8dteStar As System.DateTime
+    Private m_dteStartDate As System.DateTime
     ''' <summary>
     ''' Filter fields are set by Fill and FillPage after Initialize, and only executePrivate reads
     ''' them. The two dates hold millisecond-trimmed values.
     ''' </summary>
-    Private AV9dteEndD As System.DateTime
-    Private AV10lngCom As Int32
+    Private m_dteEndDate As System.DateTime
+    Private m_lngCompanyID As Int32
     Private resourceManager As System.Resources.ResourceManager
     ''' <summary>
     ''' Resets every per-call field to its empty value, so nothing from an earlier call leaks into
@@ -446,10 +446,10 @@ Public Class OrderShortagesDataAdapter
     ''' </summary>
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8dteStar = System.DateTime.MinValue
-        AV9dteEndD = System.DateTime.MinValue
-        AV10lngCom = 0
-        AV11strOrd = ""
+        m_dteStartDate = System.DateTime.MinValue
+        m_dteEndDate = System.DateTime.MinValue
+        m_lngCompanyID = 0
+        m_strOrderNo = ""
         scmdbuf = ""
         sWhereString = ""
         m_RecordCount = 0
@@ -491,7 +491,7 @@ Public Class OrderShortagesDataAdapter
     End Sub                   
     
     ' Variable declarations
-    Private AV11strOrd As String
+    Private m_strOrderNo As String
     ''' <summary>
     ''' Command text being built. GetInternalRecordCount and executePrivate both write to it, so
     ''' each overwrites the other's text.

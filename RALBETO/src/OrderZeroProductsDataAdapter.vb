@@ -26,8 +26,8 @@ Public Class OrderZeroProductsDataAdapter
 	Private m_OrderItemWeight As Decimal
 	Private m_OrderItemQuantity As Decimal
 	Private scmdbuf As String
-	Private AV8dteStar As Date
-	Private AV9dteEndC As Date
+	Private m_dteStartCheckoutDate As Date
+	Private m_dteEndCheckoutDate As Date
 	Private m_OrderedDate As Date
 	Private m_OrderCheckoutDate As Date
 	Private m__OrderIDIsNull As Boolean
@@ -185,8 +185,8 @@ Public Class OrderZeroProductsDataAdapter
 		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 		Initialize()
 
-		AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-		AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+		m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+		m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 		orderString = GetOrderString(Order)
 		Try
 			Me.executePrivate(0, -1)
@@ -207,8 +207,8 @@ Public Class OrderZeroProductsDataAdapter
 		OrderZeroProductsSet = dataSet
 		Initialize()
 
-		AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-		AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+		m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+		m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 		orderString = GetOrderString(Order)
 		Try
             Me.executePrivate(startRow, maxRows)
@@ -317,8 +317,8 @@ Public Class OrderZeroProductsDataAdapter
 		cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
 			cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
 		End If
-		cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-		cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
+		cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+		cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
 		cmOrdersDetailsSelect2.ErrorMask = ErrorMask.FetchNotRequired
 		OrdersDetailsSelect2 = cmOrdersDetailsSelect2.FetchData()
 
@@ -460,8 +460,8 @@ Public Class OrderZeroProductsDataAdapter
 
     Private Sub Initialize()
 		resourceManager = Deklarit.Utils.ResourceManager.Instance
-		AV8dteStar = CDate(Nothing)
-		AV9dteEndC = CDate(Nothing)
+		m_dteStartCheckoutDate = CDate(Nothing)
+		m_dteEndCheckoutDate = CDate(Nothing)
 		m_RecordCount = 0
 		scmdbuf = ""
 		m__OrderIDIsNull = False

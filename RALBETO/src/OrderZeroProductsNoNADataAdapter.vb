@@ -28,9 +28,9 @@ Public Class OrderZeroProductsNoNADataAdapter
 
  Private rowOrdersDetails As OrdersDetailsRow
 
- Private AV8dteStar As Date
+ Private m_dteStartCheckoutDate As Date
 
- Private AV9dteEndC As Date
+ Private m_dteEndCheckoutDate As Date
 
  'typed instanced variables to store (temporarily) the columns and tables data
  'fetched from the database
@@ -259,8 +259,8 @@ Public Class OrderZeroProductsNoNADataAdapter
 
   Initialize()
 
-  Me.AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-  Me.AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+  Me.m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+  Me.m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
   Me.orderString = Me.GetOrderString(Me.Order)
 
   Try
@@ -280,8 +280,8 @@ Public Class OrderZeroProductsNoNADataAdapter
 
   Initialize()
 
-  Me.AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-  Me.AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+  Me.m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+  Me.m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
   Me.orderString = Me.GetOrderString(Me.Order)
 
   Try
@@ -406,8 +406,8 @@ Public Class OrderZeroProductsNoNADataAdapter
   End If
 
 
-  Me.cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, Me.AV8dteStar)
-  Me.cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, Me.AV9dteEndC)
+  Me.cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, Me.m_dteStartCheckoutDate)
+  Me.cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, Me.m_dteEndCheckoutDate)
   Me.cmOrdersDetailsSelect2.ErrorMask = ErrorMask.NoDataException
 
   ' Open the cursor.
@@ -538,8 +538,8 @@ Public Class OrderZeroProductsNoNADataAdapter
   Me.resourceManager = Deklarit.Utils.ResourceManager.Instance
 
   'client variables init
-  Me.AV8dteStar = DateTime.MinValue
-  Me.AV9dteEndC = DateTime.MinValue
+  Me.m_dteStartCheckoutDate = DateTime.MinValue
+  Me.m_dteEndCheckoutDate = DateTime.MinValue
   Me.m_RecordCount = 0
 
   Me.scmdbuf = ""

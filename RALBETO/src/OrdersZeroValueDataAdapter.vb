@@ -65,8 +65,8 @@ Public Class OrdersZeroValueDataAdapter
   ''' Start and end of the checkout-date range bound to the query parameters, with milliseconds
   ''' already cleared by the Fill overloads.
   ''' </summary>
-  Private AV8dteStar As DateTime
-  Private AV9dteEndC As DateTime
+  Private m_dteStartCheckoutDate As DateTime
+  Private m_dteEndCheckoutDate As DateTime
   Private m_OrderedDate As DateTime
   Private m_OrderCheckoutDate As DateTime
   ''' <summary>
@@ -271,8 +271,8 @@ Public Class OrdersZeroValueDataAdapter
     Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
     Initialize()
     ' Milliseconds are cleared so that, for example, 10:15:30.750 is bound as 10:15:30.000.
-    AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-    AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+    m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+    m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
     orderString = GetOrderString(Order)
     ' The Finally block disposes the data store even if the query or a row insert fails.
     Try
@@ -289,8 +289,8 @@ Public Class OrdersZeroValueDataAdapter
   Public Overridable Function FillPage(ByVal dataSet As OrdersZeroValueDataSet, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrdersZeroValueDataAdapter.FillPage
     OrdersZeroValueSet = dataSet
     Initialize()
-    AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-    AV9dteEndC = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+    m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+    m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
     orderString = GetOrderString(Order)
     Try
       executePrivate(startRow, maxRows)
@@ -431,8 +431,8 @@ Public Class OrdersZeroValueDataAdapter
       cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteStartCheckoutDate", SqlDbType.DateTime))
       cmOrdersSelect2.IDbCommand.Parameters.Add(New SqlParameter("@dteEndCheckoutDate", SqlDbType.DateTime))
     End If
-    cmOrdersSelect2.SetParameterDateTimeObject(0, AV8dteStar)
-    cmOrdersSelect2.SetParameterDateTimeObject(1, AV9dteEndC)
+    cmOrdersSelect2.SetParameterDateTimeObject(0, m_dteStartCheckoutDate)
+    cmOrdersSelect2.SetParameterDateTimeObject(1, m_dteEndCheckoutDate)
     cmOrdersSelect2.ErrorMask = ErrorMask.Lock
     OrdersSelect2 = cmOrdersSelect2.FetchData()
     ' For the unpaged query, advances the reader one row per decrement until startRow reaches 0 or
@@ -583,8 +583,8 @@ Public Class OrdersZeroValueDataAdapter
   ''' </summary>
   Private Sub Initialize()
     resourceMgr = Deklarit.Utils.ResourceManager.Instance
-    AV8dteStar = DateTime.MinValue
-    AV9dteEndC = DateTime.MinValue
+    m_dteStartCheckoutDate = DateTime.MinValue
+    m_dteEndCheckoutDate = DateTime.MinValue
     m_RecordCount = 0
     scmdbuf = ""
     m__OrderIDIsNull = False

@@ -83,7 +83,7 @@ Public Class ProductCompanySaleDataAdapter
 
 
     'parameter values for db calls
-    Private AV8lngProd As Integer
+    Private m_lngProductID As Integer
     ''' <summary>
     ''' Result of the last COUNT query, also returned by GetInternalRecordCount.
     ''' </summary>
@@ -103,8 +103,8 @@ Public Class ProductCompanySaleDataAdapter
     ''' SQL text of the last main query, rebuilt on each executePrivate call.
     ''' </summary>
     Private scmdbuf As String
-    Private AV9dteStar As DateTime
-    Private AV10dteEnd As DateTime
+    Private m_dteStartDate As DateTime
+    Private m_dteEndDate As DateTime
     Private m_OrderedDate As DateTime
     ''' <summary>
     ''' True when the matching column of the current row was NULL. The row column is then set to
@@ -320,11 +320,11 @@ Public Class ProductCompanySaleDataAdapter
         Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
         'initialize then load parameters
         Initialize()
-        AV8lngProd = lngProductID
+        m_lngProductID = lngProductID
         ' Both bounds have their milliseconds cleared before binding. The SQL treats the start
         ' and end dates as inclusive.
-        AV9dteStar = DateTimeUtil.ResetMilliseconds(dteStartDate)
-        AV10dteEnd = DateTimeUtil.ResetMilliseconds(dteEndDate)
+        m_dteStartDate = DateTimeUtil.ResetMilliseconds(dteStartDate)
+        m_dteEndDate = DateTimeUtil.ResetMilliseconds(dteEndDate)
         orderString = GetOrderString(Order)
         Try
             'call method to execute data
@@ -346,9 +346,9 @@ Public Class ProductCompanySaleDataAdapter
         ProductCompanySaleSet = dataSet
         'initialize then load parameters
         Initialize()
-        AV8lngProd = lngProductID
-        AV9dteStar = DateTimeUtil.ResetMilliseconds(dteStartDate)
-        AV10dteEnd = DateTimeUtil.ResetMilliseconds(dteEndDate)
+        m_lngProductID = lngProductID
+        m_dteStartDate = DateTimeUtil.ResetMilliseconds(dteStartDate)
+        m_dteEndDate = DateTimeUtil.ResetMilliseconds(dteEndDate)
         orderString = GetOrderString(Order)
         Try
             'call method to execute data
@@ -507,9 +507,9 @@ Public Class ProductCompanySaleDataAdapter
             cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@dteEndDate", SqlDbType.DateTime))
             cmOrdersDetailsSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@lngProductID", SqlDbType.Int))
         End If
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, AV9dteStar)
-        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, AV10dteEnd)
-        cmOrdersDetailsSelect2.SetParameter(2, AV8lngProd)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(0, m_dteStartDate)
+        cmOrdersDetailsSelect2.SetParameterDateTimeObject(1, m_dteEndDate)
+        cmOrdersDetailsSelect2.SetParameter(2, m_lngProductID)
 
         cmOrdersDetailsSelect2.ErrorMask = ErrorMask.ThrowException
         ' The loops below rely on HasMoreRows to tell whether the reader stands on a row, and
@@ -714,9 +714,9 @@ Public Class ProductCompanySaleDataAdapter
     ''' </summary>
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8lngProd = 0
-        AV9dteStar = DateTime.MinValue
-        AV10dteEnd = DateTime.MinValue
+        m_lngProductID = 0
+        m_dteStartDate = DateTime.MinValue
+        m_dteEndDate = DateTime.MinValue
         m_RecordCount = 0
         scmdbuf = ("")
         m__ProductIDIsNull = False

@@ -48,7 +48,7 @@ Public Class dvProductSaleSummaryDataAdapter
 	''' Company filter copied from the caller. Zero means no company condition is added to the
 	''' query.
 	''' </summary>
-	Private AV10lngCom As Integer
+	Private m_lngCompanyID As Integer
 	Private m_RecordCount As Integer
 	Private m_CompanyID As Integer
 	Private m_OrderID As Integer
@@ -76,8 +76,8 @@ Public Class dvProductSaleSummaryDataAdapter
 	''' them, so Initialize must run before they are assigned or it would reset them to
 	''' DateTime.MinValue.
 	''' </summary>
-	Private AV8dteStar As DateTime
-	Private AV9dteEndD As DateTime
+	Private m_dteStartDate As DateTime
+	Private m_dteEndDate As DateTime
 	Private m_OrderedDate As DateTime
 	Private m__OrderedDateIsNull As Boolean
 	Private m__CompanyIDIsNull As Boolean
@@ -214,9 +214,9 @@ Public Class dvProductSaleSummaryDataAdapter
 		Initialize()
 		' Milliseconds are dropped before the bounds are stored and later formatted into the SQL
 		' literal.
-		AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartDate)
-		AV9dteEndD = DateTimeUtil.ResetMilliseconds(dteEndDate)
-		AV10lngCom = lngCompanyID
+		m_dteStartDate = DateTimeUtil.ResetMilliseconds(dteStartDate)
+		m_dteEndDate = DateTimeUtil.ResetMilliseconds(dteEndDate)
+		m_lngCompanyID = lngCompanyID
 		Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
 
 		Try
@@ -236,9 +236,9 @@ Public Class dvProductSaleSummaryDataAdapter
 	Public Overridable Function FillPage(ByVal dataSet As dvProductSaleSummaryDataSet, ByVal dteStartDate As DateTime, ByVal dteEndDate As DateTime, ByVal lngCompanyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 		dvProductSaleSummarySet = dataSet
 		Initialize()
-		AV8dteStar = DateTimeUtil.ResetMilliseconds(dteStartDate)
-		AV9dteEndD = DateTimeUtil.ResetMilliseconds(dteEndDate)
-		AV10lngCom = lngCompanyID
+		m_dteStartDate = DateTimeUtil.ResetMilliseconds(dteStartDate)
+		m_dteEndDate = DateTimeUtil.ResetMilliseconds(dteEndDate)
+		m_lngCompanyID = lngCompanyID
 
 		Try
 			executePrivate(startRow, maxRows)
@@ -371,11 +371,11 @@ Public Class dvProductSaleSummaryDataAdapter
 		sDynWhereString = ""
 		' Uses the same range rules as the count query. The date is inclusive at both ends, and
 		' dates no later than 1753-01-01 fall back to the literal 17530101.
-		sDynWhereString = sDynWhereString + " WHERE (T2.[OrderedDate] >= " + CType(IIf((AV8dteStar > DateTimeUtil.YMDToD(1753, 1, 1)), "convert( DATETIME,'" + DateTimeUtil.TToC(AV8dteStar, 10, 8, 0, 0) + "',120)", "convert( DATETIME, '17530101', 112 )"), String) + " and T2.[OrderedDate] <= " + CType(IIf((AV9dteEndD > DateTimeUtil.YMDToD(1753, 1, 1)), "convert( DATETIME,'" + DateTimeUtil.TToC(AV9dteEndD, 10, 8, 0, 0) + "',120)", "convert( DATETIME, '17530101', 112 )"), String) + ")"
+		sDynWhereString = sDynWhereString + " WHERE (T2.[OrderedDate] >= " + CType(IIf((m_dteStartDate > DateTimeUtil.YMDToD(1753, 1, 1)), "convert( DATETIME,'" + DateTimeUtil.TToC(m_dteStartDate, 10, 8, 0, 0) + "',120)", "convert( DATETIME, '17530101', 112 )"), String) + " and T2.[OrderedDate] <= " + CType(IIf((m_dteEndDate > DateTimeUtil.YMDToD(1753, 1, 1)), "convert( DATETIME,'" + DateTimeUtil.TToC(m_dteEndDate, 10, 8, 0, 0) + "',120)", "convert( DATETIME, '17530101', 112 )"), String) + ")"
 		sWhereString = ""
 
-		If Not ( AV10lngCom = 0 ) Then
-			sWhereString = sWhereString + " and (T2.[CompanyID] = " + StringUtil.Str(AV10lngCom, 5, 0) + ")"
+		If Not ( m_lngCompanyID = 0 ) Then
+			sWhereString = sWhereString + " and (T2.[CompanyID] = " + StringUtil.Str(m_lngCompanyID, 5, 0) + ")"
 		End If
 		sDynWhereString += sWhereString
 
@@ -542,9 +542,9 @@ Public Class dvProductSaleSummaryDataAdapter
 	Private Sub Initialize() 
 		resourceMgr = Deklarit.Utils.ResourceManager.Instance
 		
-		AV8dteStar = DateTime.MinValue
-		AV9dteEndD = DateTime.MinValue
-		AV10lngCom = 0
+		m_dteStartDate = DateTime.MinValue
+		m_dteEndDate = DateTime.MinValue
+		m_lngCompanyID = 0
 		
 		scmdbuf =""
 		sWhereString =""
