@@ -25,8 +25,8 @@ Private sDynWhereString As String
 Private sDynOrderString As String
 Private sDynRevOrderString As String
 Private sWhereSep As String
-Private AV11blnIna As Boolean
-Private AV12blnMas As Boolean
+Private m_blnInactive As Boolean
+Private m_blnMaster As Boolean
 Private m__EmployeeIDIsNull As Boolean
 Private m__EmployeeFirstNameIsNull As Boolean
 Private m__EmployeeLastNameIsNull As Boolean
@@ -39,9 +39,9 @@ Private m_EmployeeInactive As Boolean
 Private m__EmployeeDomainUserIsNull As Boolean
 Private m__EmployeeMasterIsNull As Boolean
 Private m_EmployeeMaster As Boolean
-Private AV8strFirs As String
-Private AV9strLast As String
-Private AV10strEmp As String
+Private m_strFirstName As String
+Private m_strLastName As String
+Private m_strEmployeePosition As String
 Private m_EmployeeFirstName As String
 Private m_EmployeeLastName As String
 Private m_EmployeePhone As String
@@ -146,11 +146,11 @@ ByVal blnMaster As Boolean) As Int32 Implements IEmployeeViewDataAdapter.Fill
 
 Me.EmployeeViewSet = dataSet
 Initialize()
-AV8strFirs = strFirstName
-AV9strLast = strLastName
-AV10strEmp = strEmployeePosition
-AV11blnIna = blnInactive
-AV12blnMas = blnMaster
+m_strFirstName = strFirstName
+m_strLastName = strLastName
+m_strEmployeePosition = strEmployeePosition
+m_blnInactive = blnInactive
+m_blnMaster = blnMaster
 Dim rowsBefore As Integer = dataSet.Employee.Rows.Count
 Try
     executePrivate( 0, -1 )
@@ -165,11 +165,11 @@ Public Overridable Function FillPage(ByVal dataSet As EmployeeViewDataSet, ByVal
     ByVal blnMaster As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Int32 Implements IEmployeeViewDataAdapter.FillPage
     Me.EmployeeViewSet = dataSet
     Initialize()
-    AV8strFirs = strFirstName
-    AV9strLast = strLastName
-    AV10strEmp = strEmployeePosition
-    AV11blnIna = blnInactive
-    AV12blnMas = blnMaster
+    m_strFirstName = strFirstName
+    m_strLastName = strLastName
+    m_strEmployeePosition = strEmployeePosition
+    m_blnInactive = blnInactive
+    m_blnMaster = blnMaster
     Try
         executePrivate(startRow, maxRows)
     Finally
@@ -275,14 +275,14 @@ End Function
 Public Overloads Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 
 sDynWhereString = ""
-sDynWhereString += " WHERE (T1.[EmployeeFirstName] like '%' + '" + StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV8strFirs, "'", "''")),50,"%") + "' + '%')"
-sDynWhereString += " and (T1.[EmployeeLastName] like '%' + '" + StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV9strLast, "'", "''")),50,"%") + "' + '%')"
-sDynWhereString += " and (T2.[EmployeePosition] like '%' + '" + StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV10strEmp, "'", "''")),50,"%") + "' + '%')"
+sDynWhereString += " WHERE (T1.[EmployeeFirstName] like '%' + '" + StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strFirstName, "'", "''")),50,"%") + "' + '%')"
+sDynWhereString += " and (T1.[EmployeeLastName] like '%' + '" + StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strLastName, "'", "''")),50,"%") + "' + '%')"
+sDynWhereString += " and (T2.[EmployeePosition] like '%' + '" + StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strEmployeePosition, "'", "''")),50,"%") + "' + '%')"
 sWhereString = ""
-If  AV11blnIna Then
+If  m_blnInactive Then
     sWhereString = sWhereString & " and (T1.[EmployeeInactive] = 1)"
 End If
-If  AV12blnMas Then
+If  m_blnMaster Then
     sWhereString = sWhereString & " and (T1.[EmployeeMaster] = 1)"
 End If
 sDynWhereString += sWhereString
@@ -369,11 +369,11 @@ End Sub
 Private Sub Initialize()
 
 resourceManager = Deklarit.Utils.ResourceManager.Instance
-AV8strFirs = ""
-AV9strLast = ""
-AV10strEmp = ""
-AV11blnIna = False
-AV12blnMas = False
+m_strFirstName = ""
+m_strLastName = ""
+m_strEmployeePosition = ""
+m_blnInactive = False
+m_blnMaster = False
 scmdbuf = ""
 sWhereString = ""
 m_RecordCount = 0

@@ -30,7 +30,7 @@ Public Class OrderTemplateViewDataAdapter
 	''' Company filter for the current fill. Initialize resets it to 0 and the Fill overload
 	''' then sets it; 0 means no company filter.
 	''' </summary>
-	Private AV8lngComp As Integer
+	Private m_lngCompanyID As Integer
 	Private m_RecordCount As Integer
 	Private m_OrderTemplateID As Integer
 	Private m_CompanyID As Integer
@@ -158,11 +158,11 @@ Public Class OrderTemplateViewDataAdapter
 		OrderTemplateViewSet = dataSet
 		Dim rowsBefore As Integer = dataSet.OrderTemplates.Rows.Count
 
-		' Initialize clears AV8lngComp, so the company ID has to be assigned after it and not
+		' Initialize clears m_lngCompanyID, so the company ID has to be assigned after it and not
 		' before.
 		Initialize()
 		' Parameters
-		AV8lngComp = lngCompanyID
+		m_lngCompanyID = lngCompanyID
 
 
 		Try
@@ -184,7 +184,7 @@ Public Class OrderTemplateViewDataAdapter
 
 		Initialize()
 		' Parameters
-		AV8lngComp = lngCompanyID
+		m_lngCompanyID = lngCompanyID
 
 
 		Try
@@ -298,7 +298,7 @@ Public Class OrderTemplateViewDataAdapter
 	End Function
 
 	''' <summary>
-	''' Builds the SELECT from AV8lngComp, startRow and maxRows, runs it on the transaction's
+	''' Builds the SELECT from m_lngCompanyID, startRow and maxRows, runs it on the transaction's
 	''' connection if one is set, and copies up to maxRows rows into the OrderTemplates table.
 	''' </summary>
 	Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
@@ -308,11 +308,11 @@ Public Class OrderTemplateViewDataAdapter
 
 		' A company ID of 0 means no filter; any other value becomes an equality test on
 		' T1.CompanyID.
-		If AV8lngComp <> 0 Then
+		If m_lngCompanyID <> 0 Then
 			If ("".TrimEnd(" ") = sWhereString.TrimEnd(" ")) Then
-				sWhereString = sWhereString & "T1.[CompanyID] = " & StringUtil.Str(AV8lngComp, 5, 0)
+				sWhereString = sWhereString & "T1.[CompanyID] = " & StringUtil.Str(m_lngCompanyID, 5, 0)
 			Else
-				sWhereString = sWhereString & " and (T1.[CompanyID] = " & StringUtil.Str(AV8lngComp, 5, 0) & ")"
+				sWhereString = sWhereString & " and (T1.[CompanyID] = " & StringUtil.Str(m_lngCompanyID, 5, 0) & ")"
 			End If
 		End If
 		If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
@@ -417,7 +417,7 @@ Public Class OrderTemplateViewDataAdapter
 	''' </summary>
 	Private Sub Initialize()
 		resourceManager = Deklarit.Utils.ResourceManager.Instance
-		AV8lngComp = 0
+		m_lngCompanyID = 0
 		scmdbuf = ""
 		sWhereString = ""
 		m_RecordCount = 0

@@ -5,7 +5,7 @@ Imports Deklarit.Utils.DateTimeUtil
 
 ''' <summary>
 ''' Read-only adapter that fills the Orders table of an OrderViewDataSet. Fill and FillPage reset
-''' state with Initialize, copy their filter arguments into the AV fields and call executePrivate.
+''' state with Initialize, copy their filter arguments into the filter fields and call executePrivate.
 ''' executePrivate builds the SQL from those fields, reads the order rows and runs three per-order
 ''' detail queries that set the m_ total fields, then copies everything into a new row. All of this
 ''' state lives in instance fields, so calls on one instance must not overlap.
@@ -88,20 +88,20 @@ Public Class OrderViewDataAdapter
    ''' Lower and upper checkout-date bounds. Both are always applied to the query; see the date
    ''' handling in executePrivate.
    ''' </summary>
-   Private AV11dteSta As DateTime
-   Private AV12dteEnd As DateTime
+   Private m_dteStartCheckoutDate As DateTime
+   Private m_dteEndCheckoutDate As DateTime
    Private m_OrderedDate As DateTime
    Private m_OrderCheckoutDate As DateTime
    ''' <summary>
-   ''' Status filters (AV13 to AV18). A True value adds its condition to the query. A False value
+   ''' Status filters (m_blnUnpackaged to m_blnReady). A True value adds its condition to the query. A False value
    ''' adds nothing and does not require the flag to be 0.
    ''' </summary>
-   Private AV13blnUnp As Boolean
-   Private AV14blnHal As Boolean
-   Private AV15blnPac As Boolean
-   Private AV16blnOrd As Boolean
-   Private AV17blnExp As Boolean
-   Private AV18blnRea As Boolean
+   Private m_blnUnpackaged As Boolean
+   Private m_blnHalfPackaged As Boolean
+   Private m_blnPackaged As Boolean
+   Private m_blnOrderInactive As Boolean
+   Private m_blnExported As Boolean
+   Private m_blnReady As Boolean
 
 
    ''' <summary>
@@ -147,9 +147,9 @@ Public Class OrderViewDataAdapter
    ''' Filter strings for order number, company name and invoice number. executePrivate calls Length
    ''' on the order and invoice strings, so Nothing raises NullReferenceException there.
    ''' </summary>
-   Private AV9strOrde As String
-   Private AV10strCom As String
-   Private AV20strInv As String
+   Private m_strOrderNo As String
+   Private m_strCompanyName As String
+   Private m_strInvoiceNo As String
    Private m_EmployeeFirstName As String
    Private m_EmployeeLastName As String
    Private m_CompanyName As String
@@ -166,15 +166,15 @@ Public Class OrderViewDataAdapter
    ''' <summary>
    ''' Truck-run filter. A value of 0 means no truck-run condition.
    ''' </summary>
-   Private AV19intTru As Short
+   Private m_intTruckRun As Short
    ''' <summary>
    ''' Order ID filter. A value of 0 means no order-ID condition.
    ''' </summary>
-   Private AV8lngOrde As Int32
+   Private m_lngOrderID As Int32
    ''' <summary>
    ''' Order-location filter. A value of 0 means no location condition.
    ''' </summary>
-   Private AV21intOrd As Int32
+   Private m_intOrderLocation As Int32
 #End Region
 
    ''' <summary>
@@ -298,23 +298,23 @@ Public Class OrderViewDataAdapter
    Public Overridable Function Fill(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32) As Integer Implements IOrderViewDataAdapter.Fill
       OrderViewSet = dataSet
       Dim rowsBefore As Integer = dataSet.Orders.Rows.Count
-      ' Must run before the assignments below, because it zeroes every AV field and all per-row
+      ' Must run before the assignments below, because it zeroes every filter field and all per-row
       ' state.
       Initialize()
-      AV8lngOrde = lngOrderID
-      AV9strOrde = strOrderNo
-      AV10strCom = strCompanyName
-      AV11dteSta = ResetMilliseconds(dteStartCheckoutDate)
-      AV12dteEnd = ResetMilliseconds(dteEndCheckoutDate)
-      AV13blnUnp = blnUnpackaged
-      AV14blnHal = blnHalfPackaged
-      AV15blnPac = blnPackaged
-      AV16blnOrd = blnOrderInactive
-      AV17blnExp = blnExported
-      AV18blnRea = blnReady
-      AV19intTru = intTruckRun
-      AV20strInv = strInvoiceNo
-      AV21intOrd = intOrderLocation
+      m_lngOrderID = lngOrderID
+      m_strOrderNo = strOrderNo
+      m_strCompanyName = strCompanyName
+      m_dteStartCheckoutDate = ResetMilliseconds(dteStartCheckoutDate)
+      m_dteEndCheckoutDate = ResetMilliseconds(dteEndCheckoutDate)
+      m_blnUnpackaged = blnUnpackaged
+      m_blnHalfPackaged = blnHalfPackaged
+      m_blnPackaged = blnPackaged
+      m_blnOrderInactive = blnOrderInactive
+      m_blnExported = blnExported
+      m_blnReady = blnReady
+      m_intTruckRun = intTruckRun
+      m_strInvoiceNo = strInvoiceNo
+      m_intOrderLocation = intOrderLocation
       Try
          ' startRow 0 with maxRows -1 selects the unpaged query, and the read loop's count never
          ' equals -1, so every matching row is read.
@@ -333,20 +333,20 @@ Public Class OrderViewDataAdapter
    Public Overridable Function FillPage(ByVal dataSet As OrderViewDataSet, ByVal lngOrderID As Int32, ByVal strOrderNo As String, ByVal strCompanyName As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal blnUnpackaged As Boolean, ByVal blnHalfPackaged As Boolean, ByVal blnPackaged As Boolean, ByVal blnOrderInactive As Boolean, ByVal blnExported As Boolean, ByVal blnReady As Boolean, ByVal intTruckRun As Short, ByVal strInvoiceNo As String, ByVal intOrderLocation As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOrderViewDataAdapter.FillPage
       OrderViewSet = dataSet
       Initialize()
-      AV8lngOrde = lngOrderID
-      AV9strOrde = strOrderNo
-      AV10strCom = strCompanyName
-      AV11dteSta = ResetMilliseconds(dteStartCheckoutDate)
-      AV12dteEnd = ResetMilliseconds(dteEndCheckoutDate)
-      AV13blnUnp = blnUnpackaged
-      AV14blnHal = blnHalfPackaged
-      AV15blnPac = blnPackaged
-      AV16blnOrd = blnOrderInactive
-      AV17blnExp = blnExported
-      AV18blnRea = blnReady
-      AV19intTru = intTruckRun
-      AV20strInv = strInvoiceNo
-      AV21intOrd = intOrderLocation
+      m_lngOrderID = lngOrderID
+      m_strOrderNo = strOrderNo
+      m_strCompanyName = strCompanyName
+      m_dteStartCheckoutDate = ResetMilliseconds(dteStartCheckoutDate)
+      m_dteEndCheckoutDate = ResetMilliseconds(dteEndCheckoutDate)
+      m_blnUnpackaged = blnUnpackaged
+      m_blnHalfPackaged = blnHalfPackaged
+      m_blnPackaged = blnPackaged
+      m_blnOrderInactive = blnOrderInactive
+      m_blnExported = blnExported
+      m_blnReady = blnReady
+      m_intTruckRun = intTruckRun
+      m_strInvoiceNo = strInvoiceNo
+      m_intOrderLocation = intOrderLocation
       Try
          executePrivate(startRow, maxRows)
       Finally
@@ -602,7 +602,7 @@ Public Class OrderViewDataAdapter
 #End Region
 
    ''' <summary>
-   ''' Builds the WHERE clause from the AV fields and picks one of three query shapes from startRow
+   ''' Builds the WHERE clause from the filter fields and picks one of three query shapes from startRow
    ''' and maxRows. It then reads the order rows, computes each order's totals with three detail
    ''' queries and adds one dataset row per order.
    ''' </summary>
@@ -611,64 +611,64 @@ Public Class OrderViewDataAdapter
       ' The company-name and date conditions are always present, so every later condition can
       ' start with " and ".
       sDynWhereString +=
-          " WHERE (T3.[CompanyName] like '" + PadRight(RTrim(StringReplace(AV10strCom, "'", "''")), 50, "%") + "')"
+          " WHERE (T3.[CompanyName] like '" + PadRight(RTrim(StringReplace(m_strCompanyName, "'", "''")), 50, "%") + "')"
       sDynWhereString += " and (T1.[OrderCheckoutDate] >= " +
                          CType(
-                             IIf(AV11dteSta > YMDToD(1753, 1, 1),
-                                 ("convert( DATETIME,'" + TToC(AV11dteSta, 10, 8, 0, 0) + "',120)"),
+                             IIf(m_dteStartCheckoutDate > YMDToD(1753, 1, 1),
+                                 ("convert( DATETIME,'" + TToC(m_dteStartCheckoutDate, 10, 8, 0, 0) + "',120)"),
                                  "convert( DATETIME, '17530101', 112 )"), String) + " and T1.[OrderCheckoutDate] <= " +
                          CType(
-                             IIf(AV12dteEnd > YMDToD(1753, 1, 1),
-                                 ("convert( DATETIME,'" + TToC(AV12dteEnd, 10, 8, 0, 0) + "',120)"),
+                             IIf(m_dteEndCheckoutDate > YMDToD(1753, 1, 1),
+                                 ("convert( DATETIME,'" + TToC(m_dteEndCheckoutDate, 10, 8, 0, 0) + "',120)"),
                                  "convert( DATETIME, '17530101', 112 )"), String) + ")"
       ' Optional conditions follow the same rules as in GetInternalRecordCount: a condition is
       ' added only for non-empty strings, True flags and non-zero numbers.
       sWhereString = ""
 
-      If (AV9strOrde.Length <> 0) Then
+      If (m_strOrderNo.Length <> 0) Then
          sWhereString +=
-             " and (T1.[OrderNo] like '" + PadRight(RTrim(StringReplace(AV9strOrde, "'", "''")), 24, "%") + "')"
+             " and (T1.[OrderNo] like '" + PadRight(RTrim(StringReplace(m_strOrderNo, "'", "''")), 24, "%") + "')"
       End If
 
-      If (AV20strInv.Length <> 0) Then
+      If (m_strInvoiceNo.Length <> 0) Then
          sWhereString +=
-             " and (T1.[OrderAccountID] like '" + PadRight(RTrim(StringReplace(AV20strInv, "'", "''")), 50, "%") + "')"
+             " and (T1.[OrderAccountID] like '" + PadRight(RTrim(StringReplace(m_strInvoiceNo, "'", "''")), 50, "%") + "')"
       End If
 
-      If (AV13blnUnp) Then
+      If (m_blnUnpackaged) Then
          sWhereString += " and (T1.[OrderPackaged] = 0 and T1.[OrderHalfPackaged] = 0)"
       End If
 
-      If (AV14blnHal) Then
+      If (m_blnHalfPackaged) Then
          sWhereString += " and (T1.[OrderHalfPackaged] = 1)"
       End If
 
-      If (AV15blnPac) Then
+      If (m_blnPackaged) Then
          sWhereString += " and (T1.[OrderPackaged] = 1)"
       End If
 
-      If (AV16blnOrd) Then
+      If (m_blnOrderInactive) Then
          sWhereString += " and (T1.[OrderInactive] = 1)"
       End If
 
-      If (AV17blnExp) Then
+      If (m_blnExported) Then
          sWhereString += " and (T1.[OrderExported] = 1)"
       End If
 
-      If (AV18blnRea) Then
+      If (m_blnReady) Then
          sWhereString += " and (T1.[OrderReady] = 1)"
       End If
 
-      If (AV19intTru <> 0) Then
-         sWhereString += " and (T3.[CompanyTruckRunNo] = " + Str(CDec(AV19intTru), 2, 0) + ")"
+      If (m_intTruckRun <> 0) Then
+         sWhereString += " and (T3.[CompanyTruckRunNo] = " + Str(CDec(m_intTruckRun), 2, 0) + ")"
       End If
 
-      If (AV21intOrd <> 0) Then
-         sWhereString += " and (T1.[OrdersLocationID] = " + Str(CDec(AV21intOrd), 5, 0) + ")"
+      If (m_intOrderLocation <> 0) Then
+         sWhereString += " and (T1.[OrdersLocationID] = " + Str(CDec(m_intOrderLocation), 5, 0) + ")"
       End If
 
-      If (AV8lngOrde <> 0) Then
-         sWhereString += " and (T1.[OrderID] = " + AV8lngOrde.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
+      If (m_lngOrderID <> 0) Then
+         sWhereString += " and (T1.[OrderID] = " + m_lngOrderID.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
       End If
 
       sDynWhereString += sWhereString
@@ -984,20 +984,20 @@ Public Class OrderViewDataAdapter
    ''' </summary>
    Private Sub Initialize()
       resourceManager = Deklarit.Utils.ResourceManager.Instance
-      AV8lngOrde = 0
-      AV9strOrde = ""
-      AV10strCom = ""
-      AV11dteSta = DateTime.MinValue
-      AV12dteEnd = DateTime.MinValue
-      AV13blnUnp = False
-      AV14blnHal = False
-      AV15blnPac = False
-      AV16blnOrd = False
-      AV17blnExp = False
-      AV18blnRea = False
-      AV19intTru = 0
-      AV20strInv = ""
-      AV21intOrd = 0
+      m_lngOrderID = 0
+      m_strOrderNo = ""
+      m_strCompanyName = ""
+      m_dteStartCheckoutDate = DateTime.MinValue
+      m_dteEndCheckoutDate = DateTime.MinValue
+      m_blnUnpackaged = False
+      m_blnHalfPackaged = False
+      m_blnPackaged = False
+      m_blnOrderInactive = False
+      m_blnExported = False
+      m_blnReady = False
+      m_intTruckRun = 0
+      m_strInvoiceNo = ""
+      m_intOrderLocation = 0
       scmdbuf = ""
       sWhereString = ""
       m_RecordCount = 0
