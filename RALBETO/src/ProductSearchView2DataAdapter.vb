@@ -122,21 +122,21 @@ Public Class ProductSearchView2DataAdapter
     End Function
 
     ''' <summary>
-    ''' Sets the target dataset, resets state, copies the criteria into the AV fields and loads
+    ''' Sets the target dataset, resets state, copies the criteria into the filter fields and loads
     ''' every matching row. Returns the number of rows loaded. Cleanup in the Finally
     ''' runs even if the query throws.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As ProductSearchView2DataSet, ByVal strProductPLUCode As String, ByVal strProductDescription As String, ByVal lngProductEANBarcode As Long, ByVal strProductAccountingCode As String, ByVal blnInactive As Boolean) As Integer Implements RALBETO.IProductSearchView2DataAdapter.Fill
 
         Me.ProductSearchView2Set = dataSet
-        ' Must come before the AV assignments, because Initialize resets them to defaults.
+        ' Must come before the filter assignments, because Initialize resets them to defaults.
         Initialize()
 
-        AV8strProd = strProductPLUCode
-        AV9strProd = strProductDescription
-        AV10lngPro = lngProductEANBarcode
-        AV11strPro = strProductAccountingCode
-        AV12blnIna = blnInactive
+        m_strProductPLUCode = strProductPLUCode
+        m_strProductDescription = strProductDescription
+        m_lngProductEANBarcode = lngProductEANBarcode
+        m_strProductAccountingCode = strProductAccountingCode
+        m_blnInactive = blnInactive
         Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Try
             ' A negative maxRows selects the unpaged query, and the row counter never equals
@@ -157,11 +157,11 @@ Public Class ProductSearchView2DataAdapter
         Me.ProductSearchView2Set = dataSet
         Initialize()
 
-        AV8strProd = strProductPLUCode
-        AV9strProd = strProductDescription
-        AV10lngPro = lngProductEANBarcode
-        AV11strPro = strProductAccountingCode
-        AV12blnIna = blnInactive
+        m_strProductPLUCode = strProductPLUCode
+        m_strProductDescription = strProductDescription
+        m_lngProductEANBarcode = lngProductEANBarcode
+        m_strProductAccountingCode = strProductAccountingCode
+        m_blnInactive = blnInactive
         Try
             executePrivate(startRow, maxRows)
         Finally
@@ -354,11 +354,11 @@ Public Class ProductSearchView2DataAdapter
     ''' <summary>
     ''' Criteria copied in by Fill and FillPage and read by executePrivate.
     ''' </summary>
-    Private AV8strProd As String
-    Private AV9strProd As String
-    Private AV10lngPro As Long
-    Private AV11strPro As String
-    Private AV12blnIna As Boolean
+    Private m_strProductPLUCode As String
+    Private m_strProductDescription As String
+    Private m_lngProductEANBarcode As Long
+    Private m_strProductAccountingCode As String
+    Private m_blnInactive As Boolean
 
     ''' <summary>
     ''' Values and null flags for the current row. The dsDefault.Db getters fill them, and
@@ -414,7 +414,7 @@ Public Class ProductSearchView2DataAdapter
 #End Region
 
     ''' <summary>
-    ''' Builds the WHERE clause from the AV fields and picks one of three query shapes from
+    ''' Builds the WHERE clause from the filter fields and picks one of three query shapes from
     ''' startRow and maxRows. It then runs the query and copies rows until maxRows are loaded or
     ''' the reader runs out.
     ''' </summary>
@@ -423,21 +423,21 @@ Public Class ProductSearchView2DataAdapter
         sDynWhereString = ""
 
         ' The inactive filter is always present, so this clause is never empty.
-        sDynWhereString &= " WHERE (T1.[ProductInactive] = " & CStr(IIf(AV12blnIna, "1", "0")) & ")"
+        sDynWhereString &= " WHERE (T1.[ProductInactive] = " & CStr(IIf(m_blnInactive, "1", "0")) & ")"
 
         sWhereString = ""
 
-        If (AV8strProd.Length <> 0) Then
-            sWhereString &= " and (T1.[ProductPLUCode] like '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV8strProd, "'", "''")), 16, "%") & "')"
+        If (m_strProductPLUCode.Length <> 0) Then
+            sWhereString &= " and (T1.[ProductPLUCode] like '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strProductPLUCode, "'", "''")), 16, "%") & "')"
         End If
-        If (AV9strProd.Length <> 0) Then
-            sWhereString &= " and (T1.[ProductDescription] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV9strProd, "'", "''")), 500, "%") & "' + '%')"
+        If (m_strProductDescription.Length <> 0) Then
+            sWhereString &= " and (T1.[ProductDescription] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strProductDescription, "'", "''")), 500, "%") & "' + '%')"
         End If
-        If (AV10lngPro <> 0) Then
-            sWhereString &= " and (T1.[ProductEANBarcode] = " & StringUtil.Str(AV10lngPro, 12, 0) & ")"
+        If (m_lngProductEANBarcode <> 0) Then
+            sWhereString &= " and (T1.[ProductEANBarcode] = " & StringUtil.Str(m_lngProductEANBarcode, 12, 0) & ")"
         End If
-        If (AV11strPro.Length <> 0) Then
-            sWhereString &= " and (T1.[ProductAccountingCode] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV11strPro, "'", "''")), 20, "%") & "' + '%')"
+        If (m_strProductAccountingCode.Length <> 0) Then
+            sWhereString &= " and (T1.[ProductAccountingCode] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strProductAccountingCode, "'", "''")), 20, "%") & "' + '%')"
         End If
 
         sDynWhereString &= sWhereString
@@ -590,11 +590,11 @@ Public Class ProductSearchView2DataAdapter
     Private Sub Initialize()
 
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8strProd = ""
-        AV9strProd = ""
-        AV10lngPro = 0
-        AV11strPro = ""
-        AV12blnIna = False
+        m_strProductPLUCode = ""
+        m_strProductDescription = ""
+        m_lngProductEANBarcode = 0
+        m_strProductAccountingCode = ""
+        m_blnInactive = False
         scmdbuf = ""
         sWhereString = ""
         m_RecordCount = 0

@@ -12,8 +12,8 @@ Imports Deklarit.Utils
 ''' Reads products, joined to their packaging and type rows, into the Product table of a
 ''' ProductSearchViewDataSet. Rows are filtered by a PLU code prefix, an exact barcode and an
 ''' accounting code substring, and an empty or zero filter is skipped. Every Fill and FillPage
-''' overload ends in executePrivate, which builds the SQL text from the AV8strProd, AV9lngProd
-''' and AV10strPro fields that Initialize first clears and the caller then sets. Each record is
+''' overload ends in executePrivate, which builds the SQL text from the m_strProductPLUCode, m_lngProductEANBarcode
+''' and m_strProductAccountingCode fields that Initialize first clears and the caller then sets. Each record is
 ''' read into the m_ buffers and their null flags, then copied into a new accepted DataRow.
 ''' GetRecordCount builds the same WHERE text separately for a COUNT(*), and Update always
 ''' throws.
@@ -55,7 +55,7 @@ Public Class ProductSearchViewDataAdapter
     ''' <summary>
     ''' Barcode filter for executePrivate; zero means no barcode condition is added.
     ''' </summary>
-    Private AV9lngProd As Long
+    Private m_lngProductEANBarcode As Long
     Private m_ProductEANBarcode As Long
     Private m_ProductPrice As Decimal
     Private m_PriceLvl1 As Decimal
@@ -137,12 +137,12 @@ Public Class ProductSearchViewDataAdapter
     ''' <summary>
     ''' PLU code filter; an empty string adds no condition, otherwise it becomes a prefix LIKE.
     ''' </summary>
-    Private AV8strProd As String
+    Private m_strProductPLUCode As String
     ''' <summary>
     ''' Accounting code filter; an empty string adds no condition, otherwise it becomes a
     ''' contains LIKE.
     ''' </summary>
-    Private AV10strPro As String
+    Private m_strProductAccountingCode As String
     Private m_ProductPLUCode As String
     Private m_ProductAccountingCode As String
     Private m_ProductType As String
@@ -257,9 +257,9 @@ Public Class ProductSearchViewDataAdapter
         ' Initialize clears the filter fields, so the arguments must be stored after this
         ' call, not before.
         Initialize()
-        AV8strProd = strProductPLUCode
-        AV9lngProd = lngProductEANBarcode
-        AV10strPro = strProductAccountingCode
+        m_strProductPLUCode = strProductPLUCode
+        m_lngProductEANBarcode = lngProductEANBarcode
+        m_strProductAccountingCode = strProductAccountingCode
         Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Try
             ' Start 0 and max -1 select the unpaged SELECT branch in executePrivate.
@@ -285,9 +285,9 @@ Public Class ProductSearchViewDataAdapter
     ) As Integer Implements IProductSearchViewDataAdapter.FillPage
         ProductSearchViewSet = dataSet
         Initialize()
-        AV8strProd = strProductPLUCode
-        AV9lngProd = lngProductEANBarcode
-        AV10strPro = strProductAccountingCode
+        m_strProductPLUCode = strProductPLUCode
+        m_lngProductEANBarcode = lngProductEANBarcode
+        m_strProductAccountingCode = strProductAccountingCode
         Try
             executePrivate(startRow, maxRows)
         Finally
@@ -465,38 +465,38 @@ Public Class ProductSearchViewDataAdapter
 
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 
-        ' Rebuilds the WHERE text from the AV fields by the same rules as
+        ' Rebuilds the WHERE text from the filter fields by the same rules as
         ' GetInternalRecordCount: a prefix LIKE on the PLU code, equality on a non-zero
         ' barcode, and a contains LIKE on the accounting code.
         sDynWhereString = ""
         sWhereString = ""
-        If AV8strProd.Length <> 0 Then
+        If m_strProductPLUCode.Length <> 0 Then
 
             If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
-                sWhereString = sWhereString & " and (T1.[ProductPLUCode] like '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(AV8strProd, "'", "''")), 16, "%") & "')"
+                sWhereString = sWhereString & " and (T1.[ProductPLUCode] like '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(m_strProductPLUCode, "'", "''")), 16, "%") & "')"
             Else
 
-                sWhereString = sWhereString & "T1.[ProductPLUCode] like '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(AV8strProd, "'", "''")), 16, "%") & "'"
+                sWhereString = sWhereString & "T1.[ProductPLUCode] like '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(m_strProductPLUCode, "'", "''")), 16, "%") & "'"
             End If
         End If
 
-        If AV9lngProd <> 0 Then
+        If m_lngProductEANBarcode <> 0 Then
 
             If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
-                sWhereString = sWhereString & " and (T1.[ProductEANBarcode] = " & Deklarit.Utils.StringUtil.Str(AV9lngProd, 12, 0) & ")"
+                sWhereString = sWhereString & " and (T1.[ProductEANBarcode] = " & Deklarit.Utils.StringUtil.Str(m_lngProductEANBarcode, 12, 0) & ")"
             Else
 
-                sWhereString = sWhereString & "T1.[ProductEANBarcode] = " & Deklarit.Utils.StringUtil.Str(AV9lngProd, 12, 0)
+                sWhereString = sWhereString & "T1.[ProductEANBarcode] = " & Deklarit.Utils.StringUtil.Str(m_lngProductEANBarcode, 12, 0)
             End If
         End If
 
-        If AV10strPro.Length <> 0 Then
+        If m_strProductAccountingCode.Length <> 0 Then
 
             If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
-                sWhereString = sWhereString & " and (T1.[ProductAccountingCode] like '%' + '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(AV10strPro, "'", "''")), 20, "%") & "' + '%')"
+                sWhereString = sWhereString & " and (T1.[ProductAccountingCode] like '%' + '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(m_strProductAccountingCode, "'", "''")), 20, "%") & "' + '%')"
             Else
 
-                sWhereString = sWhereString & "T1.[ProductAccountingCode] like '%' + '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(AV10strPro, "'", "''")), 20, "%") & "' + '%'"
+                sWhereString = sWhereString & "T1.[ProductAccountingCode] like '%' + '" & Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Deklarit.Utils.StringUtil.StringReplace(m_strProductAccountingCode, "'", "''")), 20, "%") & "' + '%'"
             End If
         End If
 
@@ -682,9 +682,9 @@ Public Class ProductSearchViewDataAdapter
     ''' </summary>
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
-        AV8strProd = ""
-        AV9lngProd = 0
-        AV10strPro = ""
+        m_strProductPLUCode = ""
+        m_lngProductEANBarcode = 0
+        m_strProductAccountingCode = ""
         Me.scmdbuf = ""
         Me.sWhereString = ""
         Me.m_RecordCount = 0

@@ -41,7 +41,7 @@ Public Class ProductViewDataAdapter
 	''' <summary>
 	''' Product type filter used by executePrivate; 0 adds no ProductTypeID condition.
 	''' </summary>
-	Dim AV13intPro As Integer
+	Dim m_intProductType As Integer
 
 	Public Sub New()
 		' One data store per instance, built from SqlServerHandler and the configured connection
@@ -145,12 +145,12 @@ Public Class ProductViewDataAdapter
 		Initialize()
 
 		' Fill input fields with data
-		AV8strProd = strProductPLUCode
-		AV9lngProd = lngProductEANBarcode
-		AV10strPro = strProductDescription
-		AV11strPro = strProductAccountingCode
-		AV12blnIna = blnInactive
-		AV13intPro = intProductType
+		m_strProductPLUCode = strProductPLUCode
+		m_lngProductEANBarcode = lngProductEANBarcode
+		m_strProductDescription = strProductDescription
+		m_strProductAccountingCode = strProductAccountingCode
+		m_blnInactive = blnInactive
+		m_intProductType = intProductType
 
 		Dim rowsBefore As Integer = dataSet.Product.Rows.Count
 		' Execute the code
@@ -190,12 +190,12 @@ Public Class ProductViewDataAdapter
 		Initialize()
 
 		' Fill input fields with data
-		AV8strProd = strProductPLUCode
-		AV9lngProd = lngProductEANBarcode
-		AV10strPro = strProductDescription
-		AV11strPro = strProductAccountingCode
-		AV12blnIna = blnInactive
-		AV13intPro = intProductType
+		m_strProductPLUCode = strProductPLUCode
+		m_lngProductEANBarcode = lngProductEANBarcode
+		m_strProductDescription = strProductDescription
+		m_strProductAccountingCode = strProductAccountingCode
+		m_blnInactive = blnInactive
+		m_intProductType = intProductType
 
 		' Execute the code
 		Try
@@ -428,14 +428,14 @@ Public Class ProductViewDataAdapter
 	Dim m_ProductInactive As Boolean
 
 	' Declare input variables
-	Dim AV8strProd As String
+	Dim m_strProductPLUCode As String
 	''' <summary>
 	''' Barcode filter; 0 adds no condition.
 	''' </summary>
-	Dim AV9lngProd As Int64
-	Dim AV10strPro As String
-	Dim AV11strPro As String
-	Dim AV12blnIna As Boolean
+	Dim m_lngProductEANBarcode As Int64
+	Dim m_strProductDescription As String
+	Dim m_strProductAccountingCode As String
+	Dim m_blnInactive As Boolean
 
 	' Declare local variables
 	Dim scmdbuf As String
@@ -501,23 +501,23 @@ Public Class ProductViewDataAdapter
 		sDynWhereString = ""
 		' The WHERE clause always begins with the inactive condition; the optional conditions are
 		' appended with " and ".
-		sDynWhereString = sDynWhereString & " WHERE (T1.[ProductInactive] = " & IIf(AV12blnIna, "1", "0") & ")"
+		sDynWhereString = sDynWhereString & " WHERE (T1.[ProductInactive] = " & IIf(m_blnInactive, "1", "0") & ")"
 		sWhereString = ""
-		If AV8strProd.Length <> 0 Then
-			sWhereString = sWhereString & " and (T1.[ProductPLUCode] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV8strProd, "'", "''")), 16, "%") & "' + '%')"
+		If m_strProductPLUCode.Length <> 0 Then
+			sWhereString = sWhereString & " and (T1.[ProductPLUCode] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strProductPLUCode, "'", "''")), 16, "%") & "' + '%')"
 		End If
-		If AV9lngProd <> 0 Then
-			sWhereString = sWhereString & " and (T1.[ProductEANBarcode] = " & StringUtil.Str(CDec(AV9lngProd), 12, 0) & ")"
+		If m_lngProductEANBarcode <> 0 Then
+			sWhereString = sWhereString & " and (T1.[ProductEANBarcode] = " & StringUtil.Str(CDec(m_lngProductEANBarcode), 12, 0) & ")"
 		End If
-		If AV10strPro.Length <> 0 Then
-			sWhereString = sWhereString & " and (T1.[ProductDescription] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV10strPro, "'", "''")), 500, "%") & "' + '%')"
+		If m_strProductDescription.Length <> 0 Then
+			sWhereString = sWhereString & " and (T1.[ProductDescription] like '%' + '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strProductDescription, "'", "''")), 500, "%") & "' + '%')"
 		End If
-		If AV11strPro.Length <> 0 Then
-			sWhereString = sWhereString & " and (T1.[ProductAccountingCode] like '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(AV11strPro, "'", "''")), 20, "%") & "')"
+		If m_strProductAccountingCode.Length <> 0 Then
+			sWhereString = sWhereString & " and (T1.[ProductAccountingCode] like '" & StringUtil.PadRight(StringUtil.RTrim(StringUtil.StringReplace(m_strProductAccountingCode, "'", "''")), 20, "%") & "')"
 		End If
 
-		If AV13intPro <> 0 Then
-			sWhereString = sWhereString & " and (T1.[ProductTypeID] = " & StringUtil.Str(CDec(AV13intPro), 5, 0) & ")"
+		If m_intProductType <> 0 Then
+			sWhereString = sWhereString & " and (T1.[ProductTypeID] = " & StringUtil.Str(CDec(m_intProductType), 5, 0) & ")"
 		End If
 		sDynWhereString = sDynWhereString & sWhereString
 		sDynOrderString = ""
@@ -664,12 +664,12 @@ Public Class ProductViewDataAdapter
 	Private Sub Initialize()
 		resourceManager = Deklarit.Utils.ResourceManager.Instance
 
-		AV8strProd = ""
-		AV9lngProd = 0
-		AV10strPro = ""
-		AV11strPro = ""
-		AV12blnIna = False
-		AV13intPro = 0
+		m_strProductPLUCode = ""
+		m_lngProductEANBarcode = 0
+		m_strProductDescription = ""
+		m_strProductAccountingCode = ""
+		m_blnInactive = False
+		m_intProductType = 0
 		scmdbuf = ""
 		sWhereString = ""
 		m_RecordCount = 0
