@@ -84,12 +84,12 @@ Public Class ProductCompanyTypeViewDataAdapter
     ''' <summary>
     ''' Search text as passed to Fill or FillPage, before trimming and padding.
     ''' </summary>
-    Private AV8strComp As String
+    Private m_strCompanyType As String
     ''' <summary>
     ''' LIKE parameter value derived from the search text: trailing spaces removed, then padded to
     ''' 50 characters with '%'.
     ''' </summary>
-    Private lV8strComp As String
+    Private m_strCompanyTypePattern As String
     Private m_ProductPLUCode As String
     Private m_ProductDescription As String
     Private m_CyhperType As String
@@ -269,12 +269,12 @@ Public Class ProductCompanyTypeViewDataAdapter
     ''' </Summary>
     Public Overridable Function Fill(ByVal dataSet As ProductCompanyTypeViewDataSet, _
                                     ByVal strCompanyType As String) As Integer Implements IProductCompanyTypeViewDataAdapter.Fill
-        ' Initialize runs before the search text is stored because Initialize clears AV8strComp;
+        ' Initialize runs before the search text is stored because Initialize clears m_strCompanyType;
         ' it also resets per-row state and picks up an ambient transaction.
         Me.ProductCompanyTypeViewSet = dataSet
         Dim rowsBefore As Integer = dataSet.Product.Rows.Count
         Initialize()
-        AV8strComp = strCompanyType
+        m_strCompanyType = strCompanyType
         ' Rebuilt here so that changes made to Order since construction take effect.
         orderString = GetOrderString(Order)
         Try
@@ -300,7 +300,7 @@ Public Class ProductCompanyTypeViewDataAdapter
         ' rows to skip in the current sort order.
         Me.ProductCompanyTypeViewSet = dataSet
         Initialize()
-        AV8strComp = strCompanyType
+        m_strCompanyType = strCompanyType
         orderString = GetOrderString(Order)
         Try
             executePrivate(startRow, maxRows)
@@ -346,8 +346,8 @@ Public Class ProductCompanyTypeViewDataAdapter
         ' since '%' also matches an empty run. An empty search text becomes 50 '%' and matches
         ' every non-null description. Products with no CompanyType row are never counted, because
         ' the LEFT JOIN leaves CompanyTypeDesc NULL and NULL LIKE is not true.
-        lV8strComp = StringUtil.PadRight(StringUtil.RTrim(strCompanyType), 50, "%")
-        cmProductSelect1.SetParameter(0, lV8strComp)
+        m_strCompanyTypePattern = StringUtil.PadRight(StringUtil.RTrim(strCompanyType), 50, "%")
+        cmProductSelect1.SetParameter(0, m_strCompanyTypePattern)
         ' Keeps an empty result from being reported as an error.
         cmProductSelect1.ErrorMask = ErrorMask.DoNotReportErrorOnNoRowsProcessed
 
@@ -516,8 +516,8 @@ Public Class ProductCompanyTypeViewDataAdapter
             cmProductSelect2.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@strCompanyType", SqlDbType.VarChar, 50))
         End If
         ' Same trim-and-pad as the count query, so both match the same rows.
-        lV8strComp = StringUtil.PadRight(StringUtil.RTrim(AV8strComp), 50, "%")
-        cmProductSelect2.SetParameter(0, lV8strComp)
+        m_strCompanyTypePattern = StringUtil.PadRight(StringUtil.RTrim(m_strCompanyType), 50, "%")
+        cmProductSelect2.SetParameter(0, m_strCompanyTypePattern)
         cmProductSelect2.ErrorMask = ErrorMask.DoNotReportErrorOnNoRowsProcessed
 
         ' The loop reads the current row before advancing. It relies on FetchData having
@@ -638,8 +638,8 @@ Public Class ProductCompanyTypeViewDataAdapter
         Me.resourceManager = Deklarit.Utils.ResourceManager.Instance
 
         ' Init variables
-        AV8strComp = ""
-        lV8strComp = ""
+        m_strCompanyType = ""
+        m_strCompanyTypePattern = ""
         m_RecordCount = 0
         scmdbuf = ""
         m__ProductPLUCodeIsNull = False

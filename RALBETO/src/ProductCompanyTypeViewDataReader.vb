@@ -62,8 +62,8 @@ Public Class ProductCompanyTypeViewDataReader
         ' Trailing spaces are trimmed and the text is padded with '%' to 50 characters, which
         ' matches the VarChar(50) parameter. For example, "Retail" (6 characters) becomes "Retail"
         ' followed by 44 '%' characters, and those act as LIKE wildcards.
-        lV8strComp = StringUtil.PadRight(StringUtil.RTrim(strCompanyType), 50, "%")
-        Me.cmProductSelect3.SetParameter(0, Me.lV8strComp)
+        m_strCompanyTypePattern = StringUtil.PadRight(StringUtil.RTrim(strCompanyType), 50, "%")
+        Me.cmProductSelect3.SetParameter(0, Me.m_strCompanyTypePattern)
         cmProductSelect3.ErrorMask = ErrorMask.ThrowException
         'Making the database call
         ProductSelect3 = cmProductSelect3.ExecuteReader(CommandBehavior.CloseConnection)
@@ -126,7 +126,7 @@ Public Class ProductCompanyTypeViewDataReader
     Private filterCondition As String
     Private filterString As String
     Private   filterStringCond   As String
-    Private lV8strComp As String
+    Private m_strCompanyTypePattern As String
     Private   orderString   As String
     Private orderArray As ArrayList
 
@@ -247,6 +247,6 @@ Public Class ProductCompanyTypeViewDataReader
     Private Sub Initialize()
         ' Clearing the flag lets Dispose run again for each new Open.
         Me.m_Disposed = False
-        lV8strComp = ""
+        m_strCompanyTypePattern = ""
     End Sub
 End Class

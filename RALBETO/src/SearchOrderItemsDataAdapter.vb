@@ -205,11 +205,11 @@ Public Class SearchOrderItemsDataAdapter
   Public Overridable Function Fill(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime) As Integer Implements ISearchOrderItemsDataAdapter.Fill
     Me.SearchOrderItemsSet = dataSet
     Initialize()
-    AV8strSear = strSearchData
-    AV9strProd = strProductCode
+    m_strSearchData = strSearchData
+    m_strProductCode = strProductCode
     ' Both dates pass through DateTimeUtil.ResetMilliseconds before they are bound as parameters.
-    AV10dteSta = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-    AV11dteEnd = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+    m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+    m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 	  ' Rebuilt here so the current Order list is used, not the one seen by the constructor.
 	  orderString = GetOrderString(Order)
     Dim rowsBefore As Integer = dataSet.OrdersDetails.Rows.Count
@@ -231,10 +231,10 @@ Public Class SearchOrderItemsDataAdapter
   Public Overridable Function FillPage(ByVal dataSet As SearchOrderItemsDataSet, ByVal strSearchData As String, ByVal strProductCode As String, ByVal dteStartCheckoutDate As DateTime, ByVal dteEndCheckoutDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISearchOrderItemsDataAdapter.FillPage
     Me.SearchOrderItemsSet = dataSet
     Initialize()
-    AV8strSear = strSearchData
-    AV9strProd = strProductCode
-    AV10dteSta = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
-    AV11dteEnd = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
+    m_strSearchData = strSearchData
+    m_strProductCode = strProductCode
+    m_dteStartCheckoutDate = DateTimeUtil.ResetMilliseconds(dteStartCheckoutDate)
+    m_dteEndCheckoutDate = DateTimeUtil.ResetMilliseconds(dteEndCheckoutDate)
 	  orderString = GetOrderString(Order)
     Try
       executePrivate(startRow, maxRows)
@@ -295,10 +295,10 @@ Public Class SearchOrderItemsDataAdapter
     ' The right-trimmed text is padded with '%' up to the parameter size. For example, "abc"
     ' becomes "abc" plus 497 '%', so with the surrounding '%' wildcards the LIKE still matches any
     ' note containing "abc". An empty search becomes all '%' and matches every non-null note.
-    lV8strSear = StringUtil.PadRight(StringUtil.RTrim(strSearchData), 500, "%")
-    lV9strProd = StringUtil.PadRight(StringUtil.RTrim(strProductCode), 16, "%")
-    cmOrdersDetailsSelect1.SetParameter(0, lV8strSear)
-    cmOrdersDetailsSelect1.SetParameter(1, lV9strProd)
+    m_strSearchDataPattern = StringUtil.PadRight(StringUtil.RTrim(strSearchData), 500, "%")
+    m_strProductCodePattern = StringUtil.PadRight(StringUtil.RTrim(strProductCode), 16, "%")
+    cmOrdersDetailsSelect1.SetParameter(0, m_strSearchDataPattern)
+    cmOrdersDetailsSelect1.SetParameter(1, m_strProductCodePattern)
     cmOrdersDetailsSelect1.SetParameterDateTimeObject(2, dteStartCheckoutDate)
     cmOrdersDetailsSelect1.SetParameterDateTimeObject(3, dteEndCheckoutDate)
     cmOrdersDetailsSelect1.ErrorMask = ErrorMask.DBNull
@@ -513,12 +513,12 @@ Public Class SearchOrderItemsDataAdapter
 		End If
 		' Patterns are built from the values Fill stored, padded with '%' up to the 500 and 16
 		' character parameter sizes.
-		lV8strSear = StringUtil.PadRight(StringUtil.RTrim(AV8strSear), 500, "%")
-		lV9strProd = StringUtil.PadRight(StringUtil.RTrim(AV9strProd), 16, "%")
-		cmOrdersDetailsSelect2.SetParameter(0, lV8strSear)
-		cmOrdersDetailsSelect2.SetParameter(1, lV9strProd)
-		cmOrdersDetailsSelect2.SetParameterDateTimeObject(2, AV10dteSta)
-		cmOrdersDetailsSelect2.SetParameterDateTimeObject(3, AV11dteEnd)
+		m_strSearchDataPattern = StringUtil.PadRight(StringUtil.RTrim(m_strSearchData), 500, "%")
+		m_strProductCodePattern = StringUtil.PadRight(StringUtil.RTrim(m_strProductCode), 16, "%")
+		cmOrdersDetailsSelect2.SetParameter(0, m_strSearchDataPattern)
+		cmOrdersDetailsSelect2.SetParameter(1, m_strProductCodePattern)
+		cmOrdersDetailsSelect2.SetParameterDateTimeObject(2, m_dteStartCheckoutDate)
+		cmOrdersDetailsSelect2.SetParameterDateTimeObject(3, m_dteEndCheckoutDate)
 		cmOrdersDetailsSelect2.ErrorMask = ErrorMask.DBNull
         OrdersDetailsSelect2 = cmOrdersDetailsSelect2.FetchData()
 
@@ -684,15 +684,15 @@ Public Class SearchOrderItemsDataAdapter
   ''' Search values from the latest Fill or FillPage call, read by executePrivate when it binds
   ''' parameters.
   ''' </summary>
-  Private AV8strSear As String 
-  Private AV9strProd As String 
-  Private AV10dteSta As DateTime 
-  Private AV11dteEnd As DateTime 
+  Private m_strSearchData As String 
+  Private m_strProductCode As String 
+  Private m_dteStartCheckoutDate As DateTime 
+  Private m_dteEndCheckoutDate As DateTime 
   ''' <summary>
   ''' The '%'-padded LIKE patterns actually bound to the commands.
   ''' </summary>
-  Private lV8strSear As String 
-  Private lV9strProd As String 
+  Private m_strSearchDataPattern As String 
+  Private m_strProductCodePattern As String 
 
   Private resourceManager As System.Resources.ResourceManager
 
@@ -750,12 +750,12 @@ Public Class SearchOrderItemsDataAdapter
   ''' </summary>
   Private Sub Initialize()
     resourceManager = Deklarit.Utils.ResourceManager.Instance
-    AV8strSear = ""
-    AV9strProd = ""
-    AV10dteSta = DateTime.MinValue
-    AV11dteEnd = DateTime.MinValue
-    lV8strSear = ""
-    lV9strProd = ""
+    m_strSearchData = ""
+    m_strProductCode = ""
+    m_dteStartCheckoutDate = DateTime.MinValue
+    m_dteEndCheckoutDate = DateTime.MinValue
+    m_strSearchDataPattern = ""
+    m_strProductCodePattern = ""
     m_RecordCount = 0
     scmdbuf = ""
     m__OrderIDIsNull = False 

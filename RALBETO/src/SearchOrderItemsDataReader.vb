@@ -168,12 +168,12 @@ Public Class SearchOrderItemsDataReader
     ' Trailing spaces are trimmed and the value is padded with "%" to the parameter size. For
     ' example, "abc" becomes "abc" followed by 497 "%" characters, which the LIKE treats as one
     ' more trailing wildcard. An empty search string becomes all "%", which matches any note.
-    Me.lV8strSear = StringUtil.PadRight(StringUtil.RTrim(strSearchData), 500, "%")
+    Me.m_strSearchDataPattern = StringUtil.PadRight(StringUtil.RTrim(strSearchData), 500, "%")
     ' Same rule for product code: "12" becomes "12" followed by 14 "%" characters, filling the
     ' 16-character VarChar.
-    Me.lV9strProd = StringUtil.PadRight(StringUtil.RTrim(strProductCode), 16, "%")
-    cmOrdersDetailsSelect3.SetParameter(0, lV8strSear)
-    cmOrdersDetailsSelect3.SetParameter(1, lV9strProd)
+    Me.m_strProductCodePattern = StringUtil.PadRight(StringUtil.RTrim(strProductCode), 16, "%")
+    cmOrdersDetailsSelect3.SetParameter(0, m_strSearchDataPattern)
+    cmOrdersDetailsSelect3.SetParameter(1, m_strProductCodePattern)
     cmOrdersDetailsSelect3.SetParameterDateTimeObject(2, dteStartCheckoutDate)
     cmOrdersDetailsSelect3.SetParameterDateTimeObject(3, dteEndCheckoutDate)
     cmOrdersDetailsSelect3.ErrorMask = ErrorMask.NoRecordsAffected
@@ -271,12 +271,12 @@ Public Class SearchOrderItemsDataReader
   Private Sub Initialize()
     m_Disposed = False
     ' Resets the padded parameter values before Open computes them again.
-    Me.lV8strSear = ""
-    Me.lV9strProd = ""
+    Me.m_strSearchDataPattern = ""
+    Me.m_strProductCodePattern = ""
   End Sub
 
   Private m_Disposed As Boolean
 
-  Private lV8strSear As String
-  Private lV9strProd As String
+  Private m_strSearchDataPattern As String
+  Private m_strProductCodePattern As String
 End Class

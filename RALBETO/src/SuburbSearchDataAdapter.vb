@@ -160,7 +160,7 @@ Public Class SuburbSearchDataAdapter
   Public Overridable Overloads Function Fill(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String) As Integer Implements ISuburbSearchDataAdapter.Fill
     SuburbSearchSet = dataSet
     Me.Initialize()
-    Me.AV8txtSear = txtSearchSuburb
+    Me.m_txtSearchSuburb = txtSearchSuburb
     orderString = GetOrderString(Order)
     Dim rowsBefore As Integer = dataSet.Suburb.Rows.Count
     Try
@@ -177,7 +177,7 @@ Public Class SuburbSearchDataAdapter
   Public Overridable Overloads Function FillPage(ByVal dataSet As SuburbSearchDataSet, ByVal txtSearchSuburb As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISuburbSearchDataAdapter.FillPage
     SuburbSearchSet = dataSet
     Me.Initialize()
-    Me.AV8txtSear = txtSearchSuburb
+    Me.m_txtSearchSuburb = txtSearchSuburb
     orderString = GetOrderString(Order)
     Try
       executePrivate(startRow, maxRows)
@@ -201,9 +201,9 @@ Public Class SuburbSearchDataAdapter
     End If
     ' Trailing spaces are removed and the text is padded with % to 50 characters. "North" becomes
     ' "North" followed by 45 % signs, and since % is a LIKE wildcard the padding matches anything.
-    lV8txtSear = StringUtil.PadRight( _
+    m_txtSearchSuburbPattern = StringUtil.PadRight( _
     StringUtil.RTrim(txtSearchSuburb), 50, "%")
-    cmSuburbSelect1.SetParameter(0, lV8txtSear)
+    cmSuburbSelect1.SetParameter(0, m_txtSearchSuburbPattern)
     ' A search with no matches still succeeds. COUNT(*) then gives 0.
     cmSuburbSelect1.ErrorMask = ErrorMask.NoRowsIsSuccess
     SuburbSelect1 = Nothing
@@ -285,8 +285,8 @@ Public Class SuburbSearchDataAdapter
   Private m__SuburbIDIsNull As Boolean
   Private m__SuburbNameIsNull As Boolean
   Private m__SuburbPostcodeIsNull As Boolean
-  Private AV8txtSear As String
-  Private lV8txtSear As String
+  Private m_txtSearchSuburb As String
+  Private m_txtSearchSuburbPattern As String
   Private m_SuburbName As String
   Private m_SuburbPostcode As String
   ''' <summary>
@@ -334,9 +334,9 @@ Public Class SuburbSearchDataAdapter
       cmSuburbSelect2.IDbCommand.Parameters.Add(New SqlParameter("@txtSearchSuburb", SqlDbType.VarChar, 50))
     End If
     ' Uses the same % padding as the count, so a blank search text matches every suburb name.
-    lV8txtSear = StringUtil.PadRight( _
-    StringUtil.RTrim(AV8txtSear), 50, "%")
-    cmSuburbSelect2.SetParameter(0, lV8txtSear)
+    m_txtSearchSuburbPattern = StringUtil.PadRight( _
+    StringUtil.RTrim(m_txtSearchSuburb), 50, "%")
+    cmSuburbSelect2.SetParameter(0, m_txtSearchSuburbPattern)
     cmSuburbSelect2.ErrorMask = ErrorMask.NoRowsIsSuccess
     SuburbSelect2 = cmSuburbSelect2.FetchData()
     i = 0
@@ -390,8 +390,8 @@ Public Class SuburbSearchDataAdapter
   ''' </summary>
   Private Sub Initialize()
     resourceManager = Deklarit.Utils.ResourceManager.Instance
-    AV8txtSear = ""
-    lV8txtSear = ""
+    m_txtSearchSuburb = ""
+    m_txtSearchSuburbPattern = ""
     m_RecordCount = 0
     scmdbuf = ""
     m__SuburbIDIsNull = False
@@ -471,7 +471,7 @@ Public Class SuburbSearchDataReader
   Private connDefault As ReadWriteConnection
   Private cmSuburbSelect3 As ReadWriteCommand
   Private SuburbSelect3 As System.Data.IDataReader
-  Private lV8txtSear As String
+  Private m_txtSearchSuburbPattern As String
   Public Sub New()
     MyBase.New()
     Init_order_Suburb()
@@ -498,9 +498,9 @@ Public Class SuburbSearchDataReader
     End If
     ' The search text is trimmed and padded with % to 50 characters, the same way as in the
     ' adapter.
-    lV8txtSear = StringUtil.PadRight( _
+    m_txtSearchSuburbPattern = StringUtil.PadRight( _
     StringUtil.RTrim(txtSearchSuburb), 50, "%")
-    cmSuburbSelect3.SetParameter(0, lV8txtSear)
+    cmSuburbSelect3.SetParameter(0, m_txtSearchSuburbPattern)
     cmSuburbSelect3.ErrorMask = ErrorMask.NoRowsIsSuccess
     ' CloseConnection means that closing the returned reader also closes its connection. The
     ' reader must stay open while the caller reads it.
@@ -546,7 +546,7 @@ Public Class SuburbSearchDataReader
   ''' </summary>
   Private Sub Initialize()
     m_Disposed = False
-    lV8txtSear = ""
+    m_txtSearchSuburbPattern = ""
   End Sub
   ''' <summary>
   ''' Setting Filter converts the condition through QueryHelper. The result is placed ahead of the
