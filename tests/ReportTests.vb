@@ -255,11 +255,17 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ProductSaleSummaryListsOneCompanysSaleLines()
-        Seed()
+        Dim db = Seed()
+        ' Order 1's first line is saved again, after all the others; the lines still come in key order.
+        db.Exec("DELETE FROM [OrdersDetails] WHERE [OrderID] = 1 AND [ProductID] = 1")
+        AddLine(db, 1, {1, 2.5D, 1D, 10D, True, 1D})
         Dim ds As New dvProductSaleSummaryDataSet()
         Call New dvProductSaleSummaryDataAdapter().Fill(ds, JanStart, JanEnd, 1)
         Assert.Equal({"P1", "P2", "P2"}, ds.OrdersDetails.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ProductPLUCode"))))
         Assert.Equal(37D, LineTotal(ds.OrdersDetails))
+        Dim page As New dvProductSaleSummaryDataSet()
+        Call New dvProductSaleSummaryDataAdapter().FillPage(page, JanStart, JanEnd, 1, 0, 1)
+        Assert.Equal("P1", page.OrdersDetails.Rows.Cast(Of DataRow)().Single()("ProductPLUCode"))
     End Sub
 
     <Fact>
@@ -373,10 +379,13 @@ Public Class ReportTests
     Public Sub DeliveriesDataListsTheRangesDeliveries()
         Dim db = Seed()
         db.Exec("INSERT INTO [Vehicle] ([VehicleID], [CarPlate]) VALUES (1, 'ABC123');
-            INSERT INTO [Delivery] ([DeliveryID], [VehicleID], [EmployeeID], [DeliveryDate]) VALUES (1, 1, 1, '2026-01-10 00:00:00'), (2, 1, 1, '2026-01-12 00:00:00'), (3, 1, 1, '2026-02-20 00:00:00');")
+            INSERT INTO [Delivery] ([DeliveryID], [VehicleID], [EmployeeID], [DeliveryDate]) VALUES (1, 1, 1, '2026-01-10 00:00:00'), (2, 1, 1, '2026-01-12 00:00:00'), (3, 1, 1, '2026-02-20 00:00:00');
+            INSERT INTO [DeliveryDetails] ([DeliveryID], [OrderID]) VALUES (1, 1), (2, 3), (3, 4);")
         Dim ds As New DeliveriesDataDataSet()
         Call New DeliveriesDataDataAdapter().Fill(ds, JanStart, JanEnd)
         Assert.Equal({1, 2}, Ids(ds.Delivery, "DeliveryID"))
         Assert.Equal("ABC123", ds.Delivery(0).CarPlate)
+        ' Each delivery brings the lines of its own orders once: order 1's two, then order 3's one.
+        Assert.Equal({1, 1, 3}, Ids(ds.OrdersDetails, "OrderID"))
     End Sub
 End Class

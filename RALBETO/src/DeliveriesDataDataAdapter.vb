@@ -10,7 +10,7 @@ Imports Deklarit.Data
 ''' <summary>
 ''' Read-only adapter that fills a DeliveriesDataDataSet in two stages: each Delivery row,
 ''' joined to its Vehicle for the plate, is read from a main query, and for every such row a
-''' second query adds OrdersDetails rows joined to Product. Callers set Filter, Order and
+''' second query adds the OrdersDetails rows of its orders, joined to Product. Callers set Filter, Order and
 ''' Transaction, then call Fill, FillPage or GetRecordCount. Results go into the dataset as
 ''' unchanged rows.
 ''' </summary>
@@ -344,9 +344,13 @@ Public Class DeliveriesDataDataAdapter
             ' never the transaction's. Because the outer reader is still open, this needs a
             ' second connection.
             connOrdersDetailsSelect1 = dsDefault.GetReadOnlyConnection()
-            ' This query has no parameters and no WHERE clause. Every pass of the outer loop
-            ' therefore reads the same full set of order lines joined to their products.
-            cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT T1.[OrderID], T1.[ProductID], T1.[OrderItemWeight], T2.[ProductWeight] FROM ([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) ", False)
+            ' Reads the lines of the orders that DeliveryDetails puts on this delivery, joined to
+            ' their products.
+            cmOrdersDetailsSelect1 = connOrdersDetailsSelect1.GetCommand("SELECT T1.[OrderID], T1.[ProductID], T1.[OrderItemWeight], T2.[ProductWeight] FROM (([OrdersDetails] T1 INNER JOIN [Product] T2 ON T2.[ProductID] = T1.[ProductID]) INNER JOIN [DeliveryDetails] T3 ON T3.[OrderID] = T1.[OrderID]) WHERE T3.[DeliveryID] = @DeliveryID ", False)
+            If (cmOrdersDetailsSelect1.IDbCommand.Parameters.Count = 0) Then
+                cmOrdersDetailsSelect1.IDbCommand.Parameters.Add(New SqlClient.SqlParameter("@DeliveryID", SqlDbType.Int))
+            End If
+            cmOrdersDetailsSelect1.SetParameter(0, m_DeliveryID)
             cmOrdersDetailsSelect1.ErrorMask = ErrorMask.IgnoreNotFound
             OrdersDetailsSelect1 = cmOrdersDetailsSelect1.FetchData
             While cmOrdersDetailsSelect1.HasMoreRows

@@ -379,11 +379,10 @@ Public Class dvProductSaleSummaryDataAdapter
 		End If
 		sDynWhereString += sWhereString
 
-		' The order strings stay empty, so the query has no ORDER BY. Which rows land in a given
-		' page depends on the order the server returns them in.
+		' Rows come in order-line key order, so successive pages neither overlap nor skip rows.
 		sDynOrderString = ""
 		sDynRevOrderString = ""
-		sDynOrderString += ""
+		sDynOrderString += " ORDER BY T1.[OrderID], T1.[ProductID]"
 		sDynRevOrderString += ""
 
 		' When paging, TOP is startRow plus maxRows, because the rows before startRow are fetched
