@@ -267,6 +267,10 @@ Public Class BusinessComponentTests
             Sub(ds, i) ds.Suburb.Rows.Add(Nothing, "Suburb " & i, "200" & i, "NSW"),
             Sub(ds) ds.Suburb(0).SuburbPostcode = "2150")
         Assert.Equal("2150", saved.Suburb(0).SuburbPostcode)
+        ' A negative maxRows takes every row after the skipped ones.
+        Dim rest As New SuburbDataSet()
+        a.FillPage(rest, 1, -1)
+        Assert.Equal(saved.Suburb(1)(0), rest.Suburb.Rows.Cast(Of DataRow)().Single()(0))
     End Sub
 
     <Fact>

@@ -335,9 +335,10 @@ If (Gx_mode <> StatementType.[Insert]) Then
 End Sub
 
 ''' <summary>
-''' Builds a query ordered by SuburbID. A negative maxRows selects every row, and startRow 0 takes
-''' the first maxRows rows. Otherwise the query skips the first startRow IDs, so startRow 20 with
-''' maxRows 10 returns the rows ranked 21st to 30th. Only integers are joined into the SQL text.
+''' Builds a query ordered by SuburbID. A negative maxRows selects every row and skips the first
+''' startRow while reading, and startRow 0 takes the first maxRows rows. Otherwise the query skips
+''' the first startRow IDs, so startRow 20 with maxRows 10 returns the rows ranked 21st to 30th.
+''' Only integers are joined into the SQL text.
 ''' </summary>
 Private Sub ScanStartSuburb (ByVal startRow As Integer, ByVal maxRows As Integer)
    connSuburbSelect4 = dsDefault.GetReadOnlyConnection()
@@ -357,6 +358,11 @@ Private Sub ScanStartSuburb (ByVal startRow As Integer, ByVal maxRows As Integer
 
               cmSuburbSelect4 = connSuburbSelect4.GetCommand(scmdbuf, False)
   SuburbSelect4 = cmSuburbSelect4.FetchData()
+  ' A negative maxRows selects every row, so the first startRow of them are skipped here.
+  Do While cmSuburbSelect4.HasMoreRows AndAlso maxRows < 0 AndAlso startRow > 0
+    cmSuburbSelect4.HasMoreRows = SuburbSelect4.Read()
+    startRow = startRow - 1
+  Loop
   ' The reset lets ScanLoadSuburb set RcdFound5 from whether the first fetch returned a row.
   RcdFound5 = 0
   Call ScanLoadSuburb()
