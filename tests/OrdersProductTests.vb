@@ -170,6 +170,13 @@ Public Class OrdersProductTests
         Assert.Throws(Of ProductDataAdapter.ProductLocationForeignKeyNotFoundException)(Sub() da.Update(ds))
         Assert.Equal(1L, db.Exec("SELECT COUNT(*) FROM Product"))
 
+        ' A code that a unique index already holds is refused too.
+        db.Exec("CREATE UNIQUE INDEX ProductPLUCodeUnique ON Product (ProductPLUCode)")
+        Dim dup As New ProductDataSet()
+        NewProduct(dup, "P7")
+        Assert.Throws(Of Deklarit.DuplicateKeyException)(Sub() da.Update(dup))
+        Assert.Equal(1L, db.Exec("SELECT COUNT(*) FROM Product"))
+
         db.Exec("INSERT INTO SpecialsProducts (SpecialID, SpecialPrice, ProductID) VALUES (1, 5, 7)")
         Dim filled As New ProductDataSet()
         da.Fill(filled, 7)

@@ -331,7 +331,9 @@ Partial Public Class ProductDataAdapter
             ' Closed on every path, whether or not the identity value was read.
             reader.Close()
         End Try
+        ' A duplicate key fails the insert, and Update rolls the transaction back.
         If command.DupKey Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
         End If
         ' Evaluated independently of the branch above. Integrity error handling runs only when the
         ' command flagged a foreign key error, and in that case no ProductID was copied into the
@@ -339,10 +341,10 @@ Partial Public Class ProductDataAdapter
         If command.ForeignKeyError Then
             CheckIntegrityErrorsProduct()
         End If
-        ' Raised on every path that reaches this line, including after a flagged duplicate or
-        ' foreign key error. The event arguments carry rowProduct, which holds the new ProductID
-        ' only when the insert succeeded, and StatementType.Insert so listeners can tell this from
-        ' other statements.
+        ' Raised on every path that reaches this line, including after a flagged foreign key
+        ' error. The event arguments carry rowProduct, which holds the new ProductID only when the
+        ' insert succeeded, and StatementType.Insert so listeners can tell this from other
+        ' statements.
         OnProductUpdated(New ProductEventArgs(rowProduct, StatementType.Insert))
         ' Called after the update event and before EndLevelProduct. This order is kept for every
         ' insert, whatever the outcome of the flags above.
